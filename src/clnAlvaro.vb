@@ -1,0 +1,3 @@
+Public Class clnAlvaro
+
+End Class

@@ -1,0 +1,241 @@
+Public Class clnMateriaisespeciais
+    'local copy
+    Private midmaterialespecial As Integer
+    Private mdescricao As String
+    Private midunidade As Integer
+    Private mvaloratual As Decimal
+    Private mNumRegistros As Double 'local copy 'NR
+    '
+    'property idmaterialespecial
+    '
+    Public Property idmaterialespecial() As Integer
+        Get
+            idmaterialespecial = midmaterialespecial
+        End Get
+        Set(ByVal value As Integer)
+            midmaterialespecial = value
+        End Set
+    End Property
+    '
+    'property  descricao
+    '
+    Public Property descricao() As String
+        Get
+            descricao = mdescricao
+        End Get
+        Set(ByVal value As String)
+            mdescricao = value
+        End Set
+    End Property
+    '
+    'property idunidade
+    '
+    Public Property idunidade() As Integer
+        Get
+            idunidade = midunidade
+        End Get
+        Set(ByVal value As Integer)
+            midunidade = value
+        End Set
+    End Property
+    '
+    'property valoratual
+    '
+    Public Property valoratual() As Decimal
+        Get
+            valoratual = mvaloratual
+        End Get
+        Set(ByVal value As Decimal)
+            mvaloratual = value
+        End Set
+    End Property
+
+    '
+    'property RecordCount
+    '
+    Public Property NumRegistros() As Double 'property RecordCount == NR
+        Get
+            NumRegistros = mNumRegistros
+        End Get
+        Set(ByVal value As Double)
+            mNumRegistros = value
+        End Set
+    End Property
+    Function BuscarCod() As Integer
+        'Objetivo: Buscar o último código cadastrado
+        Dim Comando, Resultado As String
+        Dim Id As Integer
+        Dim UsaDados As New clsDados
+
+
+        Comando = "select idmaterialespecial from tbmateriaisespeciais order by idmaterialespecial desc limit 1"
+        'Executando o Comando Select
+
+        '
+        Id = UsaDados.RetornarIdNumerico(Comando)
+        If Id = 0 Then
+            Id = 1 'Começa a numeração dos códigos a partir do 1.
+        End If
+        'Fim da Rotina
+        Return Id
+    End Function
+    Sub Buscar(ByVal Campo As String, ByVal ValorAProcurar As Object)
+        'Objetivo: Preencher os dados de um registro no banco de dados no objeto...
+        'Connection, DataSet e Cursor
+        Dim Comando As String
+        Dim Tipo As Type = ValorAProcurar.GetType
+        Dim Ds As DataSet
+        '
+        If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
+            Comando = "Select * From jalnenex.tbmateriaisespeciais Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+        Else
+            Comando = "Select * From jalnenex.tbmateriaisespeciais Where " & Campo & "=" & ValorAProcurar & ""
+        End If
+        Comando = Replace(Comando, "''", "'") 'Replace oculta do usuario, só mantem em background
+        '
+        '
+        Dim UsaDados As New clsDados
+        Ds = UsaDados.RetornarDataSet(Comando)
+        '
+        NumRegistros = Ds.Tables(0).Rows.Count
+        '
+        If NumRegistros > 0 Then
+            '
+            'Este table existe ?
+            '
+            If IsDBNull(Ds.Tables(0).Rows(0)("idmaterialespecial")) = False Then
+                idmaterialespecial = Ds.Tables(0).Rows(0)("idmaterialespecial")
+            End If 'IsDBNull
+            If IsDBNull(Ds.Tables(0).Rows(0)("descricao")) = False Then
+                descricao = Ds.Tables(0).Rows(0)("descricao")
+            End If 'IsDBNull
+            If IsDBNull(Ds.Tables(0).Rows(0)("idunidade")) = False Then
+                idunidade = Ds.Tables(0).Rows(0)("idunidade")
+            End If
+            If IsDBNull(Ds.Tables(0).Rows(0)("valoratual")) = False Then
+                valoratual = Ds.Tables(0).Rows(0)("valoratual")
+            End If
+        End If  '
+
+    End Sub 'Buscar
+
+    Sub Gravar()
+        'Objetivo: Gravar o objeto no banco de dados
+        'Connection, DataSet e Cursor NÂO SÂO segredos para o objeto cliente...
+        Dim Comando As New System.Text.StringBuilder
+        '
+        Comando.Append("insert into jalnenex.tbmateriaisespeciais ")
+        Comando.Append(" (")
+        Comando.Append("descricao")
+        Comando.Append(", ")
+        Comando.Append("idunidade")
+        Comando.Append(", ")
+        Comando.Append("valoratual")
+        Comando.Append(") ")
+        Comando.Append(" VALUES (")
+        Comando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Comando.Append(", ")
+        Comando.Append("" & midunidade & "")
+        Comando.Append(", ")
+        Dim str As String
+        str = mvaloratual.ToString
+        str = FormatoDecimalSql(str)
+        Comando.Append("" & str & "")
+        Comando.Append(");")
+        '
+        Dim Usadados As New clsDados
+        '
+        Usadados.ExecutarComando(Comando.ToString) 'Executando a rotina
+        'Fim do metodo Gravar
+    End Sub
+
+    '
+    Sub Editar()
+        Dim Comando As New System.Text.StringBuilder
+        '
+        Comando.Append("Update jalnenex.tbmateriaisespeciais ")
+        Comando.Append("set ")
+        Comando.Append("descricao=")
+        Comando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Comando.Append(", ")
+        Comando.Append("idunidade=")
+        Comando.Append("" & midunidade & "")
+        Comando.Append(", ")
+        Dim str As String
+        str = mvaloratual.ToString
+        str = FormatoDecimalSql(str)
+        Comando.Append("valoratual=")
+        Comando.Append("" & str & "")
+        Comando.Append(" where idmaterialespecial=")
+        Comando.Append(midmaterialespecial & ";")
+
+
+        '
+        Dim Usadados As New clsDados
+        '
+        Usadados.ExecutarComando(Comando.ToString) 'Executando a rotina
+
+    End Sub  'Editar
+
+    '
+    Sub Excluir()
+        Dim Comando As New System.Text.StringBuilder
+
+        Comando.Append("Delete From jalnenex.tbmateriaisespeciais ")
+        Comando.Append(" where idmaterialespecial=")
+        Comando.Append(midmaterialespecial & ";")
+
+        '
+        Dim Usadados As New clsDados
+
+        Usadados.ExecutarComando(Comando.ToString) 'Executando a rotina
+    End Sub
+    Function Pesquisar(ByVal Campo As String, ByVal Parametro As String, ByVal Valor As String, ByVal tipo As String) As DataSet
+        ' Campo : Preenchimento Obrigatório
+        Dim Comando As New System.Text.StringBuilder
+        Dim StrComando As String
+        '
+
+        Comando.Append("Select * From jalnenex.tbmateriaisespeciais ")
+        Comando.Append("where " & Campo & " ")
+        Comando.Append(Parametro & " ")
+        Comando.Append(Valor)
+
+        '
+        '
+        StrComando = Comando.ToString 'Capturando o comando para a string
+        '
+        '
+        Dim UsaDados As New clsDados
+        Dim Ds As DataSet 'as Dataset
+        Ds = UsaDados.RetornarDataSet(Comando.ToString)
+        Return Ds
+    End Function
+
+    Function PesquisarGrid(ByVal Campo As String, ByVal Parametro As String, ByVal Valor As String, ByVal tipo As String) As DataSet
+        ' Campo : Preenchimento Obrigatório
+        Dim Comando As New System.Text.StringBuilder
+        Dim StrComando As String
+        '
+        '
+        If Campo.ToUpper = "UNIDADE" Then Campo = "b.descricao"
+        If Campo.ToUpper = "DESCRICAO" Then Campo = "a.descricao"
+        Comando.Append("Select a.idmaterialespecial, a.descricao, b.descricao as unidade, a.valoratual From jalnenex.tbmateriaisespeciais as a inner join jalnenex.tbunidades as b on a.idunidade = b.idunidade ")
+        Comando.Append(" where " & Campo & " ")
+        Comando.Append(Parametro & " ")
+        Comando.Append(Valor)
+
+        '
+        '
+        StrComando = Comando.ToString 'Capturando o comando para a string
+        '
+        '
+        Dim UsaDados As New clsDados
+        Dim Ds As DataSet 'as Dataset
+        Ds = UsaDados.RetornarDataSet(Comando.ToString)
+        Return Ds
+    End Function
+
+
+
+End Class

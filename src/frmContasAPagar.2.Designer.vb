@@ -1,0 +1,52 @@
+Partial Class frmContasAPagar
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents lblidos As System.Windows.Forms.Label
+    Friend WithEvents lblidorcamento As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents cboformapagamento As System.Windows.Forms.ComboBox
+    Friend WithEvents cbotipobaixa As System.Windows.Forms.ComboBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents lblidbanco As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents cboidbanco As System.Windows.Forms.ComboBox
+    Friend WithEvents txtnumcheque As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents cboespecie As System.Windows.Forms.ComboBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents txtbanco As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents mskjuros As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents mskmulta As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents mskdesconto As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskvalorpago As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents mskdatapgamento As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents mskreferencia As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskdatadoc As System.Windows.Forms.DateTimePicker
+    Friend WithEvents mskvencimento As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents cbotipodoc As System.Windows.Forms.ComboBox
+    Friend WithEvents lblcodfornecedor As System.Windows.Forms.Label
+    Friend WithEvents lblIdContabil As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents cbocodfornecedor As System.Windows.Forms.ComboBox
+    Friend WithEvents cboIdContabil As System.Windows.Forms.ComboBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents mskparcela As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents cboformacobranca As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents mskvalor As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+End Class

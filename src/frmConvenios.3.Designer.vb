@@ -1,0 +1,55 @@
+Partial Class frmConvenios
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtnumerocontrato As TextBox
+    Friend WithEvents mskfinalvigencia As MaskedTextBox
+    Friend WithEvents Label97 As Label
+    Friend WithEvents mskiniciovigencia As MaskedTextBox
+    Friend WithEvents chksolicitarautorizacao As CheckBox
+    Friend WithEvents Label17 As Label
+    Friend WithEvents cboschematiss As ComboBox
+    Friend WithEvents chkfaturarnaoautorizados As CheckBox
+    Friend WithEvents chksepararfaturas As CheckBox
+    Friend WithEvents Label19 As Label
+    Friend WithEvents mskprazovenctoaposemissaofatura As MaskedTextBox
+    Friend WithEvents Label18 As Label
+    Friend WithEvents mskdiaemissaofatura As MaskedTextBox
+    Friend WithEvents Label26 As Label
+    Friend WithEvents Label25 As Label
+    Friend WithEvents mskretissqn As MaskedTextBox
+    Friend WithEvents Label24 As Label
+    Friend WithEvents mskretpis As MaskedTextBox
+    Friend WithEvents Label23 As Label
+    Friend WithEvents mskretcsll As MaskedTextBox
+    Friend WithEvents Label22 As Label
+    Friend WithEvents mskretcofins As MaskedTextBox
+    Friend WithEvents Label21 As Label
+    Friend WithEvents mskretinss As MaskedTextBox
+    Friend WithEvents Label31 As Label
+    Friend WithEvents Label30 As Label
+    Friend WithEvents Label29 As Label
+    Friend WithEvents Label28 As Label
+    Friend WithEvents Label27 As Label
+    Friend WithEvents lblcodmunibge As Label
+    Friend WithEvents TabPage4 As TabPage
+    Friend WithEvents Label33 As Label
+    Friend WithEvents Label34 As Label
+    Friend WithEvents mskpercentualpagoconvenio As MaskedTextBox
+    Friend WithEvents txtobservacao As TextBox
+    Friend WithEvents Label20 As Label
+    Friend WithEvents txtdescricao As TextBox
+    Friend WithEvents Label32 As Label
+    Friend WithEvents Dgv1 As DataGridView
+    Friend WithEvents btnGravar As Button
+    Friend WithEvents btnRemover As Button
+    Friend WithEvents lblidconvenioplano As Label
+    Friend WithEvents idconvenioplano As DataGridViewTextBoxColumn
+    Friend WithEvents idconvenio As DataGridViewTextBoxColumn
+    Friend WithEvents descricao As DataGridViewTextBoxColumn
+    Friend WithEvents observacao As DataGridViewTextBoxColumn
+    Friend WithEvents percentualpagoconvenio As DataGridViewTextBoxColumn
+    Friend WithEvents btnaddplano As Button
+    Friend WithEvents lblidtabeladeprecos As Label
+    Friend WithEvents cboidtabeladeprecos As ComboBox
+    Friend WithEvents Label35 As Label
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmExameslaudos
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cboidunidaderesultformula As Windows.Forms.ComboBox
+    Friend WithEvents Label31 As Windows.Forms.Label
+    Friend WithEvents Label32 As Windows.Forms.Label
+    Friend WithEvents txtformula As Windows.Forms.TextBox
+    Friend WithEvents chkusaformula As Windows.Forms.CheckBox
+    Friend WithEvents Label33 As Windows.Forms.Label
+    Friend WithEvents txtmsgerroformatoerrado As Windows.Forms.TextBox
+    Friend WithEvents Label34 As Windows.Forms.Label
+    Friend WithEvents txtmsgerrodadoembranco As Windows.Forms.TextBox
+    Friend WithEvents lblidunidade As Windows.Forms.Label
+    Friend WithEvents cboidunidadedadopadrao As Windows.Forms.ComboBox
+    Friend WithEvents Label36 As Windows.Forms.Label
+    Friend WithEvents Label37 As Windows.Forms.Label
+    Friend WithEvents txtdadopadrao As Windows.Forms.TextBox
+    Friend WithEvents Label38 As Windows.Forms.Label
+    Friend WithEvents msktamanho As Windows.Forms.MaskedTextBox
+    Friend WithEvents cbotipodado As Windows.Forms.ComboBox
+    Friend WithEvents Label39 As Windows.Forms.Label
+    Friend WithEvents cbotipo As Windows.Forms.ComboBox
+    Friend WithEvents Label40 As Windows.Forms.Label
+    Friend WithEvents chkpermitetextocodificado As Windows.Forms.CheckBox
+    Friend WithEvents chkobrigatorio As Windows.Forms.CheckBox
+    Friend WithEvents chkeditar As Windows.Forms.CheckBox
+    Friend WithEvents chkimprimir As Windows.Forms.CheckBox
+    Friend WithEvents Label41 As Windows.Forms.Label
+    Friend WithEvents txtdescricaoProp As Windows.Forms.TextBox
+    Friend WithEvents TabPage5 As Windows.Forms.TabPage
+    Friend WithEvents GroupBox5 As Windows.Forms.GroupBox
+    Friend WithEvents txtresultadofolha As Windows.Forms.RichTextBox
+    Friend WithEvents lblidexamelaudopropriedade As Windows.Forms.Label
+    Friend WithEvents btnFormula As Windows.Forms.Button
+    Friend WithEvents btnRemover As Windows.Forms.Button
+    Friend WithEvents btnGravar As Windows.Forms.Button
+    Friend WithEvents cmdAdd As Windows.Forms.Button
+    Friend WithEvents Button1 As Windows.Forms.Button
+    Friend WithEvents Button2 As Windows.Forms.Button
+    Friend WithEvents dlgVisualiza As Windows.Forms.PrintPreviewControl
+    Friend WithEvents Dgv1 As Windows.Forms.DataGridView
+    Friend WithEvents Button3 As Windows.Forms.Button
+    Friend WithEvents Label6 As Windows.Forms.Label
+    Friend WithEvents msklinha As Windows.Forms.MaskedTextBox
+    Friend WithEvents btnReferencias As Windows.Forms.Button
+    Friend WithEvents Label7 As Windows.Forms.Label
+    Friend WithEvents mskcolunavlreferencia As Windows.Forms.MaskedTextBox
+    Friend WithEvents chkmostraredicao As Windows.Forms.CheckBox
+    Friend WithEvents Label8 As Windows.Forms.Label
+    Friend WithEvents txtrotuloedicao As Windows.Forms.TextBox
+    Friend WithEvents cboidleiaute As Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,63 @@
+Partial Class frmExameslaudos
+    Inherits System.Windows.Forms.Form
+
+
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents lblIdexamelaudoImp As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents msktamanhofontedescricao As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msktamanhofontedado As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msktamanhofonteref As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents cboidmedicamento As System.Windows.Forms.ComboBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents txtinterferentes As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents txtarmazenamento As System.Windows.Forms.TextBox
+    Friend WithEvents txtvolumelaboratorial As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents lblidmedicamento As System.Windows.Forms.Label
+    Friend WithEvents cboletra As System.Windows.Forms.ComboBox
+    Friend WithEvents lstmedicamentos As System.Windows.Forms.ListBox
+    Friend WithEvents cmdRemove As System.Windows.Forms.Button
+    Friend WithEvents btnAdd As System.Windows.Forms.Button
+    Friend WithEvents btnlog As System.Windows.Forms.Button
+    Friend WithEvents ss As System.Windows.Forms.StatusStrip
+    Friend WithEvents ssPosition As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ssLine As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ssTotalChars As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ssTotalLines As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsBar As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsUndo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsRedo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSplitButton1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsCut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsCopy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsPaste As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsFont As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents tsFontSelected As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsFontEntireDocument As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsBackColor As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents tsBackcolorSelected As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsBackcolorEntire As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsForecolor As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents tsForecolorSelected As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsForecolorEntire As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents chkAtualizar As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents txtAbrev As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Chart1 As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents chkGrafico As System.Windows.Forms.CheckBox
+    Friend WithEvents btnGenerico As System.Windows.Forms.Button
+    Friend WithEvents idexamepreco As DataGridViewTextBoxColumn
+    Friend WithEvents idexamelaudo As DataGridViewTextBoxColumn
+    Friend WithEvents ordem As DataGridViewTextBoxColumn
+    Friend WithEvents linha As DataGridViewTextBoxColumn
+    Friend WithEvents coluna As DataGridViewTextBoxColumn
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmExameslaudos
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents descrição As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colunavlreferencia As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents btnClonar As System.Windows.Forms.Button
+    Friend WithEvents LabelDadoDigitado As System.Windows.Forms.Label
+    Friend WithEvents LabelRotulo As System.Windows.Forms.Label
+    Friend WithEvents btnUp As System.Windows.Forms.Button
+    Friend WithEvents btnDown As System.Windows.Forms.Button
+    Friend WithEvents btnInsert As System.Windows.Forms.Button
+    Friend WithEvents BtnEsquerda As System.Windows.Forms.Button
+    Friend WithEvents btnDireita As System.Windows.Forms.Button
+    Friend WithEvents chkRevelar As System.Windows.Forms.CheckBox
+    Friend WithEvents btnRemove As System.Windows.Forms.Button
+    Friend WithEvents cboalinhamentoref As System.Windows.Forms.ComboBox
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents chknaoincrementarlinharef As System.Windows.Forms.CheckBox
+    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
+    Friend WithEvents btnfontedescricaocor As System.Windows.Forms.Button
+    Friend WithEvents btnfonteformulacor As System.Windows.Forms.Button
+    Friend WithEvents btnfontedadocor As System.Windows.Forms.Button
+    Friend WithEvents btnfonteformula As System.Windows.Forms.Button
+    Friend WithEvents btnfontedado As System.Windows.Forms.Button
+    Friend WithEvents btnfontedescricao As System.Windows.Forms.Button
+    Friend WithEvents FontDialogX As System.Windows.Forms.FontDialog
+    Friend WithEvents lblnf1 As System.Windows.Forms.Label
+    Friend WithEvents lblnf3 As System.Windows.Forms.Label
+    Friend WithEvents lblnf2 As System.Windows.Forms.Label
+    Friend WithEvents chkfontereferenciasublinhado As System.Windows.Forms.CheckBox
+    Friend WithEvents chkfontereferenciaitalico As System.Windows.Forms.CheckBox
+    Friend WithEvents chkfontereferencianegrito As System.Windows.Forms.CheckBox
+    Friend WithEvents btnfontereferencia As System.Windows.Forms.Button
+    Friend WithEvents btnfontereferenciacor As System.Windows.Forms.Button
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents btnformatar As System.Windows.Forms.Button
+    Friend WithEvents tsImage As System.Windows.Forms.ToolStripButton
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents cboidintegracaoresultado As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents dgvtbintegracaoresultadospropriedades As System.Windows.Forms.DataGridView
+    Friend WithEvents cboorientacaodado As System.Windows.Forms.ComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents cboorientacaoorigem As System.Windows.Forms.ComboBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents lblidintegracaoresultado As System.Windows.Forms.Label
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents btnRemovetbintegracaoresultadospropriedades As System.Windows.Forms.Button
+    Friend WithEvents btnSavetbintegracaoresultadospropriedades As System.Windows.Forms.Button
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents msklocaldado As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents txtnomeorigem As System.Windows.Forms.TextBox
+    Friend WithEvents lblidintegracaoresultadopropriedade As System.Windows.Forms.Label
+    Friend WithEvents lblidexamelaudopropriedade2 As System.Windows.Forms.Label
+End Class

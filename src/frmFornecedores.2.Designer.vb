@@ -1,0 +1,55 @@
+Partial Class frmFornecedores
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents lblcodibge As System.Windows.Forms.Label
+    Friend WithEvents chkTransportadora As System.Windows.Forms.CheckBox
+    Friend WithEvents btnHoje As System.Windows.Forms.Button
+    Friend WithEvents txtObservacao As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents txtInscricaoMunicipal As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents txtMotivoBloqueio As System.Windows.Forms.TextBox
+    Friend WithEvents Label95 As System.Windows.Forms.Label
+    Friend WithEvents Label94 As System.Windows.Forms.Label
+    Friend WithEvents mskDataBloqueio As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label92 As System.Windows.Forms.Label
+    Friend WithEvents cboStatus As System.Windows.Forms.ComboBox
+    Friend WithEvents cboCidadeC As System.Windows.Forms.ComboBox
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents lblEstadoC As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cboUFC As System.Windows.Forms.ComboBox
+    Friend WithEvents txtComplementoC As System.Windows.Forms.TextBox
+    Friend WithEvents txtNumeroC As System.Windows.Forms.TextBox
+    Friend WithEvents txtLogradouroC As System.Windows.Forms.TextBox
+    Friend WithEvents txtBairroC As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents mskCEPC As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents lblCodRamoAtuacao As System.Windows.Forms.Label
+    Friend WithEvents Label97 As System.Windows.Forms.Label
+    Friend WithEvents mskDataAtuCadastral As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtInscricaoEstadual As System.Windows.Forms.TextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents txtNomeFantasia As System.Windows.Forms.TextBox
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents cboCodRamoAtuacao As System.Windows.Forms.ComboBox
+    Friend WithEvents mskCPF As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskCNPJ As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtEnderecoWeb As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents txtEmailGeral As System.Windows.Forms.TextBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents txtNomeRazao As System.Windows.Forms.TextBox
+End Class

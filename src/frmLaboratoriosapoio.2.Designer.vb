@@ -1,0 +1,55 @@
+Partial Class frmLaboratoriosapoio
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnlog As System.Windows.Forms.Button
+    Friend WithEvents cbotipointegracao As System.Windows.Forms.ComboBox
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents txtnome As System.Windows.Forms.TextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents cmdPesquisar As System.Windows.Forms.Button
+    Friend WithEvents cmdAdd As System.Windows.Forms.Button
+    Friend WithEvents txtCodigo As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cmdIncluir As System.Windows.Forms.Button
+    Friend WithEvents cmdAlterar As System.Windows.Forms.Button
+    Friend WithEvents cmdExcluir As System.Windows.Forms.Button
+    Friend WithEvents cmdCancelar As System.Windows.Forms.Button
+    Friend WithEvents btnSair As System.Windows.Forms.Button
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents mskcnpj As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents txtcontatosuporte As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txttelefonesuporte As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents txtemailsuporte As System.Windows.Forms.TextBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents mskidempresa As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtvalor As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtchave As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents dgvtblaboratoriosapoioconf As System.Windows.Forms.DataGridView
+    Friend WithEvents btnRemovetblaboratoriosapoioconf As System.Windows.Forms.Button
+    Friend WithEvents btnSavetblaboratoriosapoioconf As System.Windows.Forms.Button
+    Friend WithEvents btnAddtblaboratoriosapoioconf As System.Windows.Forms.Button
+    Friend WithEvents lblidlaboratorioapoioconf As System.Windows.Forms.Label
+    Friend WithEvents idlaboratorioapoioconf As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idlaboratorioapoio As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents chave As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents valor As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabDB As System.Windows.Forms.TabPage
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents btnXmlDB As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents DataGridViewDB As System.Windows.Forms.DataGridView
+    Friend WithEvents btnRefreshDB As System.Windows.Forms.Button
+    Friend WithEvents TabAlvaro As System.Windows.Forms.TabPage
+    Friend WithEvents TabHermes As System.Windows.Forms.TabPage
+    Friend WithEvents cboCodigoExameDB As System.Windows.Forms.ComboBox
+    Friend WithEvents btnExcel As Button
+End Class

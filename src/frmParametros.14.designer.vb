@@ -1,0 +1,55 @@
+Partial Class frmParametros
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtportabaseweb As System.Windows.Forms.TextBox
+    Friend WithEvents Label154 As System.Windows.Forms.Label
+    Friend WithEvents mskespacoaposcab As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label159 As System.Windows.Forms.Label
+    Friend WithEvents chkpaginarconsultapedidos As System.Windows.Forms.CheckBox
+    Friend WithEvents lblHabilitarSMS As System.Windows.Forms.Label
+    Friend WithEvents Label160 As System.Windows.Forms.Label
+    Friend WithEvents lblHabilitarVet As System.Windows.Forms.Label
+    Friend WithEvents chkrotulomatricula As System.Windows.Forms.CheckBox
+    Friend WithEvents mskcolunamatricula As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msklinhamatricula As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label161 As System.Windows.Forms.Label
+    Friend WithEvents labelWebOpcional As System.Windows.Forms.Label
+    Friend WithEvents btnAcesso As System.Windows.Forms.Button
+    Friend WithEvents Label162 As System.Windows.Forms.Label
+    Friend WithEvents cboAcesso As System.Windows.Forms.ComboBox
+    Friend WithEvents txtpastaexportacao As System.Windows.Forms.TextBox
+    Friend WithEvents Label163 As System.Windows.Forms.Label
+    Friend WithEvents Label164 As System.Windows.Forms.Label
+    Friend WithEvents mskqtdhistorico As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msklinhalocalizacaopaciente As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label165 As System.Windows.Forms.Label
+    Friend WithEvents Label166 As System.Windows.Forms.Label
+    Friend WithEvents Label167 As System.Windows.Forms.Label
+    Friend WithEvents Label168 As System.Windows.Forms.Label
+    Friend WithEvents mskcolunalocalizacaopaciente As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msklinhanumeroquarto As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskcolunanumeroquarto As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents chkrotulonumeroquarto As System.Windows.Forms.CheckBox
+    Friend WithEvents chkrotulolocalizacaopaciente As System.Windows.Forms.CheckBox
+    Friend WithEvents Label174 As System.Windows.Forms.Label
+    Friend WithEvents chkobrigarendereco As System.Windows.Forms.CheckBox
+    Friend WithEvents chkobrigarcpf As System.Windows.Forms.CheckBox
+    Friend WithEvents Label175 As System.Windows.Forms.Label
+    Friend WithEvents chkimportarprepedidos As System.Windows.Forms.CheckBox
+    Friend WithEvents chkconfirmacaoftp As System.Windows.Forms.CheckBox
+    Friend WithEvents msklinhacpf As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label176 As System.Windows.Forms.Label
+    Friend WithEvents Label177 As System.Windows.Forms.Label
+    Friend WithEvents mskcolunacpf As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msklinhacelular As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskcolunacelular As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents chkrotulocelular As System.Windows.Forms.CheckBox
+    Friend WithEvents chkrotulocpf As System.Windows.Forms.CheckBox
+    Friend WithEvents chkusarfontepadraonomexame As System.Windows.Forms.CheckBox
+    Friend WithEvents chkrtrodape As System.Windows.Forms.CheckBox
+    Friend WithEvents chkusarprotocolo As System.Windows.Forms.CheckBox
+    Friend WithEvents Label178 As System.Windows.Forms.Label
+    Friend WithEvents msklinhaprotocolo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskcolunaprotocolo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents chkrotuloprotocolo As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmParametros
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents lblEstado As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cbouf As System.Windows.Forms.ComboBox
+    Friend WithEvents cbomunicipio As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtcomplemento As System.Windows.Forms.TextBox
+    Friend WithEvents txtnumero As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtbairro As System.Windows.Forms.TextBox
+    Friend WithEvents txtlogradouro As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents mskcep As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtfax As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txttelefone As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtinscmunicipal As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtinscestadual As System.Windows.Forms.TextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents txtnomefantasia As System.Windows.Forms.TextBox
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents mskcnpj As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtsiteweb As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents txtemailprincipal As System.Windows.Forms.TextBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents txtnomerazao As System.Windows.Forms.TextBox
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents cmdRemoveFoto01 As System.Windows.Forms.Button
+    Friend WithEvents cmdAdicionaFoto01 As System.Windows.Forms.Button
+    Friend WithEvents txtFoto01 As System.Windows.Forms.TextBox
+    Friend WithEvents picFoto01 As System.Windows.Forms.PictureBox
+    Friend WithEvents chkusarcabecalho As System.Windows.Forms.CheckBox
+    Friend WithEvents chkeassinatura As System.Windows.Forms.CheckBox
+    Friend WithEvents chkaberturacaixa As System.Windows.Forms.CheckBox
+    Friend WithEvents txtsenhaemail As System.Windows.Forms.TextBox
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents txtusuarioemail As System.Windows.Forms.TextBox
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents txtemail As System.Windows.Forms.TextBox
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+End Class

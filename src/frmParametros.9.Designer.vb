@@ -1,0 +1,51 @@
+Partial Class frmParametros
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mskcolunalogo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msklinhalogo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents chkrotuloplano As System.Windows.Forms.CheckBox
+    Friend WithEvents mskcolunaplano As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msklinhaplano As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label76 As System.Windows.Forms.Label
+    Friend WithEvents chkrotuloconvenio As System.Windows.Forms.CheckBox
+    Friend WithEvents mskcolunaconvenio As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msklinhaconvenio As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label74 As System.Windows.Forms.Label
+    Friend WithEvents chkrotulodata As System.Windows.Forms.CheckBox
+    Friend WithEvents mskcolunadata As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msklinhadata As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents chkrotulosexo As System.Windows.Forms.CheckBox
+    Friend WithEvents chkrotulomedico As System.Windows.Forms.CheckBox
+    Friend WithEvents chkrotulocodigo As System.Windows.Forms.CheckBox
+    Friend WithEvents chkrotuloidade As System.Windows.Forms.CheckBox
+    Friend WithEvents chkrotulopaciente As System.Windows.Forms.CheckBox
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents mskcolunasexo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msklinhasexo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskcolunamedico As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msklinhamedico As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskcolunacodigo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msklinhacodigo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskcolunaidade As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msklinhaidade As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskcolunapaciente As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents msklinhapaciente As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmPedidos
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnSair As Button
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents cmdIncluir As Button
+    Friend WithEvents cmdAlterar As Button
+    Friend WithEvents cmdExcluir As Button
+    Friend WithEvents cmdCancelar As Button
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents cmdPesquisar As Button
+    Friend WithEvents cmdAdd As Button
+    Friend WithEvents txtCodigo As TextBox
+    Friend WithEvents Label1 As Label
+    Friend WithEvents lblidpostodecoleta As Label
+    Friend WithEvents cboidpostodecoleta As ComboBox
+    Friend WithEvents Label98 As Label
+    Friend WithEvents Button1 As Button
+    Friend WithEvents lblidcliente As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents lblidusuario As Label
+    Friend WithEvents lblidconvenio As Label
+    Friend WithEvents cboidconvenio As ComboBox
+    Friend WithEvents Label7 As Label
+    Friend WithEvents lblidrequisitante As Label
+    Friend WithEvents cboidrequisitante As ComboBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents mskhorario As MaskedTextBox
+    Friend WithEvents Label97 As Label
+    Friend WithEvents lblidconvenioplano As Label
+    Friend WithEvents cboidconvenioplano As ComboBox
+    Friend WithEvents Label8 As Label
+    Friend WithEvents Button3 As Button
+    Friend WithEvents Button2 As Button
+    Friend WithEvents TabControl1 As TabControl
+    Friend WithEvents TabPage1 As TabPage
+    Friend WithEvents TabPage2 As TabPage
+    Friend WithEvents Label3 As Label
+    Friend WithEvents txtnumeroguiaprincipal As TextBox
+    Friend WithEvents Label14 As Label
+    Friend WithEvents txtnumeroguiaautorizacao As TextBox
+    Friend WithEvents chkpacienteinternado As CheckBox
+    Friend WithEvents Label11 As Label
+    Friend WithEvents mskdataemissaoguia As MaskedTextBox
+    Friend WithEvents Label10 As Label
+    Friend WithEvents mskvalidadesenha As MaskedTextBox
+    Friend WithEvents Label5 As Label
+    Friend WithEvents txtsenhautorizacao As TextBox
+    Friend WithEvents mskhoraautorizacao As MaskedTextBox
+    Friend WithEvents Label9 As Label
+    Friend WithEvents mskdataautorizacao As MaskedTextBox
+    Friend WithEvents Label13 As Label
+End Class

@@ -1,0 +1,4 @@
+Partial Class mdiMenuPrinJalnenex
+    Inherits System.Windows.Forms.Form
+
+End Class
