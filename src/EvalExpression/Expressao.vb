@@ -179,9 +179,9 @@ Public Class Numero
     Dim val As Double
     Public Sub New(ByVal posicao As Integer, ByVal pnome As String)
         Me.sval = pnome
-        ' The dot is swapped for a comma before a culture-dependent conversion. The lexer only
-        ' ever produces a dot as the decimal point.
-        Me.val = Convert.ToDouble(pnome.Replace(".", ","))
+        ' The lexer only ever produces a dot as the decimal point, so the text is read with the
+        ' invariant culture.
+        Me.val = Convert.ToDouble(pnome, System.Globalization.CultureInfo.InvariantCulture)
         Me.posicao = posicao
     End Sub
     Public Overrides Function Execute() As Double
