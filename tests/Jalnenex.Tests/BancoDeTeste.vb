@@ -1,0 +1,11 @@
+''' <summary>Conexão dos testes: a mesma que o programa monta ao iniciar (configurações apontando para o MariaDB desta máquina).</summary>
+Public Class BancoDeTeste
+    Public Sub New()
+        CarregaDadosServidor()
+    End Sub
+End Class
+
+<CollectionDefinition("Banco")>
+Public Class ColecaoBanco
+    Implements ICollectionFixture(Of BancoDeTeste)
+End Class
