@@ -155,4 +155,268 @@ Partial Module modJalnenex
         Return Regex.IsMatch(SoDigitos(pTelefone), "^([1-9]{2})?9[0-9]{8}$")
     End Function
 
+    ''' <summary>Enche a combo com as siglas das unidades da federação.</summary>
+    Public Sub MontaUf(ByVal pCombo As ComboBox)
+        pCombo.Items.Clear()
+        pCombo.Items.AddRange(New Object() {"AC", "AL", "AM", "AP", "BA", "CE", "DF", "ES", "GO", "MA", "MG", "MS", "MT", "PA", "PB", "PE", "PI", "PR", "RJ", "RN", "RO", "RR", "RS", "SC", "SE", "SP", "TO"})
+    End Sub
+
+    ''' <summary>Põe em pLabel o nome do estado da sigla pUf.</summary>
+    Public Sub MontaUfLbl(ByVal pUf As String, ByVal pLabel As Control)
+        pLabel.Text = retornaEstado(Trim(pUf).ToUpper)
+    End Sub
+
+    ''' <summary>
+    ''' Preenche logradouro, bairro, UF e município com o endereço do CEP de pCep guardado em tbcep (clncep).
+    ''' Quando o CEP não está lá, os campos ficam como estavam.
+    ''' </summary>
+    Public Sub BuscaEnderecoPeloCEP(ByVal pLogradouro As Control, ByVal pBairro As Control, ByVal pUf As Control, ByVal pMunicipio As Control, ByVal pCep As Control)
+        Dim vCep As New clncep
+        vCep.cep = SoDigitos(pCep.Text)
+        vCep.buscar()
+        If vCep.municipio Is Nothing Then
+            vCep.cep = Trim(pCep.Text)
+            vCep.buscar()
+        End If
+        If vCep.municipio Is Nothing Then Exit Sub
+        pLogradouro.Text = Trim(Trim(vCep.tipologra) & " " & Trim(vCep.descricao))
+        pBairro.Text = vCep.bairrosetor
+        pUf.Text = vCep.uf
+        pMunicipio.Text = vCep.municipio
+    End Sub
+
+    ''' <summary>
+    ''' Endereço do CEP pelo serviço ViaCEP (o mesmo que as telas usam), por posição: 0 UF, 1 cidade, 2 bairro,
+    ''' 3 complemento, 4 código IBGE, 5 logradouro. Vazios quando o serviço não responde ou não acha o CEP.
+    ''' </summary>
+    Public Function retornaCEP(ByVal pCep As String) As Array
+        Dim vRetorno() As String = {"", "", "", "", "", ""}
+        Try
+            Dim ds As New DataSet
+            ds.ReadXml("http://viacep.com.br/ws/" & SoDigitos(pCep) & "/xml/")
+            Dim vLinha As DataRow = ds.Tables(0).Rows(0)
+            Dim vCampos() As String = {"uf", "localidade", "bairro", "complemento", "ibge", "logradouro"}
+            For i As Integer = 0 To vCampos.Length - 1
+                If ds.Tables(0).Columns.Contains(vCampos(i)) Then vRetorno(i) = vLinha(vCampos(i)).ToString
+            Next
+        Catch ex As Exception
+        End Try
+        Return vRetorno
+    End Function
+
+    ''' <summary>
+    ''' Cor gravada como texto: inteiro ARGB (Color.ToArgb), "#RRGGBB", "R,G,B" ou nome de cor. Vazia ou ilegível é preta.
+    ''' </summary>
+    Public Function ColourFromData(ByVal pCor As Object) As Color
+        If pCor Is Nothing OrElse IsDBNull(pCor) Then Return Color.Black
+        Dim vCor As String = pCor.ToString.Trim
+        If vCor = "" Then Return Color.Black
+        Try
+            Dim vArgb As Integer
+            If Integer.TryParse(vCor, vArgb) Then Return Color.FromArgb(vArgb)
+            If vCor.StartsWith("#") Then Return ColorTranslator.FromHtml(vCor)
+            Dim vPartes() As String = vCor.Split(","c, ";"c)
+            If vPartes.Length = 3 Then Return Color.FromArgb(CInt(vPartes(0)), CInt(vPartes(1)), CInt(vPartes(2)))
+            Dim vNomeada As Color = Color.FromName(vCor)
+            If vNomeada.IsKnownColor Then Return vNomeada
+        Catch ex As Exception
+        End Try
+        Return Color.Black
+    End Function
+
+    Private ReadOnly vUnidadesExtenso() As String = {"", "um", "dois", "três", "quatro", "cinco", "seis", "sete", "oito", "nove", "dez", "onze", "doze", "treze", "quatorze", "quinze", "dezesseis", "dezessete", "dezoito", "dezenove"}
+    Private ReadOnly vDezenasExtenso() As String = {"", "", "vinte", "trinta", "quarenta", "cinquenta", "sessenta", "setenta", "oitenta", "noventa"}
+    Private ReadOnly vCentenasExtenso() As String = {"", "cento", "duzentos", "trezentos", "quatrocentos", "quinhentos", "seiscentos", "setecentos", "oitocentos", "novecentos"}
+
+    ''' <summary>Número de 0 a 999 por extenso.</summary>
+    Private Function ExtensoCentena(ByVal pNumero As Integer) As String
+        If pNumero = 100 Then Return "cem"
+        Dim vPartes As New List(Of String)
+        If pNumero >= 100 Then vPartes.Add(vCentenasExtenso(pNumero \ 100))
+        Dim vResto As Integer = pNumero Mod 100
+        If vResto >= 20 Then
+            vPartes.Add(vDezenasExtenso(vResto \ 10))
+            If vResto Mod 10 > 0 Then vPartes.Add(vUnidadesExtenso(vResto Mod 10))
+        ElseIf vResto > 0 Then
+            vPartes.Add(vUnidadesExtenso(vResto))
+        End If
+        Return String.Join(" e ", vPartes)
+    End Function
+
+    ''' <summary>Número inteiro por extenso (até bilhões).</summary>
+    Private Function ExtensoInteiro(ByVal pNumero As Long) As String
+        If pNumero = 0 Then Return "zero"
+        Dim vSingular() As String = {"", "mil", "milhão", "bilhão"}
+        Dim vPlural() As String = {"", "mil", "milhões", "bilhões"}
+        Dim vGrupos As New List(Of Integer)
+        Do While pNumero > 0
+            vGrupos.Add(CInt(pNumero Mod 1000))
+            pNumero \= 1000
+        Loop
+        Dim vTexto As String = ""
+        For i As Integer = vGrupos.Count - 1 To 0 Step -1
+            Dim vGrupo As Integer = vGrupos(i)
+            If vGrupo = 0 Then Continue For
+            Dim vParte As String = If(i = 1 AndAlso vGrupo = 1, "", ExtensoCentena(vGrupo))
+            If i > 0 Then vParte = Trim(vParte & " " & If(vGrupo = 1, vSingular(i), vPlural(i)))
+            If vTexto <> "" Then
+                ' O "e" liga o último grupo quando ele é menor que cem ou uma centena redonda (mil e cem, mil e vinte).
+                Dim vLigaComE As Boolean = (i = 0 AndAlso (vGrupo < 100 OrElse vGrupo Mod 100 = 0))
+                vTexto &= If(vLigaComE, " e ", " ") & vParte
+            Else
+                vTexto = vParte
+            End If
+        Next
+        Return vTexto
+    End Function
+
+    ''' <summary>Valor em reais por extenso, ex.: 1250,5 = "mil duzentos e cinquenta reais e cinquenta centavos".</summary>
+    Public Function Extenso(ByVal pValor As Decimal) As String
+        pValor = Math.Round(Math.Abs(pValor), 2)
+        Dim vReais As Long = CLng(Math.Truncate(pValor))
+        Dim vCentavos As Integer = CInt((pValor - vReais) * 100)
+        Dim vTexto As String = ""
+        If vReais > 0 Then
+            vTexto = ExtensoInteiro(vReais)
+            ' Milhão e bilhão redondos levam "de": um milhão de reais.
+            If vReais >= 1000000 AndAlso vReais Mod 1000000 = 0 Then vTexto &= " de"
+            vTexto &= If(vReais = 1, " real", " reais")
+        End If
+        If vCentavos > 0 Then
+            If vTexto <> "" Then vTexto &= " e "
+            vTexto &= ExtensoInteiro(vCentavos) & If(vCentavos = 1, " centavo", " centavos")
+        End If
+        If vTexto = "" Then vTexto = "zero real"
+        Return vTexto
+    End Function
+
+    ''' <summary>
+    ''' Quebra o texto em linhas de no máximo pLargura caracteres, sem partir palavras, e justifica cada linha (menos a
+    ''' última de cada parágrafo) repartindo espaços entre as palavras até a largura.
+    ''' </summary>
+    Public Function JustificaTexto(ByVal pTexto As Object, ByVal pLargura As Integer) As List(Of String)
+        Dim vLinhas As New List(Of String)
+        If pTexto Is Nothing OrElse IsDBNull(pTexto) Then Return vLinhas
+        If pLargura < 1 Then pLargura = 1
+        For Each vParagrafo As String In pTexto.ToString.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Split(CChar(vbLf))
+            Dim vLinha As New List(Of String)
+            Dim vTamanho As Integer = 0
+            For Each vPalavra As String In vParagrafo.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+                If vLinha.Count > 0 AndAlso vTamanho + 1 + vPalavra.Length > pLargura Then
+                    vLinhas.Add(JustificaLinha(vLinha, pLargura))
+                    vLinha.Clear()
+                    vTamanho = 0
+                End If
+                vTamanho += If(vLinha.Count > 0, 1, 0) + vPalavra.Length
+                vLinha.Add(vPalavra)
+            Next
+            vLinhas.Add(String.Join(" ", vLinha))
+        Next
+        Return vLinhas
+    End Function
+
+    Private Function JustificaLinha(ByVal pPalavras As List(Of String), ByVal pLargura As Integer) As String
+        If pPalavras.Count = 1 Then Return pPalavras(0)
+        Dim vLetras As Integer = 0
+        For Each vPalavra As String In pPalavras
+            vLetras += vPalavra.Length
+        Next
+        Dim vEspacos As Integer = Math.Max(pLargura - vLetras, pPalavras.Count - 1)
+        Dim vTexto As New System.Text.StringBuilder
+        For i As Integer = 0 To pPalavras.Count - 2
+            vTexto.Append(pPalavras(i)).Append(" "c, vEspacos \ (pPalavras.Count - 1) + If(i < vEspacos Mod (pPalavras.Count - 1), 1, 0))
+        Next
+        Return vTexto.Append(pPalavras(pPalavras.Count - 1)).ToString
+    End Function
+
+    ''' <summary>Nome de arquivo único: o hash da data, da hora e do tipo de impressão.</summary>
+    Public Function GeraNomeHash(ByVal pData As String, ByVal pHora As String, ByVal pTipo As String) As String
+        Return GerarHash(pData & "|" & pHora & "|" & pTipo)
+    End Function
+
+    ''' <summary>Há rede e o servidor web (destino das publicações) responde na sua porta.</summary>
+    Public Function ExisteConexaoInternetNew() As Boolean
+        If Not Net.NetworkInformation.NetworkInterface.GetIsNetworkAvailable() Then Return False
+        Try
+            Using vCliente As New Net.Sockets.TcpClient
+                Dim vPorta As Integer = If(IsNumeric(vPortaBaseWeb), CInt(vPortaBaseWeb), 3306)
+                Return vCliente.ConnectAsync(vIPServerWeb, vPorta).Wait(3000) AndAlso vCliente.Connected
+            End Using
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Pede um arquivo de imagem, mostra-o em pPictureBox e põe o caminho em pTxtArquivo. Desistir não é erro;
+    ''' False quando o arquivo escolhido não abre como imagem.
+    ''' </summary>
+    Public Function SelecionarImagem(ByVal pPictureBox As PictureBox, ByVal pTxtArquivo As Control) As Boolean
+        Using vDialogo As New OpenFileDialog
+            vDialogo.Filter = "Imagens|*.jpg;*.jpeg;*.png;*.bmp;*.gif|Todos os arquivos|*.*"
+            If vDialogo.ShowDialog() <> DialogResult.OK Then Return True
+            Try
+                Using vImagem As Image = Image.FromFile(vDialogo.FileName)
+                    pPictureBox.Image = New Bitmap(vImagem)
+                End Using
+                pTxtArquivo.Text = vDialogo.FileName
+                Return True
+            Catch ex As Exception
+                Return False
+            End Try
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Data prevista de entrega: o exame é feito na data da coleta (ou do pedido, sem coleta) ou, se a rotina é de um
+    ''' dia da semana (1 domingo ... 7 sábado; 0 diária), no próximo desses dias; somam-se os dias do prazo mínimo.
+    ''' </summary>
+    Public Function calculaDataEntrega(ByVal pRotina As Integer, ByVal pPrazoDias As Integer, ByVal pDataColeta As Object, ByVal pDataPedido As Object) As Date
+        Dim vData As Date = Date.Today
+        If IsDate(pDataColeta) Then
+            vData = CDate(pDataColeta).Date
+        ElseIf IsDate(pDataPedido) Then
+            vData = CDate(pDataPedido).Date
+        End If
+        If pRotina >= 1 AndAlso pRotina <= 7 Then
+            Do While CInt(vData.DayOfWeek) <> pRotina - 1
+                vData = vData.AddDays(1)
+            Loop
+        End If
+        Return vData.AddDays(pPrazoDias)
+    End Function
+
+    ''' <summary>Grava pTexto num arquivo de log (pasta "logs" do programa) com o nome pNome e a hora, e o abre.</summary>
+    Public Sub geraLog(ByVal pNome As String, ByVal pTexto As String)
+        Dim vPasta As String = IO.Path.Combine(Application.StartupPath, "logs")
+        IO.Directory.CreateDirectory(vPasta)
+        Dim vNome As String = pNome
+        For Each c As Char In IO.Path.GetInvalidFileNameChars()
+            vNome = vNome.Replace(c, "_"c)
+        Next
+        Dim vArquivo As String = IO.Path.Combine(vPasta, vNome & "_" & Date.Now.ToString("yyyyMMdd_HHmmss") & ".txt")
+        IO.File.WriteAllText(vArquivo, pTexto)
+        Try
+            Process.Start(vArquivo)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Diz se o resultado numérico está fora dos valores de referência da propriedade para o paciente (idade em dias,
+    ''' sexo, espécie), quando a referência pede destaque em vermelho. Só resultados numéricos (tipodado 0) contam.
+    ''' </summary>
+    Public Function resultadoForaDoPadrao(ByVal pIdcliente As Integer, ByVal pIdexamelaudopropriedade As Integer, ByVal pResultado As Object, ByVal pTipodado As Integer) As Boolean
+        If pTipodado <> 0 OrElse pResultado Is Nothing OrElse IsDBNull(pResultado) OrElse Not IsNumeric(pResultado) Then Return False
+        Dim vCliente As New clnClientes
+        vCliente.Buscar("idcliente", pIdcliente)
+        If vCliente.NumRegistros = 0 Then Return False
+        Dim vRef As New clnExameslaudospropriedadesvlref
+        vRef.BuscarValorDeReferencia(pIdexamelaudopropriedade, vCliente.idadeint, vCliente.sexo, vCliente.idespecie)
+        If vRef.NumRegistros = 0 OrElse vRef.destaquevermelho = 0 Then Return False
+        If vRef.valorminimo = 0 AndAlso vRef.valormaximo = 0 Then Return False
+        Dim vValor As Decimal = CDec(pResultado)
+        Return vValor < vRef.valorminimo OrElse vValor > vRef.valormaximo
+    End Function
+
 End Module
