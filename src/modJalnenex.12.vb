@@ -419,4 +419,88 @@ Partial Module modJalnenex
         Return vValor < vRef.valorminimo OrElse vValor > vRef.valormaximo
     End Function
 
+    ''' <summary>Onde os resultados são publicados (tbparametros.metodoarmazenamento, vMetodoArmazenamento).</summary>
+    Public Enum EnmMetodosArmazenamento
+        PastaWeb = 0
+        BaseWeb = 1
+        Versao2 = 2
+    End Enum
+
+    ''' <summary>Subpasta do mês de referência atual dentro da pasta de exportação, ex.: "\202612".</summary>
+    Public Function retornaPastaReferenciaAtual() As String
+        Return "\" & Date.Today.ToString("yyyyMM")
+    End Function
+
+    ''' <summary>Põe a propriedade Data/Horário da coleta (tipo 9), numa linha nova no fim, em todo leiaute que não a tem.</summary>
+    Public Sub IncluirDadosColetaNosLeiautes()
+        Dim cDados As New clsDados
+        Dim ds As DataSet = cDados.RetornarDataSet("Select l.idexamelaudo, Coalesce(Max(p.linha), 0) As ultimalinha From tbexameslaudos l Left Join tbexameslaudospropriedades p On p.idexamelaudo = l.idexamelaudo Group By l.idexamelaudo Having Coalesce(Sum(p.tipo = 9), 0) = 0")
+        For Each vLinha As DataRow In ds.Tables(0).Rows
+            gravaNovaPropriedadeLabApoiof(CInt(vLinha("idexamelaudo")), "Data/Horário Coleta", 999, "Coleta", CInt(vLinha("ultimalinha")) + 1, 0, 9, -1)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Lê o registro da cópia (tbparametros: razão social, validade, licença, estações) para pNomeRazao, pValidade,
+    ''' vLicenca e vQtdWsSistema, e diz se a cópia é licenciada. Sem licença registrada a cópia não é licenciada.
+    ''' </summary>
+    Public Function checaLicenca(ByRef pNomeRazao As String, ByRef pValidade As String) As Boolean
+        Dim vParam As New clnParametros
+        vParam.Buscar("idparametro", 1)
+        If vParam.NumRegistros = 0 Then Return False
+        pNomeRazao = vParam.nomerazao
+        pValidade = If(vParam.validade = Date.MinValue, "", vParam.validade.ToShortDateString)
+        vLicenca = vParam.chaveproduto
+        vQtdWsSistema = vParam.qtdws
+        If vLicenca Is Nothing OrElse vLicenca.Trim = "" Then Return False
+        Return LicencaConfere(vLicenca, pNomeRazao, pValidade, vParam.qtdws)
+    End Function
+
+    ''' <summary>
+    ''' Confere a licença emitida pelo fabricante com os dados registrados. A conferência depende dos dados de
+    ''' verificação do fabricante, que esta fonte não tem; assim nenhuma licença é aceita aqui.
+    ''' </summary>
+    Private Function LicencaConfere(ByVal pLicenca As String, ByVal pNomeRazao As String, ByVal pValidade As String, ByVal pQtdEstacoes As Integer) As Boolean
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Diz se a compra desta cópia foi cancelada. O serviço de compras do fabricante não faz parte desta fonte; vale o
+    ''' registro local: uma cópia cuja licença não confere conta como compra cancelada.
+    ''' </summary>
+    Public Function cancelouCompra(ByVal pChave As String) As Boolean
+        Return Not checaLicenca(vNomeRazao, vValidadeCopia)
+    End Function
+
+    ''' <summary>
+    ''' Registra o acesso desta estação em tbworkstations (cadastra-a quando pCadastrar e ela ainda não existe) e diz
+    ''' se as estações em uso nos últimos 30 minutos cabem na quantidade licenciada (vQtdWsSistema, ao menos 1).
+    ''' </summary>
+    Public Function chechaestacao(ByVal pCadastrar As Boolean) As Boolean
+        Dim vEstacao As New clnWorkstations
+        Dim vNome As String = ObtemIP.ObtemHostName()
+        Dim vAgora As String = Date.Now.ToString("HH:mm:ss")
+        vEstacao.Buscar("descricao", vNome)
+        If vEstacao.NumRegistros = 0 Then
+            If Not pCadastrar Then Return False
+            vEstacao.descricao = vNome
+            vEstacao.ipatual = ObtemIP.ObtemEnderecoIP()
+            vEstacao.datacadastro = Date.Today
+            vEstacao.dataultimoacesso = Date.Today
+            vEstacao.horarioultimoacesso = vAgora
+            vEstacao.horarioultimomovimento = vAgora
+            vEstacao.Gravar()
+        Else
+            vEstacao.ipatual = ObtemIP.ObtemEnderecoIP()
+            If pCadastrar OrElse vEstacao.dataultimoacesso <> Date.Today Then vEstacao.horarioultimoacesso = vAgora
+            vEstacao.dataultimoacesso = Date.Today
+            vEstacao.horarioultimomovimento = vAgora
+            vEstacao.Editar()
+        End If
+        Dim vLicenciadas As Integer = If(IsNumeric(vQtdWsSistema), CInt(vQtdWsSistema), 0)
+        If vLicenciadas < 1 Then vLicenciadas = 1
+        vEstacao.BuscaUsuariosAtivos(Date.Today.ToString, "00:30:00")
+        Return vEstacao.QtdUsuariosAtivos <= vLicenciadas
+    End Function
+
 End Module
