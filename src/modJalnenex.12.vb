@@ -503,4 +503,88 @@ Partial Module modJalnenex
         Return vEstacao.QtdUsuariosAtivos <= vLicenciadas
     End Function
 
+    ''' <summary>Usuário e senha gravados em parâmetros para o serviço de SMS pIndice (1 SMSBarato, 2 SMSLegal, 3 LocaSMS).</summary>
+    Private Sub UsuarioSenhaSMS(ByVal pIndice As Integer, ByRef pUsuario As String, ByRef pSenha As String)
+        Dim p As New clnParametros
+        p.Buscar("idparametro", 1)
+        Select Case pIndice
+            Case 1
+                pUsuario = p.usuariosms1 : pSenha = UnEncryptStr(p.senhausuariosms1, "CAT")
+            Case 2
+                pUsuario = p.usuariosms2 : pSenha = UnEncryptStr(p.senhausuariosms2, "CAT")
+            Case Else
+                pUsuario = p.usuariosms3 : pSenha = UnEncryptStr(p.senhausuariosms3, "CAT")
+        End Select
+        If pUsuario Is Nothing Then pUsuario = ""
+        If pSenha Is Nothing Then pSenha = ""
+    End Sub
+
+    ''' <summary>GET no serviço de SMS; devolve o corpo da resposta.</summary>
+    Private Function RequisicaoSMS(ByVal pUrl As String, ByVal pParametros As Specialized.NameValueCollection) As String
+        Using vCliente As New Net.WebClient
+            vCliente.Encoding = System.Text.Encoding.UTF8
+            vCliente.QueryString = pParametros
+            Return vCliente.DownloadString(pUrl).Trim
+        End Using
+    End Function
+
+    ''' <summary>Envia pMensagem a pTelefone pelo SMSBarato com a chave pChave; devolve a resposta (ex.: "ERRO1-3" sem saldo).</summary>
+    Public Function enviarSMSVia_SMSbarato(ByVal pTelefone As String, ByVal pMensagem As String, ByVal pChave As String) As String
+        Return RequisicaoSMS("https://sistema81.smsbarato.com/send", New Specialized.NameValueCollection From {{"chave", pChave}, {"dest", SoDigitos(pTelefone)}, {"text", pMensagem}})
+    End Function
+
+    ''' <summary>Saldo de mensagens do SMSBarato na chave pChave; vazio quando o serviço não responde.</summary>
+    Public Function consultarSaldoSMSVia_SMSbarato(ByVal pChave As String) As String
+        Try
+            Return RequisicaoSMS("https://sistema81.smsbarato.com/saldo", New Specialized.NameValueCollection From {{"chave", pChave}})
+        Catch ex As Exception
+            MsgBox("Erro ao conectar ao webservice do SMSBarato!" & Chr(13) & ex.Message, MsgBoxStyle.Critical, "Acesso ao webservice do SMSBarato")
+            Return ""
+        End Try
+    End Function
+
+    ''' <summary>Envia pMensagem a pTelefone pelo SMSLegal com o usuário e a senha de parâmetros; devolve a resposta.</summary>
+    Public Function enviarSMSVia_SMSLegal(ByVal pTelefone As String, ByVal pMensagem As String) As String
+        Dim vUsuario As String = "", vSenha As String = ""
+        UsuarioSenhaSMS(2, vUsuario, vSenha)
+        Using vCliente As New Net.WebClient
+            Dim vResposta As Byte() = vCliente.UploadValues("http://smsmarketing.smslegal.com.br/index.php?app=webservices&ta=pv", New Specialized.NameValueCollection From {{"u", vUsuario}, {"p", vSenha}, {"msg", pMensagem}, {"to", SoDigitos(pTelefone)}})
+            Return System.Text.Encoding.UTF8.GetString(vResposta).Trim
+        End Using
+    End Function
+
+    ''' <summary>Pedido ao LocaSMS (ação pAcao) com o usuário e a senha de parâmetros; a resposta é um locasms.</summary>
+    Private Function RequisicaoLocaSMS(ByVal pAcao As String, ByVal pParametros As Specialized.NameValueCollection) As locasms
+        Dim vUsuario As String = "", vSenha As String = ""
+        UsuarioSenhaSMS(3, vUsuario, vSenha)
+        pParametros.Add("action", pAcao)
+        pParametros.Add("lgn", vUsuario)
+        pParametros.Add("pwd", vSenha)
+        Dim vJson As String = RequisicaoSMS("http://app.locasms.com.br/painel/api.ashx", pParametros)
+        Return New Web.Script.Serialization.JavaScriptSerializer().Deserialize(Of locasms)(vJson)
+    End Function
+
+    ''' <summary>Envia pMensagem a pTelefone pelo LocaSMS; devolve o campo pRetorno da resposta ("msg": "SUCESSO" quando enviou; "data"; "status").</summary>
+    Public Function enviarSMSVia_LocaSMS(ByVal pTelefone As String, ByVal pMensagem As String, ByVal pRetorno As String) As String
+        Dim vResposta As locasms = RequisicaoLocaSMS("sendsms", New Specialized.NameValueCollection From {{"msg", pMensagem}, {"numbers", SoDigitos(pTelefone)}})
+        Select Case pRetorno.ToLower
+            Case "data"
+                Return vResposta.data
+            Case "status"
+                Return vResposta.status.ToString
+            Case Else
+                Return vResposta.msg
+        End Select
+    End Function
+
+    ''' <summary>Saldo de mensagens do LocaSMS; vazio quando o serviço não responde.</summary>
+    Public Function consultarSaldoSMSVia_LocaSMS() As String
+        Try
+            Return RequisicaoLocaSMS("getbalance", New Specialized.NameValueCollection).data
+        Catch ex As Exception
+            MsgBox("Erro ao conectar ao webservice do LocaSMS!" & Chr(13) & ex.Message, MsgBoxStyle.Critical, "Acesso ao webservice do LocaSMS")
+            Return ""
+        End Try
+    End Function
+
 End Module
