@@ -587,4 +587,159 @@ Partial Module modJalnenex
         End Try
     End Function
 
+    ''' <summary>Condição de laudo pronto para o histórico: liberado, ou digitado no modo simplificado.</summary>
+    Private Function CondicaoLaudoLiberado() As String
+        Return If(vModoSimplificado, " And pel.datadigitacao > '1900-01-01'", " And pel.dataliberacao > '1900-01-01'")
+    End Function
+
+    ''' <summary>Resultado da linha em texto conforme tipodado (0 número com as casas de "tamanho", 1 texto, 2 data).</summary>
+    Private Function TextoResultado(ByVal pLinha As DataRow) As String
+        Select Case CInt(pLinha("tipodado"))
+            Case 0
+                If IsDBNull(pLinha("resultadonumerico")) Then Return ""
+                Dim vTamanho As Decimal = If(IsDBNull(pLinha("tamanho")), 0D, CDec(pLinha("tamanho")))
+                Dim vCasas As Integer = CInt((vTamanho - Int(vTamanho)) * 10)
+                Return FormatNumber(pLinha("resultadonumerico"), If(vCasas > 0 AndAlso vCasas <= 6, vCasas, 0))
+            Case 1
+                Return If(IsDBNull(pLinha("resultadotextopequeno")), "", pLinha("resultadotextopequeno").ToString)
+            Case Else
+                Return If(IsDBNull(pLinha("resultadodata")), "", CDate(pLinha("resultadodata")).ToShortDateString)
+        End Select
+    End Function
+
+    ''' <summary>Desenha um gráfico de linha simples (eixos, pontos ligados, mínimo e máximo) dos pares pX, pY no retângulo.</summary>
+    Private Sub DesenhaGrafico(ByVal pGrafico As Graphics, ByVal pArea As Rectangle, ByVal pTitulo As String, ByVal pX As List(Of Double), ByVal pY As List(Of Double))
+        Dim vFonte As New Font("Verdana", 6)
+        Dim vMinX As Double = pX.Min, vMaxX As Double = pX.Max, vMinY As Double = pY.Min, vMaxY As Double = pY.Max
+        If vMaxX = vMinX Then vMaxX = vMinX + 1
+        If vMaxY = vMinY Then vMaxY = vMinY + 1
+        pGrafico.DrawString(pTitulo, vFonte, Brushes.Black, pArea.Left, pArea.Top)
+        Dim vPlano As New Rectangle(pArea.Left + 30, pArea.Top + 10, pArea.Width - 35, pArea.Height - 15)
+        pGrafico.DrawLine(Pens.Black, vPlano.Left, vPlano.Top, vPlano.Left, vPlano.Bottom)
+        pGrafico.DrawLine(Pens.Black, vPlano.Left, vPlano.Bottom, vPlano.Right, vPlano.Bottom)
+        pGrafico.DrawString(vMaxY.ToString("0.##"), vFonte, Brushes.Black, pArea.Left, vPlano.Top)
+        pGrafico.DrawString(vMinY.ToString("0.##"), vFonte, Brushes.Black, pArea.Left, vPlano.Bottom - 8)
+        Dim vPontos(pX.Count - 1) As PointF
+        For i As Integer = 0 To pX.Count - 1
+            vPontos(i) = New PointF(CSng(vPlano.Left + (pX(i) - vMinX) / (vMaxX - vMinX) * vPlano.Width), CSng(vPlano.Bottom - (pY(i) - vMinY) / (vMaxY - vMinY) * vPlano.Height))
+            pGrafico.FillEllipse(Brushes.Black, vPontos(i).X - 2, vPontos(i).Y - 2, 4, 4)
+        Next
+        If vPontos.Length > 1 Then pGrafico.DrawLines(Pens.Black, vPontos)
+    End Sub
+
+    ''' <summary>Histórico do layout sem paciente (pré-visualização): como o de 11 argumentos, sem tipo de leiaute.</summary>
+    Public Function historicoResultados(ByVal pIdcliente As Integer, ByVal pColuna As Integer, ByVal pPosicaoDalinha As Integer, ByVal pposicaoLinhaCab As Integer, ByVal pLinhaAtual As Integer, ByVal pmargemesq As Integer, ByVal pNumPedido As Integer, ByVal pExameAtual As Integer, ByVal pimprimirGrafico As Boolean, ByVal Relatorio As Printing.PrintPageEventArgs) As Integer
+        Return historicoResultados(pIdcliente, pColuna, pPosicaoDalinha, pposicaoLinhaCab, pLinhaAtual, pmargemesq, pNumPedido, "", pExameAtual, pimprimirGrafico, Relatorio)
+    End Function
+
+    ''' <summary>
+    ''' Imprime os últimos vqtdhistorico resultados (propriedades tipo 1) do exame pExameAtual nos laudos liberados de
+    ''' todos os pedidos do paciente, um por linha abaixo de "Histórico:", e, com pimprimirGrafico e ao menos dois
+    ''' resultados numéricos, o gráfico deles ao lado. Devolve a linha em que a impressão continua (pLinhaAtual quando
+    ''' não há histórico).
+    ''' </summary>
+    Public Function historicoResultados(ByVal pIdcliente As Integer, ByVal pColuna As Integer, ByVal pPosicaoDalinha As Integer, ByVal pposicaoLinhaCab As Integer, ByVal pLinhaAtual As Integer, ByVal pmargemesq As Integer, ByVal pNumPedido As Integer, ByVal vTipoLeiaute As String, ByVal pExameAtual As Integer, ByVal pimprimirGrafico As Boolean, ByVal Relatorio As Printing.PrintPageEventArgs) As Integer
+        Dim vSql As String = "Select pel.datadigitacao, p.tipodado, p.tamanho, r.resultadonumerico, r.resultadotextopequeno, r.resultadodata, u.sigla" &
+            " From tbpedidos pe Join tbpedidosexames pex On pex.idpedido = pe.idpedido" &
+            " Join tbpedidosexameslaudos pel On pel.idpedidoexame = pex.idpedidoexame" &
+            " Join tbexameslaudos l On l.idexamelaudo = pel.idexamelaudo" &
+            " Join tbexameslaudospropriedades p On p.idexamelaudo = pel.idexamelaudo And p.tipo = 1" &
+            " Join tbpedidosexameslaudosresultados r On r.idpedidoexamelaudo = pel.idpedidoexamelaudo And r.idexamelaudopropriedade = p.idexamelaudopropriedade" &
+            " Left Join tbunidades u On u.idunidade = p.idunidade" &
+            " Where pe.idcliente = @cliente And l.idexame = @exame" & CondicaoLaudoLiberado()
+        If IsNumeric(vTipoLeiaute) AndAlso CInt(vTipoLeiaute) <> 99 Then vSql &= " And l.tipoleiaute = " & CInt(vTipoLeiaute)
+        vSql &= " Order By pel.datadigitacao Desc"
+        Dim cDados As New clsDados
+        Dim ds As DataSet = cDados.RetornarDataSet(vSql, New MySqlParameter("@cliente", pIdcliente), New MySqlParameter("@exame", pExameAtual))
+
+        Dim fonteNormal As New Font("Verdana", 10)
+        Dim fontePequena As New Font("Verdana", 6)
+        Dim vAlturaLinha As Single = fonteNormal.GetHeight(Relatorio.Graphics)
+        Dim vLinhaInicial As Integer = pLinhaAtual
+        Dim vX As New List(Of Double), vY As New List(Of Double)
+        Dim vUnidade As String = ""
+        Dim vQtd As Integer = 0
+        For Each vLinha As DataRow In ds.Tables(0).Rows
+            If vQtd >= vqtdhistorico Then Exit For
+            Dim vResultado As String = TextoResultado(vLinha)
+            If vResultado = "" Then Continue For
+            If vQtd = 0 Then Relatorio.Graphics.DrawString("Histórico:", fonteNormal, Brushes.Black, pColuna, pPosicaoDalinha)
+            vUnidade = If(IsDBNull(vLinha("sigla")), "", vLinha("sigla").ToString)
+            Dim vData As String = If(IsDBNull(vLinha("datadigitacao")), "", CDate(vLinha("datadigitacao")).ToShortDateString)
+            pLinhaAtual += 1
+            Relatorio.Graphics.DrawString(vData & " - " & vResultado & " " & vUnidade, fontePequena, Brushes.Black, pColuna, pposicaoLinhaCab + pLinhaAtual * vAlturaLinha)
+            If IsNumeric(vResultado) AndAlso Not IsDBNull(vLinha("datadigitacao")) Then
+                vX.Insert(0, CDate(vLinha("datadigitacao")).ToOADate)
+                vY.Insert(0, CDbl(vResultado))
+            End If
+            vQtd += 1
+        Next
+        If pimprimirGrafico AndAlso vX.Count >= 2 Then
+            DesenhaGrafico(Relatorio.Graphics, New Rectangle(pColuna + 180, pPosicaoDalinha, 240, CInt(4 * vAlturaLinha)), "Histórico " & vUnidade, vX, vY)
+            pLinhaAtual = Math.Max(pLinhaAtual, vLinhaInicial + 4)
+        End If
+        Return pLinhaAtual
+    End Function
+
+    ''' <summary>Gráfico de resultados do layout sem paciente (pré-visualização): como o completo, sem tipo de leiaute, idade e sexo.</summary>
+    Public Function resultadoGrafico(ByVal pIdcliente As Integer, ByVal pColuna As Integer, ByVal pPosicaoDalinha As Integer, ByVal pposicaoLinhaCab As Integer, ByVal pLinhaAtual As Integer, ByVal pmargemesq As Integer, ByVal pNumPedido As Integer, ByVal pExameAtual As Integer, ByVal pimprimirGrafico As Boolean, ByVal Relatorio As Printing.PrintPageEventArgs) As Integer
+        Return resultadoGrafico(pIdcliente, pColuna, pPosicaoDalinha, pposicaoLinhaCab, pLinhaAtual, pmargemesq, pNumPedido, "", pExameAtual, 0, 2, pimprimirGrafico, Relatorio)
+    End Function
+
+    ''' <summary>
+    ''' Imprime os pares de resultados tipo 11 (em pColuna) e tipo 12 (em pColuna + 60, com o texto do valor de
+    ''' referência do paciente em pColuna + 140) do exame pExameAtual no pedido pNumPedido, uma linha por par, e, com
+    ''' pimprimirGrafico e todos numéricos, o gráfico dos tipo 11 (eixo Y) contra os tipo 12 (eixo X). Devolve a linha
+    ''' em que a impressão continua.
+    ''' </summary>
+    Public Function resultadoGrafico(ByVal pIdcliente As Integer, ByVal pColuna As Integer, ByVal pPosicaoDalinha As Integer, ByVal pposicaoLinhaCab As Integer, ByVal pLinhaAtual As Integer, ByVal pmargemesq As Integer, ByVal pNumPedido As Integer, ByVal vTipoLeiaute As String, ByVal pExameAtual As Integer, ByVal pIdadePacienteInt As Integer, ByVal pSexoPacienteInt As Integer, ByVal pimprimirGrafico As Boolean, ByVal Relatorio As Printing.PrintPageEventArgs, Optional ByVal pidEspecie As Integer = 0) As Integer
+        Dim vSql As String = "Select p.idexamelaudopropriedade, p.tipo, p.tipodado, p.tamanho, r.resultadonumerico, r.resultadotextopequeno, r.resultadodata, u.sigla" &
+            " From tbpedidosexames pex Join tbpedidosexameslaudos pel On pel.idpedidoexame = pex.idpedidoexame" &
+            " Join tbexameslaudos l On l.idexamelaudo = pel.idexamelaudo" &
+            " Join tbexameslaudospropriedades p On p.idexamelaudo = pel.idexamelaudo And p.tipo In (11, 12)" &
+            " Left Join tbpedidosexameslaudosresultados r On r.idpedidoexamelaudo = pel.idpedidoexamelaudo And r.idexamelaudopropriedade = p.idexamelaudopropriedade" &
+            " Left Join tbunidades u On u.idunidade = p.idunidade" &
+            " Where pex.idpedido = @pedido And l.idexame = @exame" & CondicaoLaudoLiberado()
+        If IsNumeric(vTipoLeiaute) AndAlso CInt(vTipoLeiaute) <> 99 Then vSql &= " And l.tipoleiaute = " & CInt(vTipoLeiaute)
+        vSql &= " Order By pel.idpedidoexamelaudo, p.ordemimpressao"
+        Dim cDados As New clsDados
+        Dim ds As DataSet = cDados.RetornarDataSet(vSql, New MySqlParameter("@pedido", pNumPedido), New MySqlParameter("@exame", pExameAtual))
+
+        Dim fontdado As New Font("Verdana", 10)
+        Dim fontobs As New Font("Verdana", 6)
+        Dim vAlturaLinha As Single = fontdado.GetHeight(Relatorio.Graphics)
+        Dim vPosicaoInicial As Integer = pPosicaoDalinha
+        Dim vX As New List(Of Double), vY As New List(Of Double)
+        Dim vUnidadeY As String = "", vUnidadeX As String = ""
+        For Each vLinha As DataRow In ds.Tables(0).Rows
+            Dim vTexto As String = TextoResultado(vLinha)
+            Dim vUnidade As String = If(IsDBNull(vLinha("sigla")), "", vLinha("sigla").ToString)
+            pimprimirGrafico = pimprimirGrafico AndAlso IsNumeric(vTexto)
+            If CInt(vLinha("tipo")) = 11 Then
+                vUnidadeY = vUnidade
+                Relatorio.Graphics.DrawString(vTexto & " " & vUnidade, fontobs, Brushes.Black, pColuna, pPosicaoDalinha)
+                If IsNumeric(vTexto) Then vY.Add(CDbl(vTexto))
+            Else
+                vUnidadeX = vUnidade
+                Relatorio.Graphics.DrawString(vTexto & " " & vUnidade, fontobs, Brushes.Black, pColuna + 60, pPosicaoDalinha)
+                If IsNumeric(vTexto) Then vX.Add(CDbl(vTexto))
+                Dim vRef As New clnExameslaudospropriedadesvlref
+                vRef.BuscarValorDeReferencia(CInt(vLinha("idexamelaudopropriedade")), pIdadePacienteInt, pSexoPacienteInt, pidEspecie)
+                If vRef.NumRegistros >= 1 AndAlso vRef.textocomplementar IsNot Nothing Then
+                    Dim vTextoRef As String = vRef.textocomplementar.Replace("#", vbLf).Replace("|", vbLf)
+                    Relatorio.Graphics.DrawString(vTextoRef, fontobs, Brushes.Black, pColuna + 140, pPosicaoDalinha)
+                    pLinhaAtual += UBound(Split(vTextoRef, vbLf))
+                End If
+                pLinhaAtual += 1
+                pPosicaoDalinha = CInt(pposicaoLinhaCab + pLinhaAtual * vAlturaLinha)
+            End If
+        Next
+        Dim vPontos As Integer = Math.Min(vX.Count, vY.Count)
+        If pimprimirGrafico AndAlso vPontos >= 2 Then
+            DesenhaGrafico(Relatorio.Graphics, New Rectangle(pmargemesq, pPosicaoDalinha, 300, CInt(5 * vAlturaLinha)), "Resultado " & vUnidadeY & " x " & vUnidadeX, vX.GetRange(0, vPontos), vY.GetRange(0, vPontos))
+            pLinhaAtual += 5
+        End If
+        Return pLinhaAtual
+    End Function
+
 End Module
