@@ -742,4 +742,219 @@ Partial Module modJalnenex
         Return pLinhaAtual
     End Function
 
+    ''' <summary>Conexão com a base web (resultados na internet e Jalnenex Monitor), montada dos dados do servidor web.</summary>
+    Private Function ConexaoBaseWeb() As String
+        Return "server=" & vIPServerWeb & ";User Id=" & vUserBancoWeb & ";password=" & vPswBancoWeb & ";Persist Security Info=True;database=" & vDataBaseNameWeb & ";port=" & vPortaBaseWeb & ""
+    End Function
+
+    ''' <summary>
+    ''' Copia para a mesma tabela da base web (inserindo ou substituindo) as linhas da base local que atendem a
+    ''' pCondicao, com as colunas que as duas têm. Devolve quantas linhas copiou.
+    ''' </summary>
+    Private Function CopiaLinhasParaWeb(ByVal pTabela As String, ByVal pCondicao As String, ByVal ParamArray pParametros() As MySqlParameter) As Integer
+        Dim vConexaoLocal As String = strConexao
+        Dim cDados As New clsDados
+        Dim dsLocal As DataSet = cDados.RetornarDataSet("Select * From " & pTabela & " Where " & pCondicao, pParametros)
+        If dsLocal.Tables(0).Rows.Count = 0 Then Return 0
+        Try
+            strConexao = ConexaoBaseWeb()
+            Dim vColunasWeb As DataColumnCollection = cDados.RetornarDataSet("Select * From " & pTabela & " Limit 0").Tables(0).Columns
+            Dim vColunas As New List(Of String)
+            For Each vColuna As DataColumn In dsLocal.Tables(0).Columns
+                If vColunasWeb.Contains(vColuna.ColumnName) Then vColunas.Add(vColuna.ColumnName)
+            Next
+            Dim vSql As String = "Replace Into " & pTabela & " (" & String.Join(", ", vColunas) & ") Values (" & String.Join(", ", vColunas.Select(Function(c, i) "@p" & i)) & ")"
+            For Each vLinha As DataRow In dsLocal.Tables(0).Rows
+                cDados.ExecutarComando(vSql, vColunas.Select(Function(c, i) New MySqlParameter("@p" & i, vLinha(c))).ToArray)
+            Next
+        Finally
+            strConexao = vConexaoLocal
+        End Try
+        Return dsLocal.Tables(0).Rows.Count
+    End Function
+
+    ''' <summary>
+    ''' Publica na base web o paciente, o pedido, o exame do pedido pIdpedidoexame, seus laudos liberados e os
+    ''' resultados deles. False quando algum registro não pôde ser gravado (com pMostrarErro, o erro é mostrado).
+    ''' </summary>
+    Public Function sincronizarResultadosInternet(ByVal pIdpedidoexame As Integer, ByVal pIdcliente As Integer, ByVal pForm As Form, ByVal pMostrarErro As Boolean) As Boolean
+        Dim vCursor As Cursor = pForm.Cursor
+        pForm.Cursor = Cursors.WaitCursor
+        Try
+            Dim cDados As New clsDados
+            Dim vIdpedido As Integer = cDados.RetornarIdNumerico("Select idpedido From tbpedidosexames Where idpedidoexame = " & CInt(pIdpedidoexame))
+            Dim vLiberado As String = If(vModoSimplificado, "datadigitacao", "dataliberacao") & " > '1900-01-01'"
+            CopiaLinhasParaWeb("tbclientes", "idcliente = @id", New MySqlParameter("@id", pIdcliente))
+            CopiaLinhasParaWeb("tbpedidos", "idpedido = @id", New MySqlParameter("@id", vIdpedido))
+            CopiaLinhasParaWeb("tbpedidosexames", "idpedidoexame = @id", New MySqlParameter("@id", pIdpedidoexame))
+            CopiaLinhasParaWeb("tbpedidosexameslaudos", "idpedidoexame = @id And " & vLiberado, New MySqlParameter("@id", pIdpedidoexame))
+            CopiaLinhasParaWeb("tbpedidosexameslaudosresultados", "idpedidoexamelaudo In (Select idpedidoexamelaudo From tbpedidosexameslaudos Where idpedidoexame = @id And " & vLiberado & ")", New MySqlParameter("@id", pIdpedidoexame))
+            Return True
+        Catch ex As Exception
+            If pMostrarErro Then MsgBox("Erro enviando resultados para a internet: " & ex.Message, MsgBoxStyle.Exclamation, pForm.Text)
+            Return False
+        Finally
+            pForm.Cursor = vCursor
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Grava no Jalnenex Monitor (base web, empresa vIdempresa) o exame pIdexame, ou todos quando 0, com o material e a
+    ''' metodologia por extenso; o exame é achado lá pelo código de origem (o id local). Diz se terminou sem erro.
+    ''' </summary>
+    Public Function sincronizarExamesJalnenexMonitor(ByVal pForm As Form, ByVal pIdexame As Object) As Boolean
+        Dim vConexaoLocal As String = strConexao
+        Dim vCursor As Cursor = pForm.Cursor
+        pForm.Cursor = Cursors.WaitCursor
+        Try
+            Dim vSql As String = "Select e.idexame, e.descricao, e.abreviacao, e.qtdparciais, e.idsecao, e.ativo, e.cultura, m.descricao As material, t.descricao As metodologia" &
+                " From tbexames e Left Join tbmateriais m On m.idmaterial = e.idmaterial Left Join tbmetodologias t On t.idmetodologia = e.idmetodologia"
+            Dim vId As Integer = If(IsNumeric(pIdexame), CInt(pIdexame), 0)
+            If vId <> 0 Then vSql &= " Where e.idexame = @id"
+            Dim cDados As New clsDados
+            Dim ds As DataSet = cDados.RetornarDataSet(vSql, New MySqlParameter("@id", vId))
+            strConexao = ConexaoBaseWeb()
+            For Each vLinha As DataRow In ds.Tables(0).Rows
+                Dim vExame As New clnExamesLM
+                vExame.Buscar("codsistemaorigem", vLinha("idexame").ToString, vIdempresa)
+                vExame.codsistemaorigem = vLinha("idexame").ToString
+                vExame.descricao = vLinha("descricao").ToString
+                vExame.abreviacao = vLinha("abreviacao").ToString
+                vExame.material = vLinha("material").ToString
+                vExame.metodologia = vLinha("metodologia").ToString
+                vExame.qtdparciais = If(IsDBNull(vLinha("qtdparciais")), 0, CInt(vLinha("qtdparciais")))
+                vExame.idsecao = If(IsDBNull(vLinha("idsecao")), 0, CInt(vLinha("idsecao")))
+                vExame.ativo = Not IsDBNull(vLinha("ativo")) AndAlso CInt(vLinha("ativo")) <> 0
+                vExame.cultura = If(IsDBNull(vLinha("cultura")), 0, CInt(vLinha("cultura")))
+                vExame.idempresa = vIdempresa
+                If vExame.NumRegistros = 0 Then
+                    vExame.Gravar()
+                Else
+                    vExame.Editar()
+                End If
+            Next
+            Return True
+        Catch ex As Exception
+            MsgBox("Erro atualizando exames no Jalnenex Monitor: " & ex.Message, MsgBoxStyle.Exclamation, pForm.Text)
+            Return False
+        Finally
+            strConexao = vConexaoLocal
+            pForm.Cursor = vCursor
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Garante no Jalnenex Monitor o paciente e o protocolo do pedido pIdpedido (achado lá pela OS, o número do pedido)
+    ''' e devolve o id do protocolo; 0 quando não foi possível (com pMostrarErro, o erro é mostrado). Os textos de
+    ''' parciais e pLiberado são dos resultados, gravados por sincronizarResultadosJalnenexMonitor.
+    ''' </summary>
+    Public Function sincronizarPedidosJalnenexMonitor(ByVal pIdpedido As Integer, ByVal pForm As Form, ByVal pMostrarErro As Boolean, ByVal pParc24 As String, ByVal pParc48 As String, ByVal pParc72 As String, ByVal pParc96 As String, ByVal pParcFinal As String, ByVal pGram As String, ByVal pMicroorganismo As String, ByVal pLiberado As Boolean) As Integer
+        Dim vConexaoLocal As String = strConexao
+        Try
+            Dim cDados As New clsDados
+            Dim ds As DataSet = cDados.RetornarDataSet("Select p.idpedido, p.data, c.idcliente, c.nome, c.cpf, c.rg, c.datanascimento, c.sexo, c.email, i.razaosocial, r.nome As requisitante," &
+                " (Select Min(datacoleta) From tbpedidosexames Where idpedido = p.idpedido) As datacoleta, (Select Min(horariocoleta) From tbpedidosexames Where idpedido = p.idpedido) As horariocoleta" &
+                " From tbpedidos p Join tbclientes c On c.idcliente = p.idcliente Left Join tbinstituicoes i On i.idinstituicao = p.idinstituicao Left Join tbrequisitantes r On r.idrequisitante = p.idrequisitante" &
+                " Where p.idpedido = @pedido", New MySqlParameter("@pedido", pIdpedido))
+            If ds.Tables(0).Rows.Count = 0 Then Return 0
+            Dim vPedido As DataRow = ds.Tables(0).Rows(0)
+            strConexao = ConexaoBaseWeb()
+
+            Dim vCliente As New clnClientesLM
+            vCliente.Buscar("codsistemaorigem", vPedido("idcliente").ToString, vIdempresa)
+            vCliente.codsistemaorigem = vPedido("idcliente").ToString
+            vCliente.nome = vPedido("nome").ToString
+            vCliente.cpf = vPedido("cpf").ToString
+            vCliente.rg = vPedido("rg").ToString
+            If Not IsDBNull(vPedido("datanascimento")) Then vCliente.datanascimento = CDate(vPedido("datanascimento"))
+            vCliente.sexo = If(IsDBNull(vPedido("sexo")), 0, CInt(vPedido("sexo")))
+            vCliente.email = vPedido("email").ToString
+            vCliente.idempresa = vIdempresa
+            If vCliente.NumRegistros = 0 Then
+                vCliente.datacadastro = Date.Today
+                vCliente.idcliente = vCliente.Gravar()
+            Else
+                vCliente.Editar()
+            End If
+
+            Dim vProtocolo As New clnProtocoloLM
+            vProtocolo.Buscar("os", pIdpedido.ToString, vIdempresa)
+            If vProtocolo.NumRegistros > 0 Then Return vProtocolo.idprotocolo
+            Dim vInstituicao As New clnInstituicoesLM
+            If Not IsDBNull(vPedido("razaosocial")) Then vInstituicao.Buscar("razaosocial", vPedido("razaosocial").ToString, vIdempresa)
+            Dim vRequisitante As New clnRequisitantesLM
+            If Not IsDBNull(vPedido("requisitante")) Then vRequisitante.Buscar("nome", vPedido("requisitante").ToString, vIdempresa)
+            vProtocolo.numprotocolo = pIdpedido.ToString("000000")
+            vProtocolo.os = pIdpedido.ToString
+            vProtocolo.data = If(IsDBNull(vPedido("data")), Date.Today, CDate(vPedido("data")))
+            vProtocolo.idcliente = vCliente.idcliente
+            vProtocolo.idinstituicao = If(vInstituicao.NumRegistros > 0, vInstituicao.idinstituicao, 0)
+            vProtocolo.idrequisitante = If(vRequisitante.NumRegistros > 0, vRequisitante.idrequisitante, 0)
+            If Not IsDBNull(vPedido("datacoleta")) Then vProtocolo.datacoleta = CDate(vPedido("datacoleta"))
+            vProtocolo.horariocoleta = vPedido("horariocoleta").ToString
+            vProtocolo.origemcadastro = 1
+            vProtocolo.idempresa = vIdempresa
+            Return vProtocolo.Gravar()
+        Catch ex As Exception
+            If pMostrarErro Then MsgBox("Erro enviando o pedido ao Jalnenex Monitor: " & ex.Message, MsgBoxStyle.Exclamation, pForm.Text)
+            Return 0
+        Finally
+            strConexao = vConexaoLocal
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Grava no protocolo pProtocolo do Jalnenex Monitor o exame do pedido pIdpedidoexame: coleta, textos das parciais
+    ''' (24, 48, 72, 96 horas, final, Gram, microrganismo; os vazios não mudam o que lá está) e a situação (status
+    ''' "LIBERADO" quando pLiberado, senão "PARCIAL", das situações cadastradas no Monitor). Diz se gravou.
+    ''' </summary>
+    Public Function sincronizarResultadosJalnenexMonitor(ByVal pIdpedido As Integer, ByVal pProtocolo As Integer, ByVal pIdpedidoexame As Integer, ByVal pForm As Form, ByVal pMostrarErro As Boolean, ByVal pParc24 As String, ByVal pParc48 As String, ByVal pParc72 As String, ByVal pParc96 As String, ByVal pParcFinal As String, ByVal pGram As String, ByVal pMicroorganismo As String, ByVal pLiberado As Boolean) As Boolean
+        Dim vConexaoLocal As String = strConexao
+        Try
+            Dim cDados As New clsDados
+            Dim ds As DataSet = cDados.RetornarDataSet("Select idexame, datacoleta, horariocoleta From tbpedidosexames Where idpedidoexame = @id And idpedido = @pedido", New MySqlParameter("@id", pIdpedidoexame), New MySqlParameter("@pedido", pIdpedido))
+            If ds.Tables(0).Rows.Count = 0 Then Return False
+            Dim vLocal As DataRow = ds.Tables(0).Rows(0)
+            strConexao = ConexaoBaseWeb()
+            Dim vExame As New clnExamesLM
+            vExame.Buscar("codsistemaorigem", vLocal("idexame").ToString, vIdempresa)
+            If vExame.NumRegistros = 0 Then
+                strConexao = vConexaoLocal
+                If Not sincronizarExamesJalnenexMonitor(pForm, vLocal("idexame")) Then Return False
+                strConexao = ConexaoBaseWeb()
+                vExame.Buscar("codsistemaorigem", vLocal("idexame").ToString, vIdempresa)
+                If vExame.NumRegistros = 0 Then Return False
+            End If
+            Dim vStatus As New clnStatusLM
+            vStatus.Buscar("descricao", If(pLiberado, "LIBERADO", "PARCIAL"), vIdempresa)
+
+            Dim vProtExame As New clnProtocoloexamesLM
+            vProtExame.Buscar2("idprotocolo", pProtocolo, vExame.idexame.ToString, vIdempresa)
+            vProtExame.idprotocolo = pProtocolo
+            vProtExame.idexame = vExame.idexame
+            vProtExame.idempresa = vIdempresa
+            If vStatus.NumRegistros > 0 Then vProtExame.idstatus = vStatus.idstatus
+            If Not IsDBNull(vLocal("datacoleta")) Then vProtExame.datacoleta = CDate(vLocal("datacoleta"))
+            vProtExame.horariocoleta = vLocal("horariocoleta").ToString
+            If pParc24 <> "" Then vProtExame.parc24 = pParc24
+            If pParc48 <> "" Then vProtExame.parc48 = pParc48
+            If pParc72 <> "" Then vProtExame.parc72 = pParc72
+            If pParc96 <> "" Then vProtExame.parc96 = pParc96
+            If pParcFinal <> "" Then vProtExame.parcfinal = pParcFinal
+            If pGram <> "" Then vProtExame.gram = pGram
+            If pMicroorganismo <> "" Then vProtExame.microorganismo = pMicroorganismo
+            If vProtExame.NumRegistros = 0 Then
+                vProtExame.Gravar()
+            Else
+                vProtExame.Editar()
+            End If
+            Return True
+        Catch ex As Exception
+            If pMostrarErro Then MsgBox("Erro enviando resultados ao Jalnenex Monitor: " & ex.Message, MsgBoxStyle.Exclamation, pForm.Text)
+            Return False
+        Finally
+            strConexao = vConexaoLocal
+        End Try
+    End Function
+
 End Module
