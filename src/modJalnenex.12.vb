@@ -957,4 +957,49 @@ Partial Module modJalnenex
         End Try
     End Function
 
+    ''' <summary>Limpa os campos do contêiner e dos que ele contém: caixas de texto e máscara, combos, caixas de marcar e os rótulos de dados (lbl*).</summary>
+    Public Sub LimparForm(ByVal pContainer As Control)
+        For Each vControle As Control In pContainer.Controls
+            If TypeOf vControle Is TextBoxBase Then
+                vControle.Text = ""
+            ElseIf TypeOf vControle Is ComboBox Then
+                CType(vControle, ComboBox).SelectedIndex = -1
+                vControle.Text = ""
+            ElseIf TypeOf vControle Is CheckBox Then
+                CType(vControle, CheckBox).Checked = False
+            ElseIf TypeOf vControle Is Label AndAlso vControle.Name.StartsWith("lbl", StringComparison.OrdinalIgnoreCase) Then
+                vControle.Text = ""
+            ElseIf vControle.HasChildren Then
+                LimparForm(vControle)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Habilita ou não cada botão de comando (cmdIncluir, cmdAlterar, cmdExcluir, cmdCancelar) do contêiner.</summary>
+    Private Sub EstadoBotoes(ByVal pContainer As Control, ByVal pIncluir As Boolean, ByVal pAlterar As Boolean, ByVal pExcluir As Boolean, ByVal pCancelar As Boolean)
+        pContainer.Enabled = True
+        Dim vNomes() As String = {"cmdIncluir", "cmdAlterar", "cmdExcluir", "cmdCancelar"}
+        Dim vEstados() As Boolean = {pIncluir, pAlterar, pExcluir, pCancelar}
+        For i As Integer = 0 To vNomes.Length - 1
+            For Each vBotao As Control In pContainer.Controls.Find(vNomes(i), True)
+                vBotao.Enabled = vEstados(i)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>Botões no estado inicial, à espera de um código: nada a incluir, alterar, excluir ou cancelar.</summary>
+    Public Sub Liberar(ByVal pContainer As Control)
+        EstadoBotoes(pContainer, False, False, False, False)
+    End Sub
+
+    ''' <summary>Botões para um registro novo: incluir e cancelar.</summary>
+    Public Sub ParaGravar(ByVal pContainer As Control)
+        EstadoBotoes(pContainer, True, False, False, True)
+    End Sub
+
+    ''' <summary>Botões para um registro achado: alterar, excluir e cancelar.</summary>
+    Public Sub ParaAlterar(ByVal pContainer As Control)
+        EstadoBotoes(pContainer, False, True, True, True)
+    End Sub
+
 End Module
