@@ -36,7 +36,7 @@ Public Class clnAparelhos
 #Region "Buscar com Condição"
     Public Function BuscarCod() As Integer
         Dim pComando As String
-        pComando = "select idaparelho from jalnenex.tbaparelhos order by idaparelho limit 1"
+        pComando = "select idaparelho from jalnenex.tbaparelhos order by idaparelho desc limit 1"
         Dim pDados As New clsDados
         Dim pID As Integer
         pID = pDados.RetornarIdNumerico(pComando)

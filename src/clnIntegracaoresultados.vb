@@ -195,7 +195,7 @@ Public Class clnIntegracaoresultados
                 descricao = ds.Tables(0).Rows(0).Item("descricao")
             End If
             If Not IsDBNull(ds.Tables(0).Rows(0).Item("tipo")) Then
-                tipo = ds.Tables(0).Rows(0).Item("tipo")
+                Me.tipo = ds.Tables(0).Rows(0).Item("tipo")
             End If
             If Not IsDBNull(ds.Tables(0).Rows(0).Item("extensaoarquivo")) Then
                 extensaoarquivo = ds.Tables(0).Rows(0).Item("extensaoarquivo")
@@ -262,7 +262,7 @@ Public Class clnIntegracaoresultados
                 descricao = ds.Tables(0).Rows(0).Item("descricao")
             End If
             If Not IsDBNull(ds.Tables(0).Rows(0).Item("tipo")) Then
-                tipo = ds.Tables(0).Rows(0).Item("tipo")
+                Me.tipo = ds.Tables(0).Rows(0).Item("tipo")
             End If
             If Not IsDBNull(ds.Tables(0).Rows(0).Item("extensaoarquivo")) Then
                 extensaoarquivo = ds.Tables(0).Rows(0).Item("extensaoarquivo")

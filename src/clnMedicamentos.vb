@@ -200,7 +200,7 @@ Public Class clnMedicamentos
                 codauxapr = Ds.Tables(0).Rows(0)("codauxapr")
             End If 'IsDBNull
             If IsDBNull(Ds.Tables(0).Rows(0)("tipo")) = False Then
-                tipo = Ds.Tables(0).Rows(0)("tipo")
+                Me.tipo = Ds.Tables(0).Rows(0)("tipo")
             End If 'IsDBNull
             If IsDBNull(Ds.Tables(0).Rows(0)("interferencia")) = False Then
                 interferencia = Ds.Tables(0).Rows(0)("interferencia")

@@ -149,13 +149,13 @@ Public Class frmCadastroBase
     Private Function ArrumaCampos(ByVal pCampos As List(Of Campo)) As Integer
         Dim x As Integer = 8, y As Integer = 4, altura As Integer = 0
         For Each c As Campo In pCampos
-            If x + c.Controle.Width > ClientSize.Width - 8 And x > 8 Then
+            If x + Math.Max(c.Controle.Width, c.Etiqueta.PreferredWidth) > ClientSize.Width - 8 And x > 8 Then
                 x = 8 : y += altura + 22 : altura = 0
             End If
             c.Etiqueta.Location = New Point(x, y)
             c.Controle.Location = New Point(x, y + 16)
             altura = Math.Max(altura, c.Controle.Height)
-            x += c.Controle.Width + 10
+            x += Math.Max(c.Controle.Width, c.Etiqueta.PreferredWidth) + 10
         Next
         Return y + altura + 24
     End Function
