@@ -869,6 +869,7 @@ CREATE TABLE IF NOT EXISTS `jalnenex`.`tbinstituicoes` (
   `nomecontato` varchar(255) DEFAULT NULL,
   `cnpj` varchar(255) DEFAULT NULL,
   `senhaweb` varchar(255) DEFAULT NULL,
+  `logo` longblob DEFAULT NULL,
   PRIMARY KEY (`idinstituicao`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
