@@ -172,6 +172,17 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("50")>
+        Public Property qtdregpgpedidos() As String
+            Get
+                Return CType(Me("qtdregpgpedidos"), String)
+            End Get
+            Set(value As String)
+                Me("qtdregpgpedidos") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),
          Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")>
         Public Property IPServer() As String
             Get
