@@ -114,7 +114,7 @@ Partial Module modJalnenex
         Dim dadosCompra As String
         Try
             Dim strUri As String = "smslegal.com.br"
-            Dim strUrl As String = "http://smsmarketing.smslegal.com.br/index.php?app=webservices&ta=" & pRetorno
+            Dim strUrl As String = My.Settings.EnderecoSMSLegal & pRetorno
             Dim anexo As String = ""
 
             If pRetorno = "pv" Then
@@ -167,6 +167,7 @@ Partial Module modJalnenex
             objHttpWebRequest.Credentials = New NetworkCredential(user, pwd)
             objResponse = DirectCast(objHttpWebRequest.GetResponse(), HttpWebResponse)
             Dim resultado As Object = New StreamReader(objResponse.GetResponseStream(), Encoding.UTF8).ReadToEnd()
+            objResponse.Close()
 
             dadosCompra = resultado.ToString
         Catch ex As Exception
@@ -185,9 +186,9 @@ Partial Module modJalnenex
             Dim anexo As String = "auth-key=" & pAutKEY
 
             If pRetorno = "credits" Then
-                strUrl = "https://sms.comtele.com.br/api/v2/credits/" & pUserName
+                strUrl = My.Settings.EnderecoSMSComtele & "credits/" & pUserName
             ElseIf pRetorno = "send" Then
-                strUrl = "https://sms.comtele.com.br/api/v2/send?Sender=" & pSender & " &Receivers=" & pReceivers & "&Content=" & pContent & ""
+                strUrl = My.Settings.EnderecoSMSComtele & "send?Sender=" & pSender & " &Receivers=" & pReceivers & "&Content=" & pContent & ""
             End If
 
             Dim wr As WebRequest = WebRequest.Create(strUrl)
@@ -234,6 +235,7 @@ Partial Module modJalnenex
             objHttpWebRequest.Credentials = New NetworkCredential(user, pwd)
             objResponse = DirectCast(objHttpWebRequest.GetResponse(), HttpWebResponse)
             Dim resultado As Object = New StreamReader(objResponse.GetResponseStream(), Encoding.UTF8).ReadToEnd()
+            objResponse.Close()
 
             dadosCompra = resultado.ToString
         Catch ex As Exception
@@ -247,7 +249,7 @@ Partial Module modJalnenex
     End Function
     Public Function conectadoInternet() As Boolean
         Try
-            My.Computer.Network.Ping("www.google.com", 1000)
+            My.Computer.Network.Ping(My.Settings.EnderecoTesteInternet, 1000)
             Return True
         Catch ex As Exception
             Return False

@@ -291,6 +291,83 @@ Namespace My
                 Me("DataBaseNameWeb") = value
             End Set
         End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8087/smsbarato/enviar?chave={0}&telefone={1}&mensagem={2}")>
+        Public Property EnderecoEnvioSMSBarato() As String
+            Get
+                Return CType(Me("EnderecoEnvioSMSBarato"), String)
+            End Get
+            Set(value As String)
+                Me("EnderecoEnvioSMSBarato") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8087/smsbarato/saldo?chave={0}")>
+        Public Property EnderecoSaldoSMSBarato() As String
+            Get
+                Return CType(Me("EnderecoSaldoSMSBarato"), String)
+            End Get
+            Set(value As String)
+                Me("EnderecoSaldoSMSBarato") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8087/smslegal/?ta=")>
+        Public Property EnderecoSMSLegal() As String
+            Get
+                Return CType(Me("EnderecoSMSLegal"), String)
+            End Get
+            Set(value As String)
+                Me("EnderecoSMSLegal") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8087/locasms/enviar?usuario={0}&senha={1}&telefone={2}&mensagem={3}")>
+        Public Property EnderecoEnvioLocaSMS() As String
+            Get
+                Return CType(Me("EnderecoEnvioLocaSMS"), String)
+            End Get
+            Set(value As String)
+                Me("EnderecoEnvioLocaSMS") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8087/locasms/saldo?usuario={0}&senha={1}")>
+        Public Property EnderecoSaldoLocaSMS() As String
+            Get
+                Return CType(Me("EnderecoSaldoLocaSMS"), String)
+            End Get
+            Set(value As String)
+                Me("EnderecoSaldoLocaSMS") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8087/comtele/")>
+        Public Property EnderecoSMSComtele() As String
+            Get
+                Return CType(Me("EnderecoSMSComtele"), String)
+            End Get
+            Set(value As String)
+                Me("EnderecoSMSComtele") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")>
+        Public Property EnderecoTesteInternet() As String
+            Get
+                Return CType(Me("EnderecoTesteInternet"), String)
+            End Get
+            Set(value As String)
+                Me("EnderecoTesteInternet") = value
+            End Set
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),
