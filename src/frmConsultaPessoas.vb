@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Looks up people (clients or suppliers, by the table in lblTabela) by name and writes the code
-''' picked into the calling form: lblidcliente on frmPedidos, txtcodcliente on frmContasAReceber,
+''' picked into the calling form: lblidcliente on frmPedidos and frmOrcamento, txtcodcliente on frmContasAReceber,
 ''' txtcodigo on frmFornecedores. The Tag brings the text to start the search with.
 ''' </summary>
 Public Class frmConsultaPessoas
@@ -59,7 +59,7 @@ Public Class frmConsultaPessoas
         If Me.Owner IsNot Nothing Then
             Dim vDestino As String = "txtcodigo"
             Select Case Me.Owner.Name.ToLower
-                Case "frmpedidos"
+                Case "frmpedidos", "frmorcamento"
                     vDestino = "lblidcliente"
                 Case "frmcontasareceber"
                     vDestino = "txtcodcliente"
