@@ -672,8 +672,9 @@ Partial Public Class frmPedidos
         EncheComboCondicao(cboidconvenioplano, "tbconvenioplanos", "descricao", 0, 1, "idconvenio", "=", CInt(lblidconvenio.Text))
         Dim fConv As New clnConvenios
         fConv.Buscar("idconvenio", CInt(lblidconvenio.Text))
-        vPedirAutorizacao = fConv.solicitarautorizacao
-        vPedirDadosTiss = Trim(fConv.schematiss & "") <> ""
+        vPedirAutorizacao = fConv.solicitarautorizacao <> 0
+        ' schematiss 0 is "Não se aplica"; the others are TISS versions.
+        vPedirDadosTiss = fConv.schematiss > 0
         If cboidconvenioplano.Items.Count = 1 And Not IsNumeric(txtCodigo.Text) Then cboidconvenioplano.SelectedIndex = 0
     End Sub
 
