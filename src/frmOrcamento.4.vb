@@ -390,6 +390,11 @@ Partial Public Class frmOrcamento
         lblidorcamentoexame.Text = r.Cells("idorcamentoexame").Value
     End Sub
 
+    Private Sub dgvtborcamentosexames_CurrentCellChanged(sender As Object, e As EventArgs) Handles dgvtborcamentosexames.CurrentCellChanged
+        If dgvtborcamentosexames.CurrentRow Is Nothing Then Exit Sub
+        lblidorcamentoexame.Text = dgvtborcamentosexames.CurrentRow.Cells("idorcamentoexame").Value
+    End Sub
+
     ''' <summary>
     ''' Loads the exam line whose id is in lblidorcamentoexame into the exam and material fields.
     ''' </summary>
@@ -474,7 +479,8 @@ Partial Public Class frmOrcamento
         If dtpprevistaentrega.Value < dtpdata.Value Then dtpprevistaentrega.Value = dtpdata.Value
     End Sub
 
-    Private Sub totais_KeyUp(sender As Object, e As KeyEventArgs) Handles msktotaladicional.KeyUp, msktotaldesconto.KeyUp
+    Private Sub totais_KeyUp(sender As Object, e As KeyEventArgs) Handles msktotaladicional.KeyUp, msktotaldesconto.KeyUp,
+            msktotalchs.KeyUp, msktotalcliente.KeyUp, msktotalconvenio.KeyUp, msktotalreal.KeyUp
         If e.KeyCode = Keys.Enter Then carregaGridExames()
     End Sub
 

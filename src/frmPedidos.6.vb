@@ -289,6 +289,22 @@ Partial Public Class frmPedidos
         frmcaixamovimento.Show()
     End Sub
 
+    ''' <summary>
+    ''' Moves a saved order to the collection point now chosen in cboidpostodecoleta.
+    ''' </summary>
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
+        If Not IsNumeric(txtCodigo.Text) Or Not IsNumeric(lblidpostodecoleta.Text) Then Exit Sub
+        If PodeAlterar("frmPedidos") = False Then
+            MsgBox("Você não tem alçada para alterar", vbExclamation, Me.Text)
+            Exit Sub
+        End If
+        Dim fPedido As New clnPedidos
+        fPedido.idpedido = CInt(txtCodigo.Text)
+        fPedido.idpostodecoleta = CInt(lblidpostodecoleta.Text)
+        fPedido.EditarPosto()
+        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 4, "Posto de coleta do pedido alterado para " & cboidpostodecoleta.Text, txtCodigo.Text, vdadosoriginais, vdadosatuais, Me.Tag.ToString.ToLower, varCodUsuario)
+    End Sub
+
     Private Sub btnSMS_Click(sender As Object, e As EventArgs) Handles btnSMS.Click
         frmEnvioSMS.MdiParent = mdiMenuPrinJalnenex
         frmEnvioSMS.Show()
@@ -694,7 +710,8 @@ Partial Public Class frmPedidos
         mskhorariocoleta.Enabled = Not chkmaterialpendente.Checked
     End Sub
 
-    Private Sub totais_KeyUp(sender As Object, e As KeyEventArgs) Handles msktotaladicional.KeyUp, msktotaldesconto.KeyUp
+    Private Sub totais_KeyUp(sender As Object, e As KeyEventArgs) Handles msktotaladicional.KeyUp, msktotaldesconto.KeyUp,
+            mskadiantamento.KeyUp, msktotalchs.KeyUp, msktotalcliente.KeyUp, msktotalconvenio.KeyUp, msktotalreal.KeyUp
         If e.KeyCode = Keys.Enter Then
             calculaValores()
             gravaTotais()

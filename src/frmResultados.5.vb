@@ -80,4 +80,43 @@ Partial Public Class frmResultados
         If Not Char.IsDigit(e.KeyChar) And e.KeyChar <> ChrW(8) And e.KeyChar <> ChrW(13) Then e.Handled = True
     End Sub
 
+    ''' <summary>
+    ''' Sends the selected results to the client's e-mail or to the archive folder, as PDF files
+    ''' made by frmImpLaudos.
+    ''' </summary>
+    Private Sub enviaLaudos(pArquivar As Boolean, pEmail As Boolean)
+        If Not IsNumeric(txtCodigo.Text) Then Exit Sub
+        criticaSelecao(IIf(pEmail, "Envio por e-mail", "Arquivamento"))
+        If Not PodeAcessar("IMPRESSAO") Then
+            MsgBox("Desculpe, Você não tem acesso a essa opção", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
+            Exit Sub
+        End If
+        frmImpLaudos.Owner = Me
+        frmImpLaudos.chkInternet.Checked = False
+        frmImpLaudos.chkArquivar.Checked = pArquivar
+        frmImpLaudos.chkEmail.Checked = pEmail
+        frmImpLaudos.lblidcliente.Text = lblcliente.Text
+        frmImpLaudos.lblidrequisitante.Text = lblidrequisitante.Text
+        frmImpLaudos.lblidpedidoexamelaudo.Text = lblidpedidoexamelaudo.Text
+        frmImpLaudos.lblidexamelaudo.Text = lblidexamelaudo.Text
+        frmImpLaudos.lblIdPedidoExame.Text = txtCodigo.Text
+        frmImpLaudos.lblidpedido.Text = txtCodigo.Text
+        frmImpLaudos.ShowDialog()
+        carregaGridExames()
+        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 5, IIf(pEmail, "Enviou por e-mail", "Arquivou") & " Resultados de Exame. Pedido: " & txtCodigo.Text, CInt(txtCodigo.Text), vdadosoriginais, vdadosatuais, "tbpedidosexameslaudos", varCodUsuario)
+    End Sub
+
+    Private Sub btmEmail_Click(sender As Object, e As EventArgs) Handles btmEmail.Click
+        enviaLaudos(False, True)
+    End Sub
+
+    Private Sub btnArquivar_Click(sender As Object, e As EventArgs) Handles btnArquivar.Click
+        enviaLaudos(True, False)
+    End Sub
+
+    Private Sub btnInternetParciais_Click(sender As Object, e As EventArgs) Handles btnInternetParciais.Click
+        chkSomenteParciais.Checked = True
+        btnInternet_Click(sender, e)
+    End Sub
+
 End Class
