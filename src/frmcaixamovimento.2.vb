@@ -267,10 +267,10 @@ Partial Public Class frmcaixamovimento
 
     End Sub
 
-    Private Sub cboidpostodecoleta_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboidpostodecoleta_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboidpostodecoleta.GotFocus
         cboidpostodecoleta.BackColor = vCorDestaqueCampo
     End Sub
-    Private Sub cboidpostodecoleta_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboidpostodecoleta_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboidpostodecoleta.SelectedIndexChanged
         ' Empty text is ignored. If clearing the text below raises this event again, this check
         ' ends it.
         If Trim(cboidpostodecoleta.Text) = "" Then Exit Sub
@@ -286,7 +286,7 @@ Partial Public Class frmcaixamovimento
     ''' <summary>
     ''' Restores the normal colour first, then checks the typed site before focus can leave.
     ''' </summary>
-    Private Sub cboidpostodecoleta_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboidpostodecoleta_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboidpostodecoleta.LostFocus
         cboidpostodecoleta.BackColor = vCorPadraoCampo
         If Not cboidpostodecoleta.Text.Trim = "" Then
             If BuscaDescricao(lblidpostodecoleta, "tbpostosdecoleta", "descricao", cboidpostodecoleta.Text, "idpostodecoleta") = False Then
