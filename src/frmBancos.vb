@@ -39,7 +39,7 @@ Public Class frmBancos
         txtCodigo.Enabled = False
         txtnumbanco.Text = vReg.numbanco
         txtdescricao.Text = vReg.descricao
-        estadoBotoes(False, True)
+        ParaAlterar(GroupBox2)
         vdadosoriginais = dadosatuais(Me)
     End Sub
 
@@ -54,7 +54,7 @@ Public Class frmBancos
         limpaCampos()
         txtCodigo.Text = "<AUT>"
         txtCodigo.Enabled = False
-        estadoBotoes(True, False)
+        ParaGravar(GroupBox2)
         txtnumbanco.Focus()
     End Sub
 
@@ -126,7 +126,8 @@ Public Class frmBancos
 
     Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         limpaCampos()
-        estadoBotoes(False, False)
+        Liberar(GroupBox2)
+        cmdCancelar.Enabled = True
         Dgv1.DataSource = New clnBancos().Pesquisar("1", "=", "1", "").Tables(0)
         txtCodigo.Enabled = True
         txtCodigo.Focus()
@@ -140,12 +141,6 @@ Public Class frmBancos
         txtCodigo.Text = ""
         txtnumbanco.Text = ""
         txtdescricao.Text = ""
-    End Sub
-
-    Private Sub estadoBotoes(pIncluir As Boolean, pAlterar As Boolean)
-        cmdIncluir.Enabled = pIncluir
-        cmdAlterar.Enabled = pAlterar
-        cmdExcluir.Enabled = pAlterar
     End Sub
 
 End Class

@@ -39,7 +39,7 @@ Partial Public Class frmContasAPagar
         mskmulta.Text = FormatNumber(vConta.multa, 2)
         mskjuros.Text = FormatNumber(vConta.juros, 2)
         mskvalorpago.Text = FormatNumber(vConta.valorpago, 2)
-        If vConta.datapgamento.Year > 1 Then mskdatapgamento.Value = vConta.datapgamento
+        mskdatapgamento.Value = IIf(vConta.datapgamento.Year > 1, vConta.datapgamento, Date.Today)
         If vConta.tipobaixa >= 0 And vConta.tipobaixa < cbotipobaixa.Items.Count Then cbotipobaixa.SelectedIndex = vConta.tipobaixa
         If vConta.formapagamento >= 0 And vConta.formapagamento < cboformapagamento.Items.Count Then cboformapagamento.SelectedIndex = vConta.formapagamento
         txtbanco.Text = vConta.banco
@@ -187,52 +187,5 @@ Partial Public Class frmContasAPagar
         If pVencimento >= mskdatapgamento.Value.Date Then Return 0
         Return pValor * (pPercentual / 100)
     End Function
-
-    ''' <summary>
-    ''' Empties the inputs and the id labels (names starting with "lbl") of a group, inner
-    ''' containers included; dates go back to today.
-    ''' </summary>
-    Private Sub LimparForm(pGrupo As Control)
-        For Each c As Control In pGrupo.Controls
-            If TypeOf c Is TextBox Or TypeOf c Is MaskedTextBox Then
-                c.Text = ""
-            ElseIf TypeOf c Is ComboBox Then
-                CType(c, ComboBox).SelectedIndex = -1
-                c.Text = ""
-            ElseIf TypeOf c Is DateTimePicker Then
-                CType(c, DateTimePicker).Value = Date.Today
-            ElseIf TypeOf c Is Label And c.Name.StartsWith("lbl") Then
-                c.Text = ""
-            ElseIf c.HasChildren Then
-                LimparForm(c)
-            End If
-        Next
-    End Sub
-
-    ''' <summary>
-    ''' Toolbar states: free (nothing to save), ready to save a new bill, ready to change one.
-    ''' </summary>
-    Private Sub Liberar(pGrupo As Control)
-        estadoBotoes(pGrupo, False, False)
-    End Sub
-
-    Private Sub ParaGravar(pGrupo As Control)
-        estadoBotoes(pGrupo, True, False)
-    End Sub
-
-    Private Sub ParaAlterar(pGrupo As Control)
-        estadoBotoes(pGrupo, False, True)
-    End Sub
-
-    Private Sub estadoBotoes(pGrupo As Control, pIncluir As Boolean, pAlterar As Boolean)
-        For Each c As Control In pGrupo.Controls
-            Select Case c.Name
-                Case "cmdIncluir"
-                    c.Enabled = pIncluir
-                Case "cmdAlterar", "cmdExcluir"
-                    c.Enabled = pAlterar
-            End Select
-        Next
-    End Sub
 
 End Class

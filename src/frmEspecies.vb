@@ -40,7 +40,7 @@ Public Class frmEspecies
         txtdescricao.Text = vReg.descricao
         cbotipo.SelectedIndex = vReg.tipo
         txtbandeira.Text = vReg.bandeira
-        estadoBotoes(False, True)
+        ParaAlterar(GroupBox2)
         vdadosoriginais = dadosatuais(Me)
     End Sub
 
@@ -55,7 +55,7 @@ Public Class frmEspecies
         limpaCampos()
         txtCodigo.Text = "<AUT>"
         txtCodigo.Enabled = False
-        estadoBotoes(True, False)
+        ParaGravar(GroupBox2)
         txtdescricao.Focus()
     End Sub
 
@@ -128,7 +128,8 @@ Public Class frmEspecies
 
     Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         limpaCampos()
-        estadoBotoes(False, False)
+        Liberar(GroupBox2)
+        cmdCancelar.Enabled = True
         Dgv1.DataSource = New clnEspecies().Pesquisar("1", "=", "1", "").Tables(0)
         txtCodigo.Enabled = True
         txtCodigo.Focus()
@@ -143,12 +144,6 @@ Public Class frmEspecies
         txtdescricao.Text = ""
         cbotipo.SelectedIndex = -1
         txtbandeira.Text = ""
-    End Sub
-
-    Private Sub estadoBotoes(pIncluir As Boolean, pAlterar As Boolean)
-        cmdIncluir.Enabled = pIncluir
-        cmdAlterar.Enabled = pAlterar
-        cmdExcluir.Enabled = pAlterar
     End Sub
 
 End Class

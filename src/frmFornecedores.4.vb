@@ -30,59 +30,10 @@ Partial Public Class frmFornecedores
         HabilitaCampos(cboNaturezaJuridica.Text)
     End Sub
 
-    ''' <summary>
-    ''' Empties the inputs and the id labels (names starting with "lbl") of a group, inner
-    ''' containers included.
-    ''' </summary>
-    Private Sub LimparForm(pGrupo As Control)
-        For Each c As Control In pGrupo.Controls
-            If TypeOf c Is TextBox Or TypeOf c Is MaskedTextBox Then
-                c.Text = ""
-            ElseIf TypeOf c Is ComboBox Then
-                CType(c, ComboBox).SelectedIndex = -1
-                c.Text = ""
-            ElseIf TypeOf c Is CheckBox Then
-                CType(c, CheckBox).Checked = False
-            ElseIf TypeOf c Is DataGridView Then
-                CType(c, DataGridView).Rows.Clear()
-            ElseIf TypeOf c Is Label And c.Name.StartsWith("lbl") Then
-                c.Text = ""
-            ElseIf c.HasChildren Then
-                LimparForm(c)
-            End If
-        Next
-    End Sub
-
     ''' <summary>Clears the contact being typed, leaving the contact grid as it is.</summary>
     Private Sub Limpar(pGrupo As Control)
         For Each c As Control In pGrupo.Controls
             If TypeOf c Is TextBox Or TypeOf c Is MaskedTextBox Or (TypeOf c Is Label And c.Name.StartsWith("lbl")) Then c.Text = ""
-        Next
-    End Sub
-
-    ''' <summary>
-    ''' Toolbar states: free (nothing to save), ready to save a new supplier, ready to change one.
-    ''' </summary>
-    Private Sub Liberar(pGrupo As Control)
-        estadoBotoes(pGrupo, False, False)
-    End Sub
-
-    Private Sub ParaGravar(pGrupo As Control)
-        estadoBotoes(pGrupo, True, False)
-    End Sub
-
-    Private Sub ParaAlterar(pGrupo As Control)
-        estadoBotoes(pGrupo, False, True)
-    End Sub
-
-    Private Sub estadoBotoes(pGrupo As Control, pIncluir As Boolean, pAlterar As Boolean)
-        For Each c As Control In pGrupo.Controls
-            Select Case c.Name
-                Case "cmdIncluir"
-                    c.Enabled = pIncluir
-                Case "cmdAlterar", "cmdExcluir"
-                    c.Enabled = pAlterar
-            End Select
         Next
     End Sub
 
@@ -144,7 +95,9 @@ Partial Public Class frmFornecedores
 
     Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         LimparForm(GroupBox1)
+        dgvContatos.Rows.Clear()
         Liberar(GroupBox2)
+        cmdCancelar.Enabled = True
         GroupBox3.Enabled = False
         txtcodigo.Enabled = True
         txtcodigo.Focus()

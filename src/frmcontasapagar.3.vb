@@ -567,10 +567,9 @@ Partial Public Class frmContasAPagar
     End Sub
 
     Private Sub cmdPgto_Click(sender As Object, e As EventArgs) Handles cmdPgto.Click
-        ' Form height doubles as the state of the payment panel: 411 means closed, 500 means open.
-        ' cmdCancelar and the Else branch must set exactly 411, or the next click takes the wrong
-        ' branch.
-        If Me.Height = 411 Then
+        ' The payment panel's visibility is the state: closed opens it (height 500), open closes it
+        ' (height 411).
+        If Not GroupBox3.Visible Then
             GroupBox3.Visible = True
             GroupBox3.Enabled = True
             cbotipobaixa.Focus()
