@@ -64,10 +64,12 @@ Public Class clsDados
     End Function
 
     ''' <summary>Mostra no PictureBox a imagem gravada no blob.</summary>
-    Public Sub retornaBlobDeArquivoMy(ByVal pTabela As String, ByVal pCampoChave As String, ByVal pValorChave As Object, ByVal pCampoBlob As String, ByVal pArquivo As String, ByVal pImagem As PictureBox)
+    Public Function retornaBlobDeArquivoMy(ByVal pTabela As String, ByVal pCampoChave As String, ByVal pValorChave As Object, ByVal pCampoBlob As String, ByVal pArquivo As String, ByVal pImagem As PictureBox) As Boolean
         Dim ms As MemoryStream = retornaBlobDeArquivoMyEmStream(pTabela, pCampoChave, pValorChave, pCampoBlob, pArquivo)
-        If ms IsNot Nothing Then pImagem.Image = Image.FromStream(ms)
-    End Sub
+        If ms Is Nothing Then Return False
+        pImagem.Image = Image.FromStream(ms)
+        Return True
+    End Function
 
     ''' <summary>Grava o arquivo de imagem pArquivo no blob da imagem pIdImagem de tbimagens.</summary>
     Public Function gravaBlobDeArquivoMyTbImagens(ByVal pConexao As String, ByVal pTipo As Integer, ByVal pIdImagem As String, ByVal pEntidade As String, ByVal pIdEntidade As Integer, ByVal pOrdem As String, ByVal pArquivo As String) As Boolean
