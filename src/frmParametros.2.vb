@@ -1,12 +1,12 @@
 Partial Public Class frmParametros
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmParametros_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmParametros_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Settings are reloaded whenever the form closes, however it was closed.
         carregaparametros()
     End Sub
 
-    Private Sub frmParametros_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub frmParametros_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         ' Enter is swallowed and moves focus like Tab.
         If e.KeyChar = Convert.ToChar(Keys.Return) Then
             e.Handled = True
@@ -20,7 +20,7 @@ Partial Public Class frmParametros
         End If
     End Sub
 
-    Private Sub frmParametros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmParametros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The Tag is lowercased and passed to gravaLog below, so it must be set before that call.
         Me.Tag = "TBPARAMETROS"
         ConfigForm(Me)

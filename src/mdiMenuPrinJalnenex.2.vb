@@ -73,7 +73,7 @@ Partial Public Class mdiMenuPrinJalnenex
         End If
 
     End Sub
-    Private Sub mdiMenuPrinJalnenex_Load(sender As Object, e As EventArgs)
+    Private Sub mdiMenuPrinJalnenex_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' Profile 0 is labelled Single; any other value is labelled Pro.
         If Jalnenex.vperfil = 0 Then

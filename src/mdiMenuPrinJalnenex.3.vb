@@ -119,7 +119,7 @@ Partial Public Class mdiMenuPrinJalnenex
         Return cDados.retornaBlobDeArquivoMy("tbimagens", "idimagem", pIdFoto, "imagem", "", Me.PictureBox2)
     End Function
 
-    Private Sub mdiMenuPrinJalnenex_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub mdiMenuPrinJalnenex_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         ' Key value 116 is F5, which draws a new background picture.
         If e.KeyValue = 116 Then carregaFundo()
     End Sub
@@ -148,7 +148,7 @@ Partial Public Class mdiMenuPrinJalnenex
         frmNotasVersao.Show()
     End Sub
 
-    Private Sub mdiMenuPrinJalnenex_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub mdiMenuPrinJalnenex_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         btnSairMenu_Click(sender, e)
     End Sub
 

@@ -368,7 +368,7 @@ Partial Public Class mdiMenuPrinJalnenex
         End If
     End Sub
 
-    Private Sub mdiMenuPrinJalnenex_Activated(sender As Object, e As EventArgs)
+    Private Sub mdiMenuPrinJalnenex_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
         ' Any error in the login block jumps to erro, and the sub ends without a message.
         On Error GoTo erro
         ' Runs on every activation until LoginSis is true. ShowDialog blocks until the login
