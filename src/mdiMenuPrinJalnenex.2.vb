@@ -64,7 +64,7 @@ Partial Public Class mdiMenuPrinJalnenex
             frmRegistro.ShowDialog()
             ' The same rule is applied again after the registration dialog closes. If it still
             ' fails, End terminates the whole process at once.
-            If checaLicenca(vNomeRazao, vValidadeCopia) = False Or CDate(vValidadeCopia) <= vaTData Then
+            If checaLicenca(vNomeRazao, vValidadeCopia) = False OrElse CDate(vValidadeCopia) <= vaTData Then
                 MsgBox("Cópia não licenciada ou com licença vencida" & vbCr _
                         & "Para adquirir uma cópia licenciada, entre em contato com: " & vbCr _
                         & "contato@example.com", MsgBoxStyle.Critical, Me.Text)
@@ -98,7 +98,7 @@ Partial Public Class mdiMenuPrinJalnenex
 
         'Data Windows
         Dim vaTEstacao As String = ObtemIP.ObtemHostName()
-        tsStLUsuario.Text = "Usuários Sistema: " & vOperador.ToString().Trim
+        tsStLUsuario.Text = "Usuários Sistema: " & Trim(vOperador)
         tsStLWin.Text = " - Windows: " & NomeUsuarioWin() & " | Estação: " & vaTEstacao & "     "
         If vRunAtServer Then vStatusServ = "On"
         tsStLServers.Text = " | Servidor Jalnenex: " & vIPServer & " "
@@ -321,6 +321,7 @@ Partial Public Class mdiMenuPrinJalnenex
         LoginSis = False
         frmLogin.Owner = Me
         frmLogin.ShowDialog()
+        tsStLUsuario.Text = "Usuários Sistema: " & Trim(vOperador)
         ' Runs after every new login, so a user switching in sees the notice if they have no log
         ' records.
         checaSeJaLeuAviso()

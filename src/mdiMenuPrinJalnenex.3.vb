@@ -149,6 +149,8 @@ Partial Public Class mdiMenuPrinJalnenex
     End Sub
 
     Private Sub mdiMenuPrinJalnenex_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        ' Application.Exit raises FormClosing again; .NET ignores that nested call, Mono does not.
+        If e.CloseReason = CloseReason.ApplicationExitCall Then Exit Sub
         btnSairMenu_Click(sender, e)
     End Sub
 

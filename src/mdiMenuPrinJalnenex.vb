@@ -375,6 +375,7 @@ Partial Public Class mdiMenuPrinJalnenex
         ' window closes, and only then does checaSeJaLeuAviso run.
         If Not LoginSis Then
             frmLogin.ShowDialog()
+            tsStLUsuario.Text = "Usuários Sistema: " & Trim(vOperador)
             checaSeJaLeuAviso()
         End If
         ' Keeps the normal path from running into the error label.
