@@ -13,7 +13,7 @@ Public Class frmInformaPgto
         cboformapagamento.Items.Add("Cartão")
         cboformapagamento.Items.Add("Outro")
         cboformapagamento.DropDownStyle = ComboBoxStyle.DropDownList
-        mskdatapagamento.Text = Date.Today.ToString("dd/MM/yyyy")
+        mskdatapagamento.Text = Date.Today.ToShortDateString
         mskvalor.Text = "0,00"
         txtobservacao.Text = ""
     End Sub

@@ -31,7 +31,7 @@ Public Class frmUsuarios
         txtsenhausuario.Text = ""
         txtconfirmasenha.Text = ""
         mskdataexpiracaosenha.Text = ""
-        mskdataativacao.Text = Date.Today.ToString("dd/MM/yyyy")
+        mskdataativacao.Text = Date.Today.ToShortDateString
         mskdatabloqueio.Text = ""
         txtmotivobloqueio.Text = ""
         dgvAlcadas.DataSource = Nothing
@@ -64,9 +64,9 @@ Public Class frmUsuarios
         If BuscaDescricao(cboidgrupousuario, "tbgrupousuarios", "idgrupousuario", vUsu.idgrupousuario, "descricao") Then lblidgrupousuario.Text = vUsu.idgrupousuario
         txtsenhausuario.Text = vUsu.senhausuario
         txtconfirmasenha.Text = vUsu.senhausuario
-        mskdataexpiracaosenha.Text = If(vUsu.dataexpiracaosenha.Year > 1, vUsu.dataexpiracaosenha.ToString("dd/MM/yyyy"), "")
-        mskdataativacao.Text = If(vUsu.dataativacao.Year > 1, vUsu.dataativacao.ToString("dd/MM/yyyy"), "")
-        mskdatabloqueio.Text = If(vUsu.databloqueio.Year > 1, vUsu.databloqueio.ToString("dd/MM/yyyy"), "")
+        mskdataexpiracaosenha.Text = If(vUsu.dataexpiracaosenha.Year > 1, vUsu.dataexpiracaosenha.ToShortDateString, "")
+        mskdataativacao.Text = If(vUsu.dataativacao.Year > 1, vUsu.dataativacao.ToShortDateString, "")
+        mskdatabloqueio.Text = If(vUsu.databloqueio.Year > 1, vUsu.databloqueio.ToShortDateString, "")
         txtmotivobloqueio.Text = vUsu.motivobloqueio
         CarregaAlcadas()
         cmdAlterar.Enabled = True
