@@ -12,15 +12,15 @@ Partial Public Class frmParametros
         chkagruparassinaturas.Checked = CBool(p.agruparassinaturas)
         chkagruparendereco.Checked = CBool(p.agruparendereco)
         chkAtualizarCaixa.Checked = CBool(p.atualizarcaixa)
-        txtbairro.Text = p.bairro
-        txtcaminhoraizftp.Text = p.caminhoraizftp
-        txtcelular.Text = p.celular
-        mskcelularempresasms.Text = p.celularempresasms
-        mskcep.Text = p.cep
-        txtchaveproduto.Text = p.chaveproduto
-        txtcnae.Text = p.cnae
-        txtcnes.Text = p.cnes
-        mskcnpj.Text = p.cnpj
+        txtbairro.Text = p.bairro & ""
+        txtcaminhoraizftp.Text = p.caminhoraizftp & ""
+        txtcelular.Text = p.celular & ""
+        mskcelularempresasms.Text = p.celularempresasms & ""
+        mskcep.Text = p.cep & ""
+        txtchaveproduto.Text = p.chaveproduto & ""
+        txtcnae.Text = p.cnae & ""
+        txtcnes.Text = p.cnes & ""
+        mskcnpj.Text = p.cnpj & ""
         mskcolunabairrocidadeuf.Text = FormatNumber(p.colunabairrocidadeuf, 2)
         mskcolunacelular.Text = FormatNumber(p.colunacelular, 2)
         mskcolunacep.Text = FormatNumber(p.colunacep, 2)
@@ -49,21 +49,21 @@ Partial Public Class frmParametros
         mskcolunasexo.Text = FormatNumber(p.colunasexo, 2)
         mskcolunasite.Text = FormatNumber(p.colunasite, 2)
         mskcolunatelefone.Text = FormatNumber(p.colunatelefone, 2)
-        txtcomplemento.Text = p.complemento
+        txtcomplemento.Text = p.complemento & ""
         chkconfirmacaoftp.Checked = CBool(p.confirmacaoftp)
         chkCopiaSMS.Checked = CBool(p.copiasms)
-        txtdatabasenameweb.Text = p.databasenameweb
+        txtdatabasenameweb.Text = p.databasenameweb & ""
         chkdigitarprimeiroexame.Checked = CBool(p.digitarprimeiroexame)
         chkeassinatura.Checked = CBool(p.eassinatura)
-        txtemail.Text = p.email
-        txtemailprincipal.Text = p.emailprincipal
+        txtemail.Text = p.email & ""
+        txtemailprincipal.Text = p.emailprincipal & ""
         chkenviarsms.Checked = CBool(p.enviarsms)
-        mskespacoaposcab.Text = p.espacoaposcab
-        txtfax.Text = p.fax
+        mskespacoaposcab.Text = p.espacoaposcab & ""
+        txtfax.Text = p.fax & ""
         chkfichamestreporsecao.Checked = CBool(p.fichamestreporsecao)
         chkfichamestreresumo.Checked = CBool(p.fichamestreresumo)
-        txtftpserver.Text = p.ftpserver
-        mskhorarioentrega.Text = p.horarioentrega
+        txtftpserver.Text = p.ftpserver & ""
+        mskhorarioentrega.Text = p.horarioentrega & ""
         chkidadepacienteemanos.Checked = CBool(p.idadepacienteemanos)
         lblidconselho.Text = ""
         If BuscaDescricao(cboidconselho, "tbconselhos", "idconselho", p.idconselho, "sigla") Then lblidconselho.Text = p.idconselho
@@ -79,16 +79,16 @@ Partial Public Class frmParametros
         If BuscaDescricao(cboidpostocoletapadrao, "tbpostosdecoleta", "idpostodecoleta", p.idpostocoletapadrao, "descricao") Then lblidpostocoletapadrao.Text = p.idpostocoletapadrao
         lblIdSus.Text = ""
         If BuscaDescricao(cboIdSus, "tbconvenios", "idconvenio", p.idsus, "nome") Then lblIdSus.Text = p.idsus
-        cboImpCupom.Text = p.impcupom
+        cboImpCupom.Text = p.impcupom & ""
         chkImpFantasia.Checked = CBool(p.impfantasia)
         chkimpnomeabaixologo.Checked = CBool(p.impnomeabaixologo)
         chkimportarprepedidos.Checked = CBool(p.importarprepedidos)
         chkimprimircns.Checked = CBool(p.imprimircns)
         chkImprimirLiberacao.Checked = CBool(p.imprimirliberacao)
-        txtinscestadual.Text = p.inscestadual
-        txtinscmunicipal.Text = p.inscmunicipal
+        txtinscestadual.Text = p.inscestadual & ""
+        txtinscmunicipal.Text = p.inscmunicipal & ""
         mskintervalosms.Text = FormatNumber(p.intervalosms, 2)
-        txtipserverweb.Text = p.ipserverweb
+        txtipserverweb.Text = p.ipserverweb & ""
         mskjurospadrao.Text = FormatNumber(p.jurospadrao, 2)
         If p.larguracupom >= 0 And p.larguracupom < cboLarguraCupom.Items.Count Then cboLarguraCupom.SelectedIndex = p.larguracupom
         msklinhabairrocidadeuf.Text = FormatNumber(p.linhabairrocidadeuf, 2)
@@ -119,40 +119,40 @@ Partial Public Class frmParametros
         msklinhasexo.Text = FormatNumber(p.linhasexo, 2)
         msklinhasite.Text = FormatNumber(p.linhasite, 2)
         msklinhatelefone.Text = FormatNumber(p.linhatelefone, 2)
-        txtlinkpaginaresultados.Text = p.linkpaginaresultados
+        txtlinkpaginaresultados.Text = p.linkpaginaresultados & ""
         chkLogarAcesso.Checked = CBool(p.logaracesso)
-        txtlogradouro.Text = p.logradouro
+        txtlogradouro.Text = p.logradouro & ""
         If p.metodoarmazenamento >= 0 And p.metodoarmazenamento < cboMetodoarmazenamento.Items.Count Then cboMetodoarmazenamento.SelectedIndex = p.metodoarmazenamento
         If p.metodoenviosms >= 0 And p.metodoenviosms < cbometodoenviosms.Items.Count Then cbometodoenviosms.SelectedIndex = p.metodoenviosms
         chkModoSimplificado.Checked = CBool(p.modosimplificado)
         chkmostrafotocabecalho.Checked = CBool(p.mostrafotocabecalho)
         If p.mostrarcod >= 0 And p.mostrarcod < cboMostrarCod.Items.Count Then cboMostrarCod.SelectedIndex = p.mostrarcod
-        txtmsgrodapelaudos.Text = p.msgrodapelaudos
-        txtmsgrodaperecibopedido.Text = p.msgrodaperecibopedido
+        txtmsgrodapelaudos.Text = p.msgrodapelaudos & ""
+        txtmsgrodaperecibopedido.Text = p.msgrodaperecibopedido & ""
         mskmultapadrao.Text = FormatNumber(p.multapadrao, 2)
-        cbomunicipio.Text = p.municipio
+        cbomunicipio.Text = p.municipio & ""
         chkNascimento.Checked = CBool(p.nascimento)
-        txtnomefantasia.Text = p.nomefantasia
-        txtnomerazao.Text = p.nomerazao
-        txtnomewebsiteresultados.Text = p.nomewebsiteresultados
-        txtnumero.Text = p.numero
-        txtnumeroconselho.Text = p.numeroconselho
-        txtnumerosmsc.Text = p.numerosmsc
+        txtnomefantasia.Text = p.nomefantasia & ""
+        txtnomerazao.Text = p.nomerazao & ""
+        txtnomewebsiteresultados.Text = p.nomewebsiteresultados & ""
+        txtnumero.Text = p.numero & ""
+        txtnumeroconselho.Text = p.numeroconselho & ""
+        txtnumerosmsc.Text = p.numerosmsc & ""
         chkobrigarcpf.Checked = CBool(p.obrigarcpf)
         chkobrigarendereco.Checked = CBool(p.obrigarendereco)
         If p.ordemimpressaoexames >= 0 And p.ordemimpressaoexames < cboOrdemImpressaoExames.Items.Count Then cboOrdemImpressaoExames.SelectedIndex = p.ordemimpressaoexames
         chkpaginarconsultapedidos.Checked = CBool(p.paginarconsultapedidos)
-        txtpastaarquivosservidor.Text = p.pastaarquivosservidor
-        txtpastaexportacao.Text = p.pastaexportacao
-        txtpastautilbackup.Text = p.pastautilbackup
-        txtpontoreferencia.Text = p.pontoreferencia
-        txtportabaseweb.Text = p.portabaseweb
-        cboportasms.Text = p.portasms
-        txtPortaSmtp.Text = p.portasmtp
-        mskprazovalidadeorcamento.Text = p.prazovalidadeorcamento
-        mskPrazoVenctoAposEntrega.Text = p.prazovenctoaposentrega
-        txtpswbancoweb.Text = p.pswbancoweb
-        mskqtdhistorico.Text = p.qtdhistorico
+        txtpastaarquivosservidor.Text = p.pastaarquivosservidor & ""
+        txtpastaexportacao.Text = p.pastaexportacao & ""
+        txtpastautilbackup.Text = p.pastautilbackup & ""
+        txtpontoreferencia.Text = p.pontoreferencia & ""
+        txtportabaseweb.Text = p.portabaseweb & ""
+        cboportasms.Text = p.portasms & ""
+        txtPortaSmtp.Text = p.portasmtp & ""
+        mskprazovalidadeorcamento.Text = p.prazovalidadeorcamento & ""
+        mskPrazoVenctoAposEntrega.Text = p.prazovenctoaposentrega & ""
+        txtpswbancoweb.Text = p.pswbancoweb & ""
+        mskqtdhistorico.Text = p.qtdhistorico & ""
         chkrotulocelular.Checked = CBool(p.rotulocelular)
         chkrotulocodigo.Checked = CBool(p.rotulocodigo)
         chkrotuloconvenio.Checked = CBool(p.rotuloconvenio)
@@ -170,56 +170,56 @@ Partial Public Class frmParametros
         chkrotulosexo.Checked = CBool(p.rotulosexo)
         chkrtrodape.Checked = CBool(p.rtrodape)
         If p.saidapadrao >= 0 And p.saidapadrao < cboSaidaPadrao.Items.Count Then cboSaidaPadrao.SelectedIndex = p.saidapadrao
-        txtsenhaemail.Text = p.senhaemail
-        txtsenhaftp.Text = p.senhaftp
-        txtsiteweb.Text = p.siteweb
-        txtSmsCobranca.Text = p.smscobranca
-        txtSmsColeta.Text = p.smscoleta
-        txtSmsEntrega.Text = p.smsentrega
-        txtSmsOrcamento.Text = p.smsorcamento
-        txtsmtpserver.Text = p.smtpserver
-        msktamfontassinatura.Text = p.tamfontassinatura
-        msktamfontbairrocidadeuf.Text = p.tamfontbairrocidadeuf
-        msktamfontcep.Text = p.tamfontcep
-        msktamfontecnpj.Text = p.tamfontecnpj
-        msktamfontemail.Text = p.tamfontemail
-        msktamfontendereco.Text = p.tamfontendereco
-        msktamfontfantasia.Text = p.tamfontfantasia
-        msktamfontidentificacao.Text = p.tamfontidentificacao
-        msktamfontlogradouro.Text = p.tamfontlogradouro
-        msktamfontnumreg.Text = p.tamfontnumreg
-        msktamfontpontoref.Text = p.tamfontpontoref
-        msktamfontrt.Text = p.tamfontrt
-        msktamfontsite.Text = p.tamfontsite
-        msktamfonttelefone.Text = p.tamfonttelefone
-        txttelefone.Text = p.telefone
+        txtsenhaemail.Text = p.senhaemail & ""
+        txtsenhaftp.Text = p.senhaftp & ""
+        txtsiteweb.Text = p.siteweb & ""
+        txtSmsCobranca.Text = p.smscobranca & ""
+        txtSmsColeta.Text = p.smscoleta & ""
+        txtSmsEntrega.Text = p.smsentrega & ""
+        txtSmsOrcamento.Text = p.smsorcamento & ""
+        txtsmtpserver.Text = p.smtpserver & ""
+        msktamfontassinatura.Text = p.tamfontassinatura & ""
+        msktamfontbairrocidadeuf.Text = p.tamfontbairrocidadeuf & ""
+        msktamfontcep.Text = p.tamfontcep & ""
+        msktamfontecnpj.Text = p.tamfontecnpj & ""
+        msktamfontemail.Text = p.tamfontemail & ""
+        msktamfontendereco.Text = p.tamfontendereco & ""
+        msktamfontfantasia.Text = p.tamfontfantasia & ""
+        msktamfontidentificacao.Text = p.tamfontidentificacao & ""
+        msktamfontlogradouro.Text = p.tamfontlogradouro & ""
+        msktamfontnumreg.Text = p.tamfontnumreg & ""
+        msktamfontpontoref.Text = p.tamfontpontoref & ""
+        msktamfontrt.Text = p.tamfontrt & ""
+        msktamfontsite.Text = p.tamfontsite & ""
+        msktamfonttelefone.Text = p.tamfonttelefone & ""
+        txttelefone.Text = p.telefone & ""
         chktrabdomingos.Checked = CBool(p.trabdomingos)
         chktrabferiados.Checked = CBool(p.trabferiados)
         chktrabsabados.Checked = CBool(p.trabsabados)
-        cbouf.Text = p.uf
-        cboufconselho.Text = p.ufconselho
+        cbouf.Text = p.uf & ""
+        cboufconselho.Text = p.ufconselho & ""
         chkusarcabecalho.Checked = CBool(p.usarcabecalho)
         chkUsarcabinstituicoes.Checked = CBool(p.usarcabinstituicoes)
         chkusarfontepadraonomexame.Checked = CBool(p.usarfontepadraonomexame)
         chkusarprotocolo.Checked = CBool(p.usarprotocolo)
         chkusarssl.Checked = CBool(p.usarssl)
-        txtuserbancoweb.Text = p.userbancoweb
-        txtusuarioemail.Text = p.usuarioemail
-        txtusuarioftp.Text = p.usuarioftp
+        txtuserbancoweb.Text = p.userbancoweb & ""
+        txtusuarioemail.Text = p.usuarioemail & ""
+        txtusuarioftp.Text = p.usuarioftp & ""
         chkvalidarcpfcnpj.Checked = CBool(p.validarcpfcnpj)
-        txtversaobanco.Text = p.versaobanco
-        txtversaosistema.Text = p.versaosistema
+        txtversaobanco.Text = p.versaobanco & ""
+        txtversaosistema.Text = p.versaosistema & ""
         mskTopo.Text = FormatNumber(p.margemtopo, 2)
         mskDireita.Text = FormatNumber(p.margemdireita, 2)
         mskEsquerda.Text = FormatNumber(p.margemesquerda, 2)
         mskInferior.Text = FormatNumber(p.margeminferior, 2)
-        cboPdf.Text = p.driverpdf
+        cboPdf.Text = p.driverpdf & ""
         lblIdEtiquetaPadrao.Text = ""
         If BuscaDescricao(cboIdetiquetapadrao, "tbetiquetas", "idetiqueta", p.etiquetapadrao, "descricao") Then lblIdEtiquetaPadrao.Text = p.etiquetapadrao
         lblvalidade.Text = FormatDateTime(p.validade, DateFormat.ShortDate)
-        lblqtdsw.Text = p.qtdws
+        lblqtdsw.Text = p.qtdws & ""
         cbosysperf.SelectedIndex = IIf(p.perfil > 0, 1, 0)
-        txtIdempresa.Text = p.idempresa
+        txtIdempresa.Text = p.idempresa & ""
         chkMostrarBarraFerramentas.Checked = My.Settings.mostrarBarraFerramentas
         chkmostrartextomenuprin.Checked = My.Settings.mostrartextomenuprin
         rbTopo.Checked = My.Settings.BarraFerramentasTopo
@@ -483,17 +483,19 @@ Partial Public Class frmParametros
                 p.usuariosms3 = txtusuariosms.Text.Trim
                 p.senhausuariosms3 = txtsenhausuariosms.Text
         End Select
-        p.Editar()
-
+        ' Editar grava também as imagens de fundo cujos arquivos foram escolhidos nesta edição.
         Dim vTxtFotos() As TextBox = {txtFoto1, txtFoto2, txtFoto3, txtFoto4}
         Dim vAlterou() As Boolean = {vHouveAlteracaoFoto1, vHouveAlteracaoFoto2, vHouveAlteracaoFoto3, vHouveAlteracaoFoto4}
+        Dim vArquivos(3) As String
         For i As Integer = 0 To 3
-            If vAlterou(i) And vTxtFotos(i).Text.Trim <> "" AndAlso IO.File.Exists(vTxtFotos(i).Text.Trim) Then
-                p.salvaimagemfoto(i + 1, vTxtFotos(i).Text.Trim)
-                Dim vDadosImg As New clsDados
-                vDadosImg.gravaBlobDeArquivoMyTbImagens("", 0, p.BuscaIdFoto(i + 1), "tbparametros", 1, i + 1, vTxtFotos(i).Text.Trim)
-            End If
+            vArquivos(i) = If(vAlterou(i) AndAlso IO.File.Exists(vTxtFotos(i).Text.Trim), vTxtFotos(i).Text.Trim, "")
         Next
+        p.arquivofoto1 = vArquivos(0)
+        p.arquivofoto2 = vArquivos(1)
+        p.arquivofoto3 = vArquivos(2)
+        p.arquivofoto4 = vArquivos(3)
+        p.Editar()
+
         If vHouveAlteracaoLogo Then
             Dim vDadosLogo As New clsDados
             If txtFoto01.Text.Trim <> "" AndAlso IO.File.Exists(txtFoto01.Text.Trim) Then
