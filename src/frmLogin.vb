@@ -2,13 +2,12 @@ Public Class frmLogin
 
     Dim vTentativas As Integer
 
-    Private Sub frmLogin_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    ' A mesma janela é reaberta (ShowDialog) a cada troca de usuário: limpa os campos toda vez que aparece.
+    Private Sub frmLogin_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible Then Exit Sub
         txtUsuario.Text = ""
         txtSenha.Text = ""
         vTentativas = 0
-    End Sub
-
-    Private Sub frmLogin_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         txtUsuario.Focus()
     End Sub
 

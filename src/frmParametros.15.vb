@@ -611,9 +611,33 @@ Partial Public Class frmParametros
 
     Private Sub cbouf_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbouf.SelectedIndexChanged
         If Len(Trim(cbouf.Text)) <> 2 Then Exit Sub
+        MontaUfLbl(cbouf.Text, lblEstado)
         Dim vCidade As String = cbomunicipio.Text
-        EncheComboCondicao(cbomunicipio, "tbmunicipio", "nome", 0, 1, "uf", "=", cbouf.Text)
+        EncheComboCondicao(cbomunicipio, "tbmunicipio", "descricao", 0, 1, "siglauf", "=", cbouf.Text)
         cbomunicipio.Text = vCidade
+    End Sub
+
+    Private Sub cboufconselho_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboufconselho.SelectedIndexChanged
+        If Len(Trim(cboufconselho.Text)) <> 2 Then Exit Sub
+        MontaUfLbl(cboufconselho.Text, lblufconselho)
+    End Sub
+
+    Private Sub cbomunicipio_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbomunicipio.SelectedIndexChanged
+        lblcodmunibge.Text = ""
+        If Trim(cbomunicipio.Text) = "" Then Exit Sub
+        BuscaCodigoLabel(lblcodmunibge, "tbmunicipio", "descricao", cbomunicipio.Text, "codmunibge", 0)
+    End Sub
+
+    Private Sub btn_help_sms_api_Click(sender As Object, e As EventArgs) Handles btn_help_sms_api.Click
+        Dim vTexto As New System.Text.StringBuilder
+        vTexto.Append("Envio de SMS por provedor na internet:").Append(Environment.NewLine)
+        vTexto.Append(" ").Append(Environment.NewLine)
+        vTexto.Append("1. Contrate o serviço com o provedor escolhido na lista.").Append(Environment.NewLine)
+        vTexto.Append("2. Informe a chave da API, o usuário e a senha que o provedor forneceu.").Append(Environment.NewLine)
+        vTexto.Append("3. Grave os parâmetros e use Saldo para conferir o acesso.").Append(Environment.NewLine)
+        vTexto.Append(" ").Append(Environment.NewLine)
+        vTexto.Append("Cada provedor guarda a sua própria chave, usuário e senha.").Append(Environment.NewLine)
+        ajudaContextual(Me, "SMS por provedor (API)", vTexto.ToString)
     End Sub
 
     Private Sub CoresBotao_Click(sender As Object, e As EventArgs) Handles btnCorFundo.Click, btnCorPesquisa.Click, btnCampoAtual.Click, btnCampoPadrao.Click
