@@ -687,6 +687,12 @@ Partial Public Class frmParametros
         gbAPI_SMS.Enabled = chkenviarsms.Checked
     End Sub
 
+    Private Sub cboSaidaPadrao_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboSaidaPadrao.SelectedIndexChanged
+        ' Impressora e largura do cupom só valem quando a saída padrão é a impressora de cupons (item 0).
+        cboImpCupom.Enabled = (cboSaidaPadrao.SelectedIndex = 0)
+        cboLarguraCupom.Enabled = (cboSaidaPadrao.SelectedIndex = 0)
+    End Sub
+
     Private Sub chkeassinatura_CheckedChanged(sender As Object, e As EventArgs) Handles chkeassinatura.CheckedChanged
         msktamfontassinatura.Enabled = chkeassinatura.Checked
     End Sub
