@@ -1,6 +1,8 @@
 Public Class frmAvisoNovoUsuario
 
-    Private Sub frmAvisoNovoUsuario_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    ' Reaberta (ShowDialog) a cada novo login: prepara o texto toda vez que aparece.
+    Private Sub frmAvisoNovoUsuario_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible Then Exit Sub
         ConfigForm(Me)
         chkLido.Checked = False
         rtbAviso.Text = "Olá, " & vOperador & "." & vbCrLf & vbCrLf &

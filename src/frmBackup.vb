@@ -2,7 +2,9 @@ Imports System.IO
 
 Public Class frmBackup
 
-    Private Sub frmBackup_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    ' Reaberta (ShowDialog) pelo menu e pela saída do sistema: prepara a tela toda vez que aparece.
+    Private Sub frmBackup_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible Then Exit Sub
         ConfigForm(Me)
         txtpasta.Text = IIf(Trim(vPastaUtilBackup) <> "", vPastaUtilBackup, My.Computer.FileSystem.SpecialDirectories.MyDocuments)
         lblStatus.Text = ""

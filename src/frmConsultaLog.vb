@@ -2,9 +2,11 @@ Public Class frmConsultaLog
 
     ''' <summary>
     ''' Tag traz o nome da tela que abriu a consulta; o código do registro vem do txtCodigo dela.
-    ''' Sem tela dona, mostra os últimos registros de toda a auditoria.
+    ''' Sem tela dona, mostra os últimos registros de toda a auditoria. Carrega a cada vez que aparece,
+    ''' pois as telas reabrem a mesma janela (ShowDialog).
     ''' </summary>
-    Private Sub frmConsultaLog_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmConsultaLog_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible Then Exit Sub
         ConfigForm(Me)
         Dim vLog As New clnLog
         Dim vTela As String = IIf(Me.Tag Is Nothing, "", Me.Tag)
