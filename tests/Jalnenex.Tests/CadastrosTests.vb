@@ -9,7 +9,7 @@ Public Class CadastrosTests
 
     <Fact>
     Public Sub TelaDeSecoesGravaELeDeVolta()
-        Using telas As New Telas, frm As New frmSecoes
+        Using msg As New Mensagens, frm As New frmSecoes
             frm.Show()
             frm.cmdIncluir.PerformClick()
             frm.pnlCampos.Controls("txtdescricao").Text = "Seção pela tela"
@@ -26,13 +26,13 @@ Public Class CadastrosTests
 
     <Fact>
     Public Sub TelaRecusaGravarSemOCampoObrigatorio()
-        Using telas As New Telas, frm As New frmSecoes
+        Using msg As New Mensagens, frm As New frmSecoes
             frm.Show()
             frm.cmdIncluir.PerformClick()
             Dim antes As Integer = New clsDados().RetornarIdNumerico("select count(*) from jalnenex.tbsecoes")
             frm.cmdGravar.PerformClick()
             Assert.Equal(antes, New clsDados().RetornarIdNumerico("select count(*) from jalnenex.tbsecoes"))
-            Assert.Equal(1, telas.Respondidas.Count)
+            Assert.True(msg.Contem("Informe"), String.Join(" | ", msg.Textos))
         End Using
     End Sub
 End Class
