@@ -29,17 +29,6 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute(),
-         Global.System.Configuration.DefaultSettingValueAttribute("20")>
-        Public Property qtdregpgpedidos() As String
-            Get
-                Return CType(Me("qtdregpgpedidos"), String)
-            End Get
-            Set(value As String)
-                Me("qtdregpgpedidos") = value
-            End Set
-        End Property
-
-        <Global.System.Configuration.UserScopedSettingAttribute(),
          Global.System.Configuration.DefaultSettingValueAttribute("True")>
         Public Property mostrarBarraStatus() As Boolean
             Get
