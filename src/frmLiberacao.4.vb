@@ -6,7 +6,7 @@ Partial Public Class frmLiberacao
     ''' It returns pposicaoDaLinha + 1 when drawn and pposicaoDaLinha unchanged otherwise, so the
     ''' caller can tell which happened.
     ''' </summary>
-    Private Function imprimeGraficoOld(ByVal pqtdHistorico As Integer, ByVal pposicaoDaLinha As Integer, ByVal pmargemEsq As Integer, ByVal plinhaGrafico As Integer, ByVal pLegenda As String, ByVal pTituloY As String, ByVal pTituloX As String, ByVal pDadosX As Array, ByVal pDadosY As Array, ByVal Relatorio As System.Drawing.Printing.PrintPageEventArgs) As Integer
+    Private Function imprimeGrafico(ByVal pqtdHistorico As Integer, ByVal pposicaoDaLinha As Integer, ByVal pmargemEsq As Integer, ByVal plinhaGrafico As Integer, ByVal pLegenda As String, ByVal pTituloY As String, ByVal pTituloX As String, ByVal pDadosX As Array, ByVal pDadosY As Array, ByVal Relatorio As System.Drawing.Printing.PrintPageEventArgs) As Integer
 
         Dim vposicaoDaLinha As Integer = pposicaoDaLinha
 
