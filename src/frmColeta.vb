@@ -76,7 +76,7 @@ Public Class frmColeta
             MsgBox("Erro gravando a coleta: " & Chr(13) & ex.Message, MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End Try
-        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 4, "Coleta. Pedido: " & lblidpedido.Text & " Exame: " & lblDescExame.Text, Val(lblidpedido.Text), Nothing, Nothing, "tbpedidosexames", varCodUsuario)
+        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 5, "Coleta. Pedido: " & lblidpedido.Text & " Exame: " & lblDescExame.Text, Val(lblidpedido.Text), Nothing, Nothing, "tbpedidosexames", varCodUsuario)
         Me.Close()
     End Sub
 

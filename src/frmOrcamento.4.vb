@@ -104,7 +104,7 @@ Partial Public Class frmOrcamento
         lblidorcamento.Text = txtCodigo.Text
         txtCodigo.Enabled = False
         vdadosatuais = dadosatuais(GroupBox1)
-        gravaLog(vUsuario, vOperador, Name, Text, IIf(vNovo, 3, 4), txtCodigo.Text, 0, vdadosoriginais, vdadosatuais, Tag.ToString.ToLower, varCodUsuario)
+        gravaLog(vUsuario, vOperador, Name, Text, IIf(vNovo, 2, 3), "", CInt(txtCodigo.Text), vdadosoriginais, vdadosatuais, Tag.ToString.ToLower, varCodUsuario)
         vdadosoriginais = vdadosatuais
     End Sub
 
@@ -133,7 +133,7 @@ Partial Public Class frmOrcamento
             MsgBox("Erro excluindo o orçamento: " & Chr(13) & ex.Message, MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End Try
-        gravaLog(vUsuario, vOperador, Name, Text, 5, txtCodigo.Text, 0, vdadosoriginais, vdadosatuais, Tag.ToString.ToLower, varCodUsuario)
+        gravaLog(vUsuario, vOperador, Name, Text, 4, "", CInt(txtCodigo.Text), vdadosoriginais, vdadosatuais, Tag.ToString.ToLower, varCodUsuario)
         cmdCancelar_Click(sender, e)
     End Sub
 

@@ -125,7 +125,7 @@ Partial Public Class frmPedidoExamesLaudoResulados
             MsgBox("Erro gravando o resultado: " & Chr(13) & ex.Message, MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End Try
-        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 4, "Digitação de resultado. Exame: " & lblDescExame.Text, Val(lblIdPedidoExame.Text), Nothing, Nothing, "tbpedidosexameslaudosresultados", varCodUsuario)
+        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 5, "Digitação de resultado. Exame: " & lblDescExame.Text, Val(lblIdPedidoExame.Text), Nothing, Nothing, "tbpedidosexameslaudosresultados", varCodUsuario)
         carregaGridResultados(False)
         Me.Close()
     End Sub

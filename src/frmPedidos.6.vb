@@ -126,7 +126,7 @@ Partial Public Class frmPedidos
         gravaMedicamentos()
 
         vdadosatuais = dadosatuais(GroupBox1)
-        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, IIf(vNovo, 3, 4), txtCodigo.Text, 0, vdadosoriginais, vdadosatuais, Me.Tag.ToString.ToLower, varCodUsuario)
+        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, IIf(vNovo, 2, 3), "", CInt(txtCodigo.Text), vdadosoriginais, vdadosatuais, Me.Tag.ToString.ToLower, varCodUsuario)
         vdadosoriginais = vdadosatuais
         vIdConvenioOriginal = Val(lblidconvenio.Text)
         vIdPlanoIoriginal = Val(lblidconvenioplano.Text)
@@ -157,7 +157,7 @@ Partial Public Class frmPedidos
             MsgBox("Erro excluindo o pedido: " & Chr(13) & ex.Message, MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End Try
-        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 5, txtCodigo.Text, 0, vdadosoriginais, vdadosatuais, Me.Tag.ToString.ToLower, varCodUsuario)
+        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 4, "", CInt(txtCodigo.Text), vdadosoriginais, vdadosatuais, Me.Tag.ToString.ToLower, varCodUsuario)
         cmdCancelar_Click(sender, e)
     End Sub
 
@@ -302,7 +302,7 @@ Partial Public Class frmPedidos
         fPedido.idpedido = CInt(txtCodigo.Text)
         fPedido.idpostodecoleta = CInt(lblidpostodecoleta.Text)
         fPedido.EditarPosto()
-        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 4, "Posto de coleta do pedido alterado para " & cboidpostodecoleta.Text, txtCodigo.Text, vdadosoriginais, vdadosatuais, Me.Tag.ToString.ToLower, varCodUsuario)
+        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 5, "Posto de coleta do pedido alterado para " & cboidpostodecoleta.Text, txtCodigo.Text, vdadosoriginais, vdadosatuais, Me.Tag.ToString.ToLower, varCodUsuario)
     End Sub
 
     Private Sub btnSMS_Click(sender As Object, e As EventArgs) Handles btnSMS.Click
