@@ -133,7 +133,7 @@ Partial Public Class frmContasAPagar
                             Exit Sub
                         End If
                     End If
-                    mskvalorpago.Text = lblMontante.Text
+                    mskvalorpago.Text = FormatNumber(vtotal, 2)
                 End If
             Else
                 If pMsg Then MsgBox("Débito ainda não está vencido", MsgBoxStyle.Exclamation, Me.Text)

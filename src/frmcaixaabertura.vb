@@ -27,7 +27,8 @@ Public Class frmcaixaabertura
     Private Sub mostraCaixa()
         Dim vCaixa As New clnCaixaAbertura
         Dim vAberto As Boolean = vCaixa.CaixaAberto(dtpdataabertura.Value.Date, Val(lblidpostodecoleta.Text))
-        If vCaixa.NumRegistros > 0 Then
+        Dim vExiste As Boolean = vCaixa.NumRegistros > 0
+        If vExiste Then
             lblsituacao.Text = IIf(vAberto, "Caixa aberto", "Caixa fechado")
             txtnumerocaixa.Text = vCaixa.numerocaixa
             msksaldoinicialdinheiro.Text = FormatNumber(vCaixa.saldoinicialdinheiro, 2)
@@ -41,7 +42,7 @@ Public Class frmcaixaabertura
             msksaldoinicialcheque.Text = FormatNumber(vCaixa.saldofinalcheque, 2)
             msksaldoinicialoutros.Text = FormatNumber(vCaixa.saldofinaloutros, 2)
         End If
-        cmdAbrir.Enabled = (vCaixa.NumRegistros = 0)
+        cmdAbrir.Enabled = Not vExiste
         somaSaldo()
     End Sub
 
