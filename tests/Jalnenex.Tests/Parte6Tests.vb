@@ -90,7 +90,8 @@ Public Class Parte6Tests
             Assert.True(msg.Contem("Conta cadastrada com sucesso"), String.Join(" | ", msg.Textos))
             Dim vIdcc As Integer = CInt(Valor("select idcc from tbcontacorrente where idpessoa = @f and tipo = 'P'", New MySqlParameter("@f", vFornecedor)))
 
-            ' Pagamento hoje, 10 dias depois do vencimento: juros de 3% ao mês por dia (1,00) e multa de 2% (2,00).
+            ' Pagamento hoje, 10 dias depois do vencimento: com o painel de pagamento aberto, as taxas digitadas dão juros de
+            ' 3% ao mês por dia (1,00) e multa de 2% (2,00); o valor pago apagado, Soma o enche com o total.
             Using f As New frmContasAPagar With {.Tag = CStr(vIdcc)}
                 f.Show()
                 f.cmdPgto.PerformClick()
@@ -132,9 +133,9 @@ Public Class Parte6Tests
         Dim vIdcc As Integer = NovaConta(Date.Today, 100)
         Using msg As New Mensagens, f As New frmContasAPagar With {.Tag = CStr(vIdcc)}
             f.Show()
+            f.cmdPgto.PerformClick()
             Digita(f.mskjurosperc, "300")
             Digita(f.mskmultaperc, "200")
-            f.cmdPgto.PerformClick()
             f.btnSoma.PerformClick()
             Assert.True(msg.Contem("Débito ainda não está vencido"), String.Join(" | ", msg.Textos))
             Assert.Equal(0D, CDec(f.mskjuros.Text))
