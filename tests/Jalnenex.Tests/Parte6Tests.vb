@@ -4,8 +4,8 @@ Imports MySql.Data.MySqlClient
 
 ''' <summary>
 ''' Parte 6 (financeiro): contas a pagar (lançar, pagar com juros e multa, repetir, consultar), caixa (abertura,
-''' lançamento manual, fechamento) e um cadastro (bancos). Cada teste cria o seu fornecedor, espécies, códigos
-''' contábeis e posto de coleta, de nomes únicos, e os apaga ao fim.
+''' lançamento manual, fechamento) e um cadastro (bancos). Cada teste cria o seu fornecedor, espécie, código
+''' contábil e posto de coleta, de nomes únicos, e os apaga ao fim.
 ''' </summary>
 <Collection("Banco")>
 Public Class Parte6Tests
@@ -13,7 +13,7 @@ Public Class Parte6Tests
 
     Private ReadOnly cDados As New clsDados
     Private ReadOnly vSufixo As String = " P6" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper
-    Private ReadOnly vFornecedor, vDinheiro, vCheque, vReceita, vPosto As Integer
+    Private ReadOnly vFornecedor, vReceita, vPosto As Integer
 
     Public Sub New(banco As BancoDeTeste)
         vAdmin = "3"
@@ -21,8 +21,7 @@ Public Class Parte6Tests
         vOperador = "ADMINISTRADOR"
         varCodUsuario = 1
         vFornecedor = Insere("insert into tbfornecedores (nomerazao) values (@d)", "FORNECEDOR")
-        vDinheiro = Insere("insert into tbespecies (descricao, tipo) values (@d, 0)", "DINHEIRO")
-        vCheque = Insere("insert into tbespecies (descricao, tipo) values (@d, 1)", "CHEQUE")
+        Insere("insert into tbespecies (descricao, tipo) values (@d, 0)", "DINHEIRO")
         vReceita = Insere("insert into tbcodcontabil (descricao, tipo, contacontabil) values (@d, 1, '')", "RECEITA")
         vPosto = Insere("insert into tbpostosdecoleta (descricao, ativo) values (@d, -1)", "POSTO")
     End Sub
