@@ -131,6 +131,8 @@ Public Class Parte1Tests
         Dim vPasta As String = IO.Path.Combine(IO.Path.GetTempPath, "jalnenex-bkp-teste")
         IO.Directory.CreateDirectory(vPasta)
         For Each a As String In IO.Directory.GetFiles(vPasta) : IO.File.Delete(a) : Next
+        Dim cDados As New clsDados
+        cDados.ExecutarComando("delete from tbgrupousuarios where descricao = 'MARCA P1'")
         Using msg As New Mensagens, f As New frmBackup
             f.Show()
             f.txtpasta.Text = vPasta
@@ -144,7 +146,6 @@ Public Class Parte1Tests
         Assert.True(b.NumRegistros > 0)
 
         ' A restauração devolve o banco ao estado da cópia: a linha gravada depois dela some.
-        Dim cDados As New clsDados
         cDados.ExecutarComando("insert into tbgrupousuarios (descricao, observacoes) values ('MARCA P1', '')")
         Using msg As New Mensagens, f As New frmRestore
             f.Show()
