@@ -228,7 +228,7 @@ Partial Public Class frmClientes
     ''' <summary>
     ''' Toggles between the label and the text box, so only one of them is visible at a time.
     ''' </summary>
-    Private Sub btnMostrar_Click(sender As Object, e As EventArgs)
+    Private Sub btnMostrar_Click(sender As Object, e As EventArgs) Handles btnMostrar.Click
         If lblSenhaWeb.Visible = True Then
             lblSenhaWeb.Visible = False
             txtsenhaweb.Visible = True
@@ -239,7 +239,7 @@ Partial Public Class frmClientes
 
     End Sub
 
-    Private Sub chkvet_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkvet_CheckedChanged(sender As Object, e As EventArgs) Handles chkvet.CheckedChanged
 
         Label25.Visible = chkvet.Checked
         Label23.Visible = chkvet.Checked
@@ -293,7 +293,7 @@ Partial Public Class frmClientes
 
     End Sub
 
-    Private Sub cboidespecie_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cboidespecie_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboidespecie.SelectedIndexChanged
         If Trim(cboidespecie.Text) = "" Then
             Exit Sub
         End If
@@ -312,7 +312,7 @@ Partial Public Class frmClientes
 
     End Sub
 
-    Private Sub cboidespecie_LostFocus(sender As Object, e As EventArgs)
+    Private Sub cboidespecie_LostFocus(sender As Object, e As EventArgs) Handles cboidespecie.LostFocus
         cboidespecie.BackColor = vCorPadraoCampo
 
         If cboidespecie.Text.Trim = "" Then
@@ -335,7 +335,7 @@ Partial Public Class frmClientes
         End If
     End Sub
 
-    Private Sub cboidraca_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cboidraca_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboidraca.SelectedIndexChanged
 
         If Trim(cboidraca.Text) = "" Then
             Exit Sub
@@ -350,7 +350,7 @@ Partial Public Class frmClientes
 
     End Sub
 
-    Private Sub cboidraca_LostFocus(sender As Object, e As EventArgs)
+    Private Sub cboidraca_LostFocus(sender As Object, e As EventArgs) Handles cboidraca.LostFocus
         cboidraca.BackColor = vCorPadraoCampo
 
         ' A breed is only checked against a species. Without a numeric species id, the breed id is
@@ -381,20 +381,20 @@ Partial Public Class frmClientes
 
     End Sub
 
-    Private Sub txtnomemae_GotFocus(sender As Object, e As EventArgs)
+    Private Sub txtnomemae_GotFocus(sender As Object, e As EventArgs) Handles txtnomemae.GotFocus
         txtnomemae.BackColor = vCorDestaqueCampo
     End Sub
 
-    Private Sub txtnomemae_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtnomemae_LostFocus(sender As Object, e As EventArgs) Handles txtnomemae.LostFocus
         txtnomemae.BackColor = vCorPadraoCampo
     End Sub
 
 
-    Private Sub txtnomesocial_GotFocus(sender As Object, e As EventArgs)
+    Private Sub txtnomesocial_GotFocus(sender As Object, e As EventArgs) Handles txtnomesocial.GotFocus
         txtnomesocial.BackColor = vCorDestaqueCampo
     End Sub
 
-    Private Sub txtnomesocial_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtnomesocial_LostFocus(sender As Object, e As EventArgs) Handles txtnomesocial.LostFocus
         txtnomesocial.BackColor = vCorPadraoCampo
     End Sub
 

@@ -49,7 +49,7 @@ Partial Public Class frmConvenios
     Friend WithEvents naocobre As DataGridViewCheckBoxColumn
     Friend WithEvents codamb As DataGridViewTextBoxColumn
     Friend WithEvents btnImportarxls As Button
-    Friend WithEvents SaveFileDialog1 As SaveFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents txtNomeArquivo As TextBox
     Friend WithEvents chk2003 As CheckBox
     Friend WithEvents GroupBox3 As GroupBox
