@@ -284,10 +284,7 @@ Partial Public Class frmExames
         Try
             v.Gravar()
             Dim intnumped As Integer
-            ' BuscarCod is also used as the new code at 303, so subtracting 1 after saving points
-            ' at the record just written. The log never gets 0; it falls back to 1.
-            intnumped = v.BuscarCod() - 1     ' pega ultimo cadastro
-            If intnumped = 0 Then intnumped = 1
+            intnumped = v.BuscarCod()     ' pega ultimo cadastro
             gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 2, "", intnumped, vdadosoriginais, vdadosatuais, Me.Tag.ToString.ToLower, varCodUsuario)
         Catch ex As Exception
             ' On failure nothing is logged and the form is not reloaded.
@@ -298,7 +295,7 @@ Partial Public Class frmExames
 
         ' The saved record is reloaded so the form switches to edit mode before the layout screen
         ' opens.
-        txtCodigo.Text = v.BuscarCod() - 1
+        txtCodigo.Text = v.BuscarCod()
         txtCodigo_LostFocus(sender, e)
         cmdaddLeiaute_Click(sender, e)
 
