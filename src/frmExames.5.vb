@@ -3,39 +3,6 @@ Imports MySql.Data.MySqlClient
 Partial Public Class frmExames
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>Clears the record fields of the container (texts, checks, combos, grids).</summary>
-    Private Sub LimparForm(pContainer As Control)
-        For Each c As Control In pContainer.Controls
-            If TypeOf c Is TextBox Or TypeOf c Is MaskedTextBox Then
-                c.Text = ""
-            ElseIf TypeOf c Is ComboBox Then
-                CType(c, ComboBox).SelectedIndex = -1
-                c.Text = ""
-            ElseIf TypeOf c Is CheckBox Then
-                CType(c, CheckBox).Checked = False
-            ElseIf TypeOf c Is Label AndAlso c.Name.StartsWith("lblid") Then
-                c.Text = ""
-            ElseIf TypeOf c Is DataGridView Then
-                CType(c, DataGridView).Rows.Clear()
-            End If
-            If c.HasChildren And Not TypeOf c Is DataGridView Then LimparForm(c)
-        Next
-    End Sub
-
-    ''' <summary>New record: only Incluir is enabled among the buttons of the container.</summary>
-    Private Sub ParaGravar(pContainer As Control)
-        pContainer.Controls("cmdIncluir").Enabled = True
-        pContainer.Controls("cmdAlterar").Enabled = False
-        pContainer.Controls("cmdExcluir").Enabled = False
-    End Sub
-
-    ''' <summary>Loaded record: Alterar and Excluir are enabled, Incluir is not.</summary>
-    Private Sub ParaAlterar(pContainer As Control)
-        pContainer.Controls("cmdIncluir").Enabled = False
-        pContainer.Controls("cmdAlterar").Enabled = True
-        pContainer.Controls("cmdExcluir").Enabled = True
-    End Sub
-
     ''' <summary>Prices of the exam in each price table.</summary>
     Private Sub carregaGridPrecos()
         Dgv1.Rows.Clear()
