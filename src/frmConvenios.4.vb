@@ -313,9 +313,9 @@ Partial Public Class frmConvenios
 
     Private Sub mostraPlano(pLinha As Integer)
         If pLinha < 0 Then Exit Sub
-        lblidconvenioplano.Text = Dgv1.Rows(pLinha).Cells(0).Value.ToString
-        txtdescricao.Text = Dgv1.Rows(pLinha).Cells(2).Value.ToString
-        txtobservacao.Text = Dgv1.Rows(pLinha).Cells(3).Value.ToString
+        lblidconvenioplano.Text = Convert.ToString(Dgv1.Rows(pLinha).Cells(0).Value)
+        txtdescricao.Text = Convert.ToString(Dgv1.Rows(pLinha).Cells(2).Value)
+        txtobservacao.Text = Convert.ToString(Dgv1.Rows(pLinha).Cells(3).Value)
         mskpercentualpagoconvenio.Text = FormatNumber(Dgv1.Rows(pLinha).Cells(4).Value, 2)
     End Sub
 

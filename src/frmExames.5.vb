@@ -154,11 +154,11 @@ Partial Public Class frmExames
     Private Sub mostraPreco(pLinha As Integer)
         If pLinha < 0 Then Exit Sub
         Dim r As DataGridViewRow = Dgv1.Rows(pLinha)
-        lblidexamepreco.Text = r.Cells(0).Value.ToString
-        lblidtabeladeprecos.Text = r.Cells(2).Value.ToString
-        cboidtabeladeprecos.Text = r.Cells(4).Value.ToString
-        mskiniciovigencia.Text = r.Cells(5).Value.ToString
-        mskfinalvigencia.Text = r.Cells(6).Value.ToString
+        lblidexamepreco.Text = Convert.ToString(r.Cells(0).Value)
+        lblidtabeladeprecos.Text = Convert.ToString(r.Cells(2).Value)
+        cboidtabeladeprecos.Text = Convert.ToString(r.Cells(4).Value)
+        mskiniciovigencia.Text = Convert.ToString(r.Cells(5).Value)
+        mskfinalvigencia.Text = Convert.ToString(r.Cells(6).Value)
         mskqtdch.Text = FormatNumber(r.Cells(7).Value, 2)
         mskvalorreal.Text = FormatNumber(r.Cells(8).Value, 2)
     End Sub

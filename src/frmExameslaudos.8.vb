@@ -193,8 +193,13 @@ Partial Public Class frmExameslaudos
         If Not IsNumeric(lblIdexamelaudo.Text) Then Exit Sub
         limpaexameslaudospropriedades()
         Dim p As New clnExameslaudospropriedades
-        mskordemimpressao.Text = p.RetornaUltimaOrdem(lblIdexamelaudo.Text) + 1
-        msklinha.Text = p.RetornaUltimaLinha(lblIdexamelaudo.Text) + 1
+        If Dgv1.Rows.Count = 0 Then
+            mskordemimpressao.Text = 1
+            msklinha.Text = 1
+        Else
+            mskordemimpressao.Text = p.RetornaUltimaOrdem(lblIdexamelaudo.Text) + 1
+            msklinha.Text = p.RetornaUltimaLinha(lblIdexamelaudo.Text) + 1
+        End If
         mskcoluna.Text = FormatNumber(0, 2)
         cbotipo.SelectedIndex = TipoProprieadeLaudo.Campo
         txtdescricaoProp.Focus()

@@ -209,9 +209,9 @@ Partial Public Class frmLaboratoriosapoio
     Private Sub mostraConf(pLinha As Integer)
         If pLinha < 0 Then Exit Sub
         Dim r As DataGridViewRow = dgvtblaboratoriosapoioconf.Rows(pLinha)
-        lblidlaboratorioapoioconf.Text = r.Cells(0).Value.ToString
-        txtchave.Text = r.Cells(2).Value.ToString
-        txtvalor.Text = r.Cells(3).Value.ToString
+        lblidlaboratorioapoioconf.Text = Convert.ToString(r.Cells(0).Value)
+        txtchave.Text = Convert.ToString(r.Cells(2).Value)
+        txtvalor.Text = Convert.ToString(r.Cells(3).Value)
     End Sub
 
     Private Sub dgvtblaboratoriosapoioconf_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvtblaboratoriosapoioconf.CellClick
