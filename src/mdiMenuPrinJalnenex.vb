@@ -368,13 +368,14 @@ Partial Public Class mdiMenuPrinJalnenex
         End If
     End Sub
 
-    Private Sub mdiMenuPrinJalnenex_Activated(sender As Object, e As EventArgs)
+    Private Sub mdiMenuPrinJalnenex_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
         ' Any error in the login block jumps to erro, and the sub ends without a message.
         On Error GoTo erro
         ' Runs on every activation until LoginSis is true. ShowDialog blocks until the login
         ' window closes, and only then does checaSeJaLeuAviso run.
         If Not LoginSis Then
             frmLogin.ShowDialog()
+            tsStLUsuario.Text = "Usuários Sistema: " & Trim(vOperador)
             checaSeJaLeuAviso()
         End If
         ' Keeps the normal path from running into the error label.
