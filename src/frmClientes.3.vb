@@ -403,4 +403,8 @@ Partial Public Class frmClientes
     Private Sub Campo_LostFocus(sender As Object, e As EventArgs) Handles cbofatorrh.LostFocus, cbogruposanguineo.LostFocus, cboidconvenio.LostFocus, cborelacaoconvenio.LostFocus, mskaltura.LostFocus, mskdatacadastro.LostFocus, mskpeso.LostFocus, mskvalidadecartao.LostFocus, txtmatriculaconvenio.LostFocus, txtsenhaweb.LostFocus
         sender.BackColor = vCorPadraoCampo
     End Sub
+
+    ''' <summary>Designer events the program gives no work to.</summary>
+    Private Sub SemTarefa(sender As Object, e As EventArgs) Handles mskvalidadecartao.MaskInputRejected
+    End Sub
 End Class

@@ -428,4 +428,8 @@ Partial Public Class frmConvenios
     Private Sub Campo_LostFocus(sender As Object, e As EventArgs) Handles cbocodmunibge.LostFocus, cboidtabeladeprecos.LostFocus, cboschematiss.LostFocus, cbouf.LostFocus, mskcep.LostFocus, mskcnpj.LostFocus, mskdiaemissaofatura.LostFocus, mskfinalvigencia.LostFocus, mskiniciovigencia.LostFocus, mskpercentualpagoconvenio.LostFocus, mskprazovenctoaposemissaofatura.LostFocus, mskretcofins.LostFocus, mskretcsll.LostFocus, mskretinss.LostFocus, mskretissqn.LostFocus, mskretpis.LostFocus, txtbairro.LostFocus, txtcodigonoconvenio.LostFocus, txtcomplemento.LostFocus, txtdescricao.LostFocus, txtemail.LostFocus, txtie.LostFocus, txtim.LostFocus, txtlogradouro.LostFocus, txtnome.LostFocus, txtnumero.LostFocus, txtnumerocontrato.LostFocus, txtobservacao.LostFocus, txtsite.LostFocus, txttelefonefax.LostFocus, txttelefonefixo1.LostFocus, txttelefonefixo2.LostFocus
         sender.BackColor = vCorPadraoCampo
     End Sub
+
+    ''' <summary>Designer events the program gives no work to.</summary>
+    Private Sub SemTarefa(sender As Object, e As EventArgs) Handles Dgv1.CellContentClick, GroupBox1.Enter, GroupBox2.Enter, TabPage3.Click, mskcep.MaskInputRejected, mskdiaemissaofatura.MaskInputRejected, mskpercentualpagoconvenio.MaskInputRejected, mskprazovenctoaposemissaofatura.MaskInputRejected, mskretcofins.MaskInputRejected, mskretinss.MaskInputRejected, txtCodigo.TextChanged
+    End Sub
 End Class

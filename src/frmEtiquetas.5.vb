@@ -231,4 +231,8 @@ Partial Public Class frmEtiquetas
     Private Sub Campo_LostFocus(sender As Object, e As EventArgs) Handles cboc1.LostFocus, cboc2.LostFocus, cboc3.LostFocus, cboc4.LostFocus, cboc5.LostFocus, cboc6.LostFocus, cbouso.LostFocus, mskalturacb.LostFocus, mskalturadaetiqueta.LostFocus, mskalturapapel.LostFocus, mskdistanciahorizontal.LostFocus, mskdistanciavertical.LostFocus, msketiquetaporlinha.LostFocus, msklarguracb.LostFocus, msklarguradaetiqueta.LostFocus, msklargurapapel.LostFocus, msklinhasporpagina.LostFocus, mskmargemlateral.LostFocus, mskmargemsuperior.LostFocus, txtdescricao.LostFocus
         sender.BackColor = vCorPadraoCampo
     End Sub
+
+    ''' <summary>Designer events the program gives no work to.</summary>
+    Private Sub SemTarefa(sender As Object, e As EventArgs) Handles mskalturacb.MaskInputRejected, mskdistanciavertical.MaskInputRejected, msklarguracb.MaskInputRejected, mskmargemlateral.MaskInputRejected, mskmargemsuperior.MaskInputRejected
+    End Sub
 End Class

@@ -320,4 +320,8 @@ Partial Public Class frmExames
     Private Sub Campo_LostFocus(sender As Object, e As EventArgs) Handles cboidaparelho.LostFocus, cboidmaterial.LostFocus, cboidmetodologia.LostFocus, cboidsecao.LostFocus, cboidtabeladeprecos.LostFocus, cbosexoaqueseaplica.LostFocus, cbotipoprazoentrega.LostFocus, mskcustooperacional.LostFocus, mskfinalvigencia.LostFocus, mskiniciovigencia.LostFocus, mskprazominentrega.LostFocus, mskqtdch.LostFocus, mskvalorreal.LostFocus, txtabreviacao.LostFocus, txtcbhpm.LostFocus, txtcodamb.LostFocus, txtcodsus.LostFocus, txtdescprocedimento.LostFocus, txtdescricao.LostFocus, txtporte.LostFocus, txtsinominia.LostFocus
         sender.BackColor = vCorPadraoCampo
     End Sub
+
+    ''' <summary>Designer events the program gives no work to.</summary>
+    Private Sub SemTarefa(sender As Object, e As EventArgs) Handles Dgv1.CellContentClick, mskcustooperacional.MaskInputRejected, mskvalorreal.MaskInputRejected, txtCodigo.TextChanged, txtdescricao.TextChanged
+    End Sub
 End Class

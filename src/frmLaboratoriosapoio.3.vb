@@ -313,4 +313,8 @@ Partial Public Class frmLaboratoriosapoio
     Private Sub Campo_LostFocus(sender As Object, e As EventArgs) Handles cbotipointegracao.LostFocus, mskcnpj.LostFocus, mskidempresa.LostFocus, txtchave.LostFocus, txtcontatosuporte.LostFocus, txtemailsuporte.LostFocus, txtnome.LostFocus, txttelefonesuporte.LostFocus, txtvalor.LostFocus
         sender.BackColor = vCorPadraoCampo
     End Sub
+
+    ''' <summary>Designer events the program gives no work to.</summary>
+    Private Sub SemTarefa(sender As Object, e As EventArgs) Handles DataGridViewDB.CellContentClick, Me.Paint, dgvtblaboratoriosapoioconf.CellContentClick, lblidlaboratorioapoioconf.TextChanged, txtCodigo.TextChanged
+    End Sub
 End Class
