@@ -382,7 +382,7 @@ Partial Public Class frmConvenios
         Dim ds As DataSet = p.PesquisarGridPrecos("tbconveioexamepreco.idconvenio", "=", txtCodigo.Text, "System.Integer", lblidtabeladeprecos.Text)
         For Each r As DataRow In ds.Tables(0).Rows
             Dgv2.Rows.Add(r("idconveioexamepreco"), r("idconvenio"), r("idexamepreco"), r("exame"), r("valorreal"), r("qtdch"), r("acobrar"),
-                          r("necessitaautorizacao") = 1, r("codigonoconvenio"), r("naocobre") = 1, r("codamb"))
+                          Val(r("necessitaautorizacao").ToString) = 1, r("codigonoconvenio"), Val(r("naocobre").ToString) = 1, r("codamb"))
         Next
     End Sub
 

@@ -24,8 +24,8 @@ Partial Public Class frmExames
         Dim l As New clnExameslaudos
         Dim ds As DataSet = l.PesquisarGrid("tbexameslaudos.idexame", "=", txtCodigo.Text, "System.Integer")
         For Each r As DataRow In ds.Tables(0).Rows
-            dgv2.Rows.Add(r("ativo") = 1, r("Idexamelaudo"), r("idmetodologia"), r("idmaterial"), r("descricao"), r("metodologia"), r("material"),
-                          r("modelo"), r("tipoleiaute"), r("notaderodape"), r("observacaocoleta"), r("agrupar") = 1)
+            dgv2.Rows.Add(Val(r("ativo").ToString) = 1, r("Idexamelaudo"), r("idmetodologia"), r("idmaterial"), r("descricao"), r("metodologia"), r("material"),
+                          r("modelo"), r("tipoleiaute"), r("notaderodape"), r("observacaocoleta"), Val(r("agrupar").ToString) = 1)
         Next
     End Sub
 
