@@ -9,6 +9,7 @@ Partial Public Class frmExameslaudos
         EncheComboDesc(cboidunidade, "tbunidades", "sigla", "idunidade", "sigla")
         EncheComboDesc(cboidunidadedadopadrao, "tbunidades", "sigla", "idunidade", "sigla")
         EncheComboDesc(cboidunidaderesultformula, "tbunidades", "sigla", "idunidade", "sigla")
+        EncheComboDesc(cboidlaboratorioapoio, "tblaboratoriosapoio", "nome", "idlaboratorioapoio", "nome")
         gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 1, "", 0, vdadosoriginais, vdadosatuais, Me.Tag.ToString.ToLower, varCodUsuario)
         If IsNumeric(lblIdexamelaudo.Text) Then
             carregaLeiaute()
@@ -51,6 +52,7 @@ Partial Public Class frmExameslaudos
         txtinterferentes.Text = v.interferentes
         vdadosoriginais = dadosatuais(GroupBox1)
         carregaGridPropriedades()
+        carregaMedicamentos()
     End Sub
 
     ''' <summary>Fills Dgv1 with the properties of the layout, in print order.</summary>

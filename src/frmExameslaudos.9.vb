@@ -129,6 +129,67 @@ Partial Public Class frmExameslaudos
         sender.Text = FormataNum(sender, 5, e, 2).ToString
     End Sub
 
+    '---- medications that interfere with the exam, line moves, edit options
+
+    Private Sub carregaMedicamentos()
+        If cboidmedicamento.Items.Count = 0 Then EncheComboDesc(cboidmedicamento, "tbmedicamentos", "descricao", "idmedicamento", "descricao")
+        lstmedicamentos.DataSource = Nothing
+        If Not IsNumeric(lblIdexamelaudo.Text) Then Exit Sub
+        Dim m As New clnExamemedicamento
+        lstmedicamentos.DataSource = m.Pesquisar("idexamelaudo", "=", lblIdexamelaudo.Text, "System.Integer").Tables(0)
+        lstmedicamentos.DisplayMember = "medicamento"
+        lstmedicamentos.ValueMember = "idexamemedicamento"
+    End Sub
+
+    Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
+        If Not IsNumeric(lblIdexamelaudo.Text) Or cboidmedicamento.Text.Trim = "" Then Exit Sub
+        Dim m As New clnExamemedicamento
+        m.idexamelaudo = lblIdexamelaudo.Text
+        m.medicamento = cboidmedicamento.Text.Trim
+        m.Gravar()
+        carregaMedicamentos()
+    End Sub
+
+    Private Sub cmdRemove_Click(sender As Object, e As EventArgs) Handles cmdRemove.Click
+        If lstmedicamentos.SelectedValue Is Nothing Then Exit Sub
+        Dim m As New clnExamemedicamento
+        m.idexamemedicamento = lstmedicamentos.SelectedValue
+        m.Excluir()
+        carregaMedicamentos()
+    End Sub
+
+    ''' <summary>Pushes the lines below the current property one line down (the opposite of Subir).</summary>
+    Private Sub btnDown_Click(sender As Object, e As EventArgs) Handles btnDown.Click
+        If Not IsNumeric(lblIdexamelaudo.Text) Or Not IsNumeric(lblidexamelaudopropriedade.Text) Then Exit Sub
+        Dim p As New clnExameslaudospropriedades
+        p.inserirLinhaEmBranco(lblIdexamelaudo.Text, lblidexamelaudopropriedade.Text)
+        carregaGridPropriedades()
+    End Sub
+
+    ''' <summary>The options the result screen (frmComboResultado) offers for this property, separated by ";".</summary>
+    Private Sub btnOpcoesEdicao_Click(sender As Object, e As EventArgs) Handles btnOpcoesEdicao.Click
+        If Not IsNumeric(lblidexamelaudopropriedade.Text) Then Exit Sub
+        Dim p As New clnExameslaudospropriedades
+        p.Buscar("idexamelaudopropriedade", lblidexamelaudopropriedade.Text)
+        Dim vOpcoes As String = InputBox("Opções do resultado, separadas por ;", Me.Text, Convert.ToString(p.opcoesedicao))
+        p.idexamelaudopropriedade = lblidexamelaudopropriedade.Text
+        p.opcoesedicao = vOpcoes
+        p.EditarOpcoesedicao()
+    End Sub
+
+    ''' <summary>Gives a generic layout the standard labels (Exame:, Material:, Resultado...).</summary>
+    Private Sub btnGenerico_Click(sender As Object, e As EventArgs) Handles btnGenerico.Click
+        If Not IsNumeric(lblIdexamelaudo.Text) Then Exit Sub
+        If MsgBox("Acertar os rótulos genéricos deste leiaute?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) <> MsgBoxResult.Yes Then Exit Sub
+        Dim p As New clnExameslaudospropriedades
+        p.acertaRotulosGenericos(lblIdexamelaudo.Text)
+        carregaGridPropriedades()
+    End Sub
+
+    Private Sub cboidlaboratorioapoio_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboidlaboratorioapoio.SelectedIndexChanged
+        If cboidlaboratorioapoio.Text.Trim <> "" Then BuscaCodigoLabel(lblidlaboratorioapoio, "tblaboratoriosapoio", "nome", cboidlaboratorioapoio.Text, "idlaboratorioapoio", 0)
+    End Sub
+
     ''' <summary>Designer events the program gives no work to.</summary>
     Private Sub SemTarefa(sender As Object, e As EventArgs) Handles TabPage1.Click, lblIdexamelaudo.Click, lblIdexamelaudo.TextChanged, lblidintegracaoresultadopropriedade.TextChanged, mskcoluna.MaskInputRejected, mskcolunavlreferencia.MaskInputRejected, mskfatormultiplicacao.MaskInputRejected, msklinha.MaskInputRejected, msktamanho.MaskInputRejected, txtcodigoapoio.TextChanged, txtdescricao.TextChanged, txtdescricaoProp.TextChanged, txtnotaderodape.TextChanged, txtobservacaocoleta.TextChanged, txtresultadofolha.TextChanged, txtvolumelaboratorial.TextChanged, dgvtbintegracaoresultadospropriedades.CellContentClick, cbotipo.SelectedIndexChanged, cboorientacaodado.SelectedIndexChanged, chknaoincrementarlinharef.CheckedChanged, chkpermitetextocodificado.CheckedChanged
     End Sub
