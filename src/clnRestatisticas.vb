@@ -46,4 +46,32 @@ Public Class clnRestatisticas
         End If
     End Sub
 
+    Public Function Gravar() As Integer
+        Dim cDados As New clsDados
+        Dim Ds As DataSet = cDados.RetornarDataSet("insert into jalnenex.tbrestatisticas (descricao) values (@descricao); select last_insert_id()",
+                                                   New MySqlParameter("@descricao", mdescricao))
+        midestatistica = CInt(Ds.Tables(0).Rows(0)(0))
+        Return midestatistica
+    End Function
+
+    Public Sub Editar()
+        Dim cDados As New clsDados
+        cDados.ExecutarComando("update jalnenex.tbrestatisticas set descricao = @descricao where idestatistica = @id",
+                               New MySqlParameter("@descricao", mdescricao), New MySqlParameter("@id", midestatistica))
+    End Sub
+
+    ''' <summary>Exclui a estatística e os exames que ela reúne.</summary>
+    Public Sub Excluir()
+        Dim cDados As New clsDados
+        cDados.ExecutarComando("delete from jalnenex.tbestatisticaexames where idestatistica = @id", New MySqlParameter("@id", midestatistica))
+        cDados.ExecutarComando("delete from jalnenex.tbrestatisticas where idestatistica = @id", New MySqlParameter("@id", midestatistica))
+    End Sub
+
+    ''' <summary>Estatísticas cuja descrição contém pTexto (todas se vazio), por descrição.</summary>
+    Public Function Pesquisar(ByVal pTexto As String) As DataSet
+        Dim cDados As New clsDados
+        Return cDados.RetornarDataSet("Select idestatistica, descricao From jalnenex.tbrestatisticas Where descricao like @texto order by descricao",
+                                      New MySqlParameter("@texto", "%" & pTexto & "%"))
+    End Function
+
 End Class

@@ -85,4 +85,25 @@ Public Class clsDados
         End Using
     End Function
 
+    ''' <summary>Grava o PDF de resultado pArquivo na base web (tbpedidosexameslaudospdf): pId 0 inclui, acima de 0 substitui. Devolve o id gravado, 0 se não gravou.</summary>
+    Public Function gravaBlobResultado(ByVal pId As Integer, ByVal pIdpedidoexamelaudo As Integer, ByVal pTipo As Integer, ByVal pArquivo As String) As Integer
+        If Not File.Exists(pArquivo) Then Return 0
+        Dim vConexaoWeb As String = "server=" & vIPServerWeb & ";User Id=" & vUserBancoWeb & ";password=" & vPswBancoWeb & ";Persist Security Info=True;database=" & vDataBaseNameWeb & ";port=" & vPortaBaseWeb & ""
+        Using cn As New MySqlConnection(vConexaoWeb)
+            cn.Open()
+            Dim vSql As String = "insert into tbpedidosexameslaudospdf (idpedidoexamelaudo, tipoleiaute, nomearquivo, arquivo, datagravacao) values (@idpedidoexamelaudo, @tipo, @nome, @arquivo, now())"
+            If pId > 0 Then vSql = "update tbpedidosexameslaudospdf set idpedidoexamelaudo = @idpedidoexamelaudo, tipoleiaute = @tipo, nomearquivo = @nome, arquivo = @arquivo, datagravacao = now() where idpedidoexamelaudopdf = @id"
+            Using cmd As New MySqlCommand(vSql, cn)
+                cmd.Parameters.AddWithValue("@idpedidoexamelaudo", pIdpedidoexamelaudo)
+                cmd.Parameters.AddWithValue("@tipo", pTipo)
+                cmd.Parameters.AddWithValue("@nome", Path.GetFileName(pArquivo))
+                cmd.Parameters.AddWithValue("@arquivo", File.ReadAllBytes(pArquivo))
+                cmd.Parameters.AddWithValue("@id", pId)
+                If cmd.ExecuteNonQuery() = 0 Then Return 0
+                If pId > 0 Then Return pId
+                Return CInt(cmd.LastInsertedId)
+            End Using
+        End Using
+    End Function
+
 End Class

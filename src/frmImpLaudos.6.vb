@@ -1032,7 +1032,7 @@ Partial Public Class frmImpLaudos
 
             If Not vImpExameagrupado Then
 
-                vnLinhafotoassinatura = vLinha + (vTotaLinhas * vnaltura)
+                vnLinhafotoassinatura = vLinha + (vnTotaLinhas * vnaltura)
 
             End If
 
@@ -1251,9 +1251,9 @@ Partial Public Class frmImpLaudos
                             ' 1 and is drawn at -40 above the footer.
                             If li = vColunapage + 1 Then
 
-                                vTotaLinhas = vTotaLinhas + 5
+                                vnTotaLinhas = vnTotaLinhas + 5
 
-                                vnLinhafotoassinatura = vLinha + (vTotaLinhas * vnaltura) + 20
+                                vnLinhafotoassinatura = vLinha + (vnTotaLinhas * vnaltura) + 20
 
                                 li = 1
                                 vlinhaass = 40
@@ -1341,12 +1341,12 @@ Partial Public Class frmImpLaudos
             End If
 
 
-            ' Another page is requested when vTotaLinhas exceeds the lines that fit, or when the
+            ' Another page is requested when vnTotaLinhas exceeds the lines that fit, or when the
             ' next laudo belongs to a different exam than vexameatual. Otherwise printing stops
             ' here, so consecutive laudos of the same exam that fit end the job. vexameatual and
             ' vModelo are taken from the next row, so the next page picks its font set from that
             ' laudo's modelo.
-            If (vTotaLinhas > vnLinhas And registroAtualLaudo <= qtdRegLaudos - 1) Or
+            If (vnTotaLinhas > vnLinhas And registroAtualLaudo <= qtdRegLaudos - 1) Or
                 (vexameatual <> dslaudo.Tables(0).Rows(registroAtualLaudo)("idexame")) Then
                 Relatorio.HasMorePages = True
 

@@ -491,7 +491,7 @@ Partial Public Class frmImpLaudos
         If vMostraFotoCabecalho = True Then altumx = 90
         If vMostraFotoCabecalho = True Then
             If foto1 IsNot Nothing Then
-                Relatorio.Graphics.DrawImage(System.Drawing.Image.FromStream(foto1), vColunaData + 30, vLinhaPaciente, 80, 80)
+                Relatorio.Graphics.DrawImage(System.Drawing.Image.FromStream(foto1), CInt(vColunaData + 30), CInt(vLinhaPaciente), 80, 80)
             End If
         End If
         ' pdffim follows the lowest configured line, for the name even when it is not drawn,

@@ -316,6 +316,7 @@ Partial Public Class frmImpPedido
     '
     Dim vLarguraCupom As Integer = 37 'characters
     Dim vMostrarCB As Boolean = False 'mostrar má  imagem godigo barras em Cupom
+    Dim vUsaBarra As Boolean = False 'espera antes de desenhar a etiqueta com código de barras
     '
     Dim vPularPaginaSecao As Boolean = True
 

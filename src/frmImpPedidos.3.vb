@@ -3,7 +3,6 @@ Imports System.Drawing.Printing
 Partial Public Class frmImpPedidos
     Inherits System.Windows.Forms.Form
 
-    Private paginaAtual As Integer
 
     Private Function Cabecalho(ByVal Relatorio As PrintPageEventArgs, ByVal pTitulo As String, ByVal pLandscape As Boolean) As Integer
         Relatorio.PageSettings.Landscape = pLandscape

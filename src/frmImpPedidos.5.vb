@@ -4,7 +4,6 @@ Imports System.String
 Partial Public Class frmImpPedidos
     Inherits System.Windows.Forms.Form
 
-    Dim vSecao As String
 
     ''' <summary>
     ''' Print page handler for every report except 03 and 07. It is called once per page. Progress

@@ -1,9 +1,6 @@
 Partial Public Class frmImpPedidos
     Inherits System.Windows.Forms.Form
 
-    Dim vNomePosto As String
-    Dim vPedido As String
-    Dim vMesAno As String
 
     ''' <summary>
     ''' PrintPage handler that draws one page per call. The row to resume from lives in
