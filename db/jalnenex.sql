@@ -2228,6 +2228,24 @@ INSERT IGNORE INTO `jalnenex`.`tbusuarios`
    `databloqueio`, `motivobloqueio`, `senhausuario`, `dataexpiracaosenha`)
 VALUES (1, 'admin', 'ADMINISTRADOR', 3, 1, '2024-01-01', NULL, '', 'admin', '2099-12-31');
 
+-- ---------------------------------------------------------------------------
+-- Result files sent to the internet (frmImpLaudos): clsDados.gravaBlobResultado keeps the PDF in
+-- the web database and tbpedidosexameslaudos.idpedidoexamelaudopdf names its row; the merged PDF
+-- of a monitor protocol (MesclarPDFsEGravarNoBancoDeDados) goes to tbprotocolo.laudopdf.
+-- ---------------------------------------------------------------------------
+
+CREATE TABLE IF NOT EXISTS `jalnenexweb`.`tbpedidosexameslaudospdf` (
+  `idpedidoexamelaudopdf` int NOT NULL AUTO_INCREMENT,
+  `idpedidoexamelaudo` int DEFAULT NULL,
+  `tipoleiaute` int DEFAULT NULL,
+  `nomearquivo` varchar(255) DEFAULT NULL,
+  `arquivo` longblob DEFAULT NULL,
+  `datagravacao` datetime DEFAULT NULL,
+  PRIMARY KEY (`idpedidoexamelaudopdf`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+ALTER TABLE `jalnenexmonitor`.`tbprotocolo` ADD COLUMN IF NOT EXISTS `laudopdf` longblob DEFAULT NULL;
+
 -- The program's own login (My.Settings UserBanco/PswBanco and the web ones).
 CREATE USER IF NOT EXISTS 'jalnenex'@'127.0.0.1' IDENTIFIED BY 'jalnenex';
 CREATE USER IF NOT EXISTS 'jalnenex'@'localhost' IDENTIFIED BY 'jalnenex';

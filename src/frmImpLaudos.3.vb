@@ -222,7 +222,7 @@ Partial Public Class frmImpLaudos
                 ' The PDF is made by printing to the PDF driver with PrintToFile. The file name is
                 ' handed to the driver.
                 e.PrinterSettings.PrinterName = vDriverPdf
-                e.PrinterSettings.PrintFileName = vNomeArquivoPDFImpressao
+                e.PrinterSettings.PrintFileName = vNomeArquivoPDFImpressao.Replace("\", IO.Path.DirectorySeparatorChar)
                 e.PrinterSettings.PrintToFile = True
                 e.Print()
                 e.Dispose()
@@ -421,7 +421,7 @@ Partial Public Class frmImpLaudos
                 vNomeArquivoPDF = vidLaboratorio.ToString("00000") + "_" + FirstName(vCliet) + "_" + CInt(lblidpedido.Text).ToString("D5") + "_" + CInt(dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idexamelaudo")).ToString("0000000") + "_" + vdata + "_f" + vextensao
                 vCaminhoFPT = vidLaboratorio.ToString("00000") + "_" + FirstName(vCliet) + "_" + CInt(lblidpedido.Text).ToString("D5") + "_" + CInt(dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idexamelaudo")).ToString("0000000") + "_" + vdata + "_f" + vextensao
                 e.PrinterSettings.PrinterName = vDriverPdf
-                e.PrinterSettings.PrintFileName = vNomeArquivoPDFImpressao
+                e.PrinterSettings.PrintFileName = vNomeArquivoPDFImpressao.Replace("\", IO.Path.DirectorySeparatorChar)
                 e.PrinterSettings.PrintToFile = True
                 e.Print()
             End If

@@ -102,7 +102,7 @@ Partial Public Class frmImpLaudos
             vCaminhoFPT = vidLaboratorio.ToString("00000") & "_" & FirstName(vtextosemsujeira) & "_" & CInt(lblidpedido.Text).ToString("D5") & "_" & CInt(dslaudo.Tables(0).Rows(registroAtualLaudo)("idexamelaudo")).ToString("0000000") & "_" & vhashStrG & "_g" & vextensao
             'PDF
             objRptLaudo.PrinterSettings.PrinterName = vDriverPdf
-            objRptLaudo.PrinterSettings.PrintFileName = vNomeArquivoPDFImpressao
+            objRptLaudo.PrinterSettings.PrintFileName = vNomeArquivoPDFImpressao.Replace("\", IO.Path.DirectorySeparatorChar)
             objRptLaudo.PrinterSettings.PrintToFile = True
             objRptLaudo.Print()
             objRptLaudo.Dispose()

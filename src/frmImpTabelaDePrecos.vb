@@ -41,8 +41,7 @@ Public Class frmImpTabelaDePrecos
         Dim lista As New clsImpressaoLista("TABELA DE PREÇOS DE EXAMES", "Tabela: " & cboidtabeladeprecos.Text, dsPrecos.Tables(0),
                                            New String() {"descpreco", "nomeconvenio", "descplano", "exame", "codamb", "ch", "valor", "totalcliente", "totalconvenio"},
                                            New String() {"Tabela", "Convênio", "Plano", "Exame", "AMB", "CH", "Valor", "Cliente", "Convênio"},
-                                           New Integer() {120, 140, 100, 240, 70, 50, 80, 80, 80})
-        lista.Documento.DefaultPageSettings.Landscape = True
+                                           New Integer() {80, 100, 70, 150, 60, 30, 60, 50, 50})
         lista.Visualizar(Me)
     End Sub
 

@@ -21,7 +21,7 @@ Public Class frmResultadosInternet
 
     Private Sub Pesquisar()
         Dim cDados As New clsDados
-        Dim ds As DataSet = cDados.RetornarDataSet("Select pe.idpedido, p.data, c.idcliente, c.nome as cliente, c.email, p.idrequisitante, count(*) as resultados " &
+        Dim ds As DataSet = cDados.RetornarDataSet("Select pe.idpedido, p.data, c.idcliente, c.nome as cliente, c.email, p.idrequisitante, min(pel.idpedidoexamelaudo) as idpedidoexamelaudo, count(*) as resultados " &
             "From tbpedidosexameslaudos pel " &
             "inner join tbpedidosexames pe on pe.idpedidoexame = pel.idpedidoexame " &
             "inner join tbpedidos p on p.idpedido = pe.idpedido " &
@@ -34,7 +34,7 @@ Public Class frmResultadosInternet
             linha("enviar") = True
         Next
         dgvLaudos.DataSource = ds.Tables(0)
-        For Each coluna As String In New String() {"idcliente", "idrequisitante"}
+        For Each coluna As String In New String() {"idcliente", "idrequisitante", "idpedidoexamelaudo"}
             dgvLaudos.Columns(coluna).Visible = False
         Next
         For Each coluna As DataGridViewColumn In dgvLaudos.Columns
@@ -66,6 +66,7 @@ Public Class frmResultadosInternet
             frmImpLaudos.lblidcliente.Text = linha.Cells("cliente").Value.ToString
             frmImpLaudos.lblidclienteint.Text = linha.Cells("idcliente").Value.ToString
             frmImpLaudos.lblidrequisitante.Text = linha.Cells("idrequisitante").Value.ToString
+            frmImpLaudos.lblidpedidoexamelaudo.Text = linha.Cells("idpedidoexamelaudo").Value.ToString
             frmImpLaudos.lblIdPedidoExame.Text = lblidpedido.Text
             frmImpLaudos.lblidpedido.Text = lblidpedido.Text
             frmImpLaudos.lbldatapedido.Text = linha.Cells("data").Value.ToString
