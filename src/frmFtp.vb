@@ -35,7 +35,7 @@ Public Class frmFtp
 	End Sub
 
 	Public Sub EnviarArquivoFTP(ByVal caminhoArquivoFtp As String, ByVal arquivo As String, ByVal pUsuario As String, ByVal pSenha As String)
-		Dim vEnderecoFtp As String = "ftp.servidor-exemplo.example" 'IP ou URL do servidor
+		Dim vEnderecoFtp As String = vftpserver 'IP ou URL do servidor (parâmetros do sistema)
 		Dim vCaminhoArquivoOrigem As String 'Caminho do arquivo a ser copiado para o host
 		vCaminhoArquivoOrigem = "ftp://" & vEnderecoFtp & caminhoArquivoFtp
 		Dim vRequisicao As FtpWebRequest = FtpWebRequest.Create(vCaminhoArquivoOrigem)
