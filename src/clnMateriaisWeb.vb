@@ -4,7 +4,7 @@ Public Class clnMateriaisWeb
     Private midmaterial As Integer
     Private midempresa As Integer
     Private mdescricao As String
-    Private mcodsistemaorigem As String
+    Private mcodsistemaorigem As String = ""
 
     Private mNumRegistros As Double
 

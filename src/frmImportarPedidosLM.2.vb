@@ -42,7 +42,7 @@ Partial Public Class frmImportarPedidosLM
                     cli.datacadastro = Date.Today
                     cli.idconvenio = vidconveniopadrao
                     cli.Gravar()
-                    cli.idcliente = cli.BuscarCod - 1
+                    cli.idcliente = cli.BuscarCod
                 End If
 
                 Dim req As New clnRequisitantes
@@ -54,7 +54,7 @@ Partial Public Class frmImportarPedidosLM
                         If Not IsDBNull(r("ufconselhodeclasse")) Then req.ufconselhodeclasse = r("ufconselhodeclasse")
                         If Not IsDBNull(r("emailrequisitante")) Then req.email = r("emailrequisitante")
                         req.Gravar()
-                        req.idrequisitante = req.BuscarCod - 1
+                        req.idrequisitante = req.BuscarCod
                     End If
                 End If
 
@@ -84,7 +84,7 @@ Partial Public Class frmImportarPedidosLM
                     If IsDate(r("dum")) Then .dum = r("dum")
                     .Gravar()
                 End With
-                Dim vIdPedido As Integer = ped.BuscarCod - 1
+                Dim vIdPedido As Integer = ped.BuscarCod
 
                 For k As Integer = 0 To dex.Tables(0).Rows.Count - 1
                     Dim x As DataRow = dex.Tables(0).Rows(k)
@@ -108,7 +108,7 @@ Partial Public Class frmImportarPedidosLM
                     pex.Gravar()
                     Dim pel As New clnPedidosexameslaudos
                     pel.Idexamelaudo = el.Idexamelaudo
-                    pel.idpedidoexame = pex.BuscarCod - 1
+                    pel.idpedidoexame = pex.BuscarCod
                     pel.GravarBasico()
                 Next
 

@@ -431,7 +431,7 @@ Public Class frmImportarPedidosPosto
                 .Gravar()
                 ' Cod has to be read right after Gravar. The medications and exams below are
                 ' attached to it, and it is the number written back to the pre-order.
-                Cod = .BuscarCod - 1
+                Cod = .BuscarCod
 
                 'gravando os medicamentos
                 strConexao = strConexaoResultadoWeb
@@ -509,9 +509,9 @@ Public Class frmImportarPedidosPosto
                 clReq.Editar()
             Else
                 clReq.Gravar()
-                ' Same id derivation as for the order: BuscarCod minus one, read immediately after
-                ' Gravar.
-                Cod = clReq.BuscarCod - 1
+                ' Same id derivation as for the order: BuscarCod (the last id), read immediately
+                ' after Gravar.
+                Cod = clReq.BuscarCod
 
             End If
 
@@ -583,7 +583,7 @@ Public Class frmImportarPedidosPosto
                 clCli.Editar()
             Else
                 clCli.Gravar()
-                Cod = clCli.BuscarCod - 1
+                Cod = clCli.BuscarCod
 
             End If
 
@@ -663,10 +663,10 @@ Public Class frmImportarPedidosPosto
                 clPELL.Idexamelaudo = Cod
 
                 ' The layout is checked before the exam is saved, so an exam without a layout is
-                ' never written. The link record then takes the exam id from BuscarCod minus one,
-                ' read right after Gravar.
+                ' never written. The link record then takes the exam id from BuscarCod (the last
+                ' id), read right after Gravar.
                 clPEx.Gravar()
-                clPELL.idpedidoexame = clPEx.BuscarCod - 1
+                clPELL.idpedidoexame = clPEx.BuscarCod
                 clPELL.GravarBasico()
 
             Catch ex As Exception

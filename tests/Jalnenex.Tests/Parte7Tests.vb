@@ -1,0 +1,167 @@
+Imports System.Windows.Forms
+Imports MySql.Data.MySqlClient
+
+''' <summary>Responde às caixas de mensagem abertas enquanto ativo (Sim/OK) e guarda seus textos.</summary>
+Public Class RespostasMsg
+    Implements IDisposable
+    Public ReadOnly Textos As New List(Of String)
+    Private WithEvents t As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        t.Start()
+    End Sub
+
+    Private Sub t_Tick(sender As Object, e As EventArgs) Handles t.Tick
+        For Each f As Form In Application.OpenForms
+            If f.GetType.Name.Contains("MessageBox") Then
+                Dim campo = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Textos.Add(If(campo Is Nothing, f.Text, CStr(campo.GetValue(f))))
+                f.DialogResult = DialogResult.Yes
+                Exit For
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        t.Stop()
+    End Sub
+End Class
+
+<Collection("Banco")>
+Public Class Parte7Tests
+
+    Private ReadOnly c As New clsDados
+
+    Public Sub New(banco As BancoDeTeste)
+    End Sub
+
+    Private Function Inserir(sql As String) As Integer
+        c.ExecutarComando(sql)
+        Return c.RetornarIdNumerico("select last_insert_id()")
+    End Function
+
+    Private Function Valor(sql As String, ParamArray p() As MySqlParameter) As Object
+        Dim ds As DataSet = c.RetornarDataSet(sql, p)
+        If ds.Tables(0).Rows.Count = 0 Then Return Nothing
+        Return ds.Tables(0).Rows(0)(0)
+    End Function
+
+    Private Shared Sub Chamar(obj As Object, metodo As String, ParamArray args() As Object)
+        obj.GetType.GetMethod(metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(obj, args)
+    End Sub
+
+    <Fact>
+    Public Sub AtualizaTabelasWebPublicaMateriaisNaBaseWeb()
+        c.ExecutarComando("delete from jalnenex.tbmateriais where descricao = 'Material web P7'")
+        Dim id As Integer = Inserir("insert into jalnenex.tbmateriais (descricao) values ('Material web P7')")
+        ' As telas de cadastro gravam estes campos sempre preenchidos; linhas deixadas por outros testes, não.
+        c.ExecutarComando("update jalnenex.tbtabeladeprecos set codigotiss = '' where codigotiss is null")
+        c.ExecutarComando("update jalnenex.tbexamepreco set qtdch = 0 where qtdch is null")
+        c.ExecutarComando("update jalnenex.tbexamepreco set valorreal = 0 where valorreal is null")
+        Dim lbl As New Label
+        Using msg As New RespostasMsg
+            Dim ok As Boolean = atualizaTabelasWeb(lbl)
+            Assert.True(msg.Textos.Count = 0, String.Join(" | ", msg.Textos))
+            Assert.True(ok)
+        End Using
+        Assert.Equal("Material web P7", Valor("select descricao from jalnenexweb.tbmateriais where idmaterial = @id", New MySqlParameter("@id", id)))
+        c.ExecutarComando("delete from jalnenex.tbmateriais where idmaterial = " & id)
+    End Sub
+
+    ''' <summary>Pedido com um exame cujo leiaute tem a propriedade 'Glicose P7'; devolve (idpedido, idpropriedade, idpedidoexamelaudo).</summary>
+    Private Function PedidoComExame(descricaoExame As String) As Integer()
+        Dim idexame As Integer = Inserir("insert into jalnenex.tbexames (descricao, ativo) values ('" & descricaoExame & "', 1)")
+        Dim idmaterial As Integer = Inserir("insert into jalnenex.tbmateriais (descricao) values ('Soro P7')")
+        Dim idlaudo As Integer = Inserir("insert into jalnenex.tbexameslaudos (idexame, idmaterial, descricao, ativo) values (" & idexame & ", " & idmaterial & ", '" & descricaoExame & "', 1)")
+        Dim idprop As Integer = Inserir("insert into jalnenex.tbexameslaudospropriedades (idexamelaudo, descricao, tipo) values (" & idlaudo & ", 'Glicose P7', 1)")
+        Dim idpedido As Integer = Inserir("insert into jalnenex.tbpedidos (idcliente, data, horario) values (1, curdate(), '08:00')")
+        Dim idpe As Integer = Inserir("insert into jalnenex.tbpedidosexames (idpedido, idexame, idmaterial) values (" & idpedido & ", " & idexame & ", " & idmaterial & ")")
+        Dim idpel As Integer = Inserir("insert into jalnenex.tbpedidosexameslaudos (idpedidoexame, idexamelaudo) values (" & idpe & ", " & idlaudo & ")")
+        Return {idpedido, idprop, idpel, idexame, idmaterial}
+    End Function
+
+    <Fact>
+    Public Sub ImportarResultadosGravaOValorDoArquivoNoPedido()
+        Dim p() As Integer = PedidoComExame("Glicemia P7")
+        Dim idint As Integer = Inserir("insert into jalnenex.tbintegracaoresultados (descricao, delimitador, linha, coluna) values ('Equipamento P7 " & p(0) & "', ';', 1, 2)")
+        Inserir("insert into jalnenex.tbintegracaoresultadospropriedades (idintegracaoresultado, idexamelaudopropriedade, nomeorigem, orientacaodado, incremcolunaposnome_resultado, fatormultiplicacao) values (" & idint & ", " & p(1) & ", 'GLI', 0, 1, 1)")
+        Dim arquivo As String = IO.Path.Combine(IO.Path.GetTempPath, "resultados_p7_" & p(0) & ".txt")
+        IO.File.WriteAllText(arquivo, "PEDIDO;" & p(0) & vbLf & "GLI;98,5" & vbLf & "OUTRO;1" & vbLf)
+
+        Using f As New frmImportarResultados
+            Assert.Equal(1, f.ImportarArquivo(arquivo, idint))
+        End Using
+        Dim ds As DataSet = c.RetornarDataSet("select resultadonumerico, resultadotextopequeno from jalnenex.tbpedidosexameslaudosresultados where idpedidoexamelaudo = @id", New MySqlParameter("@id", p(2)))
+        Assert.Equal(1, ds.Tables(0).Rows.Count)
+        Assert.Equal(98.5D, CDec(ds.Tables(0).Rows(0)(0)))
+        Assert.Equal("98,5", ds.Tables(0).Rows(0)(1))
+
+        ' Importar de novo altera a mesma linha
+        IO.File.WriteAllText(arquivo, "PEDIDO;" & p(0) & vbLf & "GLI;101" & vbLf)
+        Using f As New frmImportarResultados
+            f.ImportarArquivo(arquivo, idint)
+        End Using
+        Assert.Equal(101D, CDec(Valor("select resultadonumerico from jalnenex.tbpedidosexameslaudosresultados where idpedidoexamelaudo = @id", New MySqlParameter("@id", p(2)))))
+        Assert.Equal(1L, CLng(Valor("select count(*) from jalnenex.tbpedidosexameslaudosresultados where idpedidoexamelaudo = @id", New MySqlParameter("@id", p(2)))))
+    End Sub
+
+    <Fact>
+    Public Sub ImportarResultadosSemTabelaDeIntegracaoAvisa()
+        Using f As New frmImportarResultados, msg As New RespostasMsg
+            f.Show()
+            f.txtNomeArquivo.Text = "/tmp/nao_existe.txt"
+            f.btnImportar.PerformClick()
+            Assert.Contains("Selecione a tabela de integração", msg.Textos)
+            Assert.Throws(Of Exception)(Function() f.ImportarArquivo("/tmp/nao_existe.txt", -1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportaPedidoDoPostoDeColetaDaBaseWeb()
+        Dim p() As Integer = PedidoComExame("Ureia posto P7")
+        Dim idcli As Integer = Inserir("insert into jalnenexweb.tbclientes_p (nome, datanascimento, sexo) values ('Paciente posto P7 " & p(0) & "', '1990-01-02', 1)")
+        Dim idreq As Integer = Inserir("insert into jalnenexweb.tbrequisitantes_p (nome, numeronoconselho) values ('Dr Posto P7', '1234')")
+        Dim idped As Integer = Inserir("insert into jalnenexweb.tbpedidos_p (idpedido_lab, idcliente_p, idrequisitante_p, fechado, idpostodecoleta, data, horario, qtdexames, horaautorizacao, indicacaoacidente, tipodesaida) values (0, " & idcli & ", " & idreq & ", 1, 1, curdate(), '09:00', 1, '', 0, 0)")
+        Inserir("insert into jalnenexweb.tbpedidosexames_p (idpedido_p, idexame, idmaterial, idpostodecoleta, materialpendente, dataprevistaentreda, horariocoleta, valoracobrar, valoracobrarcliente, valoradicionalacobrar, enviaremail, qtdch, valorreal, percentualpagoconvenio) values (" & idped & ", " & p(3) & ", " & p(4) & ", 1, 0, curdate(), '09:10', 10, 0, 0, 0, 1, 10, 100)")
+        Inserir("insert into jalnenexweb.tbpedidosmedicamento_p (idpedido_p, medicamento) values (" & idped & ", 'Dipirona')")
+
+        Using f As New frmImportarPedidosPosto
+            Chamar(f, "importaWeb", idped)
+        End Using
+        Dim idlab As Integer = CInt(Valor("select idpedido_lab from jalnenexweb.tbpedidos_p where idpedido_p = @id", New MySqlParameter("@id", idped)))
+        Assert.True(idlab > 0)
+        Assert.Equal("Paciente posto P7 " & p(0), Valor("select c.nome from jalnenex.tbpedidos p inner join jalnenex.tbclientes c on c.idcliente = p.idcliente where p.idpedido = @id", New MySqlParameter("@id", idlab)))
+        Assert.Equal(1L, CLng(Valor("select count(*) from jalnenex.tbpedidosexames pe inner join jalnenex.tbpedidosexameslaudos pel on pel.idpedidoexame = pe.idpedidoexame where pe.idpedido = @id", New MySqlParameter("@id", idlab))))
+        Assert.Equal("Dipirona", Valor("select medicamento from jalnenex.tbpedidosmedicamento where idpedido = @id", New MySqlParameter("@id", idlab)))
+    End Sub
+
+    <Fact>
+    Public Sub FtpEnviaArquivoAoServidorDosParametros()
+        Dim servidor As String = Environment.GetEnvironmentVariable("JALNENEX_FTP")
+        If String.IsNullOrEmpty(servidor) Then servidor = "127.0.0.1:2121"
+        Dim usuario As String = If(Environment.GetEnvironmentVariable("JALNENEX_FTP_USUARIO"), "jalftp")
+        Dim senha As String = If(Environment.GetEnvironmentVariable("JALNENEX_FTP_SENHA"), "jalftp123")
+        vftpserver = servidor
+        Dim local As String = IO.Path.Combine(IO.Path.GetTempPath, "ftp_p7.txt")
+        Dim conteudo As String = "laudo " & Guid.NewGuid.ToString
+        IO.File.WriteAllText(local, conteudo)
+        Using f As New frmFtp
+            f.EnviarArquivoFTP("/ftp_p7.txt", local, usuario, senha)
+        End Using
+        Dim req = CType(Net.WebRequest.Create("ftp://" & servidor & "/ftp_p7.txt"), Net.FtpWebRequest)
+        req.Credentials = New Net.NetworkCredential(usuario, senha)
+        req.Method = Net.WebRequestMethods.Ftp.DownloadFile
+        Using r As New IO.StreamReader(req.GetResponse.GetResponseStream)
+            Assert.Equal(conteudo, r.ReadToEnd)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DadosImportacaoLeFonteOdbc()
+        strConexaoImporta = "Dsn=lab_dos"
+        Dim ds As DataSet = New clsDadosImportacao().RetornarDataSet("select * from lab_clie")
+        Assert.True(ds.Tables(0).Rows.Count >= 1)
+        Assert.True(ds.Tables(0).Columns.Contains("nome"))
+    End Sub
+
+End Class
