@@ -21,9 +21,9 @@ Partial Module modJalnenex
     Public vAdmin As String
     Public vOperador As String
     Public vSenha As String
-    Public vCodApoioDB As Integer
-    Public vCodApoioAlvaro As Integer
-    Public vCodApoioHermesPardini As Integer
+    Public vCodApoioDB As Integer = 1
+    Public vCodApoioAlvaro As Integer = 2
+    Public vCodApoioHermesPardini As Integer = 3
     Public vUsarProtocolo As Boolean
     Public vHabilitarSMS As Boolean
     Public vHabilitarVet As Boolean

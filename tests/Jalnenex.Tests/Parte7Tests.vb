@@ -73,11 +73,11 @@ Public Class Parte7Tests
         Dim idexame As Integer = Inserir("insert into jalnenex.tbexames (descricao, ativo) values ('" & descricaoExame & "', 1)")
         Dim idmaterial As Integer = Inserir("insert into jalnenex.tbmateriais (descricao) values ('Soro P7')")
         Dim idlaudo As Integer = Inserir("insert into jalnenex.tbexameslaudos (idexame, idmaterial, descricao, ativo) values (" & idexame & ", " & idmaterial & ", '" & descricaoExame & "', 1)")
-        Dim idprop As Integer = Inserir("insert into jalnenex.tbexameslaudospropriedades (idexamelaudo, descricao, tipo) values (" & idlaudo & ", 'Glicose P7', 1)")
+        Dim idprop As Integer = Inserir("insert into jalnenex.tbexameslaudospropriedades (idexamelaudo, descricao, tipo, coluna) values (" & idlaudo & ", 'Glicose P7', 1, 1)")
         Dim idpedido As Integer = Inserir("insert into jalnenex.tbpedidos (idcliente, data, horario) values (1, curdate(), '08:00')")
         Dim idpe As Integer = Inserir("insert into jalnenex.tbpedidosexames (idpedido, idexame, idmaterial) values (" & idpedido & ", " & idexame & ", " & idmaterial & ")")
         Dim idpel As Integer = Inserir("insert into jalnenex.tbpedidosexameslaudos (idpedidoexame, idexamelaudo) values (" & idpe & ", " & idlaudo & ")")
-        Return {idpedido, idprop, idpel, idexame, idmaterial}
+        Return {idpedido, idprop, idpel, idexame, idmaterial, idlaudo}
     End Function
 
     <Fact>
@@ -133,6 +133,31 @@ Public Class Parte7Tests
         Assert.Equal("Paciente posto P7 " & p(0), Valor("select c.nome from jalnenex.tbpedidos p inner join jalnenex.tbclientes c on c.idcliente = p.idcliente where p.idpedido = @id", New MySqlParameter("@id", idlab)))
         Assert.Equal(1L, CLng(Valor("select count(*) from jalnenex.tbpedidosexames pe inner join jalnenex.tbpedidosexameslaudos pel on pel.idpedidoexame = pe.idpedidoexame where pe.idpedido = @id", New MySqlParameter("@id", idlab))))
         Assert.Equal("Dipirona", Valor("select medicamento from jalnenex.tbpedidosmedicamento where idpedido = @id", New MySqlParameter("@id", idlab)))
+    End Sub
+
+    <Fact>
+    Public Sub ImportaResultadosDoApoioDBDoArquivoXML()
+        Dim p() As Integer = PedidoComExame("Glicose apoio P7")
+        Dim idapoio As Integer = Inserir("insert into jalnenex.tbexamesapoio (idexame, idlaboratorioapoio, idexamelaudo, codigoapoio) values (" & p(3) & ", " & vCodApoioDB & ", " & p(5) & ", 'GLIP7')")
+        Inserir("insert into jalnenex.tbexamesapoioparam (idexamesapoio, idexame, idexamelaudopropriedade, converterparanumerico, descricao) values (" & idapoio & ", " & p(3) & ", " & p(1) & ", 1, 'GLICOSE')")
+        Dim lote As String = "7" & p(0).ToString
+        Dim arquivo As String = IO.Path.Combine(IO.Path.GetTempPath, "lote_db_p7_" & p(0) & ".xml")
+        IO.File.WriteAllText(arquivo, "<ct_LoteResultados_v1><NumeroLote>" & lote & "</NumeroLote><CodigoApoiado>1</CodigoApoiado><ListaResultados><ct_Resultado_v1>" &
+            "<NumeroAtendimentoApoiado>" & p(0) & "</NumeroAtendimentoApoiado><ListaResultadoProcedimentos><ct_ResultadoProcedimentos_v1><CodigoExameDB>GLIP7</CodigoExameDB>" &
+            "<ListaResultadoTexto><ct_ResultadoTexto_v1><CodigoParametroDB>GLICOSE</CodigoParametroDB><ValorResultado>87,3</ValorResultado><UnidadeMedida>mg/dL</UnidadeMedida></ct_ResultadoTexto_v1></ListaResultadoTexto>" &
+            "</ct_ResultadoProcedimentos_v1></ListaResultadoProcedimentos></ct_Resultado_v1></ListaResultados></ct_LoteResultados_v1>")
+
+        Using f As New frmImportaXMLApoio, msg As New RespostasMsg
+            f.Show()
+            Try
+                f.ImportarResultadosDB(arquivo, strConexao, 1)
+            Catch ex As System.ComponentModel.Win32Exception
+                ' Depois de gravar, o resumo .txt é aberto pelo programa associado; o Mono desta máquina não abre arquivos assim.
+            End Try
+            Assert.True(msg.Textos.Exists(Function(t) t.StartsWith("Importação DB Diagnósticos concluída")), String.Join(" | ", msg.Textos))
+        End Using
+        Assert.Equal(87.3D, CDec(Valor("select resultadonumerico from jalnenex.tbpedidosexameslaudosresultados where idpedidoexamelaudo = @id", New MySqlParameter("@id", p(2)))))
+        Assert.Equal(1L, CLng(Valor("select count(*) from jalnenex.tblotesdb where numerolote = @l", New MySqlParameter("@l", lote))))
     End Sub
 
     <Fact>
