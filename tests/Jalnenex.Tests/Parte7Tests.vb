@@ -161,6 +161,34 @@ Public Class Parte7Tests
     End Sub
 
     <Fact>
+    Public Sub GeraXMLDosPedidosDoPeriodo()
+        Dim p() As Integer = PedidoComExame("Colesterol XML P7")
+        Dim idconv As Integer = Inserir("insert into jalnenex.tbconvenios (nome) values ('Convenio XML P7 " & p(0) & "')")
+        Dim idplano As Integer = Inserir("insert into jalnenex.tbconvenioplanos (idconvenio, descricao) values (" & idconv & ", 'Plano XML P7')")
+        Dim idcons As Integer = Inserir("insert into jalnenex.tbconselhos (descricao, sigla) values ('Conselho XML P7', 'CRM')")
+        Dim idreq As Integer = Inserir("insert into jalnenex.tbrequisitantes (nome, idconselho, numeronoconselho) values ('Dr XML P7', " & idcons & ", '77')")
+        Dim idcli As Integer = Inserir("insert into jalnenex.tbclientes (nome, datanascimento, sexo, cpf) values ('Paciente XML P7', '1970-03-04', 0, '')")
+        c.ExecutarComando("update jalnenex.tbpedidos set idcliente = " & idcli & ", idconvenio = " & idconv & ", idconvenioplano = " & idplano & ", idrequisitante = " & idreq & ", idpostodecoleta = 1 where idpedido = " & p(0))
+        ' A tela grava sempre em c:\temp\resultado_.xml (a pasta deve existir); no Mono o caminho fica relativo à pasta atual.
+        Dim arquivo As String = IO.Path.GetFullPath("c:\temp\resultado_.xml")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(arquivo))
+        If IO.File.Exists(arquivo) Then IO.File.Delete(arquivo)
+        Using f As New frmGeraXML, msg As New RespostasMsg
+            f.Show()
+            f.mskdata1.Text = Date.Today.ToShortDateString
+            f.mskdata2.Text = Date.Today.ToShortDateString
+            f.cboidconvenio.Text = "Convenio XML P7 " & p(0)
+            Assert.Equal(idconv.ToString, f.lblidconvenio.Text)
+            f.cmdGerar.PerformClick()
+            Assert.True(msg.Textos.Count = 1 AndAlso msg.Textos(0) = "Processo concluído!", String.Join(" | ", msg.Textos))
+        End Using
+        Dim xml As New Xml.XmlDocument
+        xml.Load(arquivo)
+        Assert.Equal("pedidos", xml.DocumentElement.Name)
+        Assert.Contains("<Nome_paciente>Paciente XML P7</Nome_paciente>", xml.OuterXml)
+    End Sub
+
+    <Fact>
     Public Sub FtpEnviaArquivoAoServidorDosParametros()
         Dim servidor As String = Environment.GetEnvironmentVariable("JALNENEX_FTP")
         If String.IsNullOrEmpty(servidor) Then servidor = "127.0.0.1:2121"
