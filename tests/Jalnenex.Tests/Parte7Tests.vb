@@ -1,32 +1,6 @@
 Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
-''' <summary>Responde às caixas de mensagem abertas enquanto ativo (Sim/OK) e guarda seus textos.</summary>
-Public Class RespostasMsg
-    Implements IDisposable
-    Public ReadOnly Textos As New List(Of String)
-    Private WithEvents t As New Timer With {.Interval = 100}
-
-    Public Sub New()
-        t.Start()
-    End Sub
-
-    Private Sub t_Tick(sender As Object, e As EventArgs) Handles t.Tick
-        For Each f As Form In Application.OpenForms
-            If f.GetType.Name.Contains("MessageBox") Then
-                Dim campo = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Textos.Add(If(campo Is Nothing, f.Text, CStr(campo.GetValue(f))))
-                f.DialogResult = DialogResult.Yes
-                Exit For
-            End If
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        t.Stop()
-    End Sub
-End Class
-
 <Collection("Banco")>
 Public Class Parte7Tests
 
@@ -58,14 +32,84 @@ Public Class Parte7Tests
         c.ExecutarComando("update jalnenex.tbtabeladeprecos set codigotiss = '' where codigotiss is null")
         c.ExecutarComando("update jalnenex.tbexamepreco set qtdch = 0 where qtdch is null")
         c.ExecutarComando("update jalnenex.tbexamepreco set valorreal = 0 where valorreal is null")
-        Dim lbl As New Label
-        Using msg As New RespostasMsg
-            Dim ok As Boolean = atualizaTabelasWeb(lbl)
-            Assert.True(msg.Textos.Count = 0, String.Join(" | ", msg.Textos))
-            Assert.True(ok)
+        vMetodoArmazenamento = 1
+        Using f As New frmAtualizaTabelasWeb, msg As New Mensagens
+            f.Show()
+            f.btnInternet.PerformClick()
+            Assert.True(msg.Textos.Count = 1 AndAlso msg.Textos(0) = "Concluído", String.Join(" | ", msg.Textos))
         End Using
         Assert.Equal("Material web P7", Valor("select descricao from jalnenexweb.tbmateriais where idmaterial = @id", New MySqlParameter("@id", id)))
         c.ExecutarComando("delete from jalnenex.tbmateriais where idmaterial = " & id)
+    End Sub
+
+    ''' <summary>Fonte ODBC lab_dos (arquivo SQLite pelo driver SQLite3 do unixODBC) com dois clientes do sistema DOS.</summary>
+    Private Shared Sub FonteLabDos(nome1 As String, nome2 As String)
+        Dim pasta As String = IO.Path.Combine(IO.Path.GetTempPath, "lab_dos_p7")
+        IO.Directory.CreateDirectory(pasta)
+        Dim banco As String = IO.Path.Combine(pasta, "lab_dos.db")
+        If IO.File.Exists(banco) Then IO.File.Delete(banco)
+        IO.File.WriteAllText(IO.Path.Combine(pasta, "odbc.ini"), "[lab_dos]" & vbLf & "Driver=SQLite3" & vbLf & "Database=" & banco & vbLf)
+        Environment.SetEnvironmentVariable("ODBCINI", IO.Path.Combine(pasta, "odbc.ini"))
+        Using cn As New Data.Odbc.OdbcConnection("Dsn=lab_dos")
+            cn.Open()
+            For Each sql As String In {"create table lab_clie (nome varchar(70), endereco varchar(70), bairro varchar(40), cidade varchar(40), cep varchar(8), nascimento date, sexo char(1))",
+                                       "insert into lab_clie values ('" & nome1 & "', 'Rua A, 10', 'Centro', 'SAO FELIX DO XINGU', '68380000', '1980-05-02', 'F')",
+                                       "insert into lab_clie values ('" & nome2.Replace("'", "''") & "', 'Rua B, 20', null, 'BELEM', '000', null, 'M')"}
+                Using cmd As New Data.Odbc.OdbcCommand(sql, cn)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportaClientesDoSistemaDOSPelaFonteOdbc()
+        Dim sufixo As String = Date.Now.Ticks.ToString
+        FonteLabDos("MARIA DOS " & sufixo, "JOAO D'AVILA " & sufixo)
+        Using f As New frmImporta, msg As New Mensagens
+            f.Show()
+            f.cmdOK.PerformClick()
+            Assert.Contains("Selecione um destino antes de confirmar", msg.Textos)
+            f.cbotipo.SelectedIndex = 1
+            f.cmdOK.PerformClick()
+            Assert.Contains("Fim da operação", msg.Textos)
+        End Using
+        Dim ds As DataSet = c.RetornarDataSet("select sexo, codmunibge, uf, cep from jalnenex.tbclientes where nome = @n", New MySqlParameter("@n", "MARIA DOS " & sufixo))
+        Assert.Equal(1, ds.Tables(0).Rows.Count)
+        Assert.Equal(1, CInt(ds.Tables(0).Rows(0)("sexo")))
+        Assert.Equal(7300, CInt(ds.Tables(0).Rows(0)("codmunibge")))
+        Assert.Equal("PA", ds.Tables(0).Rows(0)("uf"))
+        ds = c.RetornarDataSet("select sexo, cep from jalnenex.tbclientes where nome = @n", New MySqlParameter("@n", "JOAO DAVILA " & sufixo))
+        Assert.Equal(1, ds.Tables(0).Rows.Count)
+        Assert.Equal(0, CInt(ds.Tables(0).Rows(0)("sexo")))
+        Assert.Equal("", ds.Tables(0).Rows(0)("cep"))
+    End Sub
+
+    <Fact>
+    Public Sub ImportaPedidosDoJalnenexMonitorDaInstituicao()
+        Dim p() As Integer = PedidoComExame("TSH monitor P7")
+        Dim inst As String = "Hospital Monitor P7 " & p(0)
+        Dim idinst As Integer = Inserir("insert into jalnenex.tbinstituicoes (razaosocial) values ('" & inst & "')")
+        c.ExecutarComando("insert into jalnenexweb.tbinstituicoes (idinstituicao, razaosocial) values (" & idinst & ", '" & inst & "')")
+        c.ExecutarComando("insert into jalnenexweb.tbexames (idexame, descricao) values (" & p(3) & ", 'TSH monitor P7')")
+        c.ExecutarComando("insert into jalnenexweb.tbmateriais (idmaterial, descricao, idempresa) values (" & p(4) & ", 'Soro P7', 0)")
+        Dim idcli As Integer = Inserir("insert into jalnenexweb.tbclientes (nome, datanascimento, sexo, cpf) values ('Paciente monitor P7 " & p(0) & "', '1985-06-07', 1, '')")
+        Dim idreq As Integer = Inserir("insert into jalnenexweb.tbrequisitantes (nome, numeronoconselho) values ('Dra Monitor P7', '555')")
+        Dim idweb As Integer = Inserir("insert into jalnenexmonitor.tbpedidosweb (idusuario, data, horario, idcliente, idrequisitante, qtdexames, idinstituicao, idpedidosistemaorigem, idempresa) values (1, curdate(), '10:00', " & idcli & ", " & idreq & ", 1, " & idinst & ", 'Aguardando', 0)")
+        Inserir("insert into jalnenexmonitor.tbpedidoswebexames (idpedidoweb, idexame, idmaterial, datacoleta, horariocoleta, materialpendente, idempresa, dataprevistaentreda) values (" & idweb & ", " & p(3) & ", " & p(4) & ", curdate(), '09:30', 0, 0, curdate())")
+
+        Using f As New frmImportarPedidosLM, msg As New Mensagens
+            f.Show()
+            Dim linha As DataGridViewRow = f.dgv1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("instituicao").Value) = inst)
+            linha.Cells("selecionar").Value = True
+            f.btnOk.PerformClick()
+        End Using
+        Dim idlab As String = CStr(Valor("select idpedidosistemaorigem from jalnenexmonitor.tbpedidosweb where idpedidoweb = @id", New MySqlParameter("@id", idweb)))
+        Assert.True(IsNumeric(idlab), idlab)
+        Dim ds As DataSet = c.RetornarDataSet("select c.nome, p.idinstituicao from jalnenex.tbpedidos p inner join jalnenex.tbclientes c on c.idcliente = p.idcliente where p.idpedido = @id", New MySqlParameter("@id", CInt(idlab)))
+        Assert.Equal("Paciente monitor P7 " & p(0), ds.Tables(0).Rows(0)("nome"))
+        Assert.Equal(idinst, CInt(ds.Tables(0).Rows(0)("idinstituicao")))
+        Assert.Equal(1L, CLng(Valor("select count(*) from jalnenex.tbpedidosexames pe inner join jalnenex.tbpedidosexameslaudos pel on pel.idpedidoexame = pe.idpedidoexame where pe.idpedido = @id and pe.idexame = @ex", New MySqlParameter("@id", CInt(idlab)), New MySqlParameter("@ex", p(3)))))
     End Sub
 
     ''' <summary>Pedido com um exame cujo leiaute tem a propriedade 'Glicose P7'; devolve (idpedido, idpropriedade, idpedidoexamelaudo).</summary>
@@ -107,7 +151,7 @@ Public Class Parte7Tests
 
     <Fact>
     Public Sub ImportarResultadosSemTabelaDeIntegracaoAvisa()
-        Using f As New frmImportarResultados, msg As New RespostasMsg
+        Using f As New frmImportarResultados, msg As New Mensagens
             f.Show()
             f.txtNomeArquivo.Text = "/tmp/nao_existe.txt"
             f.btnImportar.PerformClick()
@@ -147,7 +191,7 @@ Public Class Parte7Tests
             "<ListaResultadoTexto><ct_ResultadoTexto_v1><CodigoParametroDB>GLICOSE</CodigoParametroDB><ValorResultado>87,3</ValorResultado><UnidadeMedida>mg/dL</UnidadeMedida></ct_ResultadoTexto_v1></ListaResultadoTexto>" &
             "</ct_ResultadoProcedimentos_v1></ListaResultadoProcedimentos></ct_Resultado_v1></ListaResultados></ct_LoteResultados_v1>")
 
-        Using f As New frmImportaXMLApoio, msg As New RespostasMsg
+        Using f As New frmImportaXMLApoio, msg As New Mensagens
             f.Show()
             Try
                 f.ImportarResultadosDB(arquivo, strConexao, 1)
@@ -173,7 +217,7 @@ Public Class Parte7Tests
         Dim arquivo As String = IO.Path.GetFullPath("c:\temp\resultado_.xml")
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(arquivo))
         If IO.File.Exists(arquivo) Then IO.File.Delete(arquivo)
-        Using f As New frmGeraXML, msg As New RespostasMsg
+        Using f As New frmGeraXML, msg As New Mensagens
             f.Show()
             f.mskdata1.Text = Date.Today.ToShortDateString
             f.mskdata2.Text = Date.Today.ToShortDateString
@@ -207,14 +251,6 @@ Public Class Parte7Tests
         Using r As New IO.StreamReader(req.GetResponse.GetResponseStream)
             Assert.Equal(conteudo, r.ReadToEnd)
         End Using
-    End Sub
-
-    <Fact>
-    Public Sub DadosImportacaoLeFonteOdbc()
-        strConexaoImporta = "Dsn=lab_dos"
-        Dim ds As DataSet = New clsDadosImportacao().RetornarDataSet("select * from lab_clie")
-        Assert.True(ds.Tables(0).Rows.Count >= 1)
-        Assert.True(ds.Tables(0).Columns.Contains("nome"))
     End Sub
 
 End Class
