@@ -20,10 +20,6 @@ Public Class Parte7Tests
         Return ds.Tables(0).Rows(0)(0)
     End Function
 
-    Private Shared Sub Chamar(obj As Object, metodo As String, ParamArray args() As Object)
-        obj.GetType.GetMethod(metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(obj, args)
-    End Sub
-
     <Fact>
     Public Sub AtualizaTabelasWebPublicaMateriaisNaBaseWeb()
         c.ExecutarComando("delete from jalnenex.tbmateriais where descricao = 'Material web P7'")
@@ -169,8 +165,15 @@ Public Class Parte7Tests
         Inserir("insert into jalnenexweb.tbpedidosexames_p (idpedido_p, idexame, idmaterial, idpostodecoleta, materialpendente, dataprevistaentreda, horariocoleta, valoracobrar, valoracobrarcliente, valoradicionalacobrar, enviaremail, qtdch, valorreal, percentualpagoconvenio) values (" & idped & ", " & p(3) & ", " & p(4) & ", 1, 0, curdate(), '09:10', 10, 0, 0, 0, 1, 10, 100)")
         Inserir("insert into jalnenexweb.tbpedidosmedicamento_p (idpedido_p, medicamento) values (" & idped & ", 'Dipirona')")
 
-        Using f As New frmImportarPedidosPosto
-            Chamar(f, "importaWeb", idped)
+        Using f As New frmImportarPedidosPosto, msg As New Mensagens
+            f.Show()
+            f.cboidpostodecoleta.SelectedItem = "POSTO PRINCIPAL"
+            Assert.Equal("1", f.lblidpostodecoleta.Text)
+            f.btnPesquisar.PerformClick()
+            Dim linha As DataGridViewRow = f.dgv1.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("idpedido_p").Value) = idped)
+            Assert.True(CBool(linha.Cells("selecionar").Value))
+            f.cmdAlterar.PerformClick()
+            Assert.Contains("Procedimento concluído!", msg.Textos)
         End Using
         Dim idlab As Integer = CInt(Valor("select idpedido_lab from jalnenexweb.tbpedidos_p where idpedido_p = @id", New MySqlParameter("@id", idped)))
         Assert.True(idlab > 0)
