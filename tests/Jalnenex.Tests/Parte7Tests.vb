@@ -208,6 +208,30 @@ Public Class Parte7Tests
     End Sub
 
     <Fact>
+    Public Sub ImportaResultadosDoApoioAlvaroDoArquivoXML()
+        Dim p() As Integer = PedidoComExame("Glicose Alvaro P7")
+        Dim idapoio As Integer = Inserir("insert into jalnenex.tbexamesapoio (idexame, idlaboratorioapoio, idexamelaudo, codigoapoio) values (" & p(3) & ", " & vCodApoioAlvaro & ", " & p(5) & ", 'GLIA7')")
+        Inserir("insert into jalnenex.tbexamesapoioparam (idexamesapoio, idexame, idexamelaudopropriedade, converterparanumerico, descricao) values (" & idapoio & ", " & p(3) & ", " & p(1) & ", 1, 'GLICOSE')")
+        Dim arquivo As String = IO.Path.Combine(IO.Path.GetTempPath, "alvaro_p7_" & p(0) & ".xml")
+        IO.File.WriteAllText(arquivo, "<lote><cadastros><exame codigo=""GLIA7"" descricao=""Glicose"" dataalteracao=""2024-01-02""><linhasresultado><linha codigo=""GLICOSE"" descricao=""Glicose"" unidade=""mg/dL""/></linhasresultado><valorreferencia>70 a 99</valorreferencia></exame></cadastros>" &
+            "<solicitacao codigo_lis=""" & p(0) & """ codigo_aol=""A" & p(0) & """><exame codigo=""GLIA7""><resultado linharesultado=""GLICOSE"" resultado=""92,4""/></exame></solicitacao></lote>")
+
+        Using f As New frmImportaXMLApoio, msg As New Mensagens
+            f.Show()
+            f.cboidlaboratorioapoio.SelectedIndex = vCodApoioAlvaro
+            Try
+                f.ImportarResultadosAlvaro(arquivo, strConexao, 1)
+            Catch ex As System.ComponentModel.Win32Exception
+                ' Depois de gravar, o resumo .txt é aberto pelo programa associado; o Mono desta máquina não abre arquivos assim.
+            End Try
+            Assert.True(msg.Textos.Exists(Function(t) t.StartsWith("Importação Álvaro concluída")), String.Join(" | ", msg.Textos))
+        End Using
+        Assert.Equal(92.4D, CDec(Valor("select resultadonumerico from jalnenex.tbpedidosexameslaudosresultados where idpedidoexamelaudo = @id", New MySqlParameter("@id", p(2)))))
+        Assert.Equal("mg/dL", Valor("select unidademedida from jalnenex.tbexamesapoioalvaro where codigoexame = 'GLIA7' and codigotipo = 'GLICOSE'"))
+        Assert.Equal("A" & p(0), Valor("select numeroapoio from jalnenex.tbpedidosexameslaudos where idpedidoexamelaudo = @id", New MySqlParameter("@id", p(2))))
+    End Sub
+
+    <Fact>
     Public Sub GeraXMLDosPedidosDoPeriodo()
         Dim p() As Integer = PedidoComExame("Colesterol XML P7")
         Dim idconv As Integer = Inserir("insert into jalnenex.tbconvenios (nome) values ('Convenio XML P7 " & p(0) & "')")
