@@ -525,7 +525,7 @@ Public Class frmImportarPedidosPosto
     End Function
 
     ''' <summary>
-    ''' Matches a lab client by name plus birth date, converted with FormatoDataSql. Non-null web
+    ''' Matches a lab client by name plus birth date (as yyyy-MM-dd). Non-null web
     ''' fields are copied onto it before it is edited or created. Returns 0 on any exception, and
     ''' that aborts the order import.
     ''' </summary>
@@ -535,7 +535,7 @@ Public Class frmImportarPedidosPosto
 
         Try
             Dim clCli As New clnClientes
-            clCli.BuscarNome(pnome, "datanascimento", FormatoDataSql(pdatanascimento))
+            clCli.BuscarNome(pnome, "datanascimento", CDate(pdatanascimento).ToString("yyyy-MM-dd"))
             strConexao = strConexaoResultadoWeb
             Dim ds As DataSet = clsDados.RetornarDataSetMy("select * from " & vNomeEsquemaWeb & ".tbclientes_p where idcliente_p = " & pidcliente_p & ";")
             If ds.Tables(0).Rows.Count > 0 Then

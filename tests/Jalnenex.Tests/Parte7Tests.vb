@@ -164,6 +164,9 @@ Public Class Parte7Tests
         Dim idped As Integer = Inserir("insert into jalnenexweb.tbpedidos_p (idpedido_lab, idcliente_p, idrequisitante_p, fechado, idpostodecoleta, data, horario, qtdexames, horaautorizacao, indicacaoacidente, tipodesaida) values (0, " & idcli & ", " & idreq & ", 1, 1, curdate(), '09:00', 1, '', 0, 0)")
         Inserir("insert into jalnenexweb.tbpedidosexames_p (idpedido_p, idexame, idmaterial, idpostodecoleta, materialpendente, dataprevistaentreda, horariocoleta, valoracobrar, valoracobrarcliente, valoradicionalacobrar, enviaremail, qtdch, valorreal, percentualpagoconvenio) values (" & idped & ", " & p(3) & ", " & p(4) & ", 1, 0, curdate(), '09:10', 10, 0, 0, 0, 1, 10, 100)")
         Inserir("insert into jalnenexweb.tbpedidosmedicamento_p (idpedido_p, medicamento) values (" & idped & ", 'Dipirona')")
+        ' Segundo pré-pedido do mesmo paciente (outro cadastro no posto): no laboratório fica um só cliente.
+        Dim idcli2 As Integer = Inserir("insert into jalnenexweb.tbclientes_p (nome, datanascimento, sexo) values ('Paciente posto P7 " & p(0) & "', '1990-01-02', 1)")
+        Dim idped2 As Integer = Inserir("insert into jalnenexweb.tbpedidos_p (idpedido_lab, idcliente_p, idrequisitante_p, fechado, idpostodecoleta, data, horario, qtdexames, horaautorizacao, indicacaoacidente, tipodesaida) values (0, " & idcli2 & ", " & idreq & ", 1, 1, curdate(), '09:05', 0, '', 0, 0)")
 
         Using f As New frmImportarPedidosPosto, msg As New Mensagens
             f.Show()
@@ -180,6 +183,9 @@ Public Class Parte7Tests
         Assert.Equal("Paciente posto P7 " & p(0), Valor("select c.nome from jalnenex.tbpedidos p inner join jalnenex.tbclientes c on c.idcliente = p.idcliente where p.idpedido = @id", New MySqlParameter("@id", idlab)))
         Assert.Equal(1L, CLng(Valor("select count(*) from jalnenex.tbpedidosexames pe inner join jalnenex.tbpedidosexameslaudos pel on pel.idpedidoexame = pe.idpedidoexame where pe.idpedido = @id", New MySqlParameter("@id", idlab))))
         Assert.Equal("Dipirona", Valor("select medicamento from jalnenex.tbpedidosmedicamento where idpedido = @id", New MySqlParameter("@id", idlab)))
+        Dim idlab2 As Integer = CInt(Valor("select idpedido_lab from jalnenexweb.tbpedidos_p where idpedido_p = @id", New MySqlParameter("@id", idped2)))
+        Assert.Equal(CInt(Valor("select idcliente from jalnenex.tbpedidos where idpedido = @id", New MySqlParameter("@id", idlab))),
+                     CInt(Valor("select idcliente from jalnenex.tbpedidos where idpedido = @id", New MySqlParameter("@id", idlab2))))
     End Sub
 
     <Fact>
