@@ -137,7 +137,10 @@ Partial Class frmImportarResultados
         Me.btnImportar.Name = "btnImportar"
         Me.btnImportar.Size = New System.Drawing.Size(80, 30)
         Me.btnImportar.TabIndex = 5
+        Me.btnImportar.Image = My.Resources.Resources.importar_24x24
+        Me.btnImportar.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.btnImportar.Text = "Importar"
+        Me.btnImportar.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.btnImportar.UseVisualStyleBackColor = True
         '
         'btnSair
@@ -146,7 +149,10 @@ Partial Class frmImportarResultados
         Me.btnSair.Name = "btnSair"
         Me.btnSair.Size = New System.Drawing.Size(80, 30)
         Me.btnSair.TabIndex = 6
+        Me.btnSair.Image = My.Resources.Resources.sair_48x48
+        Me.btnSair.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.btnSair.Text = "Sair"
+        Me.btnSair.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.btnSair.UseVisualStyleBackColor = True
         '
         'frmImportarResultados
