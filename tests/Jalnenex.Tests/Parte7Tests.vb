@@ -286,4 +286,32 @@ Public Class Parte7Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ImportarExcelDevolveAsDescricoesDoCodigoDoApoio()
+        Dim arquivo As String = IO.Path.Combine(IO.Path.GetTempPath, "apoio_p7.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook
+            Dim ws = wb.Worksheets.Add("Plan1")
+            ws.Cell(1, 1).Value = "Codigo" : ws.Cell(1, 2).Value = "Descricao"
+            ws.Cell(2, 1).Value = "GLI" : ws.Cell(2, 2).Value = "Glicose"
+            ws.Cell(3, 1).Value = "URE" : ws.Cell(3, 2).Value = "Ureia"
+            ws.Cell(4, 1).Value = "GLI" : ws.Cell(4, 2).Value = "Glicose pos prandial"
+            wb.SaveAs(arquivo)
+        End Using
+        Using dono As New frmExameslaudos, f As New frmImportarExcel, msg As New Mensagens
+            dono.txtcodigoapoio.Text = "GLI"
+            f.Owner = dono
+            f.Show()
+            f.btnImportar.PerformClick()
+            Assert.Contains("Selecione o arquivo e as colunas corretamente.", msg.Textos)
+            f.CaminhoArquivo = arquivo
+            f.GetType.GetMethod("CarregarColunasExcel", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+            Assert.Equal(2, f.cboColunaCodigo.Items.Count)
+            f.cboColunaCodigo.SelectedItem = "Codigo"
+            f.cboColunaDescricao.SelectedItem = "Descricao"
+            f.btnImportar.PerformClick()
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+            Assert.Equal({"Glicose", "Glicose pos prandial"}, f.ListaDescricoesFiltradas.ToArray)
+        End Using
+    End Sub
+
 End Class
