@@ -27,6 +27,9 @@ Public Class frmCadastroBase
     Protected DetalheChave As String
     Protected DetalheFK As String
     Protected DetalheCampoPesquisa As String
+    ' Tabela do log de acesso (gravaLog: abrir, incluir, alterar, excluir); vazia, a tela não grava log.
+    Protected TabelaLog As String = ""
+    Private vDadosOriginais As Array
     Private vCampos As New List(Of Campo)
     Private vCamposDetalhe As New List(Of Campo)
     Private vNovo As Boolean = True
@@ -180,6 +183,7 @@ Public Class frmCadastroBase
             End If
         Next
         AtualizaGrid()
+        GravaLogTela(1, 0)
         If Trim(txtCodigo.Text) <> "" Then
             Carregar(txtCodigo.Text)
         Else
@@ -320,6 +324,7 @@ Public Class frmCadastroBase
         For Each c As Campo In vCampos
             MostraValor(c, CallByName(vObjeto, c.Nome, CallType.Get))
         Next
+        If TabelaLog <> "" Then vDadosOriginais = dadosatuais(pnlCampos)
         AtualizaDetalhe()
     End Sub
 
@@ -364,6 +369,7 @@ Public Class frmCadastroBase
             Exit Sub
         End Try
         If vNovo And Not CodigoInformado Then txtCodigo.Text = NovoObjeto().BuscarCod()
+        GravaLogTela(IIf(vNovo, 2, 3), txtCodigo.Text)
         MsgBox("Registro gravado com sucesso", MsgBoxStyle.Information, Me.Text)
         AtualizaGrid()
         Carregar(txtCodigo.Text)
@@ -387,9 +393,14 @@ Public Class frmCadastroBase
             MsgBox("Ocorreu o erro: " & ex.Message)
             Exit Sub
         End Try
+        GravaLogTela(4, txtCodigo.Text)
         MsgBox("Registro excluído", MsgBoxStyle.Information, Me.Text)
         AtualizaGrid()
         cmdIncluir_Click(sender, e)
+    End Sub
+
+    Private Sub GravaLogTela(ByVal pAcao As Integer, ByVal pId As String)
+        If TabelaLog <> "" Then gravaLog(vUsuario, vOperador, Me.Name, Me.Text, pAcao, "", CInt(pId), vDadosOriginais, dadosatuais(pnlCampos), TabelaLog, varCodUsuario)
     End Sub
 
     Private Sub cmdPesquisar_Click(sender As Object, e As EventArgs) Handles cmdPesquisar.Click

@@ -283,13 +283,13 @@ Public Class Parte6Tests
     Public Sub BancoGravadoPelaTelaESemDescricaoRecusado()
         Using msg As New Mensagens, f As New frmBancos
             f.Show()
-            f.cmdAdd.PerformClick()
-            f.txtnumbanco.Text = "999"
             f.cmdIncluir.PerformClick()
-            Assert.True(msg.Contem("Informe a descrição"))
+            f.pnlCampos.Controls("txtnumbanco").Text = "999"
+            f.cmdGravar.PerformClick()
+            Assert.True(msg.Contem("Informe Descrição"))
             Assert.Null(Valor("select idbanco from tbbancos where numbanco = '999' and descricao like @s", New MySqlParameter("@s", "%" & vSufixo)))
-            f.txtdescricao.Text = Nome("BANCO")
-            f.cmdIncluir.PerformClick()
+            f.pnlCampos.Controls("txtdescricao").Text = Nome("BANCO")
+            f.cmdGravar.PerformClick()
         End Using
         Dim b As New clnBancos
         b.Buscar("descricao", Nome("BANCO"))
