@@ -5,19 +5,16 @@ Imports MySql.Data.MySqlClient
 ''' escolhido na grade é impresso por frmImpLaudos, que lê lblidexamelaudo desta tela.
 ''' </summary>
 Public Class frmMonitoramento
+    Inherits frmResultadosPeriodo
 
-    Private Sub frmMonitoramento_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        modJalnenex.ConfigForm(Me)
-        dtpdata1.Value = Today.AddDays(-7)
-        dtpdata2.Value = Today
-        Pesquisar()
+    Public Sub New()
+        Name = "frmMonitoramento"
+        Text = "Monitoramento de Resultados"
+        chkOpcao.Text = "Somente não impressos"
+        btnAcao.Text = "&Imprimir"
     End Sub
 
-    Private Sub btnPesquisar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPesquisar.Click
-        Pesquisar()
-    End Sub
-
-    Private Sub Pesquisar()
+    Protected Overrides Sub Pesquisar()
         Dim vSql As String = "Select pel.idpedidoexamelaudo, pe.idpedido, p.data, c.idcliente, c.nome as cliente, c.email, p.idrequisitante, " &
             "e.descricao as exame, el.descricao as leiaute, pel.idexamelaudo, pel.dataliberacao, pel.dataimpressao " &
             "From tbpedidosexameslaudos pel " &
@@ -46,7 +43,7 @@ Public Class frmMonitoramento
         lblidpedido.Text = dgvLaudos.CurrentRow.Cells("idpedido").Value.ToString
     End Sub
 
-    Private Sub btnImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImprimir.Click
+    Private Sub btnAcao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAcao.Click
         If dgvLaudos.CurrentRow Is Nothing Or Not IsNumeric(lblidexamelaudo.Text) Then
             MsgBox("Selecione um resultado na lista", MsgBoxStyle.Exclamation, Me.Text)
             Exit Sub
@@ -71,10 +68,6 @@ Public Class frmMonitoramento
         frmImpLaudos.lbldatapedido.Text = linha.Cells("data").Value.ToString
         frmImpLaudos.ShowDialog()
         Pesquisar()
-    End Sub
-
-    Private Sub btnSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSair.Click
-        Me.Close()
     End Sub
 
 End Class

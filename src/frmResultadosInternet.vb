@@ -6,20 +6,17 @@ Imports MySql.Data.MySqlClient
 ''' marcado).
 ''' </summary>
 Public Class frmResultadosInternet
+    Inherits frmResultadosPeriodo
 
-    Private Sub frmResultadosInternet_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        modJalnenex.ConfigForm(Me)
+    Public Sub New()
+        Name = "frmResultadosInternet"
+        Text = "Enviar Resultados para a Internet"
+        chkOpcao.Text = "Enviar também por e-mail"
         chkOpcao.Checked = False
-        dtpdata1.Value = Today.AddDays(-7)
-        dtpdata2.Value = Today
-        Pesquisar()
+        btnAcao.Text = "&Enviar"
     End Sub
 
-    Private Sub btnPesquisar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPesquisar.Click
-        Pesquisar()
-    End Sub
-
-    Private Sub Pesquisar()
+    Protected Overrides Sub Pesquisar()
         Dim cDados As New clsDados
         Dim ds As DataSet = cDados.RetornarDataSet("Select pe.idpedido, p.data, c.idcliente, c.nome as cliente, c.email, p.idrequisitante, min(pel.idpedidoexamelaudo) as idpedidoexamelaudo, count(*) as resultados " &
             "From tbpedidosexameslaudos pel " &
@@ -42,7 +39,7 @@ Public Class frmResultadosInternet
         Next
     End Sub
 
-    Private Sub btnEnviar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnviar.Click
+    Private Sub btnAcao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAcao.Click
         If Not PodeAcessar("IMPRESSAO") Then
             MsgBox("Desculpe, Você não tem acesso a essa opção", MsgBoxStyle.Exclamation, Me.Text)
             Exit Sub
@@ -80,10 +77,6 @@ Public Class frmResultadosInternet
             MsgBox(vEnviados & " pedido(s) processado(s) para envio à internet", MsgBoxStyle.Information, Me.Text)
             Pesquisar()
         End If
-    End Sub
-
-    Private Sub btnSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSair.Click
-        Me.Close()
     End Sub
 
 End Class

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-Partial Class frmMonitoramento
+Partial Class frmResultadosPeriodo
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -24,7 +24,7 @@ Partial Class frmMonitoramento
         Me.chkOpcao = New System.Windows.Forms.CheckBox()
         Me.btnPesquisar = New System.Windows.Forms.Button()
         Me.dgvLaudos = New System.Windows.Forms.DataGridView()
-        Me.btnImprimir = New System.Windows.Forms.Button()
+        Me.btnAcao = New System.Windows.Forms.Button()
         Me.btnSair = New System.Windows.Forms.Button()
         Me.lblidexamelaudo = New System.Windows.Forms.Label()
         Me.lblidpedido = New System.Windows.Forms.Label()
@@ -68,7 +68,6 @@ Partial Class frmMonitoramento
         Me.chkOpcao.Location = New System.Drawing.Point(340, 14)
         Me.chkOpcao.Name = "chkOpcao"
         Me.chkOpcao.TabIndex = 2
-        Me.chkOpcao.Text = "Somente não impressos"
         Me.chkOpcao.UseVisualStyleBackColor = True
         '
         'btnPesquisar
@@ -92,15 +91,14 @@ Partial Class frmMonitoramento
         Me.dgvLaudos.Size = New System.Drawing.Size(766, 330)
         Me.dgvLaudos.TabIndex = 4
         '
-        'btnImprimir
+        'btnAcao
         '
-        Me.btnImprimir.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnImprimir.Location = New System.Drawing.Point(598, 382)
-        Me.btnImprimir.Name = "btnImprimir"
-        Me.btnImprimir.Size = New System.Drawing.Size(86, 30)
-        Me.btnImprimir.TabIndex = 5
-        Me.btnImprimir.Text = "&Imprimir"
-        Me.btnImprimir.UseVisualStyleBackColor = True
+        Me.btnAcao.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnAcao.Location = New System.Drawing.Point(598, 382)
+        Me.btnAcao.Name = "btnAcao"
+        Me.btnAcao.Size = New System.Drawing.Size(86, 30)
+        Me.btnAcao.TabIndex = 5
+        Me.btnAcao.UseVisualStyleBackColor = True
         '
         'btnSair
         '
@@ -126,7 +124,7 @@ Partial Class frmMonitoramento
         Me.lblidpedido.Name = "lblidpedido"
         Me.lblidpedido.Visible = False
         '
-        'frmMonitoramento
+        'frmResultadosPeriodo
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -138,12 +136,11 @@ Partial Class frmMonitoramento
         Me.Controls.Add(Me.chkOpcao)
         Me.Controls.Add(Me.btnPesquisar)
         Me.Controls.Add(Me.dgvLaudos)
-        Me.Controls.Add(Me.btnImprimir)
+        Me.Controls.Add(Me.btnAcao)
         Me.Controls.Add(Me.btnSair)
         Me.Controls.Add(Me.lblidexamelaudo)
         Me.Controls.Add(Me.lblidpedido)
-        Me.Name = "frmMonitoramento"
-        Me.Text = "Monitoramento de Resultados"
+        Me.Name = "frmResultadosPeriodo"
         CType(Me.dgvLaudos, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
@@ -157,7 +154,7 @@ Partial Class frmMonitoramento
     Friend WithEvents chkOpcao As System.Windows.Forms.CheckBox
     Friend WithEvents btnPesquisar As System.Windows.Forms.Button
     Friend WithEvents dgvLaudos As System.Windows.Forms.DataGridView
-    Friend WithEvents btnImprimir As System.Windows.Forms.Button
+    Friend WithEvents btnAcao As System.Windows.Forms.Button
     Friend WithEvents btnSair As System.Windows.Forms.Button
     Friend WithEvents lblidexamelaudo As System.Windows.Forms.Label
     Friend WithEvents lblidpedido As System.Windows.Forms.Label
