@@ -80,4 +80,37 @@ Public Class ImpressaoTests
         recibo.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub MonitoramentoEInternetListamOsLiberadosAteOEnvio()
+        Dim cDados As New clsDados
+        Dim vLimpa As String = "delete from jalnenex.tbpedidosexameslaudos where idpedidoexamelaudo = 9901; delete from jalnenex.tbpedidosexames where idpedidoexame = 9901; " &
+            "delete from jalnenex.tbpedidos where idpedido = 9901; delete from jalnenex.tbclientes where idcliente = 9901; " &
+            "delete from jalnenex.tbexameslaudos where idexamelaudo = 9901; delete from jalnenex.tbexames where idexame = 9901"
+        cDados.ExecutarComando(vLimpa)
+        cDados.ExecutarComando("insert into jalnenex.tbexames (idexame, descricao) values (9901, 'EXAME TESTE P5'); " &
+            "insert into jalnenex.tbexameslaudos (idexamelaudo, idexame, descricao, tipoleiaute) values (9901, 9901, 'LEIAUTE TESTE P5', 0); " &
+            "insert into jalnenex.tbclientes (idcliente, nome, email) values (9901, 'CLIENTE TESTE P5', 'cliente@example.org'); " &
+            "insert into jalnenex.tbpedidos (idpedido, idcliente, data, idrequisitante) values (9901, 9901, curdate(), 0); " &
+            "insert into jalnenex.tbpedidosexames (idpedidoexame, idpedido, idexame) values (9901, 9901, 9901); " &
+            "insert into jalnenex.tbpedidosexameslaudos (idpedidoexamelaudo, idpedidoexame, idexamelaudo, dataliberacao, statusenviointernet) values (9901, 9901, 9901, curdate(), 0)")
+        Try
+            Using monitor As New frmMonitoramento
+                monitor.Show()
+                Dim linhas = monitor.dgvLaudos.Rows.Cast(Of Windows.Forms.DataGridViewRow).Where(Function(r) CInt(r.Cells("idpedido").Value) = 9901)
+                Assert.Single(linhas)
+                monitor.dgvLaudos.CurrentCell = linhas.First().Cells("cliente")
+                Assert.Equal("9901", monitor.lblidexamelaudo.Text)
+            End Using
+            Using internet As New frmResultadosInternet
+                internet.Show()
+                Assert.Single(internet.dgvLaudos.Rows.Cast(Of Windows.Forms.DataGridViewRow).Where(Function(r) CInt(r.Cells("idpedido").Value) = 9901))
+                cDados.ExecutarComando("update jalnenex.tbpedidosexameslaudos set statusenviointernet = 1 where idpedidoexamelaudo = 9901")
+                internet.btnPesquisar.PerformClick()
+                Assert.Empty(internet.dgvLaudos.Rows.Cast(Of Windows.Forms.DataGridViewRow).Where(Function(r) CInt(r.Cells("idpedido").Value) = 9901))
+            End Using
+        Finally
+            cDados.ExecutarComando(vLimpa)
+        End Try
+    End Sub
+
 End Class
