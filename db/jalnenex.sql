@@ -2194,6 +2194,7 @@ INSERT IGNORE INTO `jalnenex`.`tbparametros`
    `larguracupom`, `nascimento`, `metodoarmazenamento`, `metodoenviosms`, `qtdhistorico`,
    `espacoaposcab`, `impnomeabaixologo`, `impfantasia`,
    `ipserverweb`, `portabaseweb`, `userbancoweb`, `pswbancoweb`, `databasenameweb`,
+   `tamfontassinatura`, `tamfontfantasia`, `tamfontendereco`, `tamfonttelefone`, `tamfontrt`, `tamfontnumreg`, `tamfontidentificacao`, `tamfontsite`, `tamfontlogradouro`, `tamfontbairrocidadeuf`, `tamfontcep`, `tamfontpontoref`, `tamfontemail`, `tamfontecnpj`, `etiquetapadrao`,
    `foto01`, `foto02`, `foto03`, `foto04`)
 VALUES
   (1, 0, 'LABORATORIO', 'LABORATORIO', '', '', '', '',
@@ -2214,6 +2215,7 @@ VALUES
    0, 0, 0, 0, 0,
    0, 0, 0,
    '127.0.0.1', '3306', 'jalnenex', 'jalnenex', 'jalnenexweb',
+   10, 10, 10, 10, 10, 10, 10, 10, 10, 10, 10, 10, 10, 10, '1',
    0, 0, 0, 0);
 
 -- The collection post that idpostocoletapadrao names (ativo holds VB True, -1).
