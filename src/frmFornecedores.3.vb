@@ -1,6 +1,10 @@
 Partial Public Class frmFornecedores
     Inherits System.Windows.Forms.Form
 
+    Private Sub txtinscricaoestadual_GotFocus(sender As Object, e As EventArgs) Handles txtInscricaoEstadual.GotFocus
+        txtInscricaoEstadual.BackColor = Jalnenex.modJalnenex.vCorDestaqueCampo
+    End Sub
+
     Private Sub txtinscricaoestadual_LostFocus(sender As Object, e As EventArgs) Handles txtInscricaoEstadual.LostFocus
         txtInscricaoEstadual.BackColor = Jalnenex.modJalnenex.vCorPadraoCampo
     End Sub
@@ -23,6 +27,32 @@ Partial Public Class frmFornecedores
 
     Private Sub txtnomerazao_LostFocus(sender As Object, e As EventArgs) Handles txtNomeRazao.LostFocus
         txtNomeRazao.BackColor = Jalnenex.modJalnenex.vCorPadraoCampo
+    End Sub
+
+    Private Sub mskcpf_GotFocus(sender As Object, e As EventArgs) Handles mskCPF.GotFocus
+        mskCPF.SelectAll()
+        mskCPF.BackColor = Jalnenex.modJalnenex.vCorDestaqueCampo
+    End Sub
+
+    Private Sub mskcpf_LostFocus(sender As Object, e As EventArgs) Handles mskCPF.LostFocus
+        mskCPF.BackColor = Jalnenex.modJalnenex.vCorPadraoCampo
+    End Sub
+
+    Private Sub mskcnpj_GotFocus(sender As Object, e As EventArgs) Handles mskCNPJ.GotFocus
+        mskCNPJ.SelectAll()
+        mskCNPJ.BackColor = Jalnenex.modJalnenex.vCorDestaqueCampo
+    End Sub
+
+    Private Sub mskcnpj_LostFocus(sender As Object, e As EventArgs) Handles mskCNPJ.LostFocus
+        mskCNPJ.BackColor = Jalnenex.modJalnenex.vCorPadraoCampo
+    End Sub
+
+    Private Sub cboNaturezaJuridica_GotFocus(sender As Object, e As EventArgs) Handles cboNaturezaJuridica.GotFocus
+        cboNaturezaJuridica.BackColor = Jalnenex.modJalnenex.vCorDestaqueCampo
+    End Sub
+
+    Private Sub cboNaturezaJuridica_LostFocus(sender As Object, e As EventArgs) Handles cboNaturezaJuridica.LostFocus
+        cboNaturezaJuridica.BackColor = Jalnenex.modJalnenex.vCorPadraoCampo
     End Sub
 
     Private Sub txtnomefantasia_GotFocus(sender As Object, e As EventArgs) Handles txtNomeFantasia.GotFocus
@@ -106,6 +136,18 @@ Partial Public Class frmFornecedores
     Private Sub txtcomplementoC_LostFocus(sender As Object, e As EventArgs) Handles txtComplementoC.LostFocus
         txtComplementoC.BackColor = Jalnenex.modJalnenex.vCorPadraoCampo
     End Sub
+    ''' <summary>
+    ''' Picking the state shows its name and lists its municipalities in cboCidadeC; the city
+    ''' already typed is kept.
+    ''' </summary>
+    Private Sub cboUFC_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboUFC.SelectedIndexChanged
+        If Len(Trim(cboUFC.Text)) <> 2 Then Exit Sub
+        MontaUfLbl(cboUFC.Text, lblEstadoC)
+        Dim vCidade As String = cboCidadeC.Text
+        EncheComboCondicao(cboCidadeC, "tbmunicipio", "descricao", 0, 1, "siglauf", "=", cboUFC.Text)
+        cboCidadeC.Text = vCidade
+    End Sub
+
     Private Sub cboUFC_GotFocus(sender As Object, e As EventArgs) Handles cboUFC.GotFocus
         cboUFC.BackColor = Jalnenex.modJalnenex.vCorDestaqueCampo
     End Sub
@@ -191,6 +233,22 @@ Partial Public Class frmFornecedores
     Private Sub mskjurosmedioatraso_LostFocus(sender As Object, e As EventArgs) Handles mskJurosMedioAtraso.LostFocus
         mskJurosMedioAtraso.BackColor = Jalnenex.modJalnenex.vCorPadraoCampo
     End Sub
+    ''' <summary>
+    ''' Typed amounts fill from the right with two decimals (percentages); the delivery time is
+    ''' a whole number of days.
+    ''' </summary>
+    Private Sub Percentual_KeyUp(sender As Object, e As KeyEventArgs) Handles mskMultaMediaAtraso.KeyUp, mskJurosMedioAtraso.KeyUp, mskComissaoMediaConsig.KeyUp
+        If e.KeyCode = Keys.Tab Then Exit Sub
+        sender.Text = FormataNum(sender, 6, e, 2).ToString
+        sender.SelectionStart = Len(sender.Text)
+    End Sub
+
+    Private Sub mskprazomedioentrega_KeyUp(sender As Object, e As KeyEventArgs) Handles mskPrazoMedioEntrega.KeyUp
+        If e.KeyCode = Keys.Tab Then Exit Sub
+        mskPrazoMedioEntrega.Text = FormataNum(mskPrazoMedioEntrega, 3, e, 0).ToString
+        mskPrazoMedioEntrega.SelectionStart = Len(mskPrazoMedioEntrega.Text)
+    End Sub
+
     Private Sub cboCodRamoAtuacao_GotFocus(sender As Object, e As EventArgs) Handles cboCodRamoAtuacao.GotFocus
         cboCodRamoAtuacao.BackColor = Jalnenex.modJalnenex.vCorDestaqueCampo
     End Sub
@@ -378,6 +436,15 @@ Partial Public Class frmFornecedores
 
     Private Sub cboCodRamoAtuacao_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboCodRamoAtuacao.SelectedIndexChanged
 
+    End Sub
+
+    ''' <summary>
+    ''' A sector picked from the list puts its code in lblCodRamoAtuacao; a new sector typed in is
+    ''' offered for inclusion when the field is left.
+    ''' </summary>
+    Private Sub cboCodRamoAtuacao_SelectedValueChanged(sender As Object, e As EventArgs) Handles cboCodRamoAtuacao.SelectedValueChanged
+        If Trim(cboCodRamoAtuacao.Text) = "" Then Exit Sub
+        BuscaCodigoLabel(lblCodRamoAtuacao, "tbramoatuacao", "descricao", cboCodRamoAtuacao.Text, "idramoatuacao", 0)
     End Sub
 
     ''' <summary>

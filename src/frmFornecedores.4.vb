@@ -12,6 +12,7 @@ Partial Public Class frmFornecedores
 
     Private Sub frmFornecedores_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ConfigForm(Me)
+        MontaUf(cboUFC)
         EncheComboDesc(cboCodRamoAtuacao, "tbramoatuacao", "descricao", "idramoatuacao", "descricao")
         EncheComboCondicao(cboCodTransportadoraPref, "tbfornecedores", "nomerazao", 0, 1, "transportadora", "=", "1")
         cmdCancelar_Click(sender, e)
@@ -26,7 +27,7 @@ Partial Public Class frmFornecedores
         End If
     End Sub
 
-    Private Sub cboNaturezaJuridica_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboNaturezaJuridica.SelectedIndexChanged
+    Private Sub cboNaturezaJuridica_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboNaturezaJuridica.SelectedIndexChanged, cboNaturezaJuridica.SelectedValueChanged, cboNaturezaJuridica.KeyUp
         HabilitaCampos(cboNaturezaJuridica.Text)
     End Sub
 
@@ -46,7 +47,7 @@ Partial Public Class frmFornecedores
         Next
     End Sub
 
-    Private Sub dgvContatos_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvContatos.CellClick
+    Private Sub dgvContatos_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvContatos.CellClick, dgvContatos.CellDoubleClick
         If e.RowIndex < 0 Then Exit Sub
         Dim r As DataGridViewRow = dgvContatos.Rows(e.RowIndex)
         lblidfornecedorContato.Text = r.Cells(0).Value.ToString

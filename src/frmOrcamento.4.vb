@@ -384,7 +384,7 @@ Partial Public Class frmOrcamento
         If IsNumeric(txtCodigo.Text) And txtCodigo.Enabled Then mostraOrcamento()
     End Sub
 
-    Private Sub dgvtborcamentosexames_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvtborcamentosexames.CellClick
+    Private Sub dgvtborcamentosexames_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvtborcamentosexames.CellClick, dgvtborcamentosexames.CellContentClick
         If e.RowIndex < 0 Then Exit Sub
         Dim r As DataGridViewRow = dgvtborcamentosexames.Rows(e.RowIndex)
         lblidorcamentoexame.Text = r.Cells("idorcamentoexame").Value
@@ -475,7 +475,8 @@ Partial Public Class frmOrcamento
         If Not BuscaDescricao(lblidmaterial, "tbmateriais", "descricao", cboidmaterial.Text, "idmaterial") Then lblidmaterial.Text = ""
     End Sub
 
-    Private Sub dtpdata_ValueChanged(sender As Object, e As EventArgs) Handles dtpdata.ValueChanged
+    ''' <summary>The expected delivery never falls before the quote date, whichever of the two is changed.</summary>
+    Private Sub dtpdata_ValueChanged(sender As Object, e As EventArgs) Handles dtpdata.ValueChanged, dtpprevistaentrega.ValueChanged
         If dtpprevistaentrega.Value < dtpdata.Value Then dtpprevistaentrega.Value = dtpdata.Value
     End Sub
 

@@ -114,6 +114,16 @@ Partial Public Class frmResultados
         enviaLaudos(True, False)
     End Sub
 
+    ''' <summary>
+    ''' The user's choice of confirming the printer is kept for the next print screen, which reads
+    ''' it at Load; changes made by the code (Load, entering print mode) are not kept.
+    ''' </summary>
+    Private Sub chkSolicitaImpressora_CheckedChanged(sender As Object, e As EventArgs) Handles chkSolicitaImpressora.CheckedChanged
+        If Not chkSolicitaImpressora.Focused Then Exit Sub
+        My.Settings.confirmarimpressora = chkSolicitaImpressora.Checked
+        My.Settings.Save()
+    End Sub
+
     Private Sub btnInternetParciais_Click(sender As Object, e As EventArgs) Handles btnInternetParciais.Click
         chkSomenteParciais.Checked = True
         btnInternet_Click(sender, e)
