@@ -462,7 +462,7 @@ Public Class clnExamesapoio
         stb.Append(");")
         Dim x As New clsDados
         x.ExecutarComando(stb.ToString)
-        Dim cod As Integer = BuscarCod() - 1
+        Dim cod As Integer = BuscarCod()
         Return cod
     End Function
     Public Sub Editar()

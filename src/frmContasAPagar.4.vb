@@ -79,9 +79,8 @@ Partial Public Class frmContasAPagar
             Try
                 vcaixa.Gravar()
                 Dim vcod As Integer
-                ' The logged code is BuscarCod minus one, never below 1: 58 gives 57, and 1 gives
-                ' 0, which becomes 1.
-                vcod = vcaixa.BuscarCod - 1
+                ' The logged code is the last cash movement id, the one just written.
+                vcod = vcaixa.BuscarCod
 
                 If vcod = 0 Then vcod = 1
                 gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 2, "VIA CONTAS A PAGAR CÓDIGO " & txtCodigo.Text, vcod, vdadosoriginais, vdadosatuais, "tbcaixamovimento", varCodUsuario)

@@ -82,9 +82,8 @@ Partial Public Class frmContasAReceber
 
             Try
                 oMovimento.Gravar()
-                ' The logged id is one less than BuscarCod, with zero raised to 1. For example, 58
-                ' logs 57 and 1 logs 1.
-                Dim xid As Integer = oMovimento.BuscarCod - 1
+                ' The logged id is the last cash movement id, the one just written.
+                Dim xid As Integer = oMovimento.BuscarCod
                 If xid = 0 Then xid = 1
                 gravaLog(vUsuario, vOperador, Me.Name, Me.Text, tipoOperacao.Inclusão, "VIA CONTAS A RECEBER CÓDIGO " & txtCodigo.Text, xid, vdadosoriginais, vdadosatuais, "tbcaixamovimento", varCodUsuario)
 

@@ -274,9 +274,8 @@ Partial Public Class frmFornecedores
 
 
             vFornecedor.gravar()
-            ' The id written to the log is buscarcod minus one, e.g. 43 gives 42. A result of 0 is
-            ' raised to 1.
-            Dim identf As Integer = vFornecedor.buscarcod - 1
+            ' The id written to the log is buscarcod, the supplier just written.
+            Dim identf As Integer = vFornecedor.buscarcod
             If identf = 0 Then identf = 1
 
             ' The log call is inside the Try, so a logging failure is reported like a save failure

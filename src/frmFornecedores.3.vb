@@ -277,8 +277,8 @@ Partial Public Class frmFornecedores
 
             Try
                 cRamoAtuacao.Gravar()
-                ' The label gets one less than BuscarCod returns. For example, 42 shows 41.
-                lblCodRamoAtuacao.Text = cRamoAtuacao.BuscarCod() - 1
+                ' The label gets the last sector id, the one just written.
+                lblCodRamoAtuacao.Text = cRamoAtuacao.BuscarCod()
                 ' The new description is added to the list so it can be picked again without
                 ' reloading the form.
                 cboCodRamoAtuacao.Items.Add(cRamoAtuacao.descricao)

@@ -124,12 +124,12 @@ Partial Public Class frmImpLaudos
                 Next
 
                 'Aqui chama jalnenex monitor
-                vProtocoloLM = sincronizarPedidosJalnenexMonitor(dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idpedidoexame"), Me, True, vtextoP24, vtextoP48, vtextoP72, vtextoP96, vtextoPF, vtextoG, vtextoM, True)
+                vProtocoloLM = sincronizarPedidosJalnenexMonitor(lblidpedido.Text, Me, True, vtextoP24, vtextoP48, vtextoP72, vtextoP96, vtextoPF, vtextoG, vtextoM, True)
 
                 ' A protocol above zero means the order reached the monitor. Status "W" then
                 ' carries 2 on success and 3 on failure. With no protocol, no status is written.
                 If vProtocoloLM > 0 Then
-                    If sincronizarResultadosJalnenexMonitor(vProtocoloLM, lblidpedido.Text, dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idpedidoexame"), Me, True, vtextoP24, vtextoP48, vtextoP72, vtextoP96, vtextoPF, vtextoG, vtextoM, True) Then
+                    If sincronizarResultadosJalnenexMonitor(lblidpedido.Text, vProtocoloLM, dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idpedidoexame"), Me, True, vtextoP24, vtextoP48, vtextoP72, vtextoP96, vtextoPF, vtextoG, vtextoM, True) Then
                         'Status de Integração na tabela PedidosExamesLaudos para ;W do laudo no jalnenex monitor sem FTP
                         cnx.AtualizaStatus("W", dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idpedidoexamelaudo"), "", "L", 2, False)
                     Else

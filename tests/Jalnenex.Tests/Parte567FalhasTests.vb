@@ -1,0 +1,199 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports MySql.Data.MySqlClient
+
+''' <summary>
+''' Falhas mendadas nas partes 5 (impressão de laudos), 6 (financeiro) e 7 (integração): cada teste faz o trabalho pela
+''' tela ou classe do programa e confere o id gravado ou enviado. Os registros de cada teste têm nomes únicos e são apagados.
+''' </summary>
+<Collection("Banco")>
+Public Class Parte567FalhasTests
+    Implements IDisposable
+
+    Private ReadOnly cDados As New clsDados
+    Private ReadOnly vSufixo As String = " F5" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper
+    Private ReadOnly vLimpeza As New List(Of String)
+
+    Public Sub New(banco As BancoDeTeste)
+        vAdmin = "3"
+        vUsuario = "admin"
+        vOperador = "ADMINISTRADOR"
+        varCodUsuario = 1
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For i As Integer = vLimpeza.Count - 1 To 0 Step -1
+            cDados.ExecutarComando(vLimpeza(i))
+        Next
+    End Sub
+
+    ''' <summary>Insere e devolve o id; a linha é apagada ao fim do teste.</summary>
+    Private Function Insere(ByVal pTabela As String, ByVal pChave As String, ByVal pColunas As String, ByVal pValores As String) As Integer
+        Dim vId As Integer = CInt(Valor("insert into " & pTabela & " (" & pColunas & ") values (" & pValores & "); select last_insert_id()"))
+        vLimpeza.Add("delete from " & pTabela & " where " & pChave & " = " & vId)
+        Return vId
+    End Function
+
+    ''' <summary>Como o usuário saindo do campo.</summary>
+    Private Shared Sub PerdeFoco(ByVal pCampo As Control)
+        GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pCampo, {EventArgs.Empty})
+    End Sub
+
+    Private Function Valor(ByVal pSql As String, ByVal ParamArray p() As MySqlParameter) As Object
+        Dim ds As DataSet = cDados.RetornarDataSet(pSql, p)
+        If ds.Tables(0).Rows.Count = 0 Then Return Nothing
+        Return ds.Tables(0).Rows(0)(0)
+    End Function
+
+    ''' <summary>Id registrado no log do lançamento de caixa feito pela conta pIdcc.</summary>
+    Private Function IdNoLog(ByVal pDescricao As String) As Integer
+        Return CInt(Valor("select idregistro from jalnenex.tblog where descoutraacao = @d order by idlog desc limit 1", New MySqlParameter("@d", pDescricao)))
+    End Function
+
+    Private Function MovimentoDaConta(ByVal pIdcc As Integer) As Integer
+        Return CInt(Valor("select idcaixamovimento from jalnenex.tbcaixamovimento where idcc = @id", New MySqlParameter("@id", pIdcc)))
+    End Function
+
+    Private Function NovaConta(ByVal pTipo As String, ByVal pPessoa As Integer, Optional ByVal pContabil As Integer = 0) As Integer
+        Dim c As New clnContacorrente With {.tipo = pTipo, .idcontabil = pContabil, .operacao = If(pTipo = "P", "0", "1"), .idpessoa = pPessoa, .valor = 50D, .vencimento = Date.Today,
+            .datadoc = Date.Today, .parcela = 1, .historico = "CONTA" & vSufixo, .referencia = "", .numerodoc = "", .nossonumero = "",
+            .banco = "", .numcheque = "", .especie = "", .datalancamento = Date.Today, .horalancamento = "08:00"}
+        c.Gravar()
+        Dim vIdcc As Integer = CInt(Valor("select max(idcc) from jalnenex.tbcontacorrente where historico = @h", New MySqlParameter("@h", "CONTA" & vSufixo)))
+        vLimpeza.Add("delete from jalnenex.tbcontacorrente where idcc = " & vIdcc)
+        vLimpeza.Add("delete from jalnenex.tbcaixamovimento where idcc = " & vIdcc)
+        Return vIdcc
+    End Function
+
+    ' ---------------------------------------------------------------- Parte 6: o log do pagamento aponta o movimento de caixa criado
+
+    <Fact>
+    Public Sub PagamentoDeContaRegistraNoLogOMovimentoDeCaixaCriado()
+        Insere("jalnenex.tbespecies", "idespecie", "descricao, tipo", "'DINHEIRO" & vSufixo & "', 0")
+        Dim vFornecedor As Integer = Insere("jalnenex.tbfornecedores", "idfornecedor", "nomerazao", "'FORNECEDOR" & vSufixo & "'")
+        Dim vPagar As Integer = NovaConta("P", vFornecedor)
+        Using msg As New Mensagens, f As New frmContasAPagar With {.Tag = CStr(vPagar)}
+            f.Show()
+            f.cmdPgto.PerformClick()
+            f.mskvalorpago.Text = FormatNumber(50, 2)
+            f.cboespecie.SelectedIndex = f.cboespecie.Items.IndexOf("DINHEIRO" & vSufixo)
+            f.cmdAlterar.PerformClick()
+            Assert.True(msg.Contem("Conta alterada com sucesso"), String.Join(" | ", msg.Textos))
+        End Using
+        Assert.Equal(MovimentoDaConta(vPagar), IdNoLog("VIA CONTAS A PAGAR CÓDIGO " & vPagar))
+
+        Dim vCliente As Integer = Insere("jalnenex.tbclientes", "idcliente", "nome", "'CLIENTE" & vSufixo & "'")
+        Dim vReceita As Integer = Insere("jalnenex.tbcodcontabil", "idcontabil", "descricao, tipo, contacontabil", "'RECEITA" & vSufixo & "', 1, ''")
+        Dim vReceber As Integer = NovaConta("R", vCliente, vReceita)
+        Using msg As New Mensagens, f As New frmContasAReceber With {.Tag = CStr(vReceber)}
+            f.Show()
+            f.cmdPgto.PerformClick()
+            f.mskvalorpago.Text = FormatNumber(50, 2)
+            f.cmdAlterar.PerformClick()
+            Assert.True(msg.Contem("Conta alterada com sucesso"), String.Join(" | ", msg.Textos))
+        End Using
+        Assert.Equal(MovimentoDaConta(vReceber), IdNoLog("VIA CONTAS A RECEBER CÓDIGO " & vReceber))
+    End Sub
+
+    ' ---------------------------------------------------------------- Parte 6: ramo de atuação incluído no cadastro de fornecedores
+
+    <Fact>
+    Public Sub RamoIncluidoNoFornecedorMostraOProprioCodigo()
+        Dim vRamo As String = "RAMO" & vSufixo
+        vLimpeza.Add("delete from jalnenex.tbramoatuacao where descricao = '" & vRamo & "'")
+        Using msg As New Mensagens, f As New frmFornecedores
+            f.Show()
+            f.cboCodRamoAtuacao.Text = vRamo
+            PerdeFoco(f.cboCodRamoAtuacao)
+            Assert.True(msg.Contem("Deseja incluir?"), String.Join(" | ", msg.Textos))
+            Dim vId As Object = Valor("select idramoatuacao from jalnenex.tbramoatuacao where descricao = @d", New MySqlParameter("@d", vRamo))
+            Assert.Equal(CStr(vId), f.lblCodRamoAtuacao.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FornecedorIncluidoRegistraNoLogOProprioCodigo()
+        Dim vNome As String = "FORNECEDOR" & vSufixo
+        vLimpeza.Add("delete from jalnenex.tbfornecedores where nomerazao = '" & vNome & "'")
+        Using msg As New Mensagens, f As New frmFornecedores
+            f.Show()
+            ' Um código que não existe abre um registro novo ("<AUT>").
+            f.txtcodigo.Text = "0"
+            PerdeFoco(f.txtcodigo)
+            f.txtNomeRazao.Text = vNome
+            f.cboNaturezaJuridica.SelectedIndex = 1
+            f.mskCPF.Text = "52998224725"
+            f.txtTelefoneGeral.Text = "1133334444"
+            f.mskDataAtuCadastral.Text = "01012020"
+            f.cboStatus.SelectedIndex = 0
+            f.cmdIncluir.PerformClick()
+            Assert.True(msg.Contem("Fornecedor Cadastrado com sucesso"), String.Join(" | ", msg.Textos))
+        End Using
+        Dim vId As Object = Valor("select idfornecedor from jalnenex.tbfornecedores where nomerazao = @n", New MySqlParameter("@n", vNome))
+        Assert.Equal(CInt(vId), CInt(Valor("select idregistro from jalnenex.tblog where formulario = 'frmFornecedores' and acao = 2 order by idlog desc limit 1")))
+    End Sub
+
+    ' ---------------------------------------------------------------- preço de exame e exame de apoio gravados
+
+    <Fact>
+    Public Sub PrecoNovoDeExameLigaOsConveniosDaTabelaAoProprioPreco()
+        Dim vTabela As Integer = Insere("jalnenex.tbtabeladeprecos", "idtabeladeprecos", "descricao", "'TABELA" & vSufixo & "'")
+        Dim vConvenio As Integer = Insere("jalnenex.tbconvenios", "idconvenio", "nome, idtabeladeprecos", "'CONVENIO" & vSufixo & "', " & vTabela)
+        vLimpeza.Add("delete from jalnenex.tbconveioexamepreco where idconvenio = " & vConvenio)
+        vLimpeza.Add("delete from jalnenex.tbexamepreco where idtabeladeprecos = " & vTabela)
+        For Each vExame As Integer In {1, 2}
+            Dim preco As New clnExamepreco With {.idexame = vExame, .idtabeladeprecos = vTabela, .iniciovigencia = Date.Today, .finalvigencia = Date.Today.AddYears(1), .qtdch = 1D, .valorreal = 10D}
+            preco.Gravar(False)
+        Next
+        Dim ds As DataSet = cDados.RetornarDataSet("select p.idexamepreco, (select count(*) from jalnenex.tbconveioexamepreco c where c.idexamepreco = p.idexamepreco and c.idconvenio = @c) as ligacoes " &
+            "from jalnenex.tbexamepreco p where p.idtabeladeprecos = @t", New MySqlParameter("@c", vConvenio), New MySqlParameter("@t", vTabela))
+        Assert.Equal(2, ds.Tables(0).Rows.Count)
+        For Each r As DataRow In ds.Tables(0).Rows
+            Assert.Equal(1L, CLng(r("ligacoes")))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ExameDeApoioGravadoDevolveOProprioId()
+        Dim apoio As New clnExamesapoio With {.idexame = 1, .idlaboratorioapoio = 1, .idexamelaudo = 1, .codigoapoio = "AP" & vSufixo, .materialapoio = ""}
+        Dim vId As Integer = apoio.Gravar()
+        vLimpeza.Add("delete from jalnenex.tbexamesapoio where codigoapoio = 'AP" & vSufixo & "'")
+        Assert.Equal(CInt(Valor("select idexamesapoio from jalnenex.tbexamesapoio where codigoapoio = @c", New MySqlParameter("@c", "AP" & vSufixo))), vId)
+    End Sub
+
+    ' ---------------------------------------------------------------- Parte 5: parciais de cultura enviadas ao Jalnenex Monitor
+
+    <Fact>
+    Public Sub ParciaisDeCulturaVaoAoMonitorNoProtocoloDoPedido()
+        Dim vMaterial As Integer = Insere("jalnenex.tbmateriais", "idmaterial", "descricao", "'MATERIAL" & vSufixo & "'")
+        Dim vExame As Integer = Insere("jalnenex.tbexames", "idexame", "descricao, ativo, cultura, qtdparciais, idmaterial", "'CULTURA" & vSufixo & "', 1, 1, 1, " & vMaterial)
+        Dim vLaudo As Integer = Insere("jalnenex.tbexameslaudos", "idexamelaudo", "idexame, idmaterial, descricao, tipoleiaute, ativo", vExame & ", " & vMaterial & ", 'CULTURA" & vSufixo & "', 0, 1")
+        Dim vProp As Integer = Insere("jalnenex.tbexameslaudospropriedades", "idexamelaudopropriedade", "idexamelaudo, descricao, tipo, coluna", vLaudo & ", 'Parcial 24h', 1, 1")
+        Dim vCliente As Integer = Insere("jalnenex.tbclientes", "idcliente", "nome", "'PACIENTE" & vSufixo & "'")
+        Dim vPedido As Integer = Insere("jalnenex.tbpedidos", "idpedido", "idcliente, data, horario", vCliente & ", curdate(), '08:00'")
+        ' O id do exame do pedido fica longe dos ids de pedido, como num banco em uso.
+        Dim vPedidoExame As Integer = CInt(Valor("select greatest(ifnull(max(idpedidoexame), 0), ifnull((select max(idpedido) from jalnenex.tbpedidos), 0)) + 1000 from jalnenex.tbpedidosexames"))
+        cDados.ExecutarComando("insert into jalnenex.tbpedidosexames (idpedidoexame, idpedido, idexame, idmaterial, datacoleta, horariocoleta) values (" & vPedidoExame & ", " & vPedido & ", " & vExame & ", " & vMaterial & ", curdate(), '07:30')")
+        vLimpeza.Add("delete from jalnenex.tbpedidosexames where idpedidoexame = " & vPedidoExame)
+        Dim vPel As Integer = Insere("jalnenex.tbpedidosexameslaudos", "idpedidoexamelaudo", "idpedidoexame, idexamelaudo, datadigitacao", vPedidoExame & ", " & vLaudo & ", curdate()")
+        Insere("jalnenex.tbpedidosexameslaudosresultados", "idpedidoexamelaudoresultado", "idpedidoexamelaudo, idexamelaudopropriedade, resultadotextopequeno", vPel & ", " & vProp & ", 'SEM CRESCIMENTO" & vSufixo & "'")
+        vLimpeza.Add("delete from jalnenexmonitor.tbexames where codsistemaorigem = '" & vExame & "'")
+        vLimpeza.Add("delete from jalnenexmonitor.tbclientes where codsistemaorigem = '" & vCliente & "'")
+        vLimpeza.Add("delete from jalnenexmonitor.tbprotocolo where os = '" & vPedido & "'")
+        vLimpeza.Add("delete from jalnenexmonitor.tbprotocoloexames where idprotocolo in (select idprotocolo from jalnenexmonitor.tbprotocolo where os = '" & vPedido & "')")
+
+        ' A pasta temporária que o programa lê do ambiente (TEMP), como no Windows.
+        If Environ("TEMP") = "" Then Environment.SetEnvironmentVariable("TEMP", IO.Path.GetTempPath)
+        Using msg As New Mensagens, dono As New Form With {.Name = "frmResultados"}, f As New frmImpLaudos
+            dono.Show()
+            f.lblidpedido.Text = CStr(vPedido)
+            f.chkSomenteParciais.Checked = True
+            f.Show(dono)
+        End Using
+        Dim vProtocolo As Object = Valor("select idprotocolo from jalnenexmonitor.tbprotocolo where os = @os", New MySqlParameter("@os", CStr(vPedido)))
+        Assert.NotNull(vProtocolo)
+        Assert.Equal("SEM CRESCIMENTO" & vSufixo, CStr(Valor("select parc24 from jalnenexmonitor.tbprotocoloexames where idprotocolo = @p", New MySqlParameter("@p", vProtocolo))))
+        Assert.Equal(Date.Today, CDate(Valor("select dataenviointernet from jalnenex.tbpedidosexameslaudos where idpedidoexamelaudo = @id", New MySqlParameter("@id", vPel))))
+    End Sub
+
+End Class
