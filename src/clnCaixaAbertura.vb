@@ -230,10 +230,10 @@ Public Class clnCaixaAbertura
 	Public Function BuscarCod() As Integer 
 		' Procedure  : BuscarCod
 		' DateTime   : 06/03/2007 10:42
-		' Purpose   : Buscar o código do último exame para fazer o controle incremental de explame
+		' Purpose   : Buscar o código do último caixa aberto
 
 		Dim mSQL As String
-		mSQL = "select idexame from tbexames  order by idexame desc limit 1"
+		mSQL = "select idcaixa from tbcaixa order by idcaixa desc limit 1"
 		Dim Dados As New clsDados
 		Dim mvalor As Integer
 		mvalor = Dados.RetornarIdNumerico(mSQL)
