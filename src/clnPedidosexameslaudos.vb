@@ -1063,7 +1063,7 @@ Public Class clnPedidosexameslaudos
                     End If
             End Select
         End If
-        strSQL.Append(" order by tbpedidos.data desc limit " & vNumMaxExamesExibir & "; ")
+        strSQL.Append(" order by tbpedidos.data desc limit " & pLinhas & "; ")
         Dim strTeste As String
         strTeste = strSQL.ToString
         Dim objDados As New clsDados

@@ -17,7 +17,7 @@ Public Class frmEntregar
         If Not IsNumeric(lblidpedido.Text) Then Exit Sub
         Dim cDados As New clsDados
         Dim ds As DataSet = cDados.RetornarDataSet(
-            "select l.idpedidoexamelaudo, e.descricao as exame, l.dataliberacao, l.dataentrega, l.entreguepara " &
+            "select l.idpedidoexamelaudo, e.descricao as exame, l.dataliberacao, l.dataentrega, l.entreguepara, l.selecionado " &
             "from jalnenex.tbpedidosexameslaudos l " &
             "inner join jalnenex.tbpedidosexames p on p.idpedidoexame = l.idpedidoexame " &
             "inner join jalnenex.tbexames e on e.idexame = p.idexame " &
@@ -31,9 +31,9 @@ Public Class frmEntregar
         For Each c As DataGridViewColumn In Dgv1.Columns
             c.ReadOnly = c.Name <> "entregar"
         Next
-        ' Results not yet delivered come marked.
+        ' Results not yet delivered come marked, of those the results screen left selected.
         For Each r As DataGridViewRow In Dgv1.Rows
-            r.Cells("entregar").Value = IsDBNull(r.Cells("dataentrega").Value)
+            r.Cells("entregar").Value = IsDBNull(r.Cells("dataentrega").Value) And Val(r.Cells("selecionado").Value.ToString) <> 0
         Next
     End Sub
 

@@ -41,7 +41,7 @@ Partial Public Class frmResultados
     Private Sub liberarExames()
         Dim vQtd As Integer = 0
         For Each r As DataGridViewRow In Dgv2.Rows
-            If r.Cells("selecao").Value <> True Then Continue For
+            If Not CBool(r.Cells("selecao").Value) Then Continue For
             If Not IsNumeric(r.Cells("idpedidoexamelaudo").Value) Then Continue For
             If Not IsDate(r.Cells("datadigitacao").Value) Then Continue For
             If IsDate(r.Cells("dataliberacao").Value) Then Continue For

@@ -114,8 +114,8 @@ Partial Module modJalnenex
         vRotulonumeroquarto = p.rotulonumeroquarto
         vLinhanumeroquarto = p.linhanumeroquarto
         vColunanumeroquarto = p.colunanumeroquarto
-        vftpserver = p.ftpserver
-        vusuarioftp = p.usuarioftp
+        vftpserver = If(p.ftpserver, "")
+        vusuarioftp = If(p.usuarioftp, "")
         vsenhaftp = p.senhaftp
         vMetodoArmazenamento = p.metodoarmazenamento
         vqtdhistorico = p.qtdhistorico
