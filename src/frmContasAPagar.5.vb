@@ -17,7 +17,34 @@ Partial Public Class frmContasAPagar
         txtCodigo.Enabled = False
         If BuscaDescricao(cbocodfornecedor, "tbfornecedores", "idfornecedor", vConta.idpessoa, "nomerazao") Then lblcodfornecedor.Text = vConta.idpessoa
         If BuscaDescricao(cboIdContabil, "tbcodcontabil", "idcontabil", vConta.idcontabil, "descricao") Then lblIdContabil.Text = vConta.idcontabil
-        MostraCamposConta(Me, vConta)
+        If BuscaDescricao(cboidbanco, "tbbancos", "idbanco", vConta.idbanco, "descricao") Then lblidbanco.Text = vConta.idbanco
+        If BuscaDescricao(cboespecie, "tbespecies", "idespecie", vConta.idespecie, "descricao") Then lblIdespecie.Text = vConta.idespecie
+        If BuscaDescricao(cboidpostodecoleta, "tbpostosdecoleta", "idpostodecoleta", vConta.idpostodecoleta, "descricao") Then lblidpostodecoleta.Text = vConta.idpostodecoleta
+        cbotipodoc.SelectedIndex = vConta.tipodoc
+        txtnumerodoc.Text = vConta.numerodoc
+        If vConta.datadoc.Year > 1 Then mskdatadoc.Value = vConta.datadoc
+        If vConta.vencimento.Year > 1 Then mskvencimento.Value = vConta.vencimento
+        mskreferencia.Text = vConta.referencia
+        mskparcela.Text = vConta.parcela
+        txthistorico.Text = vConta.historico
+        txtnossonumero.Text = vConta.nossonumero
+        cboformacobranca.SelectedIndex = vConta.formacobranca
+        lblidorcamento.Text = vConta.idorcamento
+        lblidos.Text = vConta.idos
+        mskvalor.Text = FormatNumber(vConta.valor, 2)
+        mskdescontoperc.Text = FormatNumber(vConta.descontoperc, 2)
+        mskmultaperc.Text = FormatNumber(vConta.multaperc, 2)
+        mskjurosperc.Text = FormatNumber(vConta.jurosperc, 2)
+        mskdesconto.Text = FormatNumber(vConta.desconto, 2)
+        mskmulta.Text = FormatNumber(vConta.multa, 2)
+        mskjuros.Text = FormatNumber(vConta.juros, 2)
+        mskvalorpago.Text = FormatNumber(vConta.valorpago, 2)
+        mskdatapgamento.Value = IIf(vConta.datapgamento.Year > 1, vConta.datapgamento, Date.Today)
+        If vConta.tipobaixa >= 0 And vConta.tipobaixa < cbotipobaixa.Items.Count Then cbotipobaixa.SelectedIndex = vConta.tipobaixa
+        If vConta.formapagamento >= 0 And vConta.formapagamento < cboformapagamento.Items.Count Then cboformapagamento.SelectedIndex = vConta.formapagamento
+        txtbanco.Text = vConta.banco
+        txtnumcheque.Text = vConta.numcheque
+        lblMontante.Text = FormatNumber(IIf(vConta.montante > 0, vConta.montante, vConta.valor), 2)
 
         ParaAlterar(GroupBox2)
         cmdPgto.Enabled = True
@@ -53,7 +80,34 @@ Partial Public Class frmContasAPagar
         vConta.operacao = "0"
         vConta.idpessoa = lblcodfornecedor.Text
         vConta.idcontabil = Val(lblIdContabil.Text)
-        PassaCamposConta(Me, vConta)
+        vConta.idbanco = Val(lblidbanco.Text)
+        vConta.idpostodecoleta = Val(lblidpostodecoleta.Text)
+        vConta.tipodoc = IIf(cbotipodoc.SelectedIndex < 0, 0, cbotipodoc.SelectedIndex)
+        vConta.numerodoc = txtnumerodoc.Text
+        vConta.datadoc = mskdatadoc.Value.Date
+        vConta.vencimento = mskvencimento.Value.Date
+        vConta.referencia = mskreferencia.Text
+        vConta.parcela = Val(mskparcela.Text)
+        vConta.historico = txthistorico.Text
+        vConta.nossonumero = txtnossonumero.Text
+        vConta.formacobranca = IIf(cboformacobranca.SelectedIndex < 0, 0, cboformacobranca.SelectedIndex)
+        vConta.valor = CDec(mskvalor.Text)
+        vConta.descontoperc = Val(FormatoDecimalSql(mskdescontoperc.Text))
+        vConta.multaperc = Val(FormatoDecimalSql(mskmultaperc.Text))
+        vConta.jurosperc = Val(FormatoDecimalSql(mskjurosperc.Text))
+        If GroupBox3.Visible Then
+            vConta.desconto = Val(FormatoDecimalSql(mskdesconto.Text))
+            vConta.multa = Val(FormatoDecimalSql(mskmulta.Text))
+            vConta.juros = Val(FormatoDecimalSql(mskjuros.Text))
+            vConta.valorpago = Val(FormatoDecimalSql(mskvalorpago.Text))
+            vConta.datapgamento = mskdatapgamento.Value.Date
+            vConta.tipobaixa = cbotipobaixa.SelectedIndex
+            vConta.formapagamento = IIf(cboformapagamento.SelectedIndex < 0, 0, cboformapagamento.SelectedIndex)
+            vConta.idespecie = Val(lblIdespecie.Text)
+            vConta.especie = Mid(cboespecie.Text, 1, 2)
+            vConta.banco = txtbanco.Text
+            vConta.numcheque = txtnumcheque.Text
+        End If
         Return ""
     End Function
 
