@@ -95,20 +95,17 @@ Public Class Parte4Tests
         pTela.GetType.GetMethod(pMetodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pTela, {Nothing, If(e, EventArgs.Empty)})
     End Sub
 
-    ''' <summary>A instância padrão de uma tela (My.Forms), a que o programa usa ao abrir uma tela pelo nome.</summary>
-    Private Shared Function Padrao(ByVal pNome As String) As PropertyInfo
-        Dim vForms As PropertyInfo = GetType(frmPedidos).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static)
-        Return vForms.PropertyType.GetProperty(pNome)
-    End Function
+    Private Shared ReadOnly vForms As PropertyInfo = GetType(frmPedidos).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static)
 
-    Private Shared Function Forms() As Object
-        Return GetType(frmPedidos).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+    ''' <summary>A instância padrão de uma tela (My.Forms), a que o programa usa ao chamar a tela pelo nome.</summary>
+    Private Shared Function Padrao(ByVal pNome As String) As Form
+        Return vForms.PropertyType.GetProperty(pNome).GetValue(vForms.GetValue(Nothing))
     End Function
 
     ''' <summary>Descarta as instâncias padrão que o teste abriu, para o próximo começar do zero.</summary>
     Private Shared Sub Descarta(ByVal ParamArray pNomes() As String)
         For Each n As String In pNomes
-            Padrao(n).SetValue(Forms(), Nothing)
+            vForms.PropertyType.GetProperty(n).SetValue(vForms.GetValue(Nothing), Nothing)
         Next
     End Sub
 
@@ -393,7 +390,7 @@ Public Class Parte4Tests
     <Fact>
     Public Sub PacienteGravadoComFotoDaCameraESemNomeRecusado()
         ' A tela da câmera devolve a foto à instância padrão de frmClientes, a que o programa abre.
-        Dim f As frmClientes = Padrao("frmClientes").GetValue(Forms())
+        Dim f As frmClientes = Padrao("frmClientes")
         Try
             Using msg As New Mensagens
                 f.Show()
