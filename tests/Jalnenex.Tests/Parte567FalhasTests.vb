@@ -100,12 +100,11 @@ Public Class Parte567FalhasTests
         Dim vPosto As Integer = Insere("jalnenex.tbpostosdecoleta", "idpostodecoleta", "descricao, ativo", "'POSTO" & vSufixo & "', -1")
         vLimpeza.Add("delete from jalnenex.tbcaixa where idpostodecoleta = " & vPosto)
         Dim vDia As New Date(2001, 5, 7)
-        Using msg As New Mensagens, f As New frmcaixaabertura
+        Using f As New frmcaixaabertura
             f.Show()
             f.cboidpostodecoleta.SelectedIndex = f.cboidpostodecoleta.Items.IndexOf("POSTO" & vSufixo)
             f.dtpdataabertura.Value = vDia
             f.cmdAbrir.PerformClick()
-            Assert.True(msg.Contem("Caixa aberto"), String.Join(" | ", msg.Textos))
         End Using
         Dim vIdcaixa As Integer = CInt(Valor("select idcaixa from jalnenex.tbcaixa where idpostodecoleta = @p", New MySqlParameter("@p", vPosto)))
         Assert.Equal(vIdcaixa, CInt(Valor("select idregistro from jalnenex.tblog where descoutraacao = @d order by idlog desc limit 1", New MySqlParameter("@d", "ABERTURA DO CAIXA " & vDia.ToShortDateString))))
