@@ -249,7 +249,7 @@ Public Class frmImpPedidosR
 
         vTitulo = ""
         Dim vCriterioImp As String = ""
-        vTitulo = Mid(cboGrafico.Text, 6, 50)
+        vTitulo = Mid(cboRelatorio.Text, 6, 50)
         vCriterioImp = "Posto: " & cboidpostodecoleta.Text & " Convênio: " & cboidconvenio.Text & " Status: " & vEscolha & " Período: " & mskdata1.Text & " à " & mskdata2.Text & " " & IIf(cboidrequisitante.Text <> "TODOS", " Req.: " & Mid(cboidrequisitante.Text, 1, 20), "") & IIf(cboidinstituicao.Text <> "TODAS", " Inst.: " & Mid(cboidinstituicao.Text, 1, 20), "")
 
         Dim vListaExames As String = ""

@@ -176,6 +176,29 @@ Public Class Parte567FalhasTests
         Assert.Equal(CInt(Valor("select idexamesapoio from jalnenex.tbexamesapoio where codigoapoio = @c", New MySqlParameter("@c", "AP" & vSufixo))), vId)
     End Sub
 
+    ' ---------------------------------------------------------------- Parte 5: relatório de pedidos
+
+    <Fact>
+    Public Sub RelatorioDePedidosLevaOTituloDoRelatorioEscolhido()
+        Dim vTitulo As String = Nothing
+        Using msg As New Mensagens, relogio As New Timer With {.Interval = 50}, f As New frmImpPedidosR
+            ' Fecha a janela de impressão (modal) guardando o título que ela recebeu.
+            AddHandler relogio.Tick, Sub()
+                                         For Each j As Form In Application.OpenForms.Cast(Of Form).ToList
+                                             If TypeOf j Is frmImp AndAlso j.Visible Then
+                                                 vTitulo = CType(j, frmImp).lbltitulo.Text
+                                                 j.Close()
+                                             End If
+                                         Next
+                                     End Sub
+            relogio.Start()
+            f.Show()
+            f.cboRelatorio.SelectedIndex = 3
+            f.cmdImprimir.PerformClick()
+        End Using
+        Assert.Equal("Relação de Exames por Período", vTitulo)
+    End Sub
+
     ' ---------------------------------------------------------------- Parte 5: parciais de cultura enviadas ao Jalnenex Monitor
 
     <Fact>
