@@ -33,14 +33,17 @@ Partial Public Class frmParametros
 
             Case 5
                 Me.TabControl1.SelectedTab = Me.TabPage3
+                Me.TabControl3.SelectedTab = Me.TabPage7
                 Me.TabControl4.SelectedTab = Me.TabPage10
 
             Case 6
                 Me.TabControl1.SelectedTab = Me.TabPage3
+                Me.TabControl3.SelectedTab = Me.TabPage7
                 Me.TabControl4.SelectedTab = Me.TabPage11
 
             Case 7
                 Me.TabControl1.SelectedTab = Me.TabPage3
+                Me.TabControl3.SelectedTab = Me.TabPage7
                 Me.TabControl4.SelectedTab = Me.TabPage12
 
             Case 8
