@@ -387,7 +387,7 @@ Partial Module modJalnenex
         Public Shared Function ObtemEnderecoIP() As String
             Dim vEnderecoIP As String = Nothing
 
-            Dim vListaEnderecos As Net.IPAddress() = System.Net.Dns.GetHostAddresses(vIPServer)
+            Dim vListaEnderecos As Net.IPAddress() = System.Net.Dns.GetHostAddresses(System.Net.Dns.GetHostName)
             vEnderecoIP = "127.0.0.1"
             If vListaEnderecos.Length > 0 Then
                 For Each vEndereco As Net.IPAddress In vListaEnderecos

@@ -26,4 +26,22 @@ Public Class Parte1FalhasTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LogDeAcessoGravaOIPDaEstacaoENaoODoServidor()
+        ' Um servidor de dados que não é esta estação.
+        Dim vServidor As String = vIPServer
+        vIPServer = "127.0.0.2"
+        Try
+            gravaLog("admin", "ADMINISTRADOR", "frmTesteFA", "Teste", 1, "", 0, Nothing, Nothing, "tbteste", 1)
+        Finally
+            vIPServer = vServidor
+        End Try
+        Dim cDados As New clsDados
+        Dim vEstacao As String = CStr(cDados.RetornarDataSet("select estacao from tblog where formulario = 'frmTesteFA' order by idlog desc limit 1").Tables(0).Rows(0)(0))
+        cDados.ExecutarComando("delete from tblog where formulario = 'frmTesteFA'")
+        Dim vPrefixo As String = Net.Dns.GetHostName & " IP: "
+        Assert.StartsWith(vPrefixo, vEstacao)
+        Assert.Contains(vEstacao.Substring(vPrefixo.Length), Net.Dns.GetHostAddresses(Net.Dns.GetHostName).Select(Function(a) a.ToString))
+    End Sub
+
 End Class
