@@ -100,7 +100,7 @@ Public Class Parte567FalhasTests
         Dim vPosto As Integer = Insere("jalnenex.tbpostosdecoleta", "idpostodecoleta", "descricao, ativo", "'POSTO" & vSufixo & "', -1")
         vLimpeza.Add("delete from jalnenex.tbcaixa where idpostodecoleta = " & vPosto)
         Dim vDia As New Date(2001, 5, 7)
-        Using f As New frmcaixaabertura
+        Using msg As New Mensagens, f As New frmcaixaabertura
             f.Show()
             f.cboidpostodecoleta.SelectedIndex = f.cboidpostodecoleta.Items.IndexOf("POSTO" & vSufixo)
             f.dtpdataabertura.Value = vDia
@@ -223,10 +223,11 @@ Public Class Parte567FalhasTests
         ' A pasta temporária que o programa lê do ambiente (TEMP), como no Windows.
         If Environ("TEMP") = "" Then Environment.SetEnvironmentVariable("TEMP", IO.Path.GetTempPath)
         Using msg As New Mensagens, dono As New Form With {.Name = "frmResultados"}, f As New frmImpLaudos
-            dono.Show()
+            ' O passo de impressão do leiaute, como o Load da tela o chama, com a tela de resultados por dona.
+            f.Owner = dono
             f.lblidpedido.Text = CStr(vPedido)
             f.chkSomenteParciais.Checked = True
-            f.Show(dono)
+            GetType(frmImpLaudos).GetMethod("ImprimeLeiaute", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {True})
         End Using
         Dim vProtocolo As Object = Valor("select idprotocolo from jalnenexmonitor.tbprotocolo where os = @os", New MySqlParameter("@os", CStr(vPedido)))
         Assert.NotNull(vProtocolo)
