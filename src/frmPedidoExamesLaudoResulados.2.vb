@@ -116,9 +116,8 @@ Partial Public Class frmPedidoExamesLaudoResulados
                             Exit Sub
                         End Try
 
-                        ' The new record's id is taken as BuscarCod minus one; if BuscarCod
-                        ' returns 42, the label gets 41.
-                        lblidpedidoexamelaudoresultado.Text = CStr(cPedidosexameslauosresultados.BuscarCod - 1)
+                        ' BuscarCod returns the id of the last record, the one just saved.
+                        lblidpedidoexamelaudoresultado.Text = CStr(cPedidosexameslauosresultados.BuscarCod)
                         txtresultadofolha.Text = dsExameslaudospropriedades.Tables(0).Rows(0)("resultadofolha")
                         txtresultadofolha.Text = txtresultadofolha.Text.Trim
                         ' Rtf is set after Text, so the formatted template replaces the plain text

@@ -1,0 +1,80 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports MySql.Data.MySqlClient
+
+''' <summary>
+''' Parte 4, falhas consertadas: cada teste passa pelo código do programa no ponto em que ele dava o resultado errado.
+''' Os registros do teste levam um sufixo único e são apagados ao fim.
+''' </summary>
+<Collection("Banco")>
+Public Class Parte4FalhasTests
+    Implements IDisposable
+
+    Private ReadOnly cDados As New clsDados
+    Private ReadOnly vSufixo As String = " F4" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper
+    Private ReadOnly vLaudos As New List(Of Integer)
+
+    Public Sub New(banco As BancoDeTeste)
+        vAdmin = "3"
+        vUsuario = "admin"
+        vOperador = "ADMINISTRADOR"
+        varCodUsuario = 1
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each l As Integer In vLaudos
+            cDados.ExecutarComando("delete from tbpedidosexameslaudosresultados where idpedidoexamelaudo = @l", New MySqlParameter("@l", l))
+            cDados.ExecutarComando("delete from tbpedidosexameslaudos where idpedidoexamelaudo = @l", New MySqlParameter("@l", l))
+        Next
+        cDados.ExecutarComando("delete p from tbexameslaudospropriedades p join tbexameslaudos l on l.idexamelaudo = p.idexamelaudo where l.descricao like @s", New MySqlParameter("@s", "%" & vSufixo))
+        cDados.ExecutarComando("delete from tbexameslaudos where descricao like @s", New MySqlParameter("@s", "%" & vSufixo))
+    End Sub
+
+    Private Function Valor(ByVal pSql As String, ByVal ParamArray p() As MySqlParameter) As Object
+        Dim ds As DataSet = cDados.RetornarDataSet(pSql, p)
+        If ds.Tables(0).Rows.Count = 0 Then Return Nothing
+        Return ds.Tables(0).Rows(0)(0)
+    End Function
+
+    Private Function NovoLaudo(ByVal pIdExameLaudo As Integer) As Integer
+        Dim vId As Integer = CInt(Valor("insert into tbpedidosexameslaudos (idpedidoexame, idexamelaudo, selecionado) values (0, @l, 0); select last_insert_id()", New MySqlParameter("@l", pIdExameLaudo)))
+        vLaudos.Add(vId)
+        Return vId
+    End Function
+
+    Private Shared Sub Evento(ByVal pTela As Form, ByVal pMetodo As String)
+        pTela.GetType.GetMethod(pMetodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pTela, {Nothing, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Leiaute tipo folha: ao abrir a digitação, a tela cria o resultado a partir do modelo e guarda o id dele; o texto
+    ''' digitado e gravado vai para esse resultado, e não para o resultado anterior da tabela (de outro pedido).
+    ''' </summary>
+    <Fact>
+    Public Sub FolhaDigitadaGravaNoResultadoCriadoParaOLaudo()
+        Dim vLeiaute As Integer = CInt(Valor("insert into tbexameslaudos (descricao, ativo) values (@d, -1); select last_insert_id()", New MySqlParameter("@d", "FOLHA" & vSufixo)))
+        Dim vPropriedade As Integer = CInt(Valor("insert into tbexameslaudospropriedades (idexamelaudo, descricao, tipo, tipodado, imprimir, editar, obrigatorio, usaformula, resultadofolha, resultadofolhartf) values (@l, @d, 1, 1, 1, 1, 0, 0, 'MODELO', '{£rtf1 MODELO}'); select last_insert_id()",
+            New MySqlParameter("@l", vLeiaute), New MySqlParameter("@d", "TEXTO" & vSufixo)))
+        ' O resultado anterior na tabela, de outro laudo.
+        Dim vOutroLaudo As Integer = NovoLaudo(vLeiaute)
+        Dim vAnterior As Integer = CInt(Valor("insert into tbpedidosexameslaudosresultados (idpedidoexamelaudo, idexamelaudopropriedade, resultadotextogrande) values (@l, @p, 'OUTRO PEDIDO'); select last_insert_id()",
+            New MySqlParameter("@l", vOutroLaudo), New MySqlParameter("@p", vPropriedade)))
+        Dim vLaudo As Integer = NovoLaudo(vLeiaute)
+
+        Using msg As New Mensagens, f As New frmPedidoExamesLaudoResulados
+            f.lblidpedidoexamelaudo.Text = CStr(vLaudo)
+            f.lblidexamelaudo.Text = CStr(vLeiaute)
+            f.Show()
+            Dim vCriado As Integer = CInt(Valor("select idpedidoexamelaudoresultado from tbpedidosexameslaudosresultados where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo)))
+            Assert.True(vCriado > vAnterior)
+            Assert.Equal(CStr(vCriado), f.lblidpedidoexamelaudoresultado.Text)
+
+            f.txtresultadofolha.Text = "LAUDO DIGITADO"
+            Evento(f, "btnGravar_Click")
+            Assert.Equal("LAUDO DIGITADO", Valor("select resultadotextogrande from tbpedidosexameslaudosresultados where idpedidoexamelaudoresultado = @id", New MySqlParameter("@id", vCriado)).ToString.Trim)
+            Assert.Equal("OUTRO PEDIDO", Valor("select resultadotextogrande from tbpedidosexameslaudosresultados where idpedidoexamelaudoresultado = @id", New MySqlParameter("@id", vAnterior)).ToString)
+            Assert.False(msg.Contem("Erro"), String.Join(" | ", msg.Textos))
+        End Using
+    End Sub
+
+End Class
