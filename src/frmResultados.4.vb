@@ -297,8 +297,9 @@ Partial Public Class frmResultados
         criticaSelecao("Internet")
 
         If PodeAcessar("IMPRESSAO") Then
+            ' Only the partials button sends the partial results alone; the row's own mark is put back after.
             Dim vSomenteParciais As Boolean = chkSomenteParciais.Checked
-            chkSomenteParciais.Checked = False
+            chkSomenteParciais.Checked = sender Is btnInternetParciais
             frmImpLaudos.Owner = Me
             frmImpLaudos.chkInternet.Checked = True
             frmImpLaudos.chkArquivar.Checked = False

@@ -77,4 +77,46 @@ Public Class Parte4FalhasTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Envio para a internet pela tela de resultados: o botão Parciais passa "somente parciais" à tela que gera e envia
+    ''' os laudos; o botão Internet envia os laudos inteiros mesmo com a linha atual marcada como tendo parcial. A marca da
+    ''' tela volta ao que era depois do envio.
+    ''' </summary>
+    <Fact>
+    Public Sub InternetParciaisPassaSomenteParciaisEInternetNao()
+        Dim vCliente As Integer = CInt(Valor("insert into tbclientes (nome, sexo, vet, senhaweb) values (@d, 1, 0, 'x'); select last_insert_id()", New MySqlParameter("@d", "PACIENTE" & vSufixo)))
+        Dim vPedido As Integer = CInt(Valor("insert into tbpedidos (idcliente, data, idusuario, qtdexames) values (@c, curdate(), 1, 0); select last_insert_id()", New MySqlParameter("@c", vCliente)))
+        vDriverPdf = "Microsoft Print to PDF"
+        vftpserver = If(vftpserver, "")
+        vusuarioftp = If(vusuarioftp, "")
+        Dim vForms As Object = GetType(frmResultados).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim vImp As Form = CType(vForms.GetType.GetProperty("frmImpLaudos").GetValue(vForms), Form)
+        Dim vPassado As New List(Of Boolean)
+        AddHandler vImp.HandleCreated, Sub() vPassado.Add(CType(vImp.Controls.Find("chkSomenteParciais", True)(0), CheckBox).Checked)
+        Try
+            Using msg As New Mensagens, f As New frmResultados With {.Tag = "CONFERENCIA"}
+                f.Show()
+                ' Como o usuário: digita o código do pedido e sai do campo.
+                f.txtCodigo.Focus()
+                f.txtCodigo.Text = CStr(vPedido)
+                f.ActiveControl = f.Dgv2
+                f.lblidpedidoexame.Text = "0"
+                Assert.Equal(CStr(vCliente), f.lblidcliente.Text)
+                ' O botão aparece na linha que tem parcial (mostraItem).
+                f.btnInternetParciais.Visible = True
+                f.btnInternetParciais.PerformClick()
+                ' A linha clicada tem parcial (mostraItem marca a caixa); o envio comum não é só de parciais.
+                f.chkSomenteParciais.Checked = True
+                Evento(f, "btnInternet_Click")
+                Assert.True(f.chkSomenteParciais.Checked)
+                Assert.Equal({True, False}, vPassado.ToArray)
+            End Using
+        Finally
+            vForms.GetType.GetProperty("frmImpLaudos").SetValue(vForms, Nothing)
+            cDados.ExecutarComando("delete from tbpedidos where idpedido = @p", New MySqlParameter("@p", vPedido))
+            cDados.ExecutarComando("delete from tbclientes where idcliente = @c", New MySqlParameter("@c", vCliente))
+            cDados.ExecutarComando("delete from jalnenexweb.tbclientes where idcliente = @c", New MySqlParameter("@c", vCliente))
+        End Try
+    End Sub
+
 End Class
