@@ -86,7 +86,7 @@ Partial Public Class frmResultados
     ''' </summary>
     Private Sub enviaLaudos(pArquivar As Boolean, pEmail As Boolean)
         If Not IsNumeric(txtCodigo.Text) Then Exit Sub
-        criticaSelecao(IIf(pEmail, "Envio por e-mail", "Arquivamento"))
+        criticaSelecao(IIf(pEmail, "Email", "Arquivamento"))
         If Not PodeAcessar("IMPRESSAO") Then
             MsgBox("Desculpe, Você não tem acesso a essa opção", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
             Exit Sub

@@ -46,6 +46,14 @@ Public Class Parte4FalhasTests
         pTela.GetType.GetMethod(pMetodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pTela, {Nothing, EventArgs.Empty})
     End Sub
 
+    ''' <summary>Como o usuário: digita o código do pedido na tela de resultados e sai do campo.</summary>
+    Private Shared Sub CarregaPedido(ByVal f As frmResultados, ByVal pPedido As Integer)
+        Application.DoEvents()
+        f.ActiveControl = f.Dgv2
+        f.txtCodigo.Text = CStr(pPedido)
+        Evento(f, "txtCodigo_LostFocus")
+    End Sub
+
     ''' <summary>
     ''' Leiaute tipo folha: ao abrir a digitação, a tela cria o resultado a partir do modelo e guarda o id dele; o texto
     ''' digitado e gravado vai para esse resultado, e não para o resultado anterior da tabela (de outro pedido).
@@ -96,10 +104,7 @@ Public Class Parte4FalhasTests
         Try
             Using msg As New Mensagens, f As New frmResultados With {.Tag = "CONFERENCIA"}
                 f.Show()
-                ' Como o usuário: digita o código do pedido e sai do campo.
-                f.txtCodigo.Focus()
-                f.txtCodigo.Text = CStr(vPedido)
-                f.ActiveControl = f.Dgv2
+                CarregaPedido(f, vPedido)
                 f.lblidpedidoexame.Text = "0"
                 Assert.Equal(CStr(vCliente), f.lblidcliente.Text)
                 ' O botão aparece na linha que tem parcial (mostraItem).
@@ -116,6 +121,51 @@ Public Class Parte4FalhasTests
             cDados.ExecutarComando("delete from tbpedidos where idpedido = @p", New MySqlParameter("@p", vPedido))
             cDados.ExecutarComando("delete from tbclientes where idcliente = @c", New MySqlParameter("@c", vCliente))
             cDados.ExecutarComando("delete from jalnenexweb.tbclientes where idcliente = @c", New MySqlParameter("@c", vCliente))
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Envio por e-mail pela tela de resultados: um exame marcado e ainda não liberado passa pela crítica do e-mail, que
+    ''' pergunta se envia mesmo assim; respondido Não, o exame sai da seleção.
+    ''' </summary>
+    <Fact>
+    Public Sub EmailDeExameNaoLiberadoPedeConfirmacao()
+        Dim p As Func(Of String, Object, MySqlParameter) = Function(n, v) New MySqlParameter(n, v)
+        Dim vMaterial As Integer = CInt(Valor("insert into tbmateriais (descricao) values (@d); select last_insert_id()", p("@d", "SANGUE" & vSufixo)))
+        Dim vExame As Integer = CInt(Valor("insert into tbexames (descricao, ativo, idmaterial, permiteliberacaoeletronica) values (@d, -1, @m, 0); select last_insert_id()", p("@d", "EXAME" & vSufixo), p("@m", vMaterial)))
+        Dim vLeiaute As Integer = CInt(Valor("insert into tbexameslaudos (descricao, idexame, idmaterial, ativo) values (@d, @e, @m, -1); select last_insert_id()", p("@d", "LEIAUTE" & vSufixo), p("@e", vExame), p("@m", vMaterial)))
+        Dim vTabela As Integer = CInt(Valor("insert into tbtabeladeprecos (descricao) values (@d); select last_insert_id()", p("@d", "TABELA" & vSufixo)))
+        Dim vConvenio As Integer = CInt(Valor("insert into tbconvenios (nome, idtabeladeprecos, tipovalor) values (@d, @t, 0); select last_insert_id()", p("@d", "CONVENIO" & vSufixo), p("@t", vTabela)))
+        Dim vPreco As Integer = CInt(Valor("insert into tbexamepreco (idexame, idtabeladeprecos, valorreal, qtdch) values (@e, @t, 40, 100); select last_insert_id()", p("@e", vExame), p("@t", vTabela)))
+        Dim vCliente As Integer = CInt(Valor("insert into tbclientes (nome, sexo, vet, senhaweb) values (@d, 1, 0, 'x'); select last_insert_id()", p("@d", "PACIENTE" & vSufixo)))
+        Dim vPedido As Integer = CInt(Valor("insert into tbpedidos (idcliente, idconvenio, data, idusuario, qtdexames) values (@c, @cv, curdate(), 1, 1); select last_insert_id()", p("@c", vCliente), p("@cv", vConvenio)))
+        Dim vItem As Integer = CInt(Valor("insert into tbpedidosexames (idpedido, idexame, idmaterial, datacoleta, materialpendente, valoracobrar, valorreal, qtdch, percentualpagoconvenio, enviaremail, senhaautorizacaoconvenio) values (@p, @e, @m, curdate(), 0, 40, 40, 100, 0, -1, ''); select last_insert_id()", p("@p", vPedido), p("@e", vExame), p("@m", vMaterial)))
+        Dim vLaudo As Integer = CInt(Valor("insert into tbpedidosexameslaudos (idpedidoexame, idexamelaudo, datadigitacao, selecionado) values (@i, @l, curdate(), 1); select last_insert_id()", p("@i", vItem), p("@l", vLeiaute)))
+        vLaudos.Add(vLaudo)
+        ' Como os parâmetros lidos no login.
+        If vNumMaxExamesExibir = 0 Then vNumMaxExamesExibir = 100
+        vftpserver = If(vftpserver, "")
+        vusuarioftp = If(vusuarioftp, "")
+        Dim vForms As Object = GetType(frmResultados).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Try
+            Using msg As New Mensagens With {.Resposta = DialogResult.No}, f As New frmResultados With {.Tag = "CONFERENCIA"}
+                f.Show()
+                CarregaPedido(f, vPedido)
+                Assert.True(f.Dgv2.RowCount = 1, String.Join(" | ", msg.Textos))
+                f.Dgv2.Rows(0).Cells("selecao").Value = True
+                Evento(f, "btmEmail_Click")
+                Assert.True(msg.Contem("não foi liberado"), String.Join(" | ", msg.Textos))
+                Assert.Equal(0, CInt(Valor("select selecionado from tbpedidosexameslaudos where idpedidoexamelaudo = @l", p("@l", vLaudo))))
+            End Using
+        Finally
+            vForms.GetType.GetProperty("frmImpLaudos").SetValue(vForms, Nothing)
+            cDados.ExecutarComando("delete from tbpedidosexames where idpedido = @p", p("@p", vPedido))
+            cDados.ExecutarComando("delete from tbpedidos where idpedido = @p", p("@p", vPedido))
+            cDados.ExecutarComando("delete from tbclientes where idcliente = @c", p("@c", vCliente))
+            cDados.ExecutarComando("delete from tbexamepreco where idexamepreco = @x", p("@x", vPreco))
+            For Each t As String In {"tbexames", "tbmateriais", "tbtabeladeprecos", "tbconvenios"}
+                cDados.ExecutarComando("delete from " & t & " where " & If(t = "tbconvenios", "nome", "descricao") & " like @s", p("@s", "%" & vSufixo))
+            Next
         End Try
     End Sub
 
