@@ -92,13 +92,13 @@ Public Class Parte4FalhasTests
     ''' </summary>
     <Fact>
     Public Sub InternetParciaisPassaSomenteParciaisEInternetNao()
+        Dim vForms As Object = GetType(frmResultados).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim vImp As Form = CType(vForms.GetType.GetProperty("frmImpLaudos").GetValue(vForms), Form)
         Dim vCliente As Integer = CInt(Valor("insert into tbclientes (nome, sexo, vet, senhaweb) values (@d, 1, 0, 'x'); select last_insert_id()", New MySqlParameter("@d", "PACIENTE" & vSufixo)))
         Dim vPedido As Integer = CInt(Valor("insert into tbpedidos (idcliente, data, idusuario, qtdexames) values (@c, curdate(), 1, 0); select last_insert_id()", New MySqlParameter("@c", vCliente)))
         vDriverPdf = "Microsoft Print to PDF"
         vftpserver = If(vftpserver, "")
         vusuarioftp = If(vusuarioftp, "")
-        Dim vForms As Object = GetType(frmResultados).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Dim vImp As Form = CType(vForms.GetType.GetProperty("frmImpLaudos").GetValue(vForms), Form)
         Dim vPassado As New List(Of Boolean)
         AddHandler vImp.HandleCreated, Sub() vPassado.Add(CType(vImp.Controls.Find("chkSomenteParciais", True)(0), CheckBox).Checked)
         Try
