@@ -96,6 +96,7 @@ Partial Public Class frmResultados
         frmImpLaudos.chkArquivar.Checked = pArquivar
         frmImpLaudos.chkEmail.Checked = pEmail
         frmImpLaudos.lblidcliente.Text = lblcliente.Text
+        frmImpLaudos.lblemail.Text = lblemail.Text
         frmImpLaudos.lblidrequisitante.Text = lblidrequisitante.Text
         frmImpLaudos.lblidpedidoexamelaudo.Text = lblidpedidoexamelaudo.Text
         frmImpLaudos.lblidexamelaudo.Text = lblidexamelaudo.Text
