@@ -207,7 +207,7 @@ Public Class ForaTests
         vLivre.Stop()
         ' O servidor guarda cada mensagem recebida na pasta vCaixa.
         Dim servidor As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & vPorta & " -c aiosmtpd.handlers.Mailbox " & vCaixa) With {.UseShellExecute = False})
-        Dim vCampos As String() = {"smtpserver", "portasmtp", "usarssl", "email", "senhaemail", "driverpdf", "metodoarmazenamento", "pastaexportacao"}
+        Dim vCampos As String() = {"smtpserver", "portasmtp", "usarssl", "email", "senhaemail"}
         Dim vParametros As DataRow = cDados.RetornarDataSet("select " & String.Join(", ", vCampos) & " from jalnenex.tbparametros where idparametro = 1").Tables(0).Rows(0)
         Dim vPedido, vLaudo As Integer
         Try
@@ -222,10 +222,13 @@ Public Class ForaTests
             Dim vPedidoExame As Integer = Insere("tbpedidosexames", "idpedidoexame", "idpedido, idexame, idmaterial, datacoleta, horariocoleta", vPedido & ", " & vExame & ", " & vMaterial & ", curdate(), '07:30'")
             Dim vPel As Integer = Insere("tbpedidosexameslaudos", "idpedidoexamelaudo", "idpedidoexame, idexamelaudo, datadigitacao, dataliberacao, statusenviointernet", vPedidoExame & ", " & vLaudo & ", curdate(), curdate(), 0")
             vLimpeza.Insert(0, "delete from jalnenexweb.tbpedidosexameslaudospdf where idpedidoexamelaudo = " & vPel)
-            ' O servidor SMTP desta máquina, a impressora de arquivos (PDF) e a base web para os resultados, lidos como ao entrar.
-            cDados.ExecutarComando("update jalnenex.tbparametros set smtpserver = '127.0.0.1', portasmtp = @porta, usarssl = 0, email = 'laboratorio@example.org', senhaemail = 'senha', " &
-                "driverpdf = 'PDF', metodoarmazenamento = 1, pastaexportacao = @pasta where idparametro = 1", New MySqlParameter("@porta", CStr(vPorta)), New MySqlParameter("@pasta", IO.Path.GetTempPath))
-            carregaparametros()
+            cDados.ExecutarComando("update jalnenex.tbparametros set smtpserver = '127.0.0.1', portasmtp = @porta, usarssl = 0, email = 'laboratorio@example.org', senhaemail = 'senha' where idparametro = 1",
+                New MySqlParameter("@porta", CStr(vPorta)))
+            ' O que o programa lê dos parâmetros ao entrar (aqui sem mudá-los no banco, que outros usam): a impressora de
+            ' arquivos (PDF), a base web para os resultados e a pasta de exportação.
+            vDriverPdf = "PDF"
+            vMetodoArmazenamento = 1
+            vPastaexportacao = IO.Path.GetTempPath
             If Environ("TEMP") = "" Then Environment.SetEnvironmentVariable("TEMP", IO.Path.GetTempPath)
             Dim vInicio As Date = Now
             Do Until ServidorOuve(vPorta) OrElse (Now - vInicio).TotalSeconds > 15
