@@ -20,7 +20,7 @@ Partial Public Class frmResultados
         Dim len As New clnPedidosexameslaudos
         ' Rows left unchecked are not touched or passed to MarcarSelecao.
         For i As Integer = 0 To Dgv2.RowCount - 1
-            If Dgv2.Rows(i).Cells("selecao").Value = True Then
+            If CBool(Dgv2.Rows(i).Cells("selecao").Value) Then
                 len.selecionado = 1
                 ' An unpaid guide applies to every action. Users allowed by
                 ' PodeOutro("frmResultados") may override it after confirming, and that override

@@ -13,6 +13,9 @@ Public Class Parte4FalhasTests
     Private ReadOnly cDados As New clsDados
     Private ReadOnly vSufixo As String = " F4" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper
     Private ReadOnly vLaudos As New List(Of Integer)
+    Private ReadOnly vPedidos As New List(Of Integer)
+    Private ReadOnly vPrecos As New List(Of Integer)
+    Private ReadOnly vClientes As New List(Of Integer)
 
     Public Sub New(banco As BancoDeTeste)
         vAdmin = "3"
@@ -25,6 +28,19 @@ Public Class Parte4FalhasTests
         For Each l As Integer In vLaudos
             cDados.ExecutarComando("delete from tbpedidosexameslaudosresultados where idpedidoexamelaudo = @l", New MySqlParameter("@l", l))
             cDados.ExecutarComando("delete from tbpedidosexameslaudos where idpedidoexamelaudo = @l", New MySqlParameter("@l", l))
+        Next
+        For Each i As Integer In vPedidos
+            cDados.ExecutarComando("delete from tbpedidosexames where idpedido = @p", New MySqlParameter("@p", i))
+            cDados.ExecutarComando("delete from tbpedidos where idpedido = @p", New MySqlParameter("@p", i))
+        Next
+        For Each i As Integer In vPrecos
+            cDados.ExecutarComando("delete from tbexamepreco where idexamepreco = @x", New MySqlParameter("@x", i))
+        Next
+        For Each i As Integer In vClientes
+            cDados.ExecutarComando("delete from tbclientes where idcliente = @c", New MySqlParameter("@c", i))
+        Next
+        For Each t As String In {"tbexames", "tbmateriais", "tbtabeladeprecos", "tbconvenios"}
+            cDados.ExecutarComando("delete from " & t & " where " & If(t = "tbconvenios", "nome", "descricao") & " like @s", New MySqlParameter("@s", "%" & vSufixo))
         Next
         cDados.ExecutarComando("delete p from tbexameslaudospropriedades p join tbexameslaudos l on l.idexamelaudo = p.idexamelaudo where l.descricao like @s", New MySqlParameter("@s", "%" & vSufixo))
         cDados.ExecutarComando("delete from tbexameslaudos where descricao like @s", New MySqlParameter("@s", "%" & vSufixo))
@@ -41,6 +57,32 @@ Public Class Parte4FalhasTests
         vLaudos.Add(vId)
         Return vId
     End Function
+
+    ''' <summary>
+    ''' Pedido de um paciente com um exame coletado e digitado (material, leiaute, convênio com tabela de preços), como os
+    ''' cadastros e a tela de pedidos o deixam; apagado no fim do teste.
+    ''' </summary>
+    Private Sub PedidoComExame(ByRef vPedido As Integer, ByRef vLaudo As Integer)
+        Dim p As Func(Of String, Object, MySqlParameter) = Function(n, v) New MySqlParameter(n, v)
+        Dim vMaterial As Integer = CInt(Valor("insert into tbmateriais (descricao) values (@d); select last_insert_id()", p("@d", "SANGUE" & vSufixo)))
+        Dim vExame As Integer = CInt(Valor("insert into tbexames (descricao, ativo, idmaterial, permiteliberacaoeletronica) values (@d, -1, @m, 0); select last_insert_id()", p("@d", "EXAME" & vSufixo), p("@m", vMaterial)))
+        Dim vLeiaute As Integer = CInt(Valor("insert into tbexameslaudos (descricao, idexame, idmaterial, ativo) values (@d, @e, @m, -1); select last_insert_id()", p("@d", "LEIAUTE" & vSufixo), p("@e", vExame), p("@m", vMaterial)))
+        Dim vTabela As Integer = CInt(Valor("insert into tbtabeladeprecos (descricao) values (@d); select last_insert_id()", p("@d", "TABELA" & vSufixo)))
+        Dim vConvenio As Integer = CInt(Valor("insert into tbconvenios (nome, idtabeladeprecos, tipovalor) values (@d, @t, 0); select last_insert_id()", p("@d", "CONVENIO" & vSufixo), p("@t", vTabela)))
+        Dim vPreco As Integer = CInt(Valor("insert into tbexamepreco (idexame, idtabeladeprecos, valorreal, qtdch) values (@e, @t, 40, 100); select last_insert_id()", p("@e", vExame), p("@t", vTabela)))
+        Dim vCliente As Integer = CInt(Valor("insert into tbclientes (nome, sexo, vet, senhaweb) values (@d, 1, 0, 'x'); select last_insert_id()", p("@d", "PACIENTE" & vSufixo)))
+        vPedido = CInt(Valor("insert into tbpedidos (idcliente, idconvenio, data, idusuario, qtdexames) values (@c, @cv, curdate(), 1, 1); select last_insert_id()", p("@c", vCliente), p("@cv", vConvenio)))
+        Dim vItem As Integer = CInt(Valor("insert into tbpedidosexames (idpedido, idexame, idmaterial, datacoleta, materialpendente, valoracobrar, valorreal, qtdch, percentualpagoconvenio, enviaremail, senhaautorizacaoconvenio) values (@p, @e, @m, curdate(), 0, 40, 40, 100, 0, -1, ''); select last_insert_id()", p("@p", vPedido), p("@e", vExame), p("@m", vMaterial)))
+        vLaudo = CInt(Valor("insert into tbpedidosexameslaudos (idpedidoexame, idexamelaudo, datadigitacao, selecionado) values (@i, @l, curdate(), 1); select last_insert_id()", p("@i", vItem), p("@l", vLeiaute)))
+        vLaudos.Add(vLaudo)
+        vPedidos.Add(vPedido)
+        vPrecos.Add(vPreco)
+        vClientes.Add(vCliente)
+        ' Como os parâmetros lidos no login.
+        If vNumMaxExamesExibir = 0 Then vNumMaxExamesExibir = 100
+        vftpserver = If(vftpserver, "")
+        vusuarioftp = If(vusuarioftp, "")
+    End Sub
 
     Private Shared Sub Evento(ByVal pTela As Form, ByVal pMetodo As String)
         pTela.GetType.GetMethod(pMetodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pTela, {Nothing, EventArgs.Empty})
@@ -131,21 +173,8 @@ Public Class Parte4FalhasTests
     <Fact>
     Public Sub EmailDeExameNaoLiberadoPedeConfirmacao()
         Dim p As Func(Of String, Object, MySqlParameter) = Function(n, v) New MySqlParameter(n, v)
-        Dim vMaterial As Integer = CInt(Valor("insert into tbmateriais (descricao) values (@d); select last_insert_id()", p("@d", "SANGUE" & vSufixo)))
-        Dim vExame As Integer = CInt(Valor("insert into tbexames (descricao, ativo, idmaterial, permiteliberacaoeletronica) values (@d, -1, @m, 0); select last_insert_id()", p("@d", "EXAME" & vSufixo), p("@m", vMaterial)))
-        Dim vLeiaute As Integer = CInt(Valor("insert into tbexameslaudos (descricao, idexame, idmaterial, ativo) values (@d, @e, @m, -1); select last_insert_id()", p("@d", "LEIAUTE" & vSufixo), p("@e", vExame), p("@m", vMaterial)))
-        Dim vTabela As Integer = CInt(Valor("insert into tbtabeladeprecos (descricao) values (@d); select last_insert_id()", p("@d", "TABELA" & vSufixo)))
-        Dim vConvenio As Integer = CInt(Valor("insert into tbconvenios (nome, idtabeladeprecos, tipovalor) values (@d, @t, 0); select last_insert_id()", p("@d", "CONVENIO" & vSufixo), p("@t", vTabela)))
-        Dim vPreco As Integer = CInt(Valor("insert into tbexamepreco (idexame, idtabeladeprecos, valorreal, qtdch) values (@e, @t, 40, 100); select last_insert_id()", p("@e", vExame), p("@t", vTabela)))
-        Dim vCliente As Integer = CInt(Valor("insert into tbclientes (nome, sexo, vet, senhaweb) values (@d, 1, 0, 'x'); select last_insert_id()", p("@d", "PACIENTE" & vSufixo)))
-        Dim vPedido As Integer = CInt(Valor("insert into tbpedidos (idcliente, idconvenio, data, idusuario, qtdexames) values (@c, @cv, curdate(), 1, 1); select last_insert_id()", p("@c", vCliente), p("@cv", vConvenio)))
-        Dim vItem As Integer = CInt(Valor("insert into tbpedidosexames (idpedido, idexame, idmaterial, datacoleta, materialpendente, valoracobrar, valorreal, qtdch, percentualpagoconvenio, enviaremail, senhaautorizacaoconvenio) values (@p, @e, @m, curdate(), 0, 40, 40, 100, 0, -1, ''); select last_insert_id()", p("@p", vPedido), p("@e", vExame), p("@m", vMaterial)))
-        Dim vLaudo As Integer = CInt(Valor("insert into tbpedidosexameslaudos (idpedidoexame, idexamelaudo, datadigitacao, selecionado) values (@i, @l, curdate(), 1); select last_insert_id()", p("@i", vItem), p("@l", vLeiaute)))
-        vLaudos.Add(vLaudo)
-        ' Como os parâmetros lidos no login.
-        If vNumMaxExamesExibir = 0 Then vNumMaxExamesExibir = 100
-        vftpserver = If(vftpserver, "")
-        vusuarioftp = If(vusuarioftp, "")
+        Dim vPedido, vLaudo As Integer
+        PedidoComExame(vPedido, vLaudo)
         Dim vForms As Object = GetType(frmResultados).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
         Try
             Using msg As New Mensagens With {.Resposta = DialogResult.No}, f As New frmResultados With {.Tag = "CONFERENCIA"}
@@ -159,13 +188,42 @@ Public Class Parte4FalhasTests
             End Using
         Finally
             vForms.GetType.GetProperty("frmImpLaudos").SetValue(vForms, Nothing)
-            cDados.ExecutarComando("delete from tbpedidosexames where idpedido = @p", p("@p", vPedido))
-            cDados.ExecutarComando("delete from tbpedidos where idpedido = @p", p("@p", vPedido))
-            cDados.ExecutarComando("delete from tbclientes where idcliente = @c", p("@c", vCliente))
-            cDados.ExecutarComando("delete from tbexamepreco where idexamepreco = @x", p("@x", vPreco))
-            For Each t As String In {"tbexames", "tbmateriais", "tbtabeladeprecos", "tbconvenios"}
-                cDados.ExecutarComando("delete from " & t & " where " & If(t = "tbconvenios", "nome", "descricao") & " like @s", p("@s", "%" & vSufixo))
-            Next
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Entrega depois de outra ação na tela de resultados: a crítica da ação anterior deixa o exame marcado (1) e a tela o
+    ''' mostra marcado; a entrega de um exame já entregue pergunta se entrega de novo, e respondido Não, ele sai da seleção.
+    ''' </summary>
+    <Fact>
+    Public Sub EntregaDeExameJaEntregueDepoisDeOutraAcaoPedeConfirmacao()
+        Dim vPedido, vLaudo As Integer
+        PedidoComExame(vPedido, vLaudo)
+        cDados.ExecutarComando("update tbpedidosexameslaudos set dataliberacao = curdate(), dataimpressao = curdate(), dataentrega = curdate() where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))
+        Dim vForms As Object = GetType(frmResultados).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Try
+            Using msg As New Mensagens, f As New frmResultados With {.Tag = "CONFERENCIA"}, vFecha As New Timer With {.Interval = 100}
+                ' A tela de entrega que abre no fim é fechada sem gravar.
+                AddHandler vFecha.Tick, Sub()
+                                            For Each d As Form In Application.OpenForms.OfType(Of frmEntregar).Where(Function(x) x.Visible).ToList
+                                                d.Close()
+                                            Next
+                                        End Sub
+                vFecha.Start()
+                f.Show()
+                CarregaPedido(f, vPedido)
+                ' Reimpressão: o usuário marca o exame; a crítica da impressão o deixa marcado e a tela recarrega.
+                f.Dgv2.Rows(0).Cells("selecao").Value = True
+                f.GetType.GetMethod("criticaSelecao", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {"Impressão"})
+                f.GetType.GetMethod("carregaGridExames", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+                Assert.Equal(1, CInt(Valor("select selecionado from tbpedidosexameslaudos where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))))
+                msg.Resposta = DialogResult.No
+                Evento(f, "btnEntregar_Click")
+                Assert.True(msg.Contem("já foi entregue anteriormente"), String.Join(" | ", msg.Textos))
+                Assert.Equal(0, CInt(Valor("select selecionado from tbpedidosexameslaudos where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))))
+            End Using
+        Finally
+            vForms.GetType.GetProperty("frmEntregar").SetValue(vForms, Nothing)
         End Try
     End Sub
 
