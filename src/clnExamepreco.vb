@@ -346,7 +346,7 @@ Public Class clnExamepreco
         Dim clnConvenio As New clnConvenios
         Dim dsconvenio As DataSet = clnConvenio.Pesquisar("idtabeladeprecos", "=", CStr(midtabeladeprecos), "System.Integer")
         For k = 0 To dsconvenio.Tables(0).Rows.Count - 1
-            Dim lIdExame As Integer = BuscarCod() - 1
+            Dim lIdExame As Integer = BuscarCod()
             criaTabelaDePrecosExameNovo(dsconvenio.Tables(0).Rows(k).Item("idconvenio"), lIdExame)
 
         Next

@@ -2,8 +2,8 @@ Partial Public Class clnExameslaudospropriedades
 
 #Region "Metodos Gerais"
     ''' <summary>
-    ''' Inserts one field's layout properties as a single row and returns a value derived from
-    ''' BuscarCod. Several string fields that are Nothing are set to "" on this object as a side
+    ''' Inserts one field's layout properties as a single row and returns its id (BuscarCod).
+    ''' Several string fields that are Nothing are set to "" on this object as a side
     ''' effect of saving.
     ''' </summary>
     Public Function Gravar() As Integer
@@ -330,10 +330,8 @@ Partial Public Class clnExameslaudospropriedades
         objCmd.ExecutarComando(strSQL.ToString)
 
         Dim resultOriginal As Integer
-        ' BuscarCod is only called after the insert has executed. The caller receives its result
-        ' minus one, so 42 from BuscarCod returns 41.
+        ' BuscarCod is only called after the insert has executed: it gives the new row's id.
         resultOriginal = BuscarCod()
-        resultOriginal = resultOriginal - 1
         Return resultOriginal
 
     End Function

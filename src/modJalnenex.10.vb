@@ -182,7 +182,7 @@ Partial Module modJalnenex
                                             clnun.descricao = mydr1.Item("unidade").ToString.ToUpper
                                             clnun.fracionado = 1
                                             clnun.Gravar()
-                                            vIdunidade = clnun.BuscarCod - 1
+                                            vIdunidade = clnun.BuscarCod
                                         Else
                                             vIdunidade = clnun.idunidade
                                         End If

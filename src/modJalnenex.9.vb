@@ -504,7 +504,7 @@ Partial Module modJalnenex
                                             clnunidades.descricao = Dr("UnidadeMedida").ToString.ToUpper
                                             clnunidades.fracionado = 1
                                             clnunidades.Gravar()
-                                            idunidade = clnunidades.BuscarCod - 1
+                                            idunidade = clnunidades.BuscarCod
                                         Else
                                             idunidade = clnunidades.idunidade
                                         End If
