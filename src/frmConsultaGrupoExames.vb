@@ -347,10 +347,10 @@ Public Class frmConsultaGrupoExames
                                 If strmensagem.ToString = "" Then
                                     objpedidosexames.enviaremail = 1
                                     objpedidosexames.Gravar()
-                                    ' The link row takes BuscarCod minus one as the id of the exam
+                                    ' The link row takes BuscarCod (the last id) as the id of the exam
                                     ' just written by Gravar, so nothing may be inserted between
                                     ' these two calls.
-                                    objpexameslaudos.idpedidoexame = (objpedidosexames.BuscarCod - 1)
+                                    objpexameslaudos.idpedidoexame = objpedidosexames.BuscarCod
                                     'Grava  EXAMESLAUDOS,quando Entrada multipla 
                                     objpexameslaudos.GravarBasico()
                                 End If

@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports MySql.Data.MySqlClient
 
 ''' <summary>Parte 3: falhas achadas nos cadastros de exames e leiautes, cada uma pelo código do programa.</summary>
@@ -36,7 +37,7 @@ Public Class Parte3FalhasTests
         Try
             Using msg As New Mensagens
                 If pApoio = "alvaro" Then CriarParametrosJalnenexAlvarof("FB3", vLaudo, 0) Else CriarParametrosJalnenexDBf("FB3", vLaudo, 0)
-                Assert.Empty(msg.Textos)
+                Assert.True(msg.Textos.Count = 0, String.Join(" | ", msg.Textos))
             End Using
             Dim pLaudo As New MySqlParameter("@l", vLaudo)
             Dim vParametro As Integer = CInt(Valor("select idexamelaudopropriedade from tbexameslaudospropriedades where idexamelaudo = @l and descricao = 'Glicemia FB3'", pLaudo))
@@ -80,5 +81,62 @@ Public Class Parte3FalhasTests
             cDados.ExecutarComando("delete from tbtabeladeprecos where idtabeladeprecos = @t", New MySqlParameter("@t", vTabela))
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Grupo de exames lançado no pedido aberto (frmConsultaGrupoExames): o leiaute fica ligado ao exame que o grupo
+    ''' acabou de incluir no pedido, não ao exame gravado antes dele.
+    ''' </summary>
+    <Fact>
+    Public Sub GrupoDeExamesNoPedidoLigaOLeiauteAoExameIncluido()
+        Dim vTabela As Integer = Novo("insert into tbtabeladeprecos (descricao) values ('TABELA GRUPO P3')", "tbtabeladeprecos", "idtabeladeprecos")
+        Dim vConvenio As Integer = Novo("insert into tbconvenios (nome, idtabeladeprecos) values ('CONVENIO GRUPO P3', " & vTabela & ")", "tbconvenios", "idconvenio")
+        Novo("insert into tbconvenioplanos (descricao, idconvenio, percentualpagoconvenio) values ('PLANO GRUPO P3', " & vConvenio & ", 100)", "tbconvenioplanos", "idconvenioplano")
+        Dim vMaterial As Integer = Novo("insert into tbmateriais (descricao) values ('MATERIAL GRUPO P3')", "tbmateriais", "idmaterial")
+        Dim vExame As Integer = Novo("insert into tbexames (descricao, idmaterial, sexoaqueseaplica, tipoprazoentrega, ativo) values ('EXAME GRUPO P3', " & vMaterial & ", 2, 1, 1)", "tbexames", "idexame")
+        Dim vLaudo As Integer = Novo("insert into tbexameslaudos (descricao, idexame, idmaterial, ativo) values ('LEIAUTE GRUPO P3', " & vExame & ", " & vMaterial & ", 1)", "tbexameslaudos", "idexamelaudo")
+        Dim vPreco As Integer = Novo("insert into tbexamepreco (idexame, idtabeladeprecos, iniciovigencia, qtdch, valorreal) values (" & vExame & ", " & vTabela & ", '2020-01-01', 1, 10)", "tbexamepreco", "idexamepreco")
+        Novo("insert into tbconveioexamepreco (idconvenio, idexamepreco, naocobre) values (" & vConvenio & ", " & vPreco & ", 0)", "tbconveioexamepreco", "idconveioexamepreco")
+        Dim vGrupo As Integer = Novo("insert into tbgrupoexames (descricao) values ('GRUPO P3')", "tbgrupoexames", "idgrupoexame")
+        Novo("insert into tbgrupoexamesexames (idexame, idgrupoexame) values (" & vExame & ", " & vGrupo & ")", "tbgrupoexamesexames", "idgrupoexameexame")
+        Dim vPedido As Integer = Novo("insert into tbpedidos (idconvenio, idpostodecoleta) values (" & vConvenio & ", 1)", "tbpedidos", "idpedido")
+        Dim vForms As Object = GetType(clsDados).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim frmPedidos As frmPedidos = vForms.frmPedidos
+        Try
+            frmPedidos.txtCodigo.Text = vPedido
+            frmPedidos.lblidconvenio.Text = vConvenio
+            frmPedidos.cboidconvenioplano.Text = "PLANO GRUPO P3"
+            frmPedidos.lblidpostodecoleta.Text = "1"
+            frmPedidos.dtpdataprevistaentreda.Handle.ToString() ' a date picker without a window gives "" as its text under Mono
+            Using msg As New Mensagens, f As New frmConsultaGrupoExames
+                f.Show(frmPedidos)
+                f.cboidgrupoexame.Text = "GRUPO P3"
+                Assert.Equal(1, f.dgvtbgrupoexamesexames.Rows.Count)
+                f.cmdConfirmar.PerformClick()
+                Assert.True(msg.Textos.Count = 0, String.Join(" | ", msg.Textos))
+            End Using
+            Assert.Equal(Valor("select idpedidoexame from tbpedidosexames where idpedido = " & vPedido),
+                         Valor("select idpedidoexame from tbpedidosexameslaudos where idexamelaudo = " & vLaudo))
+        Finally
+            cDados.ExecutarComando("delete from tbpedidosexameslaudos where idexamelaudo = " & vLaudo)
+            cDados.ExecutarComando("delete from tbpedidosexames where idpedido = " & vPedido)
+            cDados.ExecutarComando("delete from tbpedidos where idpedido = " & vPedido)
+            cDados.ExecutarComando("delete from tbgrupoexamesexames where idgrupoexame = " & vGrupo)
+            cDados.ExecutarComando("delete from tbgrupoexames where idgrupoexame = " & vGrupo)
+            cDados.ExecutarComando("delete from tbconveioexamepreco where idexamepreco = " & vPreco)
+            cDados.ExecutarComando("delete from tbexamepreco where idexamepreco = " & vPreco)
+            cDados.ExecutarComando("delete from tbexameslaudos where idexamelaudo = " & vLaudo)
+            cDados.ExecutarComando("delete from tbexames where idexame = " & vExame)
+            cDados.ExecutarComando("delete from tbmateriais where idmaterial = " & vMaterial)
+            cDados.ExecutarComando("delete from tbconvenioplanos where idconvenio = " & vConvenio)
+            cDados.ExecutarComando("delete from tbconvenios where idconvenio = " & vConvenio)
+            cDados.ExecutarComando("delete from tbtabeladeprecos where idtabeladeprecos = " & vTabela)
+            vForms.frmPedidos = Nothing
+        End Try
+    End Sub
+
+    Private Function Novo(ByVal pInsert As String, ByVal pTabela As String, ByVal pCampoId As String) As Integer
+        cDados.ExecutarComando(pInsert)
+        Return CInt(Valor("select max(" & pCampoId & ") from " & pTabela))
+    End Function
 
 End Class
