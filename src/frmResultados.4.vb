@@ -20,7 +20,7 @@ Partial Public Class frmResultados
         Dim len As New clnPedidosexameslaudos
         ' Rows left unchecked are not touched or passed to MarcarSelecao.
         For i As Integer = 0 To Dgv2.RowCount - 1
-            If Dgv2.Rows(i).Cells("selecao").Value = True Then
+            If CBool(Dgv2.Rows(i).Cells("selecao").Value) Then
                 len.selecionado = 1
                 ' An unpaid guide applies to every action. Users allowed by
                 ' PodeOutro("frmResultados") may override it after confirming, and that override
@@ -297,8 +297,9 @@ Partial Public Class frmResultados
         criticaSelecao("Internet")
 
         If PodeAcessar("IMPRESSAO") Then
+            ' Only the partials button sends the partial results alone; the row's own mark is put back after.
             Dim vSomenteParciais As Boolean = chkSomenteParciais.Checked
-            chkSomenteParciais.Checked = False
+            chkSomenteParciais.Checked = sender Is btnInternetParciais
             frmImpLaudos.Owner = Me
             frmImpLaudos.chkInternet.Checked = True
             frmImpLaudos.chkArquivar.Checked = False
