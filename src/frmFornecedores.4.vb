@@ -106,7 +106,8 @@ Partial Public Class frmFornecedores
 
     Private Sub cmdAdd_Click(sender As Object, e As EventArgs) Handles cmdAdd.Click
         cmdCancelar_Click(sender, e)
-        txtcodigo.Text = "<AUT>"
+        ' Código que não existe: a busca cai no registro novo ("<AUT>").
+        txtcodigo.Text = "0"
         txtcodigo_LostFocus(sender, e)
         txtNomeRazao.Focus()
     End Sub

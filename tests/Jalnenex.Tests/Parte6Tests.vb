@@ -297,4 +297,21 @@ Public Class Parte6Tests
         Assert.Equal("999", b.numbanco)
     End Sub
 
+    <Fact>
+    Public Sub FornecedorNovoGravadoPelaTelaComCnpjValido()
+        Using msg As New Mensagens, f As New frmFornecedores
+            f.Show()
+            f.cmdAdd.PerformClick()
+            Assert.Equal("<AUT>", f.txtcodigo.Text)
+            f.txtNomeRazao.Text = Nome("FORNECEDOR NOVO")
+            f.mskCNPJ.Text = "11222333000180"
+            f.txtTelefoneGeral.Text = "1133334444"
+            f.cmdIncluir.PerformClick()
+            Assert.Null(Valor("select idfornecedor from tbfornecedores where nomerazao = @n", New MySqlParameter("@n", Nome("FORNECEDOR NOVO"))))
+            f.mskCNPJ.Text = "11222333000181"
+            f.cmdIncluir.PerformClick()
+        End Using
+        Assert.Equal("11222333000181", Valor("select cnpj from tbfornecedores where nomerazao = @n", New MySqlParameter("@n", Nome("FORNECEDOR NOVO"))))
+    End Sub
+
 End Class
