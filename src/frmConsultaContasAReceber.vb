@@ -143,7 +143,7 @@ Public Class frmConsultaContasAReceber
     Private Sub cmbCampo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbCampo.SelectedIndexChanged
         Dim ds As New DataSet
         tipo = ""
-        Select Case Dgv1.Columns(cmbCampo.SelectedIndex).Name.Trim.ToLower
+        Select Case cmbCampo.Text.Trim.ToLower
             Case "vencimento" : tipo = "System.DateTime"
             Case "datalancamento" : tipo = "System.DateTime"
             Case "datadoc" : tipo = "System.DateTime"
