@@ -1,5 +1,6 @@
 Imports System.Reflection
 Imports System.Windows.Forms
+Imports MySql.Data.MySqlClient
 
 ''' <summary>
 ''' Cadastros simples (frmCadastroBase): cada tela inclui, acha, altera e exclui um registro pela própria tela,
@@ -87,7 +88,7 @@ Public Class RegistrosTests
                     CallByName(vObjeto, GetType(frmCadastroBase).GetField("Chave", Privado).GetValue(frm), CallType.Let, vChave)
                     vObjeto.Excluir()
                 End If
-                If pTela = "frmRacas" Then vEspecie.idespecie = vEspecie.BuscarCod() : vEspecie.Excluir()
+                If pTela = "frmRacas" Then Call New clsDados().ExecutarComando("delete from jalnenex.tbespecie where descricao = @d", New MySqlParameter("@d", vEspecie.descricao))
             End Try
         End Using
     End Sub
