@@ -1,6 +1,5 @@
 Imports System.Drawing
 Imports System.Drawing.Printing
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
@@ -19,44 +18,6 @@ Public Class ForaTests
     Public Sub New(banco As BancoDeTeste)
         vAdmin = "3"
         carregaparametros()  ' como no login
-    End Sub
-
-    Private Shared ReadOnly vForms As PropertyInfo = GetType(clsDados).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static)
-
-    ''' <summary>A instância padrão de uma tela (My.Forms), a que o programa usa ao chamá-la pelo nome; Nothing a descarta.</summary>
-    Private Shared Property Padrao(ByVal pNome As String) As Form
-        Get
-            Return vForms.PropertyType.GetProperty(pNome).GetValue(vForms.GetValue(Nothing))
-        End Get
-        Set(value As Form)
-            vForms.PropertyType.GetProperty(pNome).SetValue(vForms.GetValue(Nothing), value)
-        End Set
-    End Property
-
-    Private Shared Sub Evento(ByVal pTela As Form, ByVal pMetodo As String, Optional ByVal e As EventArgs = Nothing)
-        pTela.GetType.GetMethod(pMetodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pTela, {Nothing, If(e, EventArgs.Empty)})
-    End Sub
-
-    ''' <summary>Abre pela tela do programa um diálogo T e age nele; o diálogo é fechado ao fim e um erro nele volta ao teste.</summary>
-    Private Shared Sub NoDialogo(Of T As Form)(ByVal pAbre As Action, ByVal pAcao As Action(Of T))
-        Dim vErro As Exception = Nothing
-        Using vRelogio As New Timer With {.Interval = 100}
-            AddHandler vRelogio.Tick, Sub()
-                                          Dim d As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
-                                          If d Is Nothing Then Return
-                                          vRelogio.Stop()
-                                          Try
-                                              pAcao(d)
-                                          Catch ex As Exception
-                                              vErro = ex
-                                          Finally
-                                              If Not d.IsDisposed AndAlso d.Visible Then d.Close()
-                                          End Try
-                                      End Sub
-            vRelogio.Start()
-            pAbre()
-        End Using
-        If vErro IsNot Nothing Then Throw New Exception(vErro.Message, vErro)
     End Sub
 
     Private Shared Function Ler(ByVal pImagem As Bitmap, ByVal pFormato As ZXing.BarcodeFormat) As String
@@ -199,14 +160,7 @@ Public Class ForaTests
     ''' servidor SMTP do Debian (python3-aiosmtpd) nesta máquina: chega um e-mail ao cliente com o arquivo do resultado.
     ''' </summary>
     Private Sub ConfereEmailDoResultado(ByVal pEnvia As Action(Of Integer))
-        Dim vCaixa As String = IO.Path.Combine(IO.Path.GetTempPath, "jalnenex-smtp-t3")
-        If IO.Directory.Exists(vCaixa) Then IO.Directory.Delete(vCaixa, True)
-        Dim vLivre As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        vLivre.Start()
-        Dim vPorta As Integer = CType(vLivre.LocalEndpoint, Net.IPEndPoint).Port
-        vLivre.Stop()
-        ' O servidor guarda cada mensagem recebida na pasta vCaixa.
-        Dim servidor As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & vPorta & " -c aiosmtpd.handlers.Mailbox " & vCaixa) With {.UseShellExecute = False})
+        Dim servidor As New ServidorSmtp("jalnenex-smtp-t3")
         Dim vCampos As String() = {"smtpserver", "portasmtp", "usarssl", "email", "senhaemail"}
         Dim vParametros As DataRow = cDados.RetornarDataSet("select " & String.Join(", ", vCampos) & " from jalnenex.tbparametros where idparametro = 1").Tables(0).Rows(0)
         Dim vPedido, vLaudo As Integer
@@ -223,17 +177,14 @@ Public Class ForaTests
             Dim vPel As Integer = Insere("tbpedidosexameslaudos", "idpedidoexamelaudo", "idpedidoexame, idexamelaudo, datadigitacao, dataliberacao, statusenviointernet", vPedidoExame & ", " & vLaudo & ", curdate(), curdate(), 0")
             vLimpeza.Insert(0, "delete from jalnenexweb.tbpedidosexameslaudospdf where idpedidoexamelaudo = " & vPel)
             cDados.ExecutarComando("update jalnenex.tbparametros set smtpserver = '127.0.0.1', portasmtp = @porta, usarssl = 0, email = 'laboratorio@example.org', senhaemail = 'senha' where idparametro = 1",
-                New MySqlParameter("@porta", CStr(vPorta)))
+                New MySqlParameter("@porta", CStr(servidor.Porta)))
             ' O que o programa lê dos parâmetros ao entrar (aqui sem mudá-los no banco, que outros usam): a impressora de
             ' arquivos (PDF), a base web para os resultados e a pasta de exportação.
             vDriverPdf = "PDF"
             vMetodoArmazenamento = 1
             vPastaexportacao = IO.Path.GetTempPath
             If Environ("TEMP") = "" Then Environment.SetEnvironmentVariable("TEMP", IO.Path.GetTempPath)
-            Dim vInicio As Date = Now
-            Do Until ServidorOuve(vPorta) OrElse (Now - vInicio).TotalSeconds > 15
-                Threading.Thread.Sleep(100)
-            Loop
+            servidor.Espera()
 
             Using msg As New Mensagens
                 pEnvia(vPedido)
@@ -244,26 +195,15 @@ Public Class ForaTests
             cDados.ExecutarComando("update jalnenex.tbparametros set " & String.Join(", ", vCampos.Select(Function(c) c & " = @" & c)) & " where idparametro = 1",
                 vCampos.Select(Function(c) New MySqlParameter("@" & c, vParametros(c))).ToArray)
             carregaparametros()
-            If Not servidor.HasExited Then servidor.Kill()
-            servidor.WaitForExit()
+            servidor.Dispose()
         End Try
-        Dim recebidas As String() = IO.Directory.GetFiles(IO.Path.Combine(vCaixa, "new"))
+        Dim recebidas As String() = servidor.Recebidas()
         Assert.Single(recebidas)
-        Dim vMensagem As String = IO.File.ReadAllText(recebidas(0))
+        Dim vMensagem As String = recebidas(0)
         Assert.Contains("To: cliente.t3@example.org", vMensagem)
         Assert.Contains("From: laboratorio@example.org", vMensagem)
         Assert.Contains("Resultado de Exame", vMensagem)
         Assert.Matches("filename=00000_Cliente_" & vPedido.ToString("D5") & "_" & vLaudo.ToString("0000000") & "_\d+_l\.pdf", vMensagem)
     End Sub
-
-    Private Shared Function ServidorOuve(ByVal pPorta As Integer) As Boolean
-        Try
-            Using c As New Net.Sockets.TcpClient("127.0.0.1", pPorta)
-                Return True
-            End Using
-        Catch ex As Net.Sockets.SocketException
-            Return False
-        End Try
-    End Function
 
 End Class

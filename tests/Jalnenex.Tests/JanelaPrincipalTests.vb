@@ -10,7 +10,6 @@ Imports System.Windows.Forms
 Public Class JanelaPrincipalTests
     Implements IDisposable
 
-    Private Shared ReadOnly vForms As PropertyInfo = GetType(clsDados).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static)
     Private Shared ReadOnly vConfig As Object = GetType(clsDados).Assembly.GetType("Jalnenex.My.MySettings").GetProperty("Default").GetValue(Nothing)
     Private ReadOnly vPrincipal As mdiMenuPrinJalnenex
 
@@ -21,16 +20,6 @@ Public Class JanelaPrincipalTests
         vPrincipal = Padrao("mdiMenuPrinJalnenex")
         Dim vIdentificador As IntPtr = vPrincipal.Handle
     End Sub
-
-    ''' <summary>A instância padrão de uma tela (My.Forms), a que o programa usa ao chamá-la pelo nome; Nothing a descarta.</summary>
-    Private Shared Property Padrao(ByVal pNome As String) As Form
-        Get
-            Return vForms.PropertyType.GetProperty(pNome).GetValue(vForms.GetValue(Nothing))
-        End Get
-        Set(value As Form)
-            vForms.PropertyType.GetProperty(pNome).SetValue(vForms.GetValue(Nothing), value)
-        End Set
-    End Property
 
     ' Visível como foi pedido, mesmo com a janela principal escondida (campo do controle no Mono).
     Private Shared Function Pedido(ByVal pControle As Control) As Boolean

@@ -9,17 +9,14 @@ Imports MySql.Data.MySqlClient
 ''' </summary>
 <Collection("Banco")>
 Public Class OutrosJobsTests
+    Inherits ComNomesUnicos
     Implements IDisposable
 
-    Private ReadOnly cDados As New clsDados
-    Private ReadOnly vSufixo As String = " OJ" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper
     Private ReadOnly vCliente, vExame, vLaudo, vPropriedade, vEspecie, vReceita As Integer
 
     Public Sub New(banco As BancoDeTeste)
-        vAdmin = "3"
-        vUsuario = "admin"
-        vOperador = "ADMINISTRADOR"
-        varCodUsuario = 1
+        MyBase.New("OJ")
+        EntraComoAdmin()
         vCliente = Insere("insert into tbclientes (nome, telefonecelular) values (@d, '11987654321')", "CLIENTE")
         vExame = Insere("insert into tbexames (descricao) values (@d)", "EXAME")
         vLaudo = CInt(Valor("insert into tbexameslaudos (idexame, descricao, tipoleiaute) values (@e, @d, 0); select last_insert_id()", New MySqlParameter("@e", vExame), New MySqlParameter("@d", Nome("LEIAUTE"))))
@@ -40,20 +37,6 @@ Public Class OutrosJobsTests
             cDados.ExecutarComando("delete from " & t.Split("."c)(0) & " where " & t.Split("."c)(1) & " like @s", New MySqlParameter("@s", "%" & vSufixo))
         Next
     End Sub
-
-    Private Function Nome(ByVal pNome As String) As String
-        Return pNome & vSufixo
-    End Function
-
-    Private Function Insere(ByVal pSql As String, ByVal pNome As String) As Integer
-        Return CInt(Valor(pSql & "; select last_insert_id()", New MySqlParameter("@d", Nome(pNome))))
-    End Function
-
-    Private Function Valor(ByVal pSql As String, ByVal ParamArray p() As MySqlParameter) As Object
-        Dim ds As DataSet = cDados.RetornarDataSet(pSql, p)
-        If ds.Tables(0).Rows.Count = 0 Then Return Nothing
-        Return ds.Tables(0).Rows(0)(0)
-    End Function
 
     ''' <summary>Clica pBotao e devolve o documento da pré-visualização que ele abre (fechando-a).</summary>
     Private Shared Function Previa(ByVal pBotao As Button) As PrintDocument

@@ -5,10 +5,7 @@ Imports System.Windows.Forms
 Public Class Parte1FalhasTests
 
     Public Sub New(banco As BancoDeTeste)
-        vAdmin = "3"
-        vUsuario = "admin"
-        vOperador = "ADMINISTRADOR"
-        varCodUsuario = 1
+        EntraComoAdmin()
     End Sub
 
     <Fact>

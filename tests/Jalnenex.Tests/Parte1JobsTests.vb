@@ -12,10 +12,7 @@ Public Class Parte1JobsTests
     Private ReadOnly cDados As New clsDados
 
     Public Sub New(banco As BancoDeTeste)
-        vAdmin = "3"
-        vUsuario = "admin"
-        vOperador = "ADMINISTRADOR"
-        varCodUsuario = 1
+        EntraComoAdmin()
     End Sub
 
     ''' <summary>A linha 1 de tbparametros como está agora, para Restaura a pôr de volta (outros testes a leem).</summary>
@@ -117,22 +114,13 @@ Public Class Parte1JobsTests
 
     <Fact>
     Public Sub SolicitacaoDeSuporteEPagamentoChegamAoServidorSmtp()
-        Dim vCaixa As String = IO.Path.Combine(IO.Path.GetTempPath, "jalnenex-smtp-p1j")
-        If IO.Directory.Exists(vCaixa) Then IO.Directory.Delete(vCaixa, True)
-        Dim vLivre As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        vLivre.Start()
-        Dim vPorta As Integer = CType(vLivre.LocalEndpoint, Net.IPEndPoint).Port
-        vLivre.Stop()
-        Dim servidor As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & vPorta & " -c aiosmtpd.handlers.Mailbox " & vCaixa) With {.UseShellExecute = False})
+        Dim servidor As New ServidorSmtp("jalnenex-smtp-p1j")
         Dim vOriginal As DataRow = Parametros()
         vOperador = "OPERADOR P1J"
         Try
             cDados.ExecutarComando("update tbparametros set smtpserver = '127.0.0.1', portasmtp = @porta, usarssl = 0, usuarioemail = '', emailprincipal = 'lab.p1j@example.org', nomerazao = 'LAB P1J' where idparametro = 1",
-                New MySqlParameter("@porta", CStr(vPorta)))
-            Dim vInicio As Date = Now
-            Do Until IO.Directory.Exists(IO.Path.Combine(vCaixa, "new")) AndAlso ServidorOuve(vPorta) OrElse (Now - vInicio).TotalSeconds > 15
-                Threading.Thread.Sleep(100)
-            Loop
+                New MySqlParameter("@porta", CStr(servidor.Porta)))
+            servidor.Espera()
             Using msg As New Mensagens
                 Using f As New frmSuporte
                     f.Show()
@@ -159,12 +147,11 @@ Public Class Parte1JobsTests
         Finally
             vOperador = "ADMINISTRADOR"
             Restaura(vOriginal)
-            If Not servidor.HasExited Then servidor.Kill()
-            servidor.WaitForExit()
+            servidor.Dispose()
         End Try
         ' Cada mensagem recebida do laboratório: cabeçalho e corpo (em base64). (Outros testes, no mesmo banco, podem mandar
         ' ao servidor as suas.)
-        Dim recebidas = IO.Directory.GetFiles(IO.Path.Combine(vCaixa, "new")).Select(Function(a) IO.File.ReadAllText(a).Replace(vbCrLf, vbLf).Split({vbLf & vbLf}, 2, StringSplitOptions.None)) _
+        Dim recebidas = servidor.Recebidas().Select(Function(a) a.Replace(vbCrLf, vbLf).Split({vbLf & vbLf}, 2, StringSplitOptions.None)) _
             .Where(Function(m) m(0).Contains("From: lab.p1j@example.org")) _
             .Select(Function(m) New With {.Cabecalho = m(0), .Corpo = Text.Encoding.UTF8.GetString(Convert.FromBase64String(m(1).Replace(vbLf, "")))}).ToList
         Assert.Equal(2, recebidas.Count)
@@ -178,16 +165,6 @@ Public Class Parte1JobsTests
         Assert.Contains("Forma de pagamento: Boleto", pagamento.Corpo)
         Assert.Contains("Informado por: OPERADOR P1J", pagamento.Corpo)
     End Sub
-
-    Private Shared Function ServidorOuve(ByVal pPorta As Integer) As Boolean
-        Try
-            Using c As New Net.Sockets.TcpClient("127.0.0.1", pPorta)
-                Return True
-            End Using
-        Catch ex As Net.Sockets.SocketException
-            Return False
-        End Try
-    End Function
 
     <Fact>
     Public Sub NotasDaVersaoMostramAsVersoesGravadas()

@@ -6,17 +6,8 @@ Imports MySql.Data.MySqlClient
 Public Class Parte1Tests
 
     Public Sub New(banco As BancoDeTeste)
-        vAdmin = "3"
-        vUsuario = "admin"
-        vOperador = "ADMINISTRADOR"
-        varCodUsuario = 1
+        EntraComoAdmin()
     End Sub
-
-    Private Shared Function Valor(ByVal pSql As String, ByVal ParamArray p() As MySqlParameter) As Object
-        Dim ds As DataSet = New clsDados().RetornarDataSet(pSql, p)
-        If ds.Tables(0).Rows.Count = 0 Then Return Nothing
-        Return ds.Tables(0).Rows(0)(0)
-    End Function
 
     <Fact>
     Public Sub LoginAceitaSenhaDoBancoERecusaSenhaErrada()

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports MySql.Data.MySqlClient
 
 ''' <summary>Parte 3: falhas achadas nos cadastros de exames e leiautes, cada uma pelo código do programa.</summary>
@@ -11,12 +10,6 @@ Public Class Parte3FalhasTests
         vAdmin = "3"
         varCodUsuario = 1
     End Sub
-
-    Private Function Valor(ByVal pSql As String, ByVal ParamArray p() As MySqlParameter) As Object
-        Dim ds As DataSet = cDados.RetornarDataSet(pSql, p)
-        If ds.Tables(0).Rows.Count = 0 Then Return Nothing
-        Return ds.Tables(0).Rows(0)(0)
-    End Function
 
     ''' <summary>
     ''' Leiaute montado pelos laboratórios de apoio (tabelas do Álvaro e do DB): o parâmetro novo leva a unidade criada
@@ -99,8 +92,7 @@ Public Class Parte3FalhasTests
         Dim vGrupo As Integer = Novo("insert into tbgrupoexames (descricao) values ('GRUPO P3')", "tbgrupoexames", "idgrupoexame")
         Novo("insert into tbgrupoexamesexames (idexame, idgrupoexame) values (" & vExame & ", " & vGrupo & ")", "tbgrupoexamesexames", "idgrupoexameexame")
         Dim vPedido As Integer = Novo("insert into tbpedidos (idconvenio, idpostodecoleta) values (" & vConvenio & ", 1)", "tbpedidos", "idpedido")
-        Dim vForms As Object = GetType(clsDados).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Dim frmPedidos As frmPedidos = vForms.frmPedidos
+        Dim frmPedidos As frmPedidos = Padrao("frmPedidos")
         Try
             frmPedidos.txtCodigo.Text = vPedido
             frmPedidos.lblidconvenio.Text = vConvenio
@@ -130,7 +122,7 @@ Public Class Parte3FalhasTests
             cDados.ExecutarComando("delete from tbconvenioplanos where idconvenio = " & vConvenio)
             cDados.ExecutarComando("delete from tbconvenios where idconvenio = " & vConvenio)
             cDados.ExecutarComando("delete from tbtabeladeprecos where idtabeladeprecos = " & vTabela)
-            vForms.frmPedidos = Nothing
+            Padrao("frmPedidos") = Nothing
         End Try
     End Sub
 

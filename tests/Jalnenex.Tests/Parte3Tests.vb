@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
@@ -9,22 +8,8 @@ Public Class Parte3Tests
     Private ReadOnly cDados As New clsDados
 
     Public Sub New(banco As BancoDeTeste)
-        vAdmin = "3"
-        vUsuario = "admin"
-        vOperador = "ADMINISTRADOR"
-        varCodUsuario = 1
+        EntraComoAdmin()
     End Sub
-
-    ''' <summary>Runs a handler of the screen as its button would (buttons on hidden tabs don't take PerformClick).</summary>
-    Private Shared Sub Clicar(ByVal pTela As Form, ByVal pHandler As String)
-        pTela.GetType.GetMethod(pHandler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pTela, {Nothing, EventArgs.Empty})
-    End Sub
-
-    Private Function Valor(ByVal pSql As String, ByVal ParamArray p() As MySqlParameter) As Object
-        Dim ds As DataSet = cDados.RetornarDataSet(pSql, p)
-        If ds.Tables(0).Rows.Count = 0 Then Return Nothing
-        Return ds.Tables(0).Rows(0)(0)
-    End Function
 
     Private Function IdDe(ByVal pTabela As String, ByVal pCampoId As String, ByVal pDescricao As String) As Integer
         cDados.ExecutarComando("insert into " & pTabela & " (descricao) values (@d)", New MySqlParameter("@d", pDescricao))
@@ -51,9 +36,9 @@ Public Class Parte3Tests
                 Assert.Equal(vTabela, CInt(Valor("select idtabeladeprecos from tbconvenios where idconvenio = @id", New MySqlParameter("@id", vId))))
                 Assert.Equal(2D, CDec(Valor("select retinss from tbconvenios where idconvenio = @id", New MySqlParameter("@id", vId))))
 
-                Clicar(f, "btnaddplano_Click")
+                Evento(f, "btnaddplano_Click")
                 f.txtdescricao.Text = "PLANO OURO"
-                Clicar(f, "btnGravar_Click")
+                Evento(f, "btnGravar_Click")
                 Assert.Equal("PLANO OURO", Valor("select descricao from tbconvenioplanos where idconvenio = @id", New MySqlParameter("@id", vId)))
 
                 f.txtnome.Text = "CONVENIO TESTE P3 ALTERADO"
@@ -85,7 +70,7 @@ Public Class Parte3Tests
                                                                            l.cmdIncluir.PerformClick()
                                                                            vLeiaute = l.lblIdexamelaudo.Text
                                                                            l.txtdescricaoProp.Text = "Resultado"
-                                                                           Clicar(l, "btnGravar_Click")
+                                                                           Evento(l, "btnGravar_Click")
                                                                            l.Close()
                                                                        End Sub))
                                           End If
@@ -166,10 +151,10 @@ Public Class Parte3Tests
             Dim vId As Integer = CInt(f.txtCodigo.Text)
             Assert.Equal(2, CInt(Valor("select tipointegracao from tblaboratoriosapoio where idlaboratorioapoio = @id", New MySqlParameter("@id", vId))))
 
-            Clicar(f, "btnAddtblaboratoriosapoioconf_Click")
+            Evento(f, "btnAddtblaboratoriosapoioconf_Click")
             f.txtchave.Text = "url"
             f.txtvalor.Text = "http://127.0.0.1/"
-            Clicar(f, "btnSavetblaboratoriosapoioconf_Click")
+            Evento(f, "btnSavetblaboratoriosapoioconf_Click")
             Assert.Equal("http://127.0.0.1/", Valor("select valor from tblaboratoriosapoioconf where idlaboratorioapoio = @id and chave = 'url'", New MySqlParameter("@id", vId)))
 
             f.cmdExcluir.PerformClick()

@@ -18,10 +18,7 @@ Public Class Parte4FalhasTests
     Private ReadOnly vClientes As New List(Of Integer)
 
     Public Sub New(banco As BancoDeTeste)
-        vAdmin = "3"
-        vUsuario = "admin"
-        vOperador = "ADMINISTRADOR"
-        varCodUsuario = 1
+        EntraComoAdmin()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -45,12 +42,6 @@ Public Class Parte4FalhasTests
         cDados.ExecutarComando("delete p from tbexameslaudospropriedades p join tbexameslaudos l on l.idexamelaudo = p.idexamelaudo where l.descricao like @s", New MySqlParameter("@s", "%" & vSufixo))
         cDados.ExecutarComando("delete from tbexameslaudos where descricao like @s", New MySqlParameter("@s", "%" & vSufixo))
     End Sub
-
-    Private Function Valor(ByVal pSql As String, ByVal ParamArray p() As MySqlParameter) As Object
-        Dim ds As DataSet = cDados.RetornarDataSet(pSql, p)
-        If ds.Tables(0).Rows.Count = 0 Then Return Nothing
-        Return ds.Tables(0).Rows(0)(0)
-    End Function
 
     Private Function NovoLaudo(ByVal pIdExameLaudo As Integer) As Integer
         Dim vId As Integer = CInt(Valor("insert into tbpedidosexameslaudos (idpedidoexame, idexamelaudo, selecionado) values (0, @l, 0); select last_insert_id()", New MySqlParameter("@l", pIdExameLaudo)))
@@ -82,10 +73,6 @@ Public Class Parte4FalhasTests
         If vNumMaxExamesExibir = 0 Then vNumMaxExamesExibir = 100
         vftpserver = If(vftpserver, "")
         vusuarioftp = If(vusuarioftp, "")
-    End Sub
-
-    Private Shared Sub Evento(ByVal pTela As Form, ByVal pMetodo As String)
-        pTela.GetType.GetMethod(pMetodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pTela, {Nothing, EventArgs.Empty})
     End Sub
 
     ''' <summary>Como o usuário: digita o código do pedido na tela de resultados e sai do campo.</summary>
@@ -134,8 +121,7 @@ Public Class Parte4FalhasTests
     ''' </summary>
     <Fact>
     Public Sub InternetParciaisPassaSomenteParciaisEInternetNao()
-        Dim vForms As Object = GetType(frmResultados).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Dim vImp As Form = CType(vForms.GetType.GetProperty("frmImpLaudos").GetValue(vForms), Form)
+        Dim vImp As Form = Padrao("frmImpLaudos")
         Dim vCliente As Integer = CInt(Valor("insert into tbclientes (nome, sexo, vet, senhaweb) values (@d, 1, 0, 'x'); select last_insert_id()", New MySqlParameter("@d", "PACIENTE" & vSufixo)))
         Dim vPedido As Integer = CInt(Valor("insert into tbpedidos (idcliente, data, idusuario, qtdexames) values (@c, curdate(), 1, 0); select last_insert_id()", New MySqlParameter("@c", vCliente)))
         vDriverPdf = "Microsoft Print to PDF"
@@ -159,7 +145,7 @@ Public Class Parte4FalhasTests
                 Assert.Equal({True, False}, vPassado.ToArray)
             End Using
         Finally
-            vForms.GetType.GetProperty("frmImpLaudos").SetValue(vForms, Nothing)
+            Padrao("frmImpLaudos") = Nothing
             cDados.ExecutarComando("delete from tbpedidos where idpedido = @p", New MySqlParameter("@p", vPedido))
             cDados.ExecutarComando("delete from tbclientes where idcliente = @c", New MySqlParameter("@c", vCliente))
             cDados.ExecutarComando("delete from jalnenexweb.tbclientes where idcliente = @c", New MySqlParameter("@c", vCliente))
@@ -175,7 +161,6 @@ Public Class Parte4FalhasTests
         Dim p As Func(Of String, Object, MySqlParameter) = Function(n, v) New MySqlParameter(n, v)
         Dim vPedido, vLaudo As Integer
         PedidoComExame(vPedido, vLaudo)
-        Dim vForms As Object = GetType(frmResultados).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
         Try
             Using msg As New Mensagens With {.Resposta = DialogResult.No}, f As New frmResultados With {.Tag = "CONFERENCIA"}
                 f.Show()
@@ -187,7 +172,7 @@ Public Class Parte4FalhasTests
                 Assert.Equal(0, CInt(Valor("select selecionado from tbpedidosexameslaudos where idpedidoexamelaudo = @l", p("@l", vLaudo))))
             End Using
         Finally
-            vForms.GetType.GetProperty("frmImpLaudos").SetValue(vForms, Nothing)
+            Padrao("frmImpLaudos") = Nothing
         End Try
     End Sub
 
@@ -200,7 +185,6 @@ Public Class Parte4FalhasTests
         Dim vPedido, vLaudo As Integer
         PedidoComExame(vPedido, vLaudo)
         cDados.ExecutarComando("update tbpedidosexameslaudos set dataliberacao = curdate(), dataimpressao = curdate(), dataentrega = curdate() where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))
-        Dim vForms As Object = GetType(frmResultados).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
         Try
             Using msg As New Mensagens, f As New frmResultados With {.Tag = "CONFERENCIA"}, vFecha As New Timer With {.Interval = 100}
                 ' A tela de entrega que abre no fim é fechada sem gravar.
@@ -223,7 +207,7 @@ Public Class Parte4FalhasTests
                 Assert.Equal(0, CInt(Valor("select selecionado from tbpedidosexameslaudos where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))))
             End Using
         Finally
-            vForms.GetType.GetProperty("frmEntregar").SetValue(vForms, Nothing)
+            Padrao("frmEntregar") = Nothing
         End Try
     End Sub
 

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
@@ -9,17 +8,14 @@ Imports MySql.Data.MySqlClient
 ''' </summary>
 <Collection("Banco")>
 Public Class Parte4Tests
+    Inherits ComNomesUnicos
     Implements IDisposable
 
-    Private ReadOnly cDados As New clsDados
-    Private ReadOnly vSufixo As String = " P4" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper
     Private ReadOnly vPosto, vCliente, vMedico, vTabela, vConvenio, vPlano, vMaterial, vExame, vLeiaute, vPropriedade, vFuncionario As Integer
 
     Public Sub New(banco As BancoDeTeste)
-        vAdmin = "3"
-        vUsuario = "admin"
-        vOperador = "ADMINISTRADOR"
-        varCodUsuario = 1
+        MyBase.New("P4")
+        EntraComoAdmin()
         ' Como no login: a estação entra (checagem de licenças da digitação e da liberação) e os parâmetros são lidos.
         chechaestacao(True)
         carregaparametros()
@@ -55,20 +51,6 @@ Public Class Parte4Tests
         Next
     End Sub
 
-    Private Function Nome(ByVal pNome As String) As String
-        Return pNome & vSufixo
-    End Function
-
-    Private Function Insere(ByVal pSql As String, ByVal pNome As String) As Integer
-        Return CInt(Valor(pSql & "; select last_insert_id()", New MySqlParameter("@d", Nome(pNome))))
-    End Function
-
-    Private Function Valor(ByVal pSql As String, ByVal ParamArray p() As MySqlParameter) As Object
-        Dim ds As DataSet = cDados.RetornarDataSet(pSql, p)
-        If ds.Tables(0).Rows.Count = 0 Then Return Nothing
-        Return ds.Tables(0).Rows(0)(0)
-    End Function
-
     Private Function Laudo(ByVal pIdPedidoExameLaudo As Integer) As DataRow
         Return cDados.RetornarDataSet("select * from tbpedidosexameslaudos where idpedidoexamelaudo = @id", New MySqlParameter("@id", pIdPedidoExameLaudo)).Tables(0).Rows(0)
     End Function
@@ -84,52 +66,6 @@ Public Class Parte4Tests
         Return CInt(Valor("insert into tbpedidos (idpostodecoleta, idcliente, data, idrequisitante, idconvenio, idconvenioplano, idusuario, qtdexames) values (@p, @c, curdate(), @m, @cv, @pl, 1, 1); select last_insert_id()",
             New MySqlParameter("@p", vPosto), New MySqlParameter("@c", vCliente), New MySqlParameter("@m", vMedico), New MySqlParameter("@cv", vConvenio), New MySqlParameter("@pl", vPlano)))
     End Function
-
-    ''' <summary>Como o usuário escolhendo o item da lista.</summary>
-    Private Shared Sub Escolhe(ByVal pCombo As ComboBox, ByVal pTexto As String)
-        pCombo.SelectedIndex = pCombo.Items.IndexOf(pTexto)
-    End Sub
-
-    ''' <summary>Roda um evento da tela como o usuário o causaria (sair do campo, clicar na célula).</summary>
-    Private Shared Sub Evento(ByVal pTela As Form, ByVal pMetodo As String, Optional ByVal e As EventArgs = Nothing)
-        pTela.GetType.GetMethod(pMetodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pTela, {Nothing, If(e, EventArgs.Empty)})
-    End Sub
-
-    Private Shared ReadOnly vForms As PropertyInfo = GetType(frmPedidos).Assembly.GetType("Jalnenex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static)
-
-    ''' <summary>A instância padrão de uma tela (My.Forms), a que o programa usa ao chamar a tela pelo nome.</summary>
-    Private Shared Function Padrao(ByVal pNome As String) As Form
-        Return vForms.PropertyType.GetProperty(pNome).GetValue(vForms.GetValue(Nothing))
-    End Function
-
-    ''' <summary>Descarta as instâncias padrão que o teste abriu, para o próximo começar do zero.</summary>
-    Private Shared Sub Descarta(ByVal ParamArray pNomes() As String)
-        For Each n As String In pNomes
-            vForms.PropertyType.GetProperty(n).SetValue(vForms.GetValue(Nothing), Nothing)
-        Next
-    End Sub
-
-    ''' <summary>Abre pela tela do programa um diálogo T e age nele (no laço de mensagens dele); o diálogo é fechado ao fim e um erro nele volta ao teste.</summary>
-    Private Shared Sub NoDialogo(Of T As Form)(ByVal pAbre As Action, ByVal pAcao As Action(Of T))
-        Dim vErro As Exception = Nothing
-        Using vRelogio As New Timer With {.Interval = 100}
-            AddHandler vRelogio.Tick, Sub()
-                                          Dim d As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
-                                          If d Is Nothing Then Return
-                                          vRelogio.Stop()
-                                          Try
-                                              pAcao(d)
-                                          Catch ex As Exception
-                                              vErro = ex
-                                          Finally
-                                              If Not d.IsDisposed AndAlso d.Visible Then d.Close()
-                                          End Try
-                                      End Sub
-            vRelogio.Start()
-            pAbre()
-        End Using
-        If vErro IsNot Nothing Then Throw New Exception("Em " & GetType(T).Name, vErro)
-    End Sub
 
     ''' <summary>Tela de resultados com o pedido carregado (como ao digitar o código e sair do campo) e a primeira linha clicada.</summary>
     Private Shared Function Resultados(ByVal pTag As String, ByVal pPedido As Integer) As frmResultados

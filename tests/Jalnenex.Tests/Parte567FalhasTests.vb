@@ -15,10 +15,7 @@ Public Class Parte567FalhasTests
     Private ReadOnly vLimpeza As New List(Of String)
 
     Public Sub New(banco As BancoDeTeste)
-        vAdmin = "3"
-        vUsuario = "admin"
-        vOperador = "ADMINISTRADOR"
-        varCodUsuario = 1
+        EntraComoAdmin()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -38,12 +35,6 @@ Public Class Parte567FalhasTests
     Private Shared Sub PerdeFoco(ByVal pCampo As Control)
         GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pCampo, {EventArgs.Empty})
     End Sub
-
-    Private Function Valor(ByVal pSql As String, ByVal ParamArray p() As MySqlParameter) As Object
-        Dim ds As DataSet = cDados.RetornarDataSet(pSql, p)
-        If ds.Tables(0).Rows.Count = 0 Then Return Nothing
-        Return ds.Tables(0).Rows(0)(0)
-    End Function
 
     ''' <summary>Id registrado no log do lançamento de caixa feito pela conta pIdcc.</summary>
     Private Function IdNoLog(ByVal pDescricao As String) As Integer

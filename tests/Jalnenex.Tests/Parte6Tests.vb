@@ -9,17 +9,14 @@ Imports MySql.Data.MySqlClient
 ''' </summary>
 <Collection("Banco")>
 Public Class Parte6Tests
+    Inherits ComNomesUnicos
     Implements IDisposable
 
-    Private ReadOnly cDados As New clsDados
-    Private ReadOnly vSufixo As String = " P6" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper
     Private ReadOnly vFornecedor, vReceita, vPosto As Integer
 
     Public Sub New(banco As BancoDeTeste)
-        vAdmin = "3"
-        vUsuario = "admin"
-        vOperador = "ADMINISTRADOR"
-        varCodUsuario = 1
+        MyBase.New("P6")
+        EntraComoAdmin()
         vFornecedor = Insere("insert into tbfornecedores (nomerazao) values (@d)", "FORNECEDOR")
         Insere("insert into tbespecies (descricao, tipo) values (@d, 0)", "DINHEIRO")
         vReceita = Insere("insert into tbcodcontabil (descricao, tipo, contacontabil) values (@d, 1, '')", "RECEITA")
@@ -33,25 +30,6 @@ Public Class Parte6Tests
         For Each t As String In {"tbfornecedores", "tbespecies", "tbcodcontabil", "tbpostosdecoleta", "tbbancos"}
             cDados.ExecutarComando("delete from " & t & " where " & If(t = "tbfornecedores", "nomerazao", "descricao") & " like @s", New MySqlParameter("@s", "%" & vSufixo))
         Next
-    End Sub
-
-    Private Function Nome(ByVal pNome As String) As String
-        Return pNome & vSufixo
-    End Function
-
-    Private Function Insere(ByVal pSql As String, ByVal pNome As String) As Integer
-        Return CInt(Valor(pSql & "; select last_insert_id()", New MySqlParameter("@d", Nome(pNome))))
-    End Function
-
-    Private Function Valor(ByVal pSql As String, ByVal ParamArray p() As MySqlParameter) As Object
-        Dim ds As DataSet = cDados.RetornarDataSet(pSql, p)
-        If ds.Tables(0).Rows.Count = 0 Then Return Nothing
-        Return ds.Tables(0).Rows(0)(0)
-    End Function
-
-    ''' <summary>Como o usuário escolhendo o item da lista.</summary>
-    Private Shared Sub Escolhe(ByVal pCombo As ComboBox, ByVal pTexto As String)
-        pCombo.SelectedIndex = pCombo.Items.IndexOf(pTexto)
     End Sub
 
     ''' <summary>Como o usuário digitando pDigitos no campo (o KeyUp da tela formata e calcula).</summary>

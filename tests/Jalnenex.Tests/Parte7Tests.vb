@@ -14,12 +14,6 @@ Public Class Parte7Tests
         Return c.RetornarIdNumerico("select last_insert_id()")
     End Function
 
-    Private Function Valor(sql As String, ParamArray p() As MySqlParameter) As Object
-        Dim ds As DataSet = c.RetornarDataSet(sql, p)
-        If ds.Tables(0).Rows.Count = 0 Then Return Nothing
-        Return ds.Tables(0).Rows(0)(0)
-    End Function
-
     <Fact>
     Public Sub AtualizaTabelasWebPublicaMateriaisNaBaseWeb()
         c.ExecutarComando("delete from jalnenex.tbmateriais where descricao = 'Material web P7'")
