@@ -145,3 +145,29 @@ Public Class ServidorSmtp
         vProcesso.WaitForExit()
     End Sub
 End Class
+
+''' <summary>Linhas que o teste cria e apaga ao fim: cada delete registrado roda no Dispose, o último registrado primeiro.</summary>
+Public MustInherit Class ComLimpeza
+    Implements IDisposable
+
+    Protected ReadOnly cDados As New clsDados
+    Private ReadOnly vLimpeza As New List(Of String)
+
+    ''' <summary>Registra um delete para o fim do teste (antes dos registrados até aqui).</summary>
+    Protected Sub Apaga(ByVal pSql As String)
+        vLimpeza.Add(pSql)
+    End Sub
+
+    ''' <summary>Insere uma linha e devolve o id que o banco lhe deu; ela é apagada ao fim do teste.</summary>
+    Protected Function Insere(ByVal pTabela As String, ByVal pChave As String, ByVal pColunas As String, ByVal pValores As String) As Integer
+        Dim vId As Integer = CInt(Valor("insert into " & pTabela & " (" & pColunas & ") values (" & pValores & "); select last_insert_id()"))
+        Apaga("delete from " & pTabela & " where " & pChave & " = " & vId)
+        Return vId
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For i As Integer = vLimpeza.Count - 1 To 0 Step -1
+            cDados.ExecutarComando(vLimpeza(i))
+        Next
+    End Sub
+End Class

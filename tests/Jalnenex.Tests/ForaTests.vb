@@ -10,10 +10,8 @@ Imports MySql.Data.MySqlClient
 ''' </summary>
 <Collection("Banco")>
 Public Class ForaTests
-    Implements IDisposable
+    Inherits ComLimpeza
 
-    Private ReadOnly cDados As New clsDados
-    Private ReadOnly vLimpeza As New List(Of String)
 
     Public Sub New(banco As BancoDeTeste)
         vAdmin = "3"
@@ -27,19 +25,6 @@ Public Class ForaTests
         Dim lido As ZXing.Result = leitor.Decode(pImagem)
         Return If(lido Is Nothing, Nothing, lido.Text)
     End Function
-
-    ''' <summary>Insere uma linha e devolve o id que o banco lhe deu; ela é apagada ao fim do teste.</summary>
-    Private Function Insere(ByVal pTabela As String, ByVal pCampoId As String, ByVal pCampos As String, ByVal pValores As String) As Integer
-        Dim vId As Integer = CInt(cDados.RetornarDataSet("insert into jalnenex." & pTabela & " (" & pCampos & ") values (" & pValores & "); select last_insert_id()").Tables(0).Rows(0)(0))
-        vLimpeza.Insert(0, "delete from jalnenex." & pTabela & " where " & pCampoId & " = " & vId)
-        Return vId
-    End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each vSql As String In vLimpeza
-            cDados.ExecutarComando(vSql)
-        Next
-    End Sub
 
     <Fact>
     Public Sub CarteirinhaLevaAoRelatorioOQRCodeDoCliente()
@@ -73,8 +58,8 @@ Public Class ForaTests
 
     <Fact>
     Public Sub EtiquetaDoClienteImprimeOCodigoDeBarrasDele()
-        Dim vCliente As Integer = Insere("tbclientes", "idcliente", "nome", "'CLIENTE FORA T3'")
-        Insere("tbetiquetas2", "idetiqueta", "descricao, uso, margemsuperior, margemlateral, distanciavertical, distanciahorizontal, alturadaetiqueta, larguradaetiqueta, " &
+        Dim vCliente As Integer = Insere("jalnenex.tbclientes", "idcliente", "nome", "'CLIENTE FORA T3'")
+        Insere("jalnenex.tbetiquetas2", "idetiqueta", "descricao, uso, margemsuperior, margemlateral, distanciavertical, distanciahorizontal, alturadaetiqueta, larguradaetiqueta, " &
             "alturacb, larguracb, etiquetaporlinha, linhasporpagina, c1, c2, c3, c4, c5, c6, alturapapel, largurapapel", "'ETIQUETA FORA T3', 1, 1, 1, 4, 12, 3.5, 11, 20, 100, 1, 1, 5, 0, 0, 0, 0, 0, 29.7, 21")
         Dim paginas As PreviewPageInfo() = Nothing
         Try
@@ -165,17 +150,17 @@ Public Class ForaTests
         Dim vParametros As DataRow = cDados.RetornarDataSet("select " & String.Join(", ", vCampos) & " from jalnenex.tbparametros where idparametro = 1").Tables(0).Rows(0)
         Dim vPedido, vLaudo As Integer
         Try
-            Dim vCliente As Integer = Insere("tbclientes", "idcliente", "nome, email", "'CLIENTE FORA T3', 'cliente.t3@example.org'")
-            Dim vMaterial As Integer = Insere("tbmateriais", "idmaterial", "descricao", "'SORO T3'")
-            Dim vTabela As Integer = Insere("tbtabeladeprecos", "idtabeladeprecos", "descricao", "'TABELA T3'")
-            Dim vConvenio As Integer = Insere("tbconvenios", "idconvenio", "nome, idtabeladeprecos", "'CONVENIO T3', " & vTabela)
-            Dim vExame As Integer = Insere("tbexames", "idexame", "descricao, idmaterial, cultura, qtdparciais", "'EXAME T3', " & vMaterial & ", 0, 0")
-            Insere("tbexamepreco", "idexamepreco", "idexame, idtabeladeprecos, valorreal, qtdch", vExame & ", " & vTabela & ", 40, 100")
-            vLaudo = Insere("tbexameslaudos", "idexamelaudo", "idexame, idmaterial, descricao, tipoleiaute, modelo", vExame & ", " & vMaterial & ", 'LEIAUTE T3', 0, 0")
-            vPedido = Insere("tbpedidos", "idpedido", "idcliente, idconvenio, data, idrequisitante", vCliente & ", " & vConvenio & ", curdate(), 0")
-            Dim vPedidoExame As Integer = Insere("tbpedidosexames", "idpedidoexame", "idpedido, idexame, idmaterial, datacoleta, horariocoleta", vPedido & ", " & vExame & ", " & vMaterial & ", curdate(), '07:30'")
-            Dim vPel As Integer = Insere("tbpedidosexameslaudos", "idpedidoexamelaudo", "idpedidoexame, idexamelaudo, datadigitacao, dataliberacao, statusenviointernet", vPedidoExame & ", " & vLaudo & ", curdate(), curdate(), 0")
-            vLimpeza.Insert(0, "delete from jalnenexweb.tbpedidosexameslaudospdf where idpedidoexamelaudo = " & vPel)
+            Dim vCliente As Integer = Insere("jalnenex.tbclientes", "idcliente", "nome, email", "'CLIENTE FORA T3', 'cliente.t3@example.org'")
+            Dim vMaterial As Integer = Insere("jalnenex.tbmateriais", "idmaterial", "descricao", "'SORO T3'")
+            Dim vTabela As Integer = Insere("jalnenex.tbtabeladeprecos", "idtabeladeprecos", "descricao", "'TABELA T3'")
+            Dim vConvenio As Integer = Insere("jalnenex.tbconvenios", "idconvenio", "nome, idtabeladeprecos", "'CONVENIO T3', " & vTabela)
+            Dim vExame As Integer = Insere("jalnenex.tbexames", "idexame", "descricao, idmaterial, cultura, qtdparciais", "'EXAME T3', " & vMaterial & ", 0, 0")
+            Insere("jalnenex.tbexamepreco", "idexamepreco", "idexame, idtabeladeprecos, valorreal, qtdch", vExame & ", " & vTabela & ", 40, 100")
+            vLaudo = Insere("jalnenex.tbexameslaudos", "idexamelaudo", "idexame, idmaterial, descricao, tipoleiaute, modelo", vExame & ", " & vMaterial & ", 'LEIAUTE T3', 0, 0")
+            vPedido = Insere("jalnenex.tbpedidos", "idpedido", "idcliente, idconvenio, data, idrequisitante", vCliente & ", " & vConvenio & ", curdate(), 0")
+            Dim vPedidoExame As Integer = Insere("jalnenex.tbpedidosexames", "idpedidoexame", "idpedido, idexame, idmaterial, datacoleta, horariocoleta", vPedido & ", " & vExame & ", " & vMaterial & ", curdate(), '07:30'")
+            Dim vPel As Integer = Insere("jalnenex.tbpedidosexameslaudos", "idpedidoexamelaudo", "idpedidoexame, idexamelaudo, datadigitacao, dataliberacao, statusenviointernet", vPedidoExame & ", " & vLaudo & ", curdate(), curdate(), 0")
+            Apaga("delete from jalnenexweb.tbpedidosexameslaudospdf where idpedidoexamelaudo = " & vPel)
             cDados.ExecutarComando("update jalnenex.tbparametros set smtpserver = '127.0.0.1', portasmtp = @porta, usarssl = 0, email = 'laboratorio@example.org', senhaemail = 'senha' where idparametro = 1",
                 New MySqlParameter("@porta", CStr(servidor.Porta)))
             ' O que o programa lê dos parâmetros ao entrar (aqui sem mudá-los no banco, que outros usam): a impressora de

@@ -8,28 +8,13 @@ Imports MySql.Data.MySqlClient
 ''' </summary>
 <Collection("Banco")>
 Public Class Parte567FalhasTests
-    Implements IDisposable
+    Inherits ComLimpeza
 
-    Private ReadOnly cDados As New clsDados
     Private ReadOnly vSufixo As String = " F5" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper
-    Private ReadOnly vLimpeza As New List(Of String)
 
     Public Sub New(banco As BancoDeTeste)
         EntraComoAdmin()
     End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For i As Integer = vLimpeza.Count - 1 To 0 Step -1
-            cDados.ExecutarComando(vLimpeza(i))
-        Next
-    End Sub
-
-    ''' <summary>Insere e devolve o id; a linha é apagada ao fim do teste.</summary>
-    Private Function Insere(ByVal pTabela As String, ByVal pChave As String, ByVal pColunas As String, ByVal pValores As String) As Integer
-        Dim vId As Integer = CInt(Valor("insert into " & pTabela & " (" & pColunas & ") values (" & pValores & "); select last_insert_id()"))
-        vLimpeza.Add("delete from " & pTabela & " where " & pChave & " = " & vId)
-        Return vId
-    End Function
 
     ''' <summary>Como o usuário saindo do campo.</summary>
     Private Shared Sub PerdeFoco(ByVal pCampo As Control)
@@ -51,8 +36,8 @@ Public Class Parte567FalhasTests
             .banco = "", .numcheque = "", .especie = "", .datalancamento = Date.Today, .horalancamento = "08:00"}
         c.Gravar()
         Dim vIdcc As Integer = CInt(Valor("select max(idcc) from jalnenex.tbcontacorrente where historico = @h", New MySqlParameter("@h", "CONTA" & vSufixo)))
-        vLimpeza.Add("delete from jalnenex.tbcontacorrente where idcc = " & vIdcc)
-        vLimpeza.Add("delete from jalnenex.tbcaixamovimento where idcc = " & vIdcc)
+        Apaga("delete from jalnenex.tbcontacorrente where idcc = " & vIdcc)
+        Apaga("delete from jalnenex.tbcaixamovimento where idcc = " & vIdcc)
         Return vIdcc
     End Function
 
@@ -89,7 +74,7 @@ Public Class Parte567FalhasTests
     <Fact>
     Public Sub AberturaDeCaixaRegistraNoLogOProprioCaixa()
         Dim vPosto As Integer = Insere("jalnenex.tbpostosdecoleta", "idpostodecoleta", "descricao, ativo", "'POSTO" & vSufixo & "', -1")
-        vLimpeza.Add("delete from jalnenex.tbcaixa where idpostodecoleta = " & vPosto)
+        Apaga("delete from jalnenex.tbcaixa where idpostodecoleta = " & vPosto)
         Dim vDia As New Date(2001, 5, 7)
         Using msg As New Mensagens, f As New frmcaixaabertura
             f.Show()
@@ -106,7 +91,7 @@ Public Class Parte567FalhasTests
     <Fact>
     Public Sub RamoIncluidoNoFornecedorMostraOProprioCodigo()
         Dim vRamo As String = "RAMO" & vSufixo
-        vLimpeza.Add("delete from jalnenex.tbramoatuacao where descricao = '" & vRamo & "'")
+        Apaga("delete from jalnenex.tbramoatuacao where descricao = '" & vRamo & "'")
         Using msg As New Mensagens, f As New frmFornecedores
             f.Show()
             f.cboCodRamoAtuacao.Text = vRamo
@@ -120,7 +105,7 @@ Public Class Parte567FalhasTests
     <Fact>
     Public Sub FornecedorIncluidoRegistraNoLogOProprioCodigo()
         Dim vNome As String = "FORNECEDOR" & vSufixo
-        vLimpeza.Add("delete from jalnenex.tbfornecedores where nomerazao = '" & vNome & "'")
+        Apaga("delete from jalnenex.tbfornecedores where nomerazao = '" & vNome & "'")
         Using msg As New Mensagens, f As New frmFornecedores
             f.Show()
             ' Um código que não existe abre um registro novo ("<AUT>").
@@ -145,8 +130,8 @@ Public Class Parte567FalhasTests
     Public Sub PrecoNovoDeExameLigaOsConveniosDaTabelaAoProprioPreco()
         Dim vTabela As Integer = Insere("jalnenex.tbtabeladeprecos", "idtabeladeprecos", "descricao", "'TABELA" & vSufixo & "'")
         Dim vConvenio As Integer = Insere("jalnenex.tbconvenios", "idconvenio", "nome, idtabeladeprecos", "'CONVENIO" & vSufixo & "', " & vTabela)
-        vLimpeza.Add("delete from jalnenex.tbconveioexamepreco where idconvenio = " & vConvenio)
-        vLimpeza.Add("delete from jalnenex.tbexamepreco where idtabeladeprecos = " & vTabela)
+        Apaga("delete from jalnenex.tbconveioexamepreco where idconvenio = " & vConvenio)
+        Apaga("delete from jalnenex.tbexamepreco where idtabeladeprecos = " & vTabela)
         For Each vExame As Integer In {1, 2}
             Dim preco As New clnExamepreco With {.idexame = vExame, .idtabeladeprecos = vTabela, .iniciovigencia = Date.Today, .finalvigencia = Date.Today.AddYears(1), .qtdch = 1D, .valorreal = 10D}
             preco.Gravar(False)
@@ -163,7 +148,7 @@ Public Class Parte567FalhasTests
     Public Sub ExameDeApoioGravadoDevolveOProprioId()
         Dim apoio As New clnExamesapoio With {.idexame = 1, .idlaboratorioapoio = 1, .idexamelaudo = 1, .codigoapoio = "AP" & vSufixo, .materialapoio = ""}
         Dim vId As Integer = apoio.Gravar()
-        vLimpeza.Add("delete from jalnenex.tbexamesapoio where codigoapoio = 'AP" & vSufixo & "'")
+        Apaga("delete from jalnenex.tbexamesapoio where codigoapoio = 'AP" & vSufixo & "'")
         Assert.Equal(CInt(Valor("select idexamesapoio from jalnenex.tbexamesapoio where codigoapoio = @c", New MySqlParameter("@c", "AP" & vSufixo))), vId)
     End Sub
 
@@ -203,13 +188,13 @@ Public Class Parte567FalhasTests
         ' O id do exame do pedido fica longe dos ids de pedido, como num banco em uso.
         Dim vPedidoExame As Integer = CInt(Valor("select greatest(ifnull(max(idpedidoexame), 0), ifnull((select max(idpedido) from jalnenex.tbpedidos), 0)) + 1000 from jalnenex.tbpedidosexames"))
         cDados.ExecutarComando("insert into jalnenex.tbpedidosexames (idpedidoexame, idpedido, idexame, idmaterial, datacoleta, horariocoleta) values (" & vPedidoExame & ", " & vPedido & ", " & vExame & ", " & vMaterial & ", curdate(), '07:30')")
-        vLimpeza.Add("delete from jalnenex.tbpedidosexames where idpedidoexame = " & vPedidoExame)
+        Apaga("delete from jalnenex.tbpedidosexames where idpedidoexame = " & vPedidoExame)
         Dim vPel As Integer = Insere("jalnenex.tbpedidosexameslaudos", "idpedidoexamelaudo", "idpedidoexame, idexamelaudo, datadigitacao", vPedidoExame & ", " & vLaudo & ", curdate()")
         Insere("jalnenex.tbpedidosexameslaudosresultados", "idpedidoexamelaudoresultado", "idpedidoexamelaudo, idexamelaudopropriedade, resultadotextopequeno", vPel & ", " & vProp & ", 'SEM CRESCIMENTO" & vSufixo & "'")
-        vLimpeza.Add("delete from jalnenexmonitor.tbexames where codsistemaorigem = '" & vExame & "'")
-        vLimpeza.Add("delete from jalnenexmonitor.tbclientes where codsistemaorigem = '" & vCliente & "'")
-        vLimpeza.Add("delete from jalnenexmonitor.tbprotocolo where os = '" & vPedido & "'")
-        vLimpeza.Add("delete from jalnenexmonitor.tbprotocoloexames where idprotocolo in (select idprotocolo from jalnenexmonitor.tbprotocolo where os = '" & vPedido & "')")
+        Apaga("delete from jalnenexmonitor.tbexames where codsistemaorigem = '" & vExame & "'")
+        Apaga("delete from jalnenexmonitor.tbclientes where codsistemaorigem = '" & vCliente & "'")
+        Apaga("delete from jalnenexmonitor.tbprotocolo where os = '" & vPedido & "'")
+        Apaga("delete from jalnenexmonitor.tbprotocoloexames where idprotocolo in (select idprotocolo from jalnenexmonitor.tbprotocolo where os = '" & vPedido & "')")
 
         ' A pasta temporária que o programa lê do ambiente (TEMP), como no Windows.
         If Environ("TEMP") = "" Then Environment.SetEnvironmentVariable("TEMP", IO.Path.GetTempPath)
