@@ -77,7 +77,7 @@ Public Class OutrosJobsTests
             Using f As New frmContasAReceber With {.Tag = "999999"}
                 f.Show()
                 f.txtcodcliente.Text = CStr(vCliente)
-                f.cboCodContabil.SelectedIndex = f.cboCodContabil.Items.IndexOf(Nome("RECEITA"))
+                Escolhe(f.cboCodContabil, Nome("RECEITA"))
                 f.mskvencimento.Value = Date.Today.AddDays(5)
                 f.mskvalor.Text = FormatNumber(80, 2)
                 f.txthistorico.Text = Nome("EXAMES")
@@ -93,7 +93,7 @@ Public Class OutrosJobsTests
                 Assert.Equal(Nome("EXAMES"), f.txthistorico.Text)
                 f.cmdPgto.PerformClick()
                 Assert.Equal(80D, CDec(f.mskvalorpago.Text))
-                f.cboespecie.SelectedIndex = f.cboespecie.Items.IndexOf(Nome("DINHEIRO"))
+                Escolhe(f.cboespecie, Nome("DINHEIRO"))
                 f.cmdAlterar.PerformClick()
             End Using
             Assert.True(msg.Contem("Conta alterada com sucesso"), String.Join(" | ", msg.Textos))
@@ -192,7 +192,7 @@ Public Class OutrosJobsTests
 
         Using msg As New Mensagens, f As New frmImpTabelaDePrecos
             f.Show()
-            f.cboidtabeladeprecos.SelectedIndex = f.cboidtabeladeprecos.Items.IndexOf(Nome("TABELA"))
+            Escolhe(f.cboidtabeladeprecos, Nome("TABELA"))
             Dim doc As PrintDocument = Previa(f.cmdImprimir)
             Assert.NotNull(doc)
             Assert.Equal(1, Paginas(doc))
@@ -202,7 +202,7 @@ Public Class OutrosJobsTests
         End Using
         Using msg As New Mensagens, f As New frmImpTabelas
             f.Show()
-            f.cboTabela.SelectedIndex = f.cboTabela.Items.IndexOf("Tabelas de preços")
+            Escolhe(f.cboTabela, "Tabelas de preços")
             Dim doc As PrintDocument = Previa(f.cmdImprimir)
             Assert.True(Paginas(doc) >= 1)
             Assert.Contains(Nome("TABELA"), Texto(doc))

@@ -8,16 +8,16 @@ Imports MySql.Data.MySqlClient
 ''' </summary>
 <Collection("Banco")>
 Public Class Parte4FalhasTests
+    Inherits ComNomesUnicos
     Implements IDisposable
 
-    Private ReadOnly cDados As New clsDados
-    Private ReadOnly vSufixo As String = " F4" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper
     Private ReadOnly vLaudos As New List(Of Integer)
     Private ReadOnly vPedidos As New List(Of Integer)
     Private ReadOnly vPrecos As New List(Of Integer)
     Private ReadOnly vClientes As New List(Of Integer)
 
     Public Sub New(banco As BancoDeTeste)
+        MyBase.New("F4")
         EntraComoAdmin()
     End Sub
 
@@ -55,13 +55,13 @@ Public Class Parte4FalhasTests
     ''' </summary>
     Private Sub PedidoComExame(ByRef vPedido As Integer, ByRef vLaudo As Integer)
         Dim p As Func(Of String, Object, MySqlParameter) = Function(n, v) New MySqlParameter(n, v)
-        Dim vMaterial As Integer = CInt(Valor("insert into tbmateriais (descricao) values (@d); select last_insert_id()", p("@d", "SANGUE" & vSufixo)))
-        Dim vExame As Integer = CInt(Valor("insert into tbexames (descricao, ativo, idmaterial, permiteliberacaoeletronica) values (@d, -1, @m, 0); select last_insert_id()", p("@d", "EXAME" & vSufixo), p("@m", vMaterial)))
-        Dim vLeiaute As Integer = CInt(Valor("insert into tbexameslaudos (descricao, idexame, idmaterial, ativo) values (@d, @e, @m, -1); select last_insert_id()", p("@d", "LEIAUTE" & vSufixo), p("@e", vExame), p("@m", vMaterial)))
-        Dim vTabela As Integer = CInt(Valor("insert into tbtabeladeprecos (descricao) values (@d); select last_insert_id()", p("@d", "TABELA" & vSufixo)))
-        Dim vConvenio As Integer = CInt(Valor("insert into tbconvenios (nome, idtabeladeprecos, tipovalor) values (@d, @t, 0); select last_insert_id()", p("@d", "CONVENIO" & vSufixo), p("@t", vTabela)))
+        Dim vMaterial As Integer = CInt(Valor("insert into tbmateriais (descricao) values (@d); select last_insert_id()", p("@d", Nome("SANGUE"))))
+        Dim vExame As Integer = CInt(Valor("insert into tbexames (descricao, ativo, idmaterial, permiteliberacaoeletronica) values (@d, -1, @m, 0); select last_insert_id()", p("@d", Nome("EXAME")), p("@m", vMaterial)))
+        Dim vLeiaute As Integer = CInt(Valor("insert into tbexameslaudos (descricao, idexame, idmaterial, ativo) values (@d, @e, @m, -1); select last_insert_id()", p("@d", Nome("LEIAUTE")), p("@e", vExame), p("@m", vMaterial)))
+        Dim vTabela As Integer = CInt(Valor("insert into tbtabeladeprecos (descricao) values (@d); select last_insert_id()", p("@d", Nome("TABELA"))))
+        Dim vConvenio As Integer = CInt(Valor("insert into tbconvenios (nome, idtabeladeprecos, tipovalor) values (@d, @t, 0); select last_insert_id()", p("@d", Nome("CONVENIO")), p("@t", vTabela)))
         Dim vPreco As Integer = CInt(Valor("insert into tbexamepreco (idexame, idtabeladeprecos, valorreal, qtdch) values (@e, @t, 40, 100); select last_insert_id()", p("@e", vExame), p("@t", vTabela)))
-        Dim vCliente As Integer = CInt(Valor("insert into tbclientes (nome, sexo, vet, senhaweb) values (@d, 1, 0, 'x'); select last_insert_id()", p("@d", "PACIENTE" & vSufixo)))
+        Dim vCliente As Integer = CInt(Valor("insert into tbclientes (nome, sexo, vet, senhaweb) values (@d, 1, 0, 'x'); select last_insert_id()", p("@d", Nome("PACIENTE"))))
         vPedido = CInt(Valor("insert into tbpedidos (idcliente, idconvenio, data, idusuario, qtdexames) values (@c, @cv, curdate(), 1, 1); select last_insert_id()", p("@c", vCliente), p("@cv", vConvenio)))
         Dim vItem As Integer = CInt(Valor("insert into tbpedidosexames (idpedido, idexame, idmaterial, datacoleta, materialpendente, valoracobrar, valorreal, qtdch, percentualpagoconvenio, enviaremail, senhaautorizacaoconvenio) values (@p, @e, @m, curdate(), 0, 40, 40, 100, 0, -1, ''); select last_insert_id()", p("@p", vPedido), p("@e", vExame), p("@m", vMaterial)))
         vLaudo = CInt(Valor("insert into tbpedidosexameslaudos (idpedidoexame, idexamelaudo, datadigitacao, selecionado) values (@i, @l, curdate(), 1); select last_insert_id()", p("@i", vItem), p("@l", vLeiaute)))
@@ -89,9 +89,9 @@ Public Class Parte4FalhasTests
     ''' </summary>
     <Fact>
     Public Sub FolhaDigitadaGravaNoResultadoCriadoParaOLaudo()
-        Dim vLeiaute As Integer = CInt(Valor("insert into tbexameslaudos (descricao, ativo) values (@d, -1); select last_insert_id()", New MySqlParameter("@d", "FOLHA" & vSufixo)))
+        Dim vLeiaute As Integer = CInt(Valor("insert into tbexameslaudos (descricao, ativo) values (@d, -1); select last_insert_id()", New MySqlParameter("@d", Nome("FOLHA"))))
         Dim vPropriedade As Integer = CInt(Valor("insert into tbexameslaudospropriedades (idexamelaudo, descricao, tipo, tipodado, imprimir, editar, obrigatorio, usaformula, resultadofolha, resultadofolhartf) values (@l, @d, 1, 1, 1, 1, 0, 0, 'MODELO', '{£rtf1 MODELO}'); select last_insert_id()",
-            New MySqlParameter("@l", vLeiaute), New MySqlParameter("@d", "TEXTO" & vSufixo)))
+            New MySqlParameter("@l", vLeiaute), New MySqlParameter("@d", Nome("TEXTO"))))
         ' O resultado anterior na tabela, de outro laudo.
         Dim vOutroLaudo As Integer = NovoLaudo(vLeiaute)
         Dim vAnterior As Integer = CInt(Valor("insert into tbpedidosexameslaudosresultados (idpedidoexamelaudo, idexamelaudopropriedade, resultadotextogrande) values (@l, @p, 'OUTRO PEDIDO'); select last_insert_id()",
@@ -122,7 +122,7 @@ Public Class Parte4FalhasTests
     <Fact>
     Public Sub InternetParciaisPassaSomenteParciaisEInternetNao()
         Dim vImp As Form = Padrao("frmImpLaudos")
-        Dim vCliente As Integer = CInt(Valor("insert into tbclientes (nome, sexo, vet, senhaweb) values (@d, 1, 0, 'x'); select last_insert_id()", New MySqlParameter("@d", "PACIENTE" & vSufixo)))
+        Dim vCliente As Integer = CInt(Valor("insert into tbclientes (nome, sexo, vet, senhaweb) values (@d, 1, 0, 'x'); select last_insert_id()", New MySqlParameter("@d", Nome("PACIENTE"))))
         Dim vPedido As Integer = CInt(Valor("insert into tbpedidos (idcliente, data, idusuario, qtdexames) values (@c, curdate(), 1, 0); select last_insert_id()", New MySqlParameter("@c", vCliente)))
         vDriverPdf = "Microsoft Print to PDF"
         vftpserver = If(vftpserver, "")

@@ -52,7 +52,7 @@ Public Class Parte567FalhasTests
             f.Show()
             f.cmdPgto.PerformClick()
             f.mskvalorpago.Text = FormatNumber(50, 2)
-            f.cboespecie.SelectedIndex = f.cboespecie.Items.IndexOf("DINHEIRO" & vSufixo)
+            Escolhe(f.cboespecie, "DINHEIRO" & vSufixo)
             f.cmdAlterar.PerformClick()
             Assert.True(msg.Contem("Conta alterada com sucesso"), String.Join(" | ", msg.Textos))
         End Using
@@ -78,7 +78,7 @@ Public Class Parte567FalhasTests
         Dim vDia As New Date(2001, 5, 7)
         Using msg As New Mensagens, f As New frmcaixaabertura
             f.Show()
-            f.cboidpostodecoleta.SelectedIndex = f.cboidpostodecoleta.Items.IndexOf("POSTO" & vSufixo)
+            Escolhe(f.cboidpostodecoleta, "POSTO" & vSufixo)
             f.dtpdataabertura.Value = vDia
             f.cmdAbrir.PerformClick()
         End Using
