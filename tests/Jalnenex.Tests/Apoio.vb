@@ -1,3 +1,4 @@
+Imports System.Drawing.Printing
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
@@ -48,6 +49,14 @@ Public Module Apoio
     Public Sub Escolhe(ByVal pCombo As ComboBox, ByVal pTexto As String)
         pCombo.SelectedIndex = pCombo.Items.IndexOf(pTexto)
     End Sub
+
+    ''' <summary>Quantas páginas o documento imprime (numa pré-visualização, sem impressora).</summary>
+    Public Function Paginas(ByVal doc As PrintDocument) As Integer
+        Dim controle As New PreviewPrintController
+        doc.PrintController = controle
+        doc.Print()
+        Return controle.GetPreviewPageInfo().Length
+    End Function
 
     ''' <summary>Abre pela tela do programa um diálogo T e age nele (no laço de mensagens dele); o diálogo é fechado ao fim e um erro nele volta ao teste.</summary>
     Public Sub NoDialogo(Of T As Form)(ByVal pAbre As Action, ByVal pAcao As Action(Of T))

@@ -7,13 +7,6 @@ Public Class ImpressaoTests
     Public Sub New(banco As BancoDeTeste)
     End Sub
 
-    Private Shared Function Paginas(doc As PrintDocument) As Integer
-        Dim controle As New PreviewPrintController
-        doc.PrintController = controle
-        doc.Print()
-        Return controle.GetPreviewPageInfo().Length
-    End Function
-
     <Fact>
     Public Sub ListaQuebraPaginasETotaliza()
         Dim tabela As New DataTable

@@ -54,13 +54,6 @@ Public Class OutrosJobsTests
         Return doc
     End Function
 
-    Private Shared Function Paginas(ByVal doc As PrintDocument) As Integer
-        Dim controle As New PreviewPrintController
-        doc.PrintController = controle
-        doc.Print()
-        Return controle.GetPreviewPageInfo().Length
-    End Function
-
     ''' <summary>O texto das linhas que as páginas do documento desenham (a tabela da lista que o imprime).</summary>
     Private Shared Function Texto(ByVal doc As PrintDocument) As String
         Dim tudo = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
