@@ -32,6 +32,15 @@ CREATE DATABASE IF NOT EXISTS `jalnenexmonitor` DEFAULT CHARACTER SET utf8mb4 CO
 CREATE DATABASE IF NOT EXISTS `jalnenexsite` DEFAULT CHARACTER SET utf8mb4 COLLATE utf8mb4_general_ci;
 CREATE DATABASE IF NOT EXISTS `portalresultados` DEFAULT CHARACTER SET utf8mb4 COLLATE utf8mb4_general_ci;
 
+-- The program's own login (My.Settings UserBanco/PswBanco and the web ones).
+CREATE USER IF NOT EXISTS 'jalnenex'@'127.0.0.1' IDENTIFIED BY 'jalnenex';
+CREATE USER IF NOT EXISTS 'jalnenex'@'localhost' IDENTIFIED BY 'jalnenex';
+GRANT ALL PRIVILEGES ON `jalnenex`.* TO 'jalnenex'@'127.0.0.1', 'jalnenex'@'localhost';
+GRANT ALL PRIVILEGES ON `jalnenexweb`.* TO 'jalnenex'@'127.0.0.1', 'jalnenex'@'localhost';
+GRANT ALL PRIVILEGES ON `jalnenexmonitor`.* TO 'jalnenex'@'127.0.0.1', 'jalnenex'@'localhost';
+GRANT ALL PRIVILEGES ON `jalnenexsite`.* TO 'jalnenex'@'127.0.0.1', 'jalnenex'@'localhost';
+GRANT ALL PRIVILEGES ON `portalresultados`.* TO 'jalnenex'@'127.0.0.1', 'jalnenex'@'localhost';
+
 -- ---------------------------------------------------------------------------
 -- jalnenex: the laboratory database (jalnenex.tbX and plain tbX in the code)
 -- ---------------------------------------------------------------------------
@@ -1600,18 +1609,20 @@ CREATE TABLE IF NOT EXISTS `jalnenex`.`tbworkstations` (
 
 -- frmParametros fills its default-label combo from "tbetiquetas" (idetiqueta, descricao);
 -- the label layouts are kept in tbetiquetas2.
-CREATE OR REPLACE VIEW `jalnenex`.`tbetiquetas` AS
+CREATE OR REPLACE DEFINER = 'jalnenex'@'localhost' VIEW `jalnenex`.`tbetiquetas` AS
   SELECT `idetiqueta`, `descricao` FROM `jalnenex`.`tbetiquetas2`;
 
--- clsLimpezaBase calls these; each deletes what its counting query counts.
+-- clsLimpezaBase calls these; each deletes what its counting query counts. The view and the
+-- procedures belong to the program's user (DEFINER), so its backup (mysqldump --routines) can read
+-- them and its restore can create them again.
 DELIMITER //
-CREATE OR REPLACE PROCEDURE `jalnenex`.`LimparPaciente`()
+CREATE OR REPLACE DEFINER = 'jalnenex'@'localhost' PROCEDURE `jalnenex`.`LimparPaciente`()
 BEGIN
   DELETE p FROM tbpaciente p
    WHERE NOT EXISTS (SELECT 1 FROM tbexame_paciente e WHERE e.idpaciente = p.idpaciente)
      AND NOT EXISTS (SELECT 1 FROM tbatendimentos a WHERE a.idpaciente = p.idpaciente);
 END //
-CREATE OR REPLACE PROCEDURE `jalnenex`.`LimparSolicitacoes`()
+CREATE OR REPLACE DEFINER = 'jalnenex'@'localhost' PROCEDURE `jalnenex`.`LimparSolicitacoes`()
 BEGIN
   DELETE FROM tbexame_paciente WHERE idsolicita NOT IN (SELECT idsolicita FROM tbsolictransf);
 END //
@@ -2248,12 +2259,3 @@ CREATE TABLE IF NOT EXISTS `jalnenexweb`.`tbpedidosexameslaudospdf` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 ALTER TABLE `jalnenexmonitor`.`tbprotocolo` ADD COLUMN IF NOT EXISTS `laudopdf` longblob DEFAULT NULL;
-
--- The program's own login (My.Settings UserBanco/PswBanco and the web ones).
-CREATE USER IF NOT EXISTS 'jalnenex'@'127.0.0.1' IDENTIFIED BY 'jalnenex';
-CREATE USER IF NOT EXISTS 'jalnenex'@'localhost' IDENTIFIED BY 'jalnenex';
-GRANT ALL PRIVILEGES ON `jalnenex`.* TO 'jalnenex'@'127.0.0.1', 'jalnenex'@'localhost';
-GRANT ALL PRIVILEGES ON `jalnenexweb`.* TO 'jalnenex'@'127.0.0.1', 'jalnenex'@'localhost';
-GRANT ALL PRIVILEGES ON `jalnenexmonitor`.* TO 'jalnenex'@'127.0.0.1', 'jalnenex'@'localhost';
-GRANT ALL PRIVILEGES ON `jalnenexsite`.* TO 'jalnenex'@'127.0.0.1', 'jalnenex'@'localhost';
-GRANT ALL PRIVILEGES ON `portalresultados`.* TO 'jalnenex'@'127.0.0.1', 'jalnenex'@'localhost';
