@@ -78,6 +78,16 @@ Partial Public Class frmPedidoExamesLaudoResulados
                 Exit Sub
             End If
         Next
+        For Each row As DataGridViewRow In Dgv2.Rows
+            If CBool(row.Cells("usaformula").Value) Then
+                Try
+                    row.Cells("resultado").Value = calculaFormula(row)
+                Catch ex As Exception
+                    MsgBox("Erro na fórmula de " & row.Cells("descricao").Value.ToString & ": " & Chr(13) & ex.Message, MsgBoxStyle.Critical, Me.Text)
+                    Exit Sub
+                End Try
+            End If
+        Next
         Try
             For Each row As DataGridViewRow In Dgv2.Rows
                 Dim c As New clnPedidosexameslaudosresultados
@@ -129,6 +139,18 @@ Partial Public Class frmPedidoExamesLaudoResulados
         carregaGridResultados(False)
         Me.Close()
     End Sub
+
+    ''' <summary>
+    ''' Computes a formula field: in its formula each other numeric field, written by its description, is replaced by
+    ''' the value typed for it (longest descriptions first), and the expression is evaluated.
+    ''' </summary>
+    Private Function calculaFormula(pLinha As DataGridViewRow) As Double
+        Dim vformula As String = pLinha.Cells("formula").Value.ToString
+        For Each row As DataGridViewRow In Dgv2.Rows.Cast(Of DataGridViewRow).OrderByDescending(Function(r) r.Cells("descricaoreal").Value.ToString.Length)
+            If row IsNot pLinha And row.Cells("tipodado").Value = 0 Then vformula = Replace(vformula, row.Cells("descricaoreal").Value.ToString, FormatoDecimalSql(row.Cells("resultado").Value))
+        Next
+        Return EvalExpression.Avaliador.avalia(vformula)
+    End Function
 
     Private Sub btnSair_Click(sender As Object, e As EventArgs) Handles btnSair.Click
         Me.Close()
