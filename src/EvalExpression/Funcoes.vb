@@ -66,7 +66,10 @@ Public Class Funcoes
         End If
         ListaFuncoes = New Dictionary(Of String, Delegates)
         Try
-
+            ListaFuncoes.Add("INV", New ExecutorLocal(AddressOf Inv, 1))
+            ListaFuncoes.Add("MENOR", New ExecutorLocal(AddressOf Menor, 2))
+            ListaFuncoes.Add("MAIOR", New ExecutorLocal(AddressOf Maior, 2))
+            ListaFuncoes.Add("IF", New ExecutorLocal(AddressOf Ifs, 3))
         Catch ex As Exception
             Throw ex
         End Try
