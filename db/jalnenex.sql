@@ -1419,7 +1419,7 @@ CREATE TABLE IF NOT EXISTS `jalnenex`.`tbpedidosexameslaudos` (
   `idcaixamovimento` int DEFAULT NULL,
   `numdoc` varchar(255) DEFAULT NULL,
   `pagonaretirada` int DEFAULT NULL,
-  `selecionado` int DEFAULT NULL,
+  `selecionado` int DEFAULT 0,
   `valorpago` decimal(15,2) DEFAULT NULL,
   `horarioliberacao` varchar(255) DEFAULT NULL,
   `idpedidoexamelaudopdf` int DEFAULT NULL,
