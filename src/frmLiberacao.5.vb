@@ -20,6 +20,7 @@ Partial Public Class frmLiberacao
         If oLeiaute.NumRegistros = 1 AndAlso oLeiaute.tipoleiaute = 1 Then
             AddHandler pdoc.PrintPage, AddressOf rptLaudoFolha
         Else
+            dsPrint = New clnExameslaudospropriedades().Pesquisar("idexamelaudo", "=", dslaudo.Tables(0).Rows(0)("idexamelaudo"), "System.Integer", "ESPECÍFICO")
             AddHandler pdoc.PrintPage, AddressOf rptLaudo
         End If
         Try
