@@ -52,6 +52,7 @@ Partial Public Class frmOrcamento
         EncheComboDesc(cboidpostodecoleta, "tbpostosdecoleta", "Descricao", "idpostodecoleta", "Descricao")
         EncheComboDesc(cboidcliente, "tbclientes", "nome", "idcliente", "nome")
         EncheComboDesc(cboidconvenio, "tbconvenios", "nome", "idconvenio", "nome")
+        EncheComboDescExamesComLeiaute(cboidexame, False)
 
         ' Records that this screen was opened, using the current user and operator.
         gravaLog(vUsuario, vOperador, Name, Text, 1, "", 0, vdadosoriginais, vdadosatuais, Tag.ToString.ToLower, varCodUsuario)
