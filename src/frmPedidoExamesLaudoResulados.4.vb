@@ -97,11 +97,9 @@ Partial Public Class frmPedidoExamesLaudoResulados
                 Dim vres As String = row.Cells("resultado").Value.ToString.Trim
                 Select Case row.Cells("tipodado").Value
                     Case 0
-                        If CBool(row.Cells("usaformula").Value) Then
-                            c.resultadoformula = Val(FormatoDecimalSql(vres))
-                        Else
-                            c.resultadonumerico = Val(FormatoDecimalSql(vres))
-                        End If
+                        ' The reports print resultadonumerico, also for a formula field.
+                        c.resultadonumerico = Val(FormatoDecimalSql(vres))
+                        If CBool(row.Cells("usaformula").Value) Then c.resultadoformula = c.resultadonumerico
                     Case 1
                         c.resultadotextopequeno = vres
                     Case 2

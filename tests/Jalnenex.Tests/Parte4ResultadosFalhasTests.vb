@@ -68,7 +68,10 @@ Public Class Parte4ResultadosFalhasTests
             f.btnGravar.PerformClick()
             Assert.False(msg.Contem("Erro"), String.Join(" | ", msg.Textos))
         End Using
-        Assert.Equal(191D, CDec(Valor("select resultadoformula from tbpedidosexameslaudosresultados where idpedidoexamelaudo = @l and idexamelaudopropriedade = @p", New MySqlParameter("@l", vLaudo), New MySqlParameter("@p", vDobro))))
+        ' Na coluna que a tela mostra e na que os laudos imprimem.
+        Dim vRes As DataRow = cDados.RetornarDataSet("select resultadoformula, resultadonumerico from tbpedidosexameslaudosresultados where idpedidoexamelaudo = @l and idexamelaudopropriedade = @p", New MySqlParameter("@l", vLaudo), New MySqlParameter("@p", vDobro)).Tables(0).Rows(0)
+        Assert.Equal(191D, CDec(vRes("resultadoformula")))
+        Assert.Equal(191D, CDec(vRes("resultadonumerico")))
     End Sub
 
     ''' <summary>As funções das fórmulas respondem com o número de parâmetros que cada uma confere.</summary>
