@@ -302,7 +302,7 @@ Public Class Parte4Tests
 
             Escolhe(f.cboidcliente, Nome("PACIENTE"))
             Escolhe(f.cboidconvenio, Nome("CONVENIO"))
-            ' O exame é digitado (a lista não vem preenchida) e o campo deixado.
+            ' O exame é digitado e o campo deixado.
             f.cboidexame.Text = Nome("EXAME")
             Evento(f, "cboidexame_SelectedIndexChanged")
             Assert.Equal(Nome("SANGUE"), f.cboidmaterial.Text)
