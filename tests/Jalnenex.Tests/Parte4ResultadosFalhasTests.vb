@@ -64,7 +64,7 @@ Public Class Parte4ResultadosFalhasTests
             f.lblidexamelaudo.Text = CStr(vLeiaute)
             f.Show()
             Dim vLinha As DataGridViewRow = f.Dgv2.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("descricao").Value = vValor)
-            vLinha.Cells("resultado").Value = "95,5"
+            vLinha.Cells("resultado").Value = FormatNumber(95.5, 1)   ' 95,5 como digitado na língua da máquina
             f.btnGravar.PerformClick()
             Assert.False(msg.Contem("Erro"), String.Join(" | ", msg.Textos))
         End Using
