@@ -388,6 +388,14 @@ Public Class frmCadastroBase
         Dim vObjeto As Object = NovoObjeto()
         CallByName(vObjeto, Chave, CallType.Let, ValorChave(txtCodigo.Text))
         Try
+            ' Os itens (detalhe) saem com o registro.
+            If NovoDetalhe() IsNot Nothing Then
+                For Each r As DataRow In PesquisarDetalhe(CInt(txtCodigo.Text)).Tables(0).Rows
+                    Dim vItem As Object = NovoDetalhe()
+                    CallByName(vItem, DetalheChave, CallType.Let, CInt(r(DetalheChave)))
+                    vItem.Excluir()
+                Next
+            End If
             vObjeto.Excluir()
         Catch ex As Exception
             MsgBox("Ocorreu o erro: " & ex.Message)
