@@ -9,7 +9,8 @@ Imports System.Text
 Public Class frmCadastroBase
     Inherits System.Windows.Forms.Form
 
-    ' Tipo do campo: T texto, M texto longo, N número, D data, C caixa (-1/0) e L lista (SQL id, descrição).
+    ' Tipo do campo: T texto, M texto longo, N número, D data, C caixa (-1/0), L lista (SQL id, descrição) e
+    ' I arquivo de imagem (o caminho; duplo clique escolhe o arquivo; a tela grava a imagem com GravaImagem).
     Protected Class Campo
         Public Nome As String
         Public Rotulo As String
@@ -134,6 +135,9 @@ Public Class frmCadastroBase
                 c.Controle = New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList}
             Case "M"
                 c.Controle = New TextBox With {.Multiline = True, .Height = 60, .ScrollBars = ScrollBars.Vertical}
+            Case "I"
+                c.Controle = New TextBox
+                AddHandler c.Controle.DoubleClick, AddressOf Imagem_DoubleClick
             Case Else
                 c.Controle = New TextBox
         End Select
@@ -229,6 +233,17 @@ Public Class frmCadastroBase
     Protected Overridable Function PesquisarDetalhe(ByVal pId As Integer) As DataSet
         Return NovoDetalhe().Pesquisar(IIf(DetalheCampoPesquisa = "", DetalheFK, DetalheCampoPesquisa), "=", CStr(pId), "System.Integer")
     End Function
+
+    ''' <summary>Grava na coluna pColuna (blob) do registro pId o arquivo de imagem pArquivo; vazio, apaga a imagem; um arquivo que não existe deixa a gravada.</summary>
+    Protected Sub GravaImagem(ByVal pTabela As String, ByVal pColuna As String, ByVal pId As Integer, ByVal pArquivo As String)
+        Dim vImagem As Object = DBNull.Value
+        If Trim(pArquivo) <> "" Then
+            If Not IO.File.Exists(pArquivo) Then Exit Sub
+            vImagem = IO.File.ReadAllBytes(pArquivo)
+        End If
+        Call New clsDados().ExecutarComando("update " & pTabela & " set " & pColuna & " = @imagem where " & Chave & " = @id",
+                                           New MySql.Data.MySqlClient.MySqlParameter("@imagem", vImagem), New MySql.Data.MySqlClient.MySqlParameter("@id", pId))
+    End Sub
 
     Private Sub AtualizaGrid()
         grdDados.DataSource = PesquisarRegistros(txtPesquisa.Text).Tables(0)
@@ -457,6 +472,12 @@ Public Class frmCadastroBase
         CallByName(vItem, DetalheChave, CallType.Let, CInt(grdDetalhe.CurrentRow.Cells(DetalheChave).Value))
         vItem.Excluir()
         AtualizaDetalhe()
+    End Sub
+
+    Private Sub Imagem_DoubleClick(sender As Object, e As EventArgs)
+        Using d As New OpenFileDialog With {.Filter = "Imagens|*.jpg;*.jpeg;*.png;*.bmp;*.gif|Todos os arquivos|*.*"}
+            If d.ShowDialog() = DialogResult.OK Then sender.Text = d.FileName
+        End Using
     End Sub
 
     Private Sub Campo_GotFocus(sender As Object, e As EventArgs) Handles txtCodigo.GotFocus, txtPesquisa.GotFocus

@@ -32,9 +32,22 @@ Public Class frmFuncionarios
         AdicionaCampo("biomedicofarmaceutico", "Biomédico/farmacêutico", "C", 180)
         AdicionaCampo("idcbos", "CBO", "L", 300, False, "select idcbo, concat(cbo, ' - ', descricao) as descricao from jalnenex.tbcbo order by descricao")
         AdicionaCampo("idusuario", "Usuário", "L", 200, False, "select idusuario, nome from jalnenex.tbusuarios order by nome")
+        AdicionaCampo("arquivoassinatura", "Imagem da assinatura (duplo clique escolhe)", "I", 300)
+        AdicionaCampo("alturaass", "Altura assinatura", "N", 60)
+        AdicionaCampo("larguraass", "Largura assinatura", "N", 60)
+        AdicionaCampo("somalinhaass", "Soma linha assinatura", "N", 60)
+        AdicionaCampo("somacolunaass", "Soma coluna assinatura", "N", 60)
     End Sub
 
     Protected Overrides Function NovoObjeto() As Object
         Return New clnFuncionarios
     End Function
+
+    ' Gravar e Editar não levam a assinatura: o leiaute vai por EditarConfigAssinatura e a imagem pelo arquivo escolhido.
+    Protected Overrides Sub GravarRegistro(ByVal pObjeto As Object, ByVal pNovo As Boolean)
+        MyBase.GravarRegistro(pObjeto, pNovo)
+        If pNovo Then pObjeto.idfuncionario = pObjeto.BuscarCod()
+        pObjeto.EditarConfigAssinatura(pObjeto.idfuncionario)
+        GravaImagem("jalnenex.tbfuncionarios", "imagemassinatura", pObjeto.idfuncionario, pObjeto.arquivoassinatura)
+    End Sub
 End Class

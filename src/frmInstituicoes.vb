@@ -27,9 +27,17 @@ Public Class frmInstituicoes
         AdicionaCampo("bairro", "Bairro", "T", 200)
         AdicionaCampo("uf", "UF", "T", 40)
         AdicionaCampo("codmunibge", "Município (IBGE)", "N", 90)
+        AdicionaCampo("arquivofoto", "Logo (duplo clique escolhe)", "I", 300)
     End Sub
 
     Protected Overrides Function NovoObjeto() As Object
         Return New clnInstituicoes
     End Function
+
+    ' Gravar e Editar não levam o logo: vai pelo arquivo escolhido.
+    Protected Overrides Sub GravarRegistro(ByVal pObjeto As Object, ByVal pNovo As Boolean)
+        MyBase.GravarRegistro(pObjeto, pNovo)
+        If pNovo Then pObjeto.idinstituicao = pObjeto.BuscarCod()
+        GravaImagem("jalnenex.tbinstituicoes", "logo", pObjeto.idinstituicao, pObjeto.arquivofoto)
+    End Sub
 End Class
