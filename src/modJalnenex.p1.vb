@@ -23,6 +23,7 @@ Partial Module modJalnenex
         vfichamestreporsecao = p.fichamestreporsecao
         vfichamestreresumo = p.fichamestreresumo
         veassinatura = p.eassinatura
+        vusarcabelcalho = p.usarcabecalho
         vHorarioEntrega = p.horarioentrega
         vTrabSabados = p.trabsabados
         vTrabDomingos = p.trabdomingos
