@@ -6,9 +6,14 @@
 --
 -- Databases:
 --   jalnenex          the laboratory database (SQL says jalnenex.tbX or plain tbX).
---   jalnenexweb       the web database: the *Web classes write vNomeEsquemaWeb & ".tbX" and
---                     open it as database=vDataBaseNameWeb, so both are set to "jalnenexweb".
---   jalnenexmonitor   the monitor database of the *LM classes (jalnenexmonitor.tbX).
+--   jalnenexweb       the web database: the *Web classes write vNomeEsquemaWeb & ".tbX"
+--                     (My.Settings DataBaseNameWeb, "jalnenexweb").
+--   jalnenexmonitor   the monitor database of the *LM classes (jalnenexmonitor.tbX); the web
+--                     connection opens it (database=vDataBaseNameWeb, My.Settings
+--                     DataBaseNameMonitor), since clnPedidoswebLM and clnPedidoswebexamesLM join
+--                     the monitor's tbclientes, tbinstituicoes, tbrequisitantes, tbexames and
+--                     tbmateriais there without naming the database (clnMateriaisWeb writes
+--                     plain tbmateriais there too).
 --   jalnenexsite      stand-in for the site database behind strConexaoSiteWC (tbvideos,
 --                     tbjalnenexleiautes), which no setting names.
 --   portalresultados  the results portal (portalresultados.tbjalnenex_resultados).
@@ -1618,8 +1623,7 @@ END //
 DELIMITER ;
 
 -- ---------------------------------------------------------------------------
--- jalnenexweb: the web database (vNomeEsquemaWeb & ".tbX", and plain tbX while
--- strConexao points at the web connection). Same tables as jalnenex, plus the
+-- jalnenexweb: the web database (vNomeEsquemaWeb & ".tbX"). Same tables as jalnenex, plus the
 -- pre-order (_p) tables that the web side fills and frmImportarPedidosPosto reads.
 -- ---------------------------------------------------------------------------
 
@@ -1896,6 +1900,8 @@ CREATE TABLE IF NOT EXISTS `jalnenexmonitor`.`tbclientes` (
   `senhaweb` varchar(255) DEFAULT NULL,
   `idusuario` int DEFAULT NULL,
   `idempresa` int DEFAULT NULL,
+  `nomesocial` varchar(255) DEFAULT NULL,
+  `nomemae` varchar(255) DEFAULT NULL,
   PRIMARY KEY (`idcliente`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -1959,6 +1965,11 @@ CREATE TABLE IF NOT EXISTS `jalnenexmonitor`.`tblocaisdecoleta` (
   `idempresa` int DEFAULT NULL,
   PRIMARY KEY (`idlocaldecoleta`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- The monitor's materials are the web database's (published by frmAtualizaTabelasWeb with the
+-- laboratory's ids, read by frmImportarPedidosPosto as jalnenexweb.tbmateriais).
+CREATE OR REPLACE DEFINER = 'jalnenex'@'localhost' VIEW `jalnenexmonitor`.`tbmateriais` AS
+  SELECT * FROM `jalnenexweb`.`tbmateriais`;
 
 CREATE TABLE IF NOT EXISTS `jalnenexmonitor`.`tbmicrorganismos` (
   `idmicrorganismo` int NOT NULL AUTO_INCREMENT,

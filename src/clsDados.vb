@@ -93,8 +93,8 @@ Public Class clsDados
         Dim vConexaoWeb As String = "server=" & vIPServerWeb & ";User Id=" & vUserBancoWeb & ";password=" & vPswBancoWeb & ";Persist Security Info=True;database=" & vDataBaseNameWeb & ";port=" & vPortaBaseWeb & ""
         Using cn As New MySqlConnection(vConexaoWeb)
             cn.Open()
-            Dim vSql As String = "insert into tbpedidosexameslaudospdf (idpedidoexamelaudo, tipoleiaute, nomearquivo, arquivo, datagravacao) values (@idpedidoexamelaudo, @tipo, @nome, @arquivo, now())"
-            If pId > 0 Then vSql = "update tbpedidosexameslaudospdf set idpedidoexamelaudo = @idpedidoexamelaudo, tipoleiaute = @tipo, nomearquivo = @nome, arquivo = @arquivo, datagravacao = now() where idpedidoexamelaudopdf = @id"
+            Dim vSql As String = "insert into " & vNomeEsquemaWeb & ".tbpedidosexameslaudospdf (idpedidoexamelaudo, tipoleiaute, nomearquivo, arquivo, datagravacao) values (@idpedidoexamelaudo, @tipo, @nome, @arquivo, now())"
+            If pId > 0 Then vSql = "update " & vNomeEsquemaWeb & ".tbpedidosexameslaudospdf set idpedidoexamelaudo = @idpedidoexamelaudo, tipoleiaute = @tipo, nomearquivo = @nome, arquivo = @arquivo, datagravacao = now() where idpedidoexamelaudopdf = @id"
             Using cmd As New MySqlCommand(vSql, cn)
                 cmd.Parameters.AddWithValue("@idpedidoexamelaudo", pIdpedidoexamelaudo)
                 cmd.Parameters.AddWithValue("@tipo", pTipo)

@@ -90,7 +90,8 @@ Partial Public Class frmImportarPedidosLM
                     Dim x As DataRow = dex.Tables(0).Rows(k)
                     Dim pex As New clnPedidosexames
                     pex.idpedido = vIdPedido
-                    pex.idexame = x("idexame")
+                    ' O exame do pedido é o do Monitor; o do laboratório é o código de origem dele.
+                    pex.idexame = x("codsistemaorigemexame")
                     pex.idmaterial = x("idmaterial")
                     pex.idpostodecoleta = vidpostocoletapadrao
                     If IsDate(x("datacoleta")) Then pex.datacoleta = x("datacoleta")
@@ -100,7 +101,7 @@ Partial Public Class frmImportarPedidosLM
                     If IsDate(x("dataprevistaentreda")) Then pex.dataprevistaentreda = x("dataprevistaentreda") Else pex.dataprevistaentreda = Date.Today
 
                     Dim el As New clnExameslaudos
-                    el.PesquisaLeiautesDisponiveis(x("idexame"), x("idmaterial").ToString)
+                    el.PesquisaLeiautesDisponiveis(x("codsistemaorigemexame"), x("idmaterial").ToString)
                     If el.NumRegistros = 0 Then
                         MsgBox("Não existem leiautes ativos disponíveis para o exame " & x("nomeexame").ToString & " com o material " & x("nomematerial").ToString, MsgBoxStyle.Critical, pForm.Text)
                         Continue For

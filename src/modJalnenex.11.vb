@@ -93,8 +93,10 @@ Partial Module modJalnenex
         vPortaBaseWeb = My.Settings.PortaBaseWeb
         vUserBancoWeb = My.Settings.UserBancoWeb
         vPswBancoWeb = My.Settings.PswBancoWeb
-        vDataBaseNameWeb = My.Settings.DataBaseNameWeb
-        vNomeEsquemaWeb = vDataBaseNameWeb
+        ' A conexão web abre a base do Jalnenex Monitor, onde as classes LM juntam, sem o nome da base, tbclientes,
+        ' tbinstituicoes, tbrequisitantes, tbexames e tbmateriais; as classes Web escrevem na base web (vNomeEsquemaWeb & ".tbX").
+        vDataBaseNameWeb = My.Settings.DataBaseNameMonitor
+        vNomeEsquemaWeb = My.Settings.DataBaseNameWeb
         vSGBD = 1
         strConexao = "server=" & vIPServer & ";User Id=" & vUserBanco & ";password=" & vPswBanco & ";Persist Security Info=True;database=" & vDataBaseName & ";port=" & vPortaBase & ""
     End Sub

@@ -663,6 +663,11 @@ Partial Module modJalnenex
         Return "server=" & vIPServerWeb & ";User Id=" & vUserBancoWeb & ";password=" & vPswBancoWeb & ";Persist Security Info=True;database=" & vDataBaseNameWeb & ";port=" & vPortaBaseWeb & ""
     End Function
 
+    ''' <summary>Conexão com a base do laboratório, montada dos dados do servidor (como em CarregaDadosServidor).</summary>
+    Private Function ConexaoBaseLocal() As String
+        Return "server=" & vIPServer & ";User Id=" & vUserBanco & ";password=" & vPswBanco & ";Persist Security Info=True;database=" & vDataBaseName & ";port=" & vPortaBase & ""
+    End Function
+
     ''' <summary>
     ''' Copia para a mesma tabela da base web (inserindo ou substituindo) as linhas da base local que atendem a
     ''' pCondicao, com as colunas que as duas têm. Devolve quantas linhas copiou.
@@ -674,12 +679,12 @@ Partial Module modJalnenex
         If dsLocal.Tables(0).Rows.Count = 0 Then Return 0
         Try
             strConexao = ConexaoBaseWeb()
-            Dim vColunasWeb As DataColumnCollection = cDados.RetornarDataSet("Select * From " & pTabela & " Limit 0").Tables(0).Columns
+            Dim vColunasWeb As DataColumnCollection = cDados.RetornarDataSet("Select * From " & vNomeEsquemaWeb & "." & pTabela & " Limit 0").Tables(0).Columns
             Dim vColunas As New List(Of String)
             For Each vColuna As DataColumn In dsLocal.Tables(0).Columns
                 If vColunasWeb.Contains(vColuna.ColumnName) Then vColunas.Add(vColuna.ColumnName)
             Next
-            Dim vSql As String = "Replace Into " & pTabela & " (" & String.Join(", ", vColunas) & ") Values (" & String.Join(", ", vColunas.Select(Function(c, i) "@p" & i)) & ")"
+            Dim vSql As String = "Replace Into " & vNomeEsquemaWeb & "." & pTabela & " (" & String.Join(", ", vColunas) & ") Values (" & String.Join(", ", vColunas.Select(Function(c, i) "@p" & i)) & ")"
             For Each vLinha As DataRow In dsLocal.Tables(0).Rows
                 cDados.ExecutarComando(vSql, vColunas.Select(Function(c, i) New MySqlParameter("@p" & i, vLinha(c))).ToArray)
             Next
@@ -728,6 +733,8 @@ Partial Module modJalnenex
             Dim vId As Integer = If(IsNumeric(pIdexame), CInt(pIdexame), 0)
             If vId <> 0 Then vSql &= " Where e.idexame = @id"
             Dim cDados As New clsDados
+            ' Os exames são os do laboratório, qualquer que seja a conexão de quem chama (frmImportarPedidosLM chama na web).
+            strConexao = ConexaoBaseLocal()
             Dim ds As DataSet = cDados.RetornarDataSet(vSql, New MySqlParameter("@id", vId))
             strConexao = ConexaoBaseWeb()
             For Each vLinha As DataRow In ds.Tables(0).Rows

@@ -293,6 +293,17 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("jalnenexmonitor")>
+        Public Property DataBaseNameMonitor() As String
+            Get
+                Return CType(Me("DataBaseNameMonitor"), String)
+            End Get
+            Set(value As String)
+                Me("DataBaseNameMonitor") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),
          Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8087/smsbarato/enviar?chave={0}&telefone={1}&mensagem={2}")>
         Public Property EnderecoEnvioSMSBarato() As String
             Get

@@ -80,13 +80,14 @@ Public Class Parte7Tests
         Dim p() As Integer = PedidoComExame("TSH monitor P7")
         Dim inst As String = "Hospital Monitor P7 " & p(0)
         Dim idinst As Integer = Inserir("insert into jalnenex.tbinstituicoes (razaosocial) values ('" & inst & "')")
-        c.ExecutarComando("insert into jalnenexweb.tbinstituicoes (idinstituicao, razaosocial) values (" & idinst & ", '" & inst & "')")
-        c.ExecutarComando("insert into jalnenexweb.tbexames (idexame, descricao) values (" & p(3) & ", 'TSH monitor P7')")
+        ' O Monitor tem os seus cadastros (jalnenexmonitor); o exame dele aponta o do laboratório pelo código de origem.
+        Dim idinstm As Integer = Inserir("insert into jalnenexmonitor.tbinstituicoes (razaosocial, idempresa) values ('" & inst & "', 0)")
+        Dim idexm As Integer = Inserir("insert into jalnenexmonitor.tbexames (descricao, codsistemaorigem, idempresa) values ('TSH monitor P7', '" & p(3) & "', 0)")
         c.ExecutarComando("insert into jalnenexweb.tbmateriais (idmaterial, descricao, idempresa) values (" & p(4) & ", 'Soro P7', 0)")
-        Dim idcli As Integer = Inserir("insert into jalnenexweb.tbclientes (nome, datanascimento, sexo, cpf) values ('Paciente monitor P7 " & p(0) & "', '1985-06-07', 1, '')")
-        Dim idreq As Integer = Inserir("insert into jalnenexweb.tbrequisitantes (nome, numeronoconselho) values ('Dra Monitor P7', '555')")
-        Dim idweb As Integer = Inserir("insert into jalnenexmonitor.tbpedidosweb (idusuario, data, horario, idcliente, idrequisitante, qtdexames, idinstituicao, idpedidosistemaorigem, idempresa) values (1, curdate(), '10:00', " & idcli & ", " & idreq & ", 1, " & idinst & ", 'Aguardando', 0)")
-        Inserir("insert into jalnenexmonitor.tbpedidoswebexames (idpedidoweb, idexame, idmaterial, datacoleta, horariocoleta, materialpendente, idempresa, dataprevistaentreda) values (" & idweb & ", " & p(3) & ", " & p(4) & ", curdate(), '09:30', 0, 0, curdate())")
+        Dim idcli As Integer = Inserir("insert into jalnenexmonitor.tbclientes (nome, datanascimento, sexo, cpf, idempresa) values ('Paciente monitor P7 " & p(0) & "', '1985-06-07', 1, '', 0)")
+        Dim idreq As Integer = Inserir("insert into jalnenexmonitor.tbrequisitantes (nome, numeronoconselho, idempresa) values ('Dra Monitor P7', '555', 0)")
+        Dim idweb As Integer = Inserir("insert into jalnenexmonitor.tbpedidosweb (idusuario, data, horario, idcliente, idrequisitante, qtdexames, idinstituicao, idpedidosistemaorigem, idempresa) values (1, curdate(), '10:00', " & idcli & ", " & idreq & ", 1, " & idinstm & ", 'Aguardando', 0)")
+        Inserir("insert into jalnenexmonitor.tbpedidoswebexames (idpedidoweb, idexame, idmaterial, datacoleta, horariocoleta, materialpendente, idempresa, dataprevistaentreda) values (" & idweb & ", " & idexm & ", " & p(4) & ", curdate(), '09:30', 0, 0, curdate())")
 
         Using f As New frmImportarPedidosLM, msg As New Mensagens
             f.Show()
