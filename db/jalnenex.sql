@@ -1550,7 +1550,7 @@ CREATE TABLE IF NOT EXISTS `jalnenex`.`tbsolictransf` (
 CREATE TABLE IF NOT EXISTS `jalnenex`.`tbtabeladeprecos` (
   `idtabeladeprecos` int NOT NULL AUTO_INCREMENT,
   `descricao` varchar(255) DEFAULT NULL,
-  `codigotiss` varchar(255) DEFAULT NULL,
+  `codigotiss` varchar(255) DEFAULT '',
   PRIMARY KEY (`idtabeladeprecos`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
