@@ -26,7 +26,7 @@ Public Class frmUsuarios
         txtusuario.Text = ""
         txtnome.Text = ""
         cboperfilsistema.SelectedIndex = 0
-        cboidgrupousuario.Text = ""
+        cboidgrupousuario.SelectedIndex = -1
         lblidgrupousuario.Text = ""
         txtsenhausuario.Text = ""
         txtconfirmasenha.Text = ""

@@ -317,7 +317,7 @@ Partial Public Class mdiMenuPrinJalnenex
         frmImpTabelaDePrecos.Show()
     End Sub
 
-    Private Sub btnLogOffMenu_Click(sender As Object, e As EventArgs) Handles btnLogOffMenu.Click
+    Private Sub btnLogOffMenu_Click(sender As Object, e As EventArgs) Handles btnLogOffMenu.Click, MudarDeUsuárioToolStripMenuItem.Click
         LoginSis = False
         frmLogin.Owner = Me
         frmLogin.ShowDialog()
