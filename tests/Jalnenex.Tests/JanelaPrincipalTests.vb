@@ -95,8 +95,11 @@ Public Class JanelaPrincipalTests
         Assert.True(a.IsDisposed And b.IsDisposed)
     End Sub
 
-    <Fact>
-    Public Sub TrocarUsuarioMostraOLoginEEntraDeNovo()
+    ' Pela barra de ferramentas e pelo menu Arquivo > Mudar de usuário.
+    <Theory>
+    <InlineData("btnLogOffMenu")>
+    <InlineData("MudarDeUsuárioToolStripMenuItem")>
+    Public Sub TrocarUsuarioMostraOLoginEEntraDeNovo(pItem As String)
         vOperador = "OUTRO"
         Dim vViuLogin As Boolean = False
         Using msg As New Mensagens, vRelogio As New Timer With {.Interval = 100}
@@ -113,7 +116,7 @@ Public Class JanelaPrincipalTests
                                           Next
                                       End Sub
             vRelogio.Start()
-            vPrincipal.btnLogOffMenu.PerformClick()
+            CType(vPrincipal.GetType.GetProperty(pItem, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(vPrincipal), ToolStripItem).PerformClick()
         End Using
         Assert.True(vViuLogin)
         Assert.True(LoginSis)

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Falhas mendadas nos cadastros (parte 2), no sistema (parte 1) e na integração (parte 7): cada teste faz o trabalho
+''' Falhas corrigidas nos cadastros (parte 2), no sistema (parte 1) e na integração (parte 7): cada teste faz o trabalho
 ''' pela tela do programa e confere as linhas gravadas. Os registros de cada teste têm nomes únicos e são apagados.
 ''' </summary>
 <Collection("Banco")>
@@ -167,36 +167,6 @@ Public Class Parte27FalhasTests
         For Each vLogin As String In vLogins
             Assert.Equal(1, CInt(Valor("select idgrupousuario from jalnenex.tbusuarios where usuario = @u", New MySqlParameter("@u", vLogin))))
         Next
-    End Sub
-
-    <Fact>
-    Public Sub MenuMudarDeUsuarioMostraOLogin()
-        Dim vPrincipal As mdiMenuPrinJalnenex = Padrao("mdiMenuPrinJalnenex")
-        Dim vIdentificador As IntPtr = vPrincipal.Handle
-        Dim vViuLogin As Boolean = False
-        Try
-            Using msg As New Mensagens, vRelogio As New Timer With {.Interval = 100}
-                AddHandler vRelogio.Tick, Sub()
-                                              Dim l As frmLogin = Application.OpenForms.OfType(Of frmLogin).FirstOrDefault(Function(x) x.Visible)
-                                              If l IsNot Nothing Then
-                                                  vViuLogin = True
-                                                  l.txtUsuario.Text = "admin"
-                                                  l.txtSenha.Text = "admin"
-                                                  l.cmdOk.PerformClick()
-                                              End If
-                                              For Each a As frmAvisoNovoUsuario In Application.OpenForms.OfType(Of frmAvisoNovoUsuario).Where(Function(x) x.Visible).ToList
-                                                  a.Close()
-                                              Next
-                                          End Sub
-                vRelogio.Start()
-                vPrincipal.MudarDeUsuárioToolStripMenuItem.PerformClick()
-            End Using
-            Assert.True(vViuLogin)
-        Finally
-            vPrincipal.Dispose()
-            Descarta("mdiMenuPrinJalnenex")
-            EntraComoAdmin()
-        End Try
     End Sub
 
 End Class
