@@ -381,6 +381,22 @@ Partial Public Class frmClientes
         fotoCongelada = Nothing
     End Sub
 
+    Private Sub mskcep_LostFocus(sender As Object, e As EventArgs) Handles mskcep.LostFocus
+        If mskcep.Text <> vCepAtual Then ceprepublica()
+    End Sub
+
+    Private Sub cbouf_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbouf.SelectedIndexChanged
+        If cbouf.Text.Trim = "" Then Exit Sub
+        EncheComboCondicao(cbocodmunibge, "tbmunicipio", "descricao", 0, 2, "siglauf", "=", cbouf.Text)
+    End Sub
+
+    Private Sub cbocodmunibge_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbocodmunibge.SelectedIndexChanged
+        If cbocodmunibge.Text.Trim = "" Then Exit Sub
+        Dim mun As New clnMunicipio
+        mun.buscarMunicipio("descricao", cbocodmunibge.Text, cbouf.Text)
+        If mun.NumRegistros > 0 Then lblcodmunibge.Text = mun.codmunibge
+    End Sub
+
     Private Sub cboidconvenio_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboidconvenio.SelectedIndexChanged
         If cboidconvenio.Text.Trim = "" Then Exit Sub
         BuscaCodigoLabel(lblidconvenio, "tbconvenios", "nome", cboidconvenio.Text, "idconvenio", 0)
