@@ -158,7 +158,7 @@ Partial Public Class clnPedidos
         Str.Append(" SELECT tbpedidosexames.idpedidoexame, tbpedidosexames.idpedido, tbpedidosexames.idexame, ")
         Str.Append("        tbexames.descricao as exame, tbmateriais.descricao as material, tbpedidosexames.datacoleta, ")
         Str.Append("        tbpedidosexames.senhaautorizacaoconvenio, tbpedidosexames.dataautorizacao, tbconveioexamepreco.necessitaautorizacao, tbconveioexamepreco.naocobre, ")
-        Str.Append("        tbpedidosexames.dataprevistaentreda, tbpedidosexames.enviaremail, tbpedidosexames.valorreal, tbpedidosexames.qtdch, tbpedidosexames.valoracobrar, tbpedidosexames.percentualpagoconvenio, tbpedidosexames.valoradicionalacobrar, tbpedidosexames.valorpago, tbpedidosexames.idfuncionariocoleta, tbexameslaudos.descricao as descricaoleiaute ")
+        Str.Append("        tbpedidosexames.dataprevistaentreda, tbpedidosexames.enviaremail, tbpedidosexames.valorreal, tbpedidosexames.qtdch, tbpedidosexames.valoracobrar, tbpedidosexames.percentualpagoconvenio, tbpedidosexames.valoradicionalacobrar, tbpedidosexames.valorpago, tbpedidosexames.idfuncionariocoleta, tbexameslaudos.descricao as descricaoleiaute, tbpedidosexameslaudos.dataentrega ")
         Str.Append("  FROM  jalnenex.tbpedidosexames tbpedidosexames ")
         Str.Append("        INNER JOIN jalnenex.tbmateriais tbmateriais ON tbpedidosexames.idmaterial=tbmateriais.idmaterial ")
         Str.Append("        INNER JOIN jalnenex.tbexames tbexames ON tbpedidosexames.idexame=tbexames.idexame ")
