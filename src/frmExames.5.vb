@@ -198,6 +198,10 @@ Partial Public Class frmExames
         If IsDate(mskfinalvigencia.Text) Then p.finalvigencia = mskfinalvigencia.Text
         p.qtdch = IIf(IsNumeric(mskqtdch.Text), mskqtdch.Text, 0)
         p.valorreal = IIf(IsNumeric(mskvalorreal.Text), mskvalorreal.Text, 0)
+        ' The exam already has a row for this table (saving the exam made one at 0,00): that row is the one changed.
+        Dim vExistente As New clnExamepreco
+        vExistente.BuscarConvenioPreco(0, p.idtabeladeprecos, p.idexame)
+        If vExistente.NumRegistros > 0 Then lblidexamepreco.Text = vExistente.idexamepreco
         Try
             If IsNumeric(lblidexamepreco.Text) Then
                 p.idexamepreco = lblidexamepreco.Text
