@@ -77,6 +77,12 @@ Partial Public Class frmExameslaudos
         lblidunidadedadopadrao.Text = ""
         lblidunidaderesultformula.Text = ""
         chkimprimir.Checked = True
+        For Each b As Button In New Button() {btnfontedescricaocor, btnfontedadocor, btnfonteformulacor, btnfontereferenciacor}
+            b.BackColor = Color.Empty
+        Next
+        For Each b As Button In New Button() {btnfontedescricao, btnfontedado, btnfonteformula, btnfontereferencia}
+            b.ForeColor = Color.Empty
+        Next
         txtdescricaoProp.Enabled = True
     End Sub
 
@@ -207,8 +213,9 @@ Partial Public Class frmExameslaudos
         txtdescricaoProp.Focus()
     End Sub
 
+    ''' <summary>The colour loaded or picked on the button; one still showing the screen's background holds none, and the text is black.</summary>
     Private Function CorDoBotao(b As Button) As String
-        Return b.BackColor.ToArgb().ToString
+        Return If(b.BackColor = b.Parent.BackColor, Color.Black, b.BackColor).ToArgb().ToString
     End Function
 
     ''' <summary>Saves the property in the editor: a new one when it has no id yet.</summary>
