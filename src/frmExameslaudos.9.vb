@@ -188,6 +188,144 @@ Partial Public Class frmExameslaudos
 
     Private Sub cboidlaboratorioapoio_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboidlaboratorioapoio.SelectedIndexChanged
         If cboidlaboratorioapoio.Text.Trim <> "" Then BuscaCodigoLabel(lblidlaboratorioapoio, "tblaboratoriosapoio", "nome", cboidlaboratorioapoio.Text, "idlaboratorioapoio", 0)
+        carregaApoio()
+    End Sub
+
+    '---- the layout's exam at a support laboratory (tbexamesapoio) and the parameter of it that fills each property (tbexamesapoioparam)
+
+    ''' <summary>Shows what the layout has recorded at the chosen support laboratory, if anything.</summary>
+    Private Sub carregaApoio()
+        txtidexamesapoio.Text = ""
+        lblidexamesapoioparam.Text = ""
+        dgvtbexamesapoioparam.Rows.Clear()
+        If Not IsNumeric(lblIdexamelaudo.Text) Or Not IsNumeric(lblidlaboratorioapoio.Text) Then Exit Sub
+        Dim cDados As New clsDados
+        cboidexamelaudopropriedade.DataSource = cDados.RetornarDataSet("select idexamelaudopropriedade, descricao from tbexameslaudospropriedades where idexamelaudo = @id and tipo = 1 order by ordemimpressao",
+                                                                        New MySql.Data.MySqlClient.MySqlParameter("@id", CInt(lblIdexamelaudo.Text))).Tables(0)
+        cboidexamelaudopropriedade.DisplayMember = "descricao"
+        cboidexamelaudopropriedade.ValueMember = "idexamelaudopropriedade"
+        Dim a As New clnExamesapoio
+        a.Buscar2("idlaboratorioapoio", CInt(lblidlaboratorioapoio.Text), lblIdexamelaudo.Text)
+        If a.NumRegistros = 0 Then Exit Sub
+        txtidexamesapoio.Text = a.idexamesapoio
+        txtcodigoapoio.Text = a.codigoapoio
+        txtmaterialapoio.Text = a.materialapoio
+        chksexoobrigatorio.Checked = a.sexoobrigatorio
+        chkcpfobrigatorio.Checked = a.cpfobrigatorio
+        chkpesoobrigatorio.Checked = a.pesoobrigatorio
+        chkalturaobrigatoria.Checked = a.alturaobrigatoria
+        chkvolumeamostraobrigatorio.Checked = a.volumeamostraobrigatorio
+        chkareacoletaobrigatoria.Checked = a.areacoletaobrigatoria
+        chkhematocritoobrigatorio.Checked = a.hematocritoobrigatorio
+        chkdumobrigatorio.Checked = a.dumobrigatorio
+        chkexamecomposto.Checked = a.examecomposto
+        chkexamedescritivo.Checked = a.examedescritivo
+        chkexamecurva.Checked = a.examecurva
+        carregaGridApoio()
+    End Sub
+
+    Private Sub carregaGridApoio()
+        dgvtbexamesapoioparam.Rows.Clear()
+        Dim marcado As Func(Of Object, Boolean) = Function(v) Not IsDBNull(v) AndAlso CBool(v)
+        Dim p As New clnExamesapoioparam
+        For Each r As DataRow In p.Pesquisar("a.idexamesapoio", "=", txtidexamesapoio.Text, "System.Integer").Tables(0).Rows
+            dgvtbexamesapoioparam.Rows.Add(r("idexamesapoioparam"), r("idexamesapoio"), r("idexamelaudopropriedade"), r("descpropriedade"), r("descricao"),
+                marcado(r("usarvlrrefdoapoio")), marcado(r("usarunidadeapoio")), marcado(r("converterparanumerico")), marcado(r("converterparastring")))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Records the layout's exam at the chosen support laboratory: its code and material there and what the laboratory asks
+    ''' for. At the DB and Álvaro laboratories the layout's properties are then made from that laboratory's table of exams.
+    ''' </summary>
+    Private Sub btnCriarApoio_Click(sender As Object, e As EventArgs) Handles btnCriarApoio.Click
+        If Not IsNumeric(lblIdexamelaudo.Text) Or Not IsNumeric(lblidlaboratorioapoio.Text) Or txtcodigoapoio.Text.Trim = "" Then
+            MsgBox("Grave o leiaute e informe o laboratório de apoio e o código do exame nele", vbInformation, Me.Text)
+            Exit Sub
+        End If
+        Dim a As New clnExamesapoio
+        a.idexame = lblidexame.Text
+        a.idlaboratorioapoio = lblidlaboratorioapoio.Text
+        a.idexamelaudo = lblIdexamelaudo.Text
+        a.codigoapoio = txtcodigoapoio.Text.Trim
+        a.materialapoio = txtmaterialapoio.Text
+        a.sexoobrigatorio = chksexoobrigatorio.Checked
+        a.cpfobrigatorio = chkcpfobrigatorio.Checked
+        a.pesoobrigatorio = chkpesoobrigatorio.Checked
+        a.alturaobrigatoria = chkalturaobrigatoria.Checked
+        a.volumeamostraobrigatorio = chkvolumeamostraobrigatorio.Checked
+        a.areacoletaobrigatoria = chkareacoletaobrigatoria.Checked
+        a.hematocritoobrigatorio = chkhematocritoobrigatorio.Checked
+        a.dumobrigatorio = chkdumobrigatorio.Checked
+        a.examecomposto = chkexamecomposto.Checked
+        a.examedescritivo = chkexamedescritivo.Checked
+        a.examecurva = chkexamecurva.Checked
+        Try
+            If IsNumeric(txtidexamesapoio.Text) Then
+                a.idexamesapoio = txtidexamesapoio.Text
+                a.Editar()
+            Else
+                a.idexamesapoio = a.Gravar()
+            End If
+        Catch ex As Exception
+            MsgBox("Ocorreu o erro: " & ex.Message)
+            Exit Sub
+        End Try
+        If a.idlaboratorioapoio = vCodApoioDB Then CriarParametrosJalnenexDBf(a.codigoapoio, lblIdexamelaudo.Text, a.idexamesapoio)
+        If a.idlaboratorioapoio = vCodApoioAlvaro Then CriarParametrosJalnenexAlvarof(a.codigoapoio, lblIdexamelaudo.Text, a.idexamesapoio)
+        carregaGridPropriedades()
+        carregaApoio()
+    End Sub
+
+    Private Sub btnAddtbexamesapoioparam_Click(sender As Object, e As EventArgs) Handles btnAddtbexamesapoioparam.Click
+        lblidexamesapoioparam.Text = ""
+        cbodescricaola.Text = ""
+        For Each c As CheckBox In New CheckBox() {chkusarvlrrefdoapoio, chkusarunidadeapoio, chkconverterparanumerico, chkconverterparastring}
+            c.Checked = False
+        Next
+        cboidexamelaudopropriedade.Focus()
+    End Sub
+
+    ''' <summary>Saves which parameter of the support laboratory (by its description there) fills the chosen property.</summary>
+    Private Sub btnSavetbexamesapoioparam_Click(sender As Object, e As EventArgs) Handles btnSavetbexamesapoioparam.Click
+        If Not IsNumeric(txtidexamesapoio.Text) Then
+            MsgBox("Grave o exame no laboratório de apoio antes dos parâmetros", vbInformation, Me.Text)
+            Exit Sub
+        End If
+        If cboidexamelaudopropriedade.SelectedValue Is Nothing Or cbodescricaola.Text.Trim = "" Then
+            MsgBox("Informe a propriedade do leiaute e o parâmetro no laboratório de apoio", vbInformation, Me.Text)
+            Exit Sub
+        End If
+        Dim p As New clnExamesapoioparam
+        p.idexamesapoio = txtidexamesapoio.Text
+        p.idexame = lblidexame.Text
+        p.idexamelaudopropriedade = cboidexamelaudopropriedade.SelectedValue
+        p.descricao = cbodescricaola.Text.Trim
+        p.usarvlrrefdoapoio = chkusarvlrrefdoapoio.Checked
+        p.usarunidadeapoio = chkusarunidadeapoio.Checked
+        p.converterparanumerico = chkconverterparanumerico.Checked
+        p.converterparastring = chkconverterparastring.Checked
+        Try
+            If IsNumeric(lblidexamesapoioparam.Text) Then
+                p.idexamesapoioparam = lblidexamesapoioparam.Text
+                p.Editar()
+            Else
+                lblidexamesapoioparam.Text = p.Gravar()
+            End If
+        Catch ex As Exception
+            MsgBox("Ocorreu o erro: " & ex.Message)
+            Exit Sub
+        End Try
+        carregaGridApoio()
+    End Sub
+
+    ''' <summary>Lists, from a spreadsheet of the support laboratory, the parameter descriptions of the exam whose code is in txtcodigoapoio.</summary>
+    Private Sub btnExcel_Click(sender As Object, e As EventArgs) Handles btnExcel.Click
+        Dim f As New frmImportarExcel
+        f.Owner = Me
+        If f.ShowDialog() <> DialogResult.OK Then Exit Sub
+        cbodescricaola.Items.Clear()
+        cbodescricaola.Items.AddRange(f.ListaDescricoesFiltradas.ToArray)
     End Sub
 
     ''' <summary>Designer events the program gives no work to.</summary>
