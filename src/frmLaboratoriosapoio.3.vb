@@ -55,6 +55,7 @@ Partial Public Class frmLaboratoriosapoio
             txtCodigo.Text = "<AUT>"
             ParaGravar(GroupBox2)
         End If
+        GroupBox3.Enabled = (v.NumRegistros > 0)
         carregaGridConf()
     End Sub
 

@@ -154,7 +154,7 @@ Public Class Parte3Tests
             Evento(f, "btnAddtblaboratoriosapoioconf_Click")
             f.txtchave.Text = "url"
             f.txtvalor.Text = "http://127.0.0.1/"
-            Evento(f, "btnSavetblaboratoriosapoioconf_Click")
+            f.btnSavetblaboratoriosapoioconf.PerformClick()
             Assert.Equal("http://127.0.0.1/", Valor("select valor from tblaboratoriosapoioconf where idlaboratorioapoio = @id and chave = 'url'", New MySqlParameter("@id", vId)))
 
             f.cmdExcluir.PerformClick()
