@@ -90,7 +90,7 @@ Public Class Parte3CadastrosFalhasTests
             Assert.Equal("PACIENTE" & vSufixo, f.txtnome.Text)
             Assert.Equal(1, f.Dgv2.Rows.Count)
             Assert.Equal(vPedido.ToString, f.Dgv2.Rows(0).Cells(1).Value)
-            Assert.Equal("09/03/2026", f.Dgv2.Rows(0).Cells(12).Value)
+            Assert.Equal(New Date(2026, 3, 9).ToShortDateString, f.Dgv2.Rows(0).Cells(12).Value)
             Assert.True(msg.Textos.Count = 0, String.Join(" | ", msg.Textos))
         End Using
     End Sub
