@@ -45,6 +45,11 @@ Public Module Apoio
         pTela.GetType.GetMethod(pMetodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pTela, {Nothing, If(e, EventArgs.Empty)})
     End Sub
 
+    ''' <summary>Como o usuário saindo do campo.</summary>
+    Public Sub PerdeFoco(ByVal pCampo As Control)
+        GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pCampo, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>Como o usuário escolhendo o item da lista.</summary>
     Public Sub Escolhe(ByVal pCombo As ComboBox, ByVal pTexto As String)
         pCombo.SelectedIndex = pCombo.Items.IndexOf(pTexto)

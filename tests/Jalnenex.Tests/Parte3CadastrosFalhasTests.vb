@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Parte 3, falhas mendadas nos cadastros de pacientes, exames, leiautes e laboratórios de apoio: cada teste faz o trabalho
+''' Parte 3, falhas corrigidas nos cadastros de pacientes, exames, leiautes e laboratórios de apoio: cada teste faz o trabalho
 ''' pela tela e confere as linhas gravadas. Os registros de cada teste têm nomes únicos e são apagados ao fim.
 ''' </summary>
 <Collection("Banco")>
@@ -15,11 +15,6 @@ Public Class Parte3CadastrosFalhasTests
 
     Public Sub New(banco As BancoDeTeste)
         EntraComoAdmin()
-    End Sub
-
-    ''' <summary>Como o usuário saindo do campo.</summary>
-    Private Shared Sub PerdeFoco(ByVal pCampo As Control)
-        GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pCampo, {EventArgs.Empty})
     End Sub
 
     Private Function Texto(ByVal pTexto As String) As String

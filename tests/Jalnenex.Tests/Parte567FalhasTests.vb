@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Falhas mendadas nas partes 5 (impressão de laudos), 6 (financeiro) e 7 (integração): cada teste faz o trabalho pela
+''' Falhas corrigidas nas partes 5 (impressão de laudos), 6 (financeiro) e 7 (integração): cada teste faz o trabalho pela
 ''' tela ou classe do programa e confere o id gravado ou enviado. Os registros de cada teste têm nomes únicos e são apagados.
 ''' </summary>
 <Collection("Banco")>
@@ -14,11 +14,6 @@ Public Class Parte567FalhasTests
 
     Public Sub New(banco As BancoDeTeste)
         EntraComoAdmin()
-    End Sub
-
-    ''' <summary>Como o usuário saindo do campo.</summary>
-    Private Shared Sub PerdeFoco(ByVal pCampo As Control)
-        GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pCampo, {EventArgs.Empty})
     End Sub
 
     ''' <summary>Id registrado no log do lançamento de caixa feito pela conta pIdcc.</summary>
