@@ -68,6 +68,17 @@ Partial Public Class frmLiberacao
             MsgBox("Erro gravando a liberação: " & Chr(13) & ex.Message, MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End Try
+        ' Liberar signs the report with the releasing user's employee (tbpedidoexameslaudosass, where the result
+        ' reports read the signature image); Desfazer removes that signature.
+        Dim s As New clnPedidoexameslaudosass
+        s.Buscar("idpedidosexameslaudo", CInt(lblidpedidoexamelaudo.Text))
+        If s.NumRegistros > 0 Then s.Excluir()
+        Dim f As New clnFuncionarios
+        f.Buscar("idusuario", varCodUsuario)
+        If pLiberar And f.NumRegistros > 0 Then
+            s.GravaAssinatura(CInt(lblidpedidoexamelaudo.Text), f.idfuncionario, AssinarLaudo(CInt(lblidpedidoexamelaudo.Text), vUsuario,
+                l.dataliberacao.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture), l.horarioliberacao, String.Join("|", dslaudo.Tables(0).Rows(0).ItemArray)))
+        End If
         gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 5, IIf(pLiberar, "Liberação", "Desfez a liberação") & " do exame " & lblDescExame.Text & ". Pedido: " & lblidpedido.Text, Val(lblidpedido.Text), Nothing, Nothing, "tbpedidosexameslaudos", varCodUsuario)
         mostraLiberacao()
     End Sub

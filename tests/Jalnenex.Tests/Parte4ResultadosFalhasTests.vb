@@ -99,6 +99,12 @@ Public Class Parte4ResultadosFalhasTests
         l.GravarBasico()
         Apaga("delete from tbpedidosexameslaudos where idpedidoexame = " & vItem)
         cDados.ExecutarComando("update tbpedidosexameslaudos set datadigitacao = curdate(), usuariodigitacao = 1 where idpedidoexame = @i", New MySqlParameter("@i", vItem))
+        ' O funcionário do usuário que libera assina o laudo com a imagem dele.
+        Dim vImagem As Byte() = {1, 2, 3}
+        Dim vFuncionario As Integer = CInt(Valor("insert into tbfuncionarios (nome, idusuario, imagemassinatura) values (@n, 1, @i); select last_insert_id()", New MySqlParameter("@n", "ASSINA" & vSufixo), New MySqlParameter("@i", vImagem)))
+        Apaga("delete from tbfuncionarios where idfuncionario = " & vFuncionario)
+        Dim vLaudo As Integer = CInt(Valor("select idpedidoexamelaudo from tbpedidosexameslaudos where idpedidoexame = @i", New MySqlParameter("@i", vItem)))
+        Apaga("delete from tbpedidoexameslaudosass where idpedidosexameslaudo = " & vLaudo)
         Dim vPaginas As Integer = 0
         Try
             Using msg As New Mensagens, f As New frmResultados With {.Tag = "DIGITACAO"}
@@ -118,6 +124,7 @@ Public Class Parte4ResultadosFalhasTests
         End Try
         Assert.Equal(1, vPaginas)
         Assert.Equal(Date.Today, CDate(Valor("select dataliberacao from tbpedidosexameslaudos where idpedidoexame = @i", New MySqlParameter("@i", vItem))))
+        Assert.Equal(vImagem, CType(Valor("select assinatura from tbpedidoexameslaudosass where idpedidosexameslaudo = @l", New MySqlParameter("@l", vLaudo)), Byte()))
     End Sub
 
     ''' <summary>Orçamento com dois exames escolhidos na lista da tela; sem exame escolhido, a inclusão é recusada.</summary>
