@@ -98,7 +98,7 @@ Partial Module modJalnenex
         vDataBaseNameWeb = My.Settings.DataBaseNameMonitor
         vNomeEsquemaWeb = My.Settings.DataBaseNameWeb
         vSGBD = 1
-        strConexao = "server=" & vIPServer & ";User Id=" & vUserBanco & ";password=" & vPswBanco & ";Persist Security Info=True;database=" & vDataBaseName & ";port=" & vPortaBase & ""
+        strConexao = ConexaoBaseLocal()
     End Sub
 
 End Module

@@ -663,7 +663,7 @@ Partial Module modJalnenex
         Return "server=" & vIPServerWeb & ";User Id=" & vUserBancoWeb & ";password=" & vPswBancoWeb & ";Persist Security Info=True;database=" & vDataBaseNameWeb & ";port=" & vPortaBaseWeb & ""
     End Function
 
-    ''' <summary>Conexão com a base do laboratório, montada dos dados do servidor (como em CarregaDadosServidor).</summary>
+    ''' <summary>Conexão com a base do laboratório, montada dos dados do servidor (a de CarregaDadosServidor).</summary>
     Private Function ConexaoBaseLocal() As String
         Return "server=" & vIPServer & ";User Id=" & vUserBanco & ";password=" & vPswBanco & ";Persist Security Info=True;database=" & vDataBaseName & ";port=" & vPortaBase & ""
     End Function
