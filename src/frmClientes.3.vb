@@ -117,10 +117,9 @@ Partial Public Class frmClientes
     ''' <summary>Clears every field of the record except the code.</summary>
     Private Sub LimparCampos()
         For Each c As Control In New Control() {txtnome, mskcpf, txtrg, txtnumcartaonacional, txtnomeresponsavel, txtparentesco, mskdatanascimento, txttelefonefixo, txttelefonecelular, txtemail, cboSexo, mskcep, txtbairro, txtlogradouro, txtnumero, txtcomplemento, cbouf, cbocodmunibge, mskdatacadastro, cboidconvenio, cboidespecie, cboidraca, mskidade, mskpeso, mskaltura, cborelacaoconvenio, txtmatriculaconvenio, txtsenhaweb, mskvalidadecartao, cbogruposanguineo, cbofatorrh, txtnomemae, txtnomesocial, txtFoto01}
+            If TypeOf c Is ComboBox Then CType(c, ComboBox).SelectedIndex = -1
             c.Text = ""
         Next
-        cboSexo.SelectedIndex = -1
-        cborelacaoconvenio.SelectedIndex = -1
         lblidade.Text = ""
         lblSenhaWeb.Text = ""
         lblcodmunibge.Text = ""

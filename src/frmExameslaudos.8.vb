@@ -69,6 +69,7 @@ Partial Public Class frmExameslaudos
     ''' <summary>Clears the property editor, leaving the layout itself as it is.</summary>
     Private Sub limpaexameslaudospropriedades()
         For Each c As Control In GroupBox3.Controls
+            If TypeOf c Is ComboBox Then CType(c, ComboBox).SelectedIndex = -1
             If TypeOf c Is TextBox Or TypeOf c Is MaskedTextBox Or TypeOf c Is ComboBox Then c.Text = ""
             If TypeOf c Is CheckBox Then CType(c, CheckBox).Checked = False
         Next

@@ -353,6 +353,7 @@ Partial Public Class frmOrcamento
     End Sub
 
     Private Sub limpaexame()
+        cboidexame.SelectedIndex = -1
         cboidexame.Text = ""
         lblidexame.Text = ""
         cboidmaterial.Items.Clear()
@@ -366,6 +367,7 @@ Partial Public Class frmOrcamento
                                                  lblidorcamento, lblNomeCliente, lblidadestr, lblSexo, cboidpostodecoleta, cboidcliente,
                                                  cboidconvenio, cboidconvenioplano, mskhorarioentrega, msktotalchs, msktotalreal,
                                                  msktotaladicional, msktotaldesconto, msktotalconvenio, msktotalcliente, mskqtdexames}
+            If TypeOf c Is ComboBox Then CType(c, ComboBox).SelectedIndex = -1
             c.Text = ""
         Next
         txtCodigo.Text = ""

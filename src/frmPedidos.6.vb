@@ -451,6 +451,7 @@ Partial Public Class frmPedidos
                                                  cbotipodedoenca, cbotipodesaida, msktempodedoenca, txtundtempodoenca,
                                                  txtindicacaoclinica, txtobservacoes, txtnumeroquarto, cbolocalizacaopaciente,
                                                  lblqtdexames, lblrealizadosmes}
+            If TypeOf c Is ComboBox Then CType(c, ComboBox).SelectedIndex = -1
             c.Text = ""
         Next
         chkpacienteinternado.Checked = False
@@ -468,6 +469,7 @@ Partial Public Class frmPedidos
     End Sub
 
     Private Sub limpaexames()
+        cboidexame.SelectedIndex = -1
         cboidexame.Text = ""
         lblidexame.Text = ""
         cboidmaterial.Items.Clear()
