@@ -11,8 +11,8 @@ Partial Public Class frmExames
         Dim ds As DataSet = p.PesquisarGrid("tbexamepreco.idexame", "=", txtCodigo.Text, "System.Integer")
         For Each r As DataRow In ds.Tables(0).Rows
             Dgv1.Rows.Add(r("idexamepreco"), r("idexame"), r("idtabeladeprecos"), r("idconvenio"), r("preco"),
-                          IIf(IsDBNull(r("iniciovigencia")), "", Format(r("iniciovigencia"), "dd/MM/yyyy")),
-                          IIf(IsDBNull(r("finalvigencia")), "", Format(r("finalvigencia"), "dd/MM/yyyy")),
+                          If(IsDBNull(r("iniciovigencia")), "", Format(r("iniciovigencia"), "dd/MM/yyyy")),
+                          If(IsDBNull(r("finalvigencia")), "", Format(r("finalvigencia"), "dd/MM/yyyy")),
                           r("qtdch"), r("valorreal"), r("convenio"))
         Next
     End Sub

@@ -15,6 +15,7 @@ Partial Module modJalnenex
     Public Function FormatoDataSql(ByVal pData As Object) As String
         If pData Is Nothing OrElse IsDBNull(pData) OrElse Not IsDate(pData) Then Return "null"
         Dim vData As Date = CDate(pData)
+        If vData = Date.MinValue Then Return "null"
         If vData.TimeOfDay.Ticks = 0 Then Return "'" & vData.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture) & "'"
         Return "'" & vData.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) & "'"
     End Function
