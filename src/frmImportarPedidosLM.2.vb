@@ -114,6 +114,7 @@ Partial Public Class frmImportarPedidosLM
                 Next
 
                 strConexao = strConexaoWeb
+                d = New clnPedidoswebLM
                 d.idpedidoweb = r("idpedidoweb")
                 If IsDate(r("previstaentrega")) Then d.previstaentrega = r("previstaentrega")
                 If Not IsDBNull(r("horarioentrega")) Then d.horarioentrega = r("horarioentrega")
