@@ -51,34 +51,12 @@ Partial Public Class frmLiberacao
     End Sub
 
     Private Sub gravaLiberacao(pLiberar As Boolean)
-        Dim l As New clnPedidosexameslaudos
-        l.Buscar("idpedidoexamelaudo", CInt(lblidpedidoexamelaudo.Text))
-        If pLiberar Then
-            l.dataliberacao = Date.Today
-            l.horarioliberacao = Format(Now, "HH:mm")
-            l.usuarioliberacao = varCodUsuario
-        Else
-            l.dataliberacao = Nothing
-            l.horarioliberacao = ""
-            l.usuarioliberacao = 0
-        End If
         Try
-            l.AtualizaStatus("L", CInt(lblidpedidoexamelaudo.Text), "")
+            LiberarLaudo(CInt(lblidpedidoexamelaudo.Text), pLiberar)
         Catch ex As Exception
             MsgBox("Erro gravando a liberação: " & Chr(13) & ex.Message, MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End Try
-        ' Liberar signs the report with the releasing user's employee (tbpedidoexameslaudosass, where the result
-        ' reports read the signature image); Desfazer removes that signature.
-        Dim s As New clnPedidoexameslaudosass
-        s.Buscar("idpedidosexameslaudo", CInt(lblidpedidoexamelaudo.Text))
-        If s.NumRegistros > 0 Then s.Excluir()
-        Dim f As New clnFuncionarios
-        f.Buscar("idusuario", varCodUsuario)
-        If pLiberar And f.NumRegistros > 0 Then
-            s.GravaAssinatura(CInt(lblidpedidoexamelaudo.Text), f.idfuncionario, AssinarLaudo(CInt(lblidpedidoexamelaudo.Text), vUsuario,
-                l.dataliberacao.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture), l.horarioliberacao, String.Join("|", dslaudo.Tables(0).Rows(0).ItemArray)))
-        End If
         gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 5, IIf(pLiberar, "Liberação", "Desfez a liberação") & " do exame " & lblDescExame.Text & ". Pedido: " & lblidpedido.Text, Val(lblidpedido.Text), Nothing, Nothing, "tbpedidosexameslaudos", varCodUsuario)
         mostraLiberacao()
     End Sub

@@ -45,12 +45,7 @@ Partial Public Class frmResultados
             If Not IsNumeric(r.Cells("idpedidoexamelaudo").Value) Then Continue For
             If Not IsDate(r.Cells("datadigitacao").Value) Then Continue For
             If IsDate(r.Cells("dataliberacao").Value) Then Continue For
-            Dim l As New clnPedidosexameslaudos
-            l.Buscar("idpedidoexamelaudo", CInt(r.Cells("idpedidoexamelaudo").Value))
-            l.dataliberacao = Date.Today
-            l.horarioliberacao = Format(Now, "HH:mm")
-            l.usuarioliberacao = varCodUsuario
-            l.AtualizaStatus("L", CInt(r.Cells("idpedidoexamelaudo").Value), "")
+            LiberarLaudo(CInt(r.Cells("idpedidoexamelaudo").Value), True)
             vQtd += 1
         Next
         gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 5, "Liberação de " & vQtd & " exame(s). Pedido: " & txtCodigo.Text, txtCodigo.Text, vdadosoriginais, vdadosatuais, "tbpedidosexameslaudos", varCodUsuario)

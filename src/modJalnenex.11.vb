@@ -102,6 +102,35 @@ Partial Module modJalnenex
         strConexao = ConexaoBaseLocal()
     End Sub
 
+    ''' <summary>
+    ''' Libera o laudo pIdLaudo (data, horário e usuário da liberação) e o assina com o funcionário do usuário que libera
+    ''' (tbpedidoexameslaudosass, de onde os laudos impressos leem a imagem da assinatura); pLiberar falso desfaz as duas coisas.
+    ''' </summary>
+    Public Sub LiberarLaudo(ByVal pIdLaudo As Integer, ByVal pLiberar As Boolean)
+        Dim l As New clnPedidosexameslaudos
+        Dim vConteudo As DataRow = l.PesquisarLaudosLiberacao("tbpedidosexameslaudos.idpedidoexamelaudo", "=", CStr(pIdLaudo), "System.Integer").Tables(0).Rows(0)
+        l.Buscar("idpedidoexamelaudo", pIdLaudo)
+        If pLiberar Then
+            l.dataliberacao = Date.Today
+            l.horarioliberacao = Format(Now, "HH:mm")
+            l.usuarioliberacao = varCodUsuario
+        Else
+            l.dataliberacao = Nothing
+            l.horarioliberacao = ""
+            l.usuarioliberacao = 0
+        End If
+        l.AtualizaStatus("L", pIdLaudo, "")
+        Dim s As New clnPedidoexameslaudosass
+        s.Buscar("idpedidosexameslaudo", pIdLaudo)
+        If s.NumRegistros > 0 Then s.Excluir()
+        Dim f As New clnFuncionarios
+        f.Buscar("idusuario", varCodUsuario)
+        If pLiberar And f.NumRegistros > 0 Then
+            s.GravaAssinatura(pIdLaudo, f.idfuncionario, AssinarLaudo(pIdLaudo, vUsuario,
+                l.dataliberacao.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture), l.horarioliberacao, String.Join("|", vConteudo.ItemArray)))
+        End If
+    End Sub
+
 End Module
 
 ''' <summary>Envia texto cru (EPL/ZPL) à impressora pelo spooler do sistema (lp -o raw).</summary>
