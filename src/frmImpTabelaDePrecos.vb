@@ -1,8 +1,6 @@
-Imports MySql.Data.MySqlClient
-
 ''' <summary>
 ''' Impressão da tabela de preços de exames (uma tabela ou todas), por convênio e plano, com a parte do
-''' cliente e a do convênio, pela pré-visualização.
+''' cliente e a do convênio, pelo relatório rel_tabprecos de frmImp.
 ''' </summary>
 Public Class frmImpTabelaDePrecos
 
@@ -27,22 +25,11 @@ Public Class frmImpTabelaDePrecos
     End Sub
 
     Private Sub cmdImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdImprimir.Click
-        Dim clnExames As New clnExames
-        Dim dsPrecos As DataSet
-        If cboidtabeladeprecos.Text = "TODOS" Then
-            dsPrecos = clnExames.PesquisarTabelaDePrecos("preco.descricao", "<>", "''", "System.Integer")
-        Else
-            dsPrecos = clnExames.PesquisarTabelaDePrecos("preco.descricao", "=", "'" + MySqlHelper.EscapeString(cboidtabeladeprecos.Text) + "'", "System.Integer")
-        End If
-        If dsPrecos.Tables(0).Rows.Count = 0 Then
-            MsgBox("Nenhum preço de exame cadastrado para " & cboidtabeladeprecos.Text, MsgBoxStyle.Information, Me.Text)
-            Exit Sub
-        End If
-        Dim lista As New clsImpressaoLista("TABELA DE PREÇOS DE EXAMES", "Tabela: " & cboidtabeladeprecos.Text, dsPrecos.Tables(0),
-                                           New String() {"descpreco", "nomeconvenio", "descplano", "exame", "codamb", "ch", "valor", "totalcliente", "totalconvenio"},
-                                           New String() {"Tabela", "Convênio", "Plano", "Exame", "AMB", "CH", "Valor", "Cliente", "Convênio"},
-                                           New Integer() {80, 100, 70, 150, 60, 30, 60, 50, 50})
-        lista.Visualizar(Me)
+        ' frmImp escolhe o relatório pelo título e a tabela (ou TODOS) por lblCod1.
+        frmImp.lblCod1.Text = cboidtabeladeprecos.Text
+        frmImp.Text = "TABELA DE PREÇOS DE EXAMES"
+        frmImp.Owner = Me
+        frmImp.ShowDialog()
     End Sub
 
     Private Sub btnSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSair.Click

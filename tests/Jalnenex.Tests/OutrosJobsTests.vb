@@ -183,16 +183,21 @@ Public Class OutrosJobsTests
         Dim vPreco As Integer = CInt(Valor("insert into tbexamepreco (idexame, idtabeladeprecos, qtdch, valorreal) values (@x, @t, 10, 50); select last_insert_id()", New MySqlParameter("@x", vExame), New MySqlParameter("@t", vTabela)))
         cDados.ExecutarComando("insert into tbconveioexamepreco (idconvenio, idexamepreco, idexame, naocobre) values (@c, @p, @x, 0)", New MySqlParameter("@c", vConvenio), New MySqlParameter("@p", vPreco), New MySqlParameter("@x", vExame))
 
+        ' A tabela escolhida, e depois TODOS, no relatório rel_tabprecos de frmImp, com a parte do convênio (80%) do exame.
         Using msg As New Mensagens, f As New frmImpTabelaDePrecos
             f.Show()
-            Escolhe(f.cboidtabeladeprecos, Nome("TABELA"))
-            Dim doc As PrintDocument = Previa(f.cmdImprimir)
-            Assert.NotNull(doc)
-            Assert.Equal(1, Paginas(doc))
-            ' A linha do exame, com a parte do cliente (20%) e a do convênio (80%), no que a página desenha.
-            Assert.Contains(Nome("EXAME"), Texto(doc))
-            Assert.Contains("40", Texto(doc))
+            For Each vEscolha As String In {Nome("TABELA"), "TODOS"}
+                Escolhe(f.cboidtabeladeprecos, vEscolha)
+                NoDialogo(Of frmImp)(Sub() f.cmdImprimir.PerformClick(),
+                    Sub(imp)
+                        Assert.StartsWith("rel_tabprecos.rdlc ", imp.ReportViewer1.Controls.OfType(Of Label).First.Text)
+                        Dim vLinhas = imp.ReportViewer1.Controls.OfType(Of DataGridView).First.Rows.Cast(Of DataGridViewRow)
+                        Assert.Equal(40D, CDec(vLinhas.Single(Function(r) CStr(r.Cells("exame").Value) = Nome("EXAME")).Cells("totalconvenio").Value))
+                        Assert.True(vEscolha = "TODOS" OrElse vLinhas.All(Function(r) CStr(r.Cells("descpreco").Value) = vEscolha))
+                    End Sub)
+            Next
         End Using
+        Descarta("frmImp")
         Using msg As New Mensagens, f As New frmImpTabelas
             f.Show()
             Escolhe(f.cboTabela, "Tabelas de preços")
