@@ -71,7 +71,7 @@ Partial Public Class frmPedidoExamesLaudoResulados
                                 ' whole number such as 8 gives "n".
                                 mMaximoDiferente = (Dgv2.Rows(e.RowIndex).Cells("tamanho").Value - Int(Dgv2.Rows(e.RowIndex).Cells("tamanho").Value)) * 10
                                 If mMaximoDiferente > 0 Then
-                                    e.CellStyle.Format = "c" & mMaximoDiferente.ToString
+                                    e.CellStyle.Format = "c" & CInt(mMaximoDiferente).ToString
                                 Else
                                     e.CellStyle.Format = "n"
                                 End If
