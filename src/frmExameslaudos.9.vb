@@ -319,6 +319,29 @@ Partial Public Class frmExameslaudos
         carregaGridApoio()
     End Sub
 
+    ''' <summary>The picked parameter goes to the fields, where Save changes it and Remove deletes it.</summary>
+    Private Sub dgvtbexamesapoioparam_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvtbexamesapoioparam.CellClick
+        If e.RowIndex < 0 Then Exit Sub
+        Dim r As DataGridViewRow = dgvtbexamesapoioparam.Rows(e.RowIndex)
+        lblidexamesapoioparam.Text = r.Cells("idexamesapoioparam").Value
+        cboidexamelaudopropriedade.SelectedValue = r.Cells("idexamelaudopropriedadeDG").Value
+        cbodescricaola.Text = r.Cells("descricaola").Value
+        chkusarvlrrefdoapoio.Checked = r.Cells("usarvlrrefdoapoio").Value
+        chkusarunidadeapoio.Checked = r.Cells("usarunidadeapoio").Value
+        chkconverterparanumerico.Checked = r.Cells("converterparanumerico").Value
+        chkconverterparastring.Checked = r.Cells("converterparastring").Value
+    End Sub
+
+    Private Sub btnRemovetbexamesapoioparam_Click(sender As Object, e As EventArgs) Handles btnRemovetbexamesapoioparam.Click
+        If Not IsNumeric(lblidexamesapoioparam.Text) Then Exit Sub
+        If MsgBox("Confirma a exclusão do parâmetro do laboratório de apoio?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) <> MsgBoxResult.Yes Then Exit Sub
+        Dim p As New clnExamesapoioparam
+        p.idexamesapoioparam = lblidexamesapoioparam.Text
+        p.Excluir()
+        btnAddtbexamesapoioparam_Click(sender, e)
+        carregaGridApoio()
+    End Sub
+
     ''' <summary>Lists, from a spreadsheet of the support laboratory, the parameter descriptions of the exam whose code is in txtcodigoapoio.</summary>
     Private Sub btnExcel_Click(sender As Object, e As EventArgs) Handles btnExcel.Click
         Dim f As New frmImportarExcel
