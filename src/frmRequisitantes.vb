@@ -8,7 +8,7 @@ Public Class frmRequisitantes
         Chave = "idrequisitante"
         CampoPesquisa = "nome"
         AdicionaCampo("nome", "Nome", "T", 350, True)
-        AdicionaCampo("idconselho", "Conselho", "L", 100, False, "select idconselho, sigla from jalnenex.tbconselhos order by sigla")
+        AdicionaCampo("idconselho", "Conselho", "L", 100, True, "select idconselho, sigla from jalnenex.tbconselhos order by sigla")
         AdicionaCampo("numeronoconselho", "Número no conselho", "T", 120)
         AdicionaCampo("ufconselhodeclasse", "UF conselho", "T", 50)
         AdicionaCampo("idcbo", "CBO", "L", 300, False, "select idcbo, concat(cbo, ' - ', descricao) as descricao from jalnenex.tbcbo order by descricao")
