@@ -2196,7 +2196,8 @@ CREATE TABLE IF NOT EXISTS `portalresultados`.`tbjalnenex_resultados` (
 -- ---------------------------------------------------------------------------
 
 -- Parameters, row 1. The web access data match the program's settings (My.Settings:
--- 127.0.0.1:3306, user jalnenex, database jalnenexweb).
+-- 127.0.0.1:3306, user jalnenex, database jalnenexweb). The result files are exported to the
+-- folder exportacao in the program's current folder.
 INSERT IGNORE INTO `jalnenex`.`tbparametros`
   (`idparametro`, `idempresa`, `nomerazao`, `nomefantasia`, `cnpj`, `logradouro`, `numero`, `bairro`,
    `complemento`, `pontoreferencia`, `municipio`, `cep`, `uf`, `telefone`, `celular`, `fax`,
@@ -2217,7 +2218,7 @@ INSERT IGNORE INTO `jalnenex`.`tbparametros`
    `espacoaposcab`, `impnomeabaixologo`, `impfantasia`,
    `ipserverweb`, `portabaseweb`, `userbancoweb`, `pswbancoweb`, `databasenameweb`,
    `tamfontassinatura`, `tamfontfantasia`, `tamfontendereco`, `tamfonttelefone`, `tamfontrt`, `tamfontnumreg`, `tamfontidentificacao`, `tamfontsite`, `tamfontlogradouro`, `tamfontbairrocidadeuf`, `tamfontcep`, `tamfontpontoref`, `tamfontemail`, `tamfontecnpj`, `etiquetapadrao`,
-   `foto01`, `foto02`, `foto03`, `foto04`)
+   `foto01`, `foto02`, `foto03`, `foto04`, `pastaexportacao`)
 VALUES
   (1, 0, 'LABORATORIO', 'LABORATORIO', '', '', '', '',
    '', '', '', '', '', '', '', '',
@@ -2238,7 +2239,7 @@ VALUES
    0, 0, 0,
    '127.0.0.1', '3306', 'jalnenex', 'jalnenex', 'jalnenexweb',
    10, 10, 10, 10, 10, 10, 10, 10, 10, 10, 10, 10, 10, 10, '1',
-   0, 0, 0, 0);
+   0, 0, 0, 0, 'exportacao');
 
 -- The collection post that idpostocoletapadrao names (ativo holds VB True, -1).
 INSERT IGNORE INTO `jalnenex`.`tbpostosdecoleta` (`idpostodecoleta`, `descricao`, `ativo`)
