@@ -108,7 +108,6 @@ Partial Module modJalnenex
     ''' </summary>
     Public Sub LiberarLaudo(ByVal pIdLaudo As Integer, ByVal pLiberar As Boolean)
         Dim l As New clnPedidosexameslaudos
-        Dim vConteudo As DataRow = l.PesquisarLaudosLiberacao("tbpedidosexameslaudos.idpedidoexamelaudo", "=", CStr(pIdLaudo), "System.Integer").Tables(0).Rows(0)
         l.Buscar("idpedidoexamelaudo", pIdLaudo)
         If pLiberar Then
             l.dataliberacao = Date.Today
@@ -126,6 +125,7 @@ Partial Module modJalnenex
         Dim f As New clnFuncionarios
         f.Buscar("idusuario", varCodUsuario)
         If pLiberar And f.NumRegistros > 0 Then
+            Dim vConteudo As DataRow = l.PesquisarLaudosLiberacao("tbpedidosexameslaudos.idpedidoexamelaudo", "=", CStr(pIdLaudo), "System.Integer").Tables(0).Rows(0)
             s.GravaAssinatura(pIdLaudo, f.idfuncionario, AssinarLaudo(pIdLaudo, vUsuario,
                 l.dataliberacao.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture), l.horarioliberacao, String.Join("|", vConteudo.ItemArray)))
         End If
