@@ -145,6 +145,26 @@ Public Class Parte3CadastrosFalhasTests
         Assert.Equal(String.Join("|", vPreta, vPreta, vPreta, vPreta), Valor(vCores, New MySqlParameter("@d", "Sódio")))
     End Sub
 
+    ''' <summary>Duas propriedades seguidas na mesma tela com a mesma unidade: a segunda, escolhida de novo, também a grava.</summary>
+    <Fact>
+    Public Sub DuasPropriedadesSeguidasComAMesmaUnidade()
+        Dim vExame As Integer
+        Dim vLeiaute As Integer = Leiaute(vExame)
+        Dim vSigla As String = "U" & vSufixo.Trim
+        Dim vUnidade As Integer = Insere("jalnenex.tbunidades", "idunidade", "sigla", "'" & vSigla & "'")
+        Using msg As New Mensagens, f As New frmExameslaudos
+            f.lblIdexamelaudo.Text = vLeiaute
+            f.Show()
+            For Each vDescricao As String In {"Sódio", "Potássio"}
+                Evento(f, "cmdAdd_Click")
+                f.txtdescricaoProp.Text = vDescricao
+                Escolhe(f.cboidunidade, vSigla)
+                Evento(f, "btnGravar_Click")
+            Next
+        End Using
+        Assert.Equal(2, CInt(Valor("select count(*) from jalnenex.tbexameslaudospropriedades where idexamelaudo = @l and idunidade = @u", New MySqlParameter("@l", vLeiaute), New MySqlParameter("@u", vUnidade))))
+    End Sub
+
     ' ---------------------------------------------------------------- leiaute: o exame no laboratório de apoio
 
     <Fact>

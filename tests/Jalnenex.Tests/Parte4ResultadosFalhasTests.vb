@@ -127,7 +127,7 @@ Public Class Parte4ResultadosFalhasTests
         Assert.Equal(vImagem, CType(Valor("select assinatura from tbpedidoexameslaudosass where idpedidosexameslaudo = @l", New MySqlParameter("@l", vLaudo)), Byte()))
     End Sub
 
-    ''' <summary>Orçamento com dois exames escolhidos na lista da tela; sem exame escolhido, a inclusão é recusada.</summary>
+    ''' <summary>Orçamento com dois exames escolhidos na lista da tela; sem exame escolhido, a inclusão é recusada; um segundo orçamento na mesma tela.</summary>
     <Fact>
     Public Sub OrcamentoComDoisExamesEscolhidosNaLista()
         Dim vExame1, vExame2 As Integer
@@ -149,6 +149,14 @@ Public Class Parte4ResultadosFalhasTests
             Next
             vOrcamento = CInt(f.txtCodigo.Text)
             Assert.Equal(2, f.dgvtborcamentosexames.Rows.Count)
+            ' Um segundo orçamento na mesma tela, com o mesmo convênio e exame: escolhidos de novo, dão os seus códigos.
+            f.cmdAdd.PerformClick()
+            Escolhe(f.cboidcliente, "PACIENTE" & vSufixo)
+            Escolhe(f.cboidconvenio, "CONVENIO" & vSufixo)
+            Escolhe(f.cboidexame, "UREIA" & vSufixo)
+            f.btnAddtborcamentosexames.PerformClick()
+            Assert.Equal(vExame1, CInt(Valor("select e.idexame from tborcamentos o join tborcamentosexames e on e.idorcamento = o.idorcamento where o.idorcamento = @o and o.idconvenio = @c",
+                                             New MySqlParameter("@o", Val(f.txtCodigo.Text)), New MySqlParameter("@c", vConvenio))))
         End Using
         Dim vExames = cDados.RetornarDataSet("select idexame from tborcamentosexames where idorcamento = @o order by idorcamentoexame", New MySqlParameter("@o", vOrcamento)).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0)))
         Assert.Equal({vExame1, vExame2}, vExames.ToArray)
