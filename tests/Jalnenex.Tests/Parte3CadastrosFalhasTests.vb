@@ -196,6 +196,17 @@ Public Class Parte3CadastrosFalhasTests
             Assert.Equal(CInt(Valor("select idexamelaudopropriedade from jalnenex.tbexameslaudospropriedades where idexamelaudo = " & vLeiaute)), CInt(p("idexamelaudopropriedade")))
             Assert.True(CBool(p("converterparanumerico")))
             Assert.Equal(1, f.dgvtbexamesapoioparam.Rows.Count)
+
+            ' Depois de Add (campos vazios), a linha escolhida na grade volta aos campos, é alterada no lugar (Save não
+            ' acrescenta outra) e depois removida.
+            f.btnAddtbexamesapoioparam.PerformClick()
+            Evento(f, "dgvtbexamesapoioparam_CellClick", New DataGridViewCellEventArgs(0, 0))
+            f.chkusarunidadeapoio.Checked = True
+            f.btnSavetbexamesapoioparam.PerformClick()
+            Dim vParametro As String = "select usarunidadeapoio and converterparanumerico from jalnenex.tbexamesapoioparam where idexamesapoio = " & CInt(a("idexamesapoio"))
+            Assert.True(CBool(cDados.RetornarDataSet(vParametro).Tables(0).Rows.Cast(Of DataRow).Single()(0)))
+            f.btnRemovetbexamesapoioparam.PerformClick()
+            Assert.Null(Valor(vParametro))
         End Using
         IO.File.Delete(vPlanilha)
     End Sub
