@@ -332,6 +332,9 @@ Partial Public Class frmResultados
             End Try
 
         End If
+        ' Mono raises CurrentCellChanged for the first row before its values are in (mostraItem then fails there), so the
+        ' current row is shown here once the grid is filled.
+        If Dgv2.CurrentRow IsNot Nothing Then mostraItem(Dgv2.CurrentRow.Index)
         ' Only reached when the fill completes, so the early exits keep vPrimeiro as it was.
         vPrimeiro = False
 
