@@ -37,6 +37,7 @@ Public Class Parte4Tests
     Public Sub Dispose() Implements IDisposable.Dispose
         Dim p As New MySqlParameter("@c", vCliente)
         cDados.ExecutarComando("delete r from tbpedidosexameslaudosresultados r join tbpedidosexameslaudos l on l.idpedidoexamelaudo = r.idpedidoexamelaudo join tbpedidosexames e on e.idpedidoexame = l.idpedidoexame join tbpedidos p on p.idpedido = e.idpedido where p.idcliente = @c", p)
+        cDados.ExecutarComando("delete s from tbpedidoexameslaudosass s join tbpedidosexameslaudos l on l.idpedidoexamelaudo = s.idpedidosexameslaudo join tbpedidosexames e on e.idpedidoexame = l.idpedidoexame join tbpedidos p on p.idpedido = e.idpedido where p.idcliente = @c", New MySqlParameter("@c", vCliente))
         cDados.ExecutarComando("delete l from tbpedidosexameslaudos l join tbpedidosexames e on e.idpedidoexame = l.idpedidoexame join tbpedidos p on p.idpedido = e.idpedido where p.idcliente = @c", New MySqlParameter("@c", vCliente))
         cDados.ExecutarComando("delete e from tbpedidosexames e join tbpedidos p on p.idpedido = e.idpedido where p.idcliente = @c", New MySqlParameter("@c", vCliente))
         cDados.ExecutarComando("delete from tbpedidos where idcliente = @c", New MySqlParameter("@c", vCliente))
@@ -242,6 +243,9 @@ Public Class Parte4Tests
         Dim vDigitado As Integer = NovoItem(vPedido, True)
         Dim vPendente As Integer = NovoItem(vPedido, True)
         cDados.ExecutarComando("update tbpedidosexameslaudos set datadigitacao = curdate(), usuariodigitacao = 1 where idpedidoexamelaudo = @l", New MySqlParameter("@l", vDigitado))
+        ' O funcionário do usuário que libera assina o laudo com a imagem dele.
+        Dim vImagem As Byte() = {1, 2, 3}
+        cDados.ExecutarComando("update tbfuncionarios set idusuario = 1, imagemassinatura = @i where idfuncionario = @f", New MySqlParameter("@i", vImagem), New MySqlParameter("@f", vFuncionario))
         Using msg As New Mensagens, f As frmResultados = Resultados("DIGITACAO", vPedido)
             For Each r As DataGridViewRow In f.Dgv2.Rows
                 r.Cells("selecao").Value = True
@@ -254,6 +258,7 @@ Public Class Parte4Tests
         Assert.Equal(Date.Today, CDate(l("dataliberacao")).Date)
         Assert.Equal(1, CInt(l("usuarioliberacao")))
         Assert.True(IsDBNull(Laudo(vPendente)("dataliberacao")))
+        Assert.Equal(vImagem, CType(Valor("select assinatura from tbpedidoexameslaudosass where idpedidosexameslaudo = @l", New MySqlParameter("@l", vDigitado)), Byte()))
     End Sub
 
     <Fact>
