@@ -2197,7 +2197,9 @@ CREATE TABLE IF NOT EXISTS `portalresultados`.`tbjalnenex_resultados` (
 
 -- Parameters, row 1. The web access data match the program's settings (My.Settings:
 -- 127.0.0.1:3306, user jalnenex, database jalnenexweb). The result files are exported to the
--- folder exportacao in the program's current folder.
+-- folder exportacao in the program's current folder. The result page (frmImpLaudos, in 1/100
+-- inch) fits A4: left edge 40, right edge 740 + 50, footer rule at 1000 + 60; the patient and
+-- requester lines and the date, each with its label, above the results.
 INSERT IGNORE INTO `jalnenex`.`tbparametros`
   (`idparametro`, `idempresa`, `nomerazao`, `nomefantasia`, `cnpj`, `logradouro`, `numero`, `bairro`,
    `complemento`, `pontoreferencia`, `municipio`, `cep`, `uf`, `telefone`, `celular`, `fax`,
@@ -2212,6 +2214,8 @@ INSERT IGNORE INTO `jalnenex`.`tbparametros`
    `idpostocoletapadrao`, `idconveniopadrao`, `idsus`, `idcontabil`, `idetiqueta`, `idconselho`,
    `idfuncionariort`, `prazovenctoaposentrega`, `jurospadrao`, `multapadrao`,
    `margemesquerda`, `margemdireita`, `margemtopo`, `margeminferior`,
+   `linhapaciente`, `colunapaciente`, `rotulopaciente`, `linhamedico`, `colunamedico`, `rotulomedico`,
+   `linhadata`, `colunadata`, `rotulodata`,
    `agruparassinaturas`, `agruparendereco`, `modosimplificado`, `digitarprimeiroexame`,
    `imprimirliberacao`, `imprimircns`, `mostrarcod`, `ordemimpressaoexames`, `saidapadrao`,
    `larguracupom`, `nascimento`, `metodoarmazenamento`, `metodoenviosms`, `qtdhistorico`,
@@ -2232,7 +2236,9 @@ VALUES
    0,
    1, 0, 0, 0, 0, 0,
    0, 0, 0, 0,
-   0, 0, 0, 0,
+   40, 740, 100, 1000,
+   60, 40, -1, 80, 40, -1,
+   60, 600, -1,
    0, 0, 0, 0,
    0, 0, 0, 0, 0,
    0, 0, 0, 0, 0,

@@ -271,6 +271,8 @@ Public Class frmCadastroBase
                 CType(c.Controle, CheckBox).Checked = pValor IsNot Nothing AndAlso CDbl(pValor) <> 0
             Case "L"
                 Dim cbo As ComboBox = c.Controle
+                ' Com DataSource, o primeiro -1 pode deixar o primeiro item escolhido; o segundo deixa nenhum.
+                cbo.SelectedIndex = -1
                 cbo.SelectedIndex = -1
                 For i As Integer = 0 To cbo.Items.Count - 1
                     If pValor IsNot Nothing AndAlso CStr(cbo.Items(i)(0)) = CStr(pValor) Then cbo.SelectedIndex = i

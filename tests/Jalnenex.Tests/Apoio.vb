@@ -55,11 +55,12 @@ Public Module Apoio
         pCombo.SelectedIndex = pCombo.Items.IndexOf(pTexto)
     End Sub
 
-    ''' <summary>Quantas páginas o documento imprime (numa pré-visualização, sem impressora).</summary>
-    Public Function Paginas(ByVal doc As PrintDocument) As Integer
+    ''' <summary>Quantas páginas o documento imprime (numa pré-visualização, sem impressora); pPrimeira recebe a imagem da primeira.</summary>
+    Public Function Paginas(ByVal doc As PrintDocument, Optional ByRef pPrimeira As Drawing.Bitmap = Nothing) As Integer
         Dim controle As New PreviewPrintController
         doc.PrintController = controle
         doc.Print()
+        If controle.GetPreviewPageInfo().Length > 0 Then pPrimeira = New Drawing.Bitmap(controle.GetPreviewPageInfo()(0).Image)
         Return controle.GetPreviewPageInfo().Length
     End Function
 

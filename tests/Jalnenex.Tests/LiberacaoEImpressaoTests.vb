@@ -77,7 +77,8 @@ Public Class LiberacaoEImpressaoTests
 
     ''' <summary>
     ''' Pedido com o exame liberado impresso pela tela de resultados sem clicar numa linha (a primeira é a mostrada): a pasta
-    ''' de exportação dos parâmetros é criada sem aviso e o laudo mostrado.
+    ''' de exportação dos parâmetros é criada sem aviso e o laudo mostrado. Com os parâmetros do banco novo (db/setup), a página
+    ''' tem o cabeçalho acima da régua dos resultados, e a régua do rodapé na metade de baixo.
     ''' </summary>
     <Fact>
     Public Sub ResultadoImpressoSemAvisoDaPastaDeExportacao()
@@ -85,15 +86,22 @@ Public Class LiberacaoEImpressaoTests
         Dim vPedido As Integer = Pedido(10, vLaudo)
         cDados.ExecutarComando("update tbpedidosexameslaudos set datadigitacao = curdate(), dataliberacao = curdate(), horarioliberacao = '08:00', usuarioliberacao = 1 where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))
         Dim vPaginas As Integer = 0
+        Dim vPagina As Drawing.Bitmap = Nothing
         Try
             Using msg As New Mensagens, f As frmResultados = Resultados(vPedido)
-                NoDialogo(Of PrintPreviewDialog)(Sub() f.btnImprimir.PerformClick(), Sub(d) vPaginas = Paginas(d.Document))
+                NoDialogo(Of PrintPreviewDialog)(Sub() f.btnImprimir.PerformClick(), Sub(d) vPaginas = Paginas(d.Document, vPagina))
                 Assert.False(msg.Contem("Erro durante a tentativa de criação da pasta"), String.Join(" | ", msg.Textos))
             End Using
         Finally
             Descarta("frmImpLaudos")
         End Try
         Assert.Equal(1, vPaginas)
+        ' Linhas da página com tinta e as réguas (de margem a margem) do cabeçalho e do rodapé.
+        Dim vTinta = Enumerable.Range(0, vPagina.Height).Select(Function(y) Enumerable.Range(0, vPagina.Width).Select(Function(x) vPagina.GetPixel(x, y)).Count(Function(c) c.A > 0 AndAlso c.R < 250)).ToArray
+        Dim vReguas = Enumerable.Range(0, vTinta.Length).Where(Function(y) vTinta(y) > vPagina.Width \ 2).ToArray
+        Assert.Equal(2, vReguas.Length)
+        Assert.True(vTinta.Take(vReguas(0)).Sum > 0, "cabeçalho")
+        Assert.True(vReguas(1) > vPagina.Height \ 2, "rodapé")
         Assert.Equal(Date.Today, CDate(Valor("select dataimpressao from tbpedidosexameslaudos where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))))
     End Sub
 
