@@ -60,8 +60,9 @@ Public Module Apoio
         Dim controle As New PreviewPrintController
         doc.PrintController = controle
         doc.Print()
-        If controle.GetPreviewPageInfo().Length > 0 Then pPrimeira = New Drawing.Bitmap(controle.GetPreviewPageInfo()(0).Image)
-        Return controle.GetPreviewPageInfo().Length
+        Dim vPaginas As PreviewPageInfo() = controle.GetPreviewPageInfo()
+        If vPaginas.Length > 0 Then pPrimeira = New Drawing.Bitmap(vPaginas(0).Image)
+        Return vPaginas.Length
     End Function
 
     ''' <summary>Abre pela tela do programa um diálogo T e age nele (no laço de mensagens dele); o diálogo é fechado ao fim e um erro nele volta ao teste.</summary>

@@ -15,11 +15,16 @@ Public Class RegistrosEApoioTests
         EntraComoAdmin()
     End Sub
 
+    ''' <summary>Dois conselhos novos; devolve o de sigla Z..., que não é o primeiro da lista da tela.</summary>
+    Private Function ConselhoQueNaoEOPrimeiro() As Integer
+        Insere("jalnenex.tbconselhos", "idconselho", "descricao, sigla", "'CONSELHO A" & vSufixo & "', 'A" & vSufixo.Trim & "'")
+        Return Insere("jalnenex.tbconselhos", "idconselho", "descricao, sigla", "'CONSELHO" & vSufixo & "', 'Z" & vSufixo.Trim & "'")
+    End Function
+
     ''' <summary>Os relatórios de pedidos juntam tbconselhos com INNER JOIN: o requisitante sem conselho é recusado, com conselho é gravado; depois dele, Novo traz o conselho em branco.</summary>
     <Fact>
     Public Sub RequisitanteSoEGravadoComConselho()
-        Insere("jalnenex.tbconselhos", "idconselho", "descricao, sigla", "'CONSELHO A" & vSufixo & "', 'A" & vSufixo.Trim & "'")
-        Dim vConselho As Integer = Insere("jalnenex.tbconselhos", "idconselho", "descricao, sigla", "'CONSELHO" & vSufixo & "', 'Z" & vSufixo.Trim & "'")
+        Dim vConselho As Integer = ConselhoQueNaoEOPrimeiro()
         Apaga("delete from jalnenex.tbrequisitantes where nome like 'DR%" & vSufixo & "'")
         Dim vLido As String = "select idconselho from jalnenex.tbrequisitantes where nome = @n"
         Using msg As New Mensagens, f As New frmRequisitantes
@@ -45,8 +50,7 @@ Public Class RegistrosEApoioTests
     ''' <summary>O funcionário novo, gravado depois de um com conselho que não é o primeiro da lista, fica sem conselho.</summary>
     <Fact>
     Public Sub FuncionarioNovoNaoHerdaConselho()
-        Insere("jalnenex.tbconselhos", "idconselho", "descricao, sigla", "'CONSELHO A" & vSufixo & "', 'A" & vSufixo.Trim & "'")
-        Dim vConselho As Integer = Insere("jalnenex.tbconselhos", "idconselho", "descricao, sigla", "'CONSELHO" & vSufixo & "', 'Z" & vSufixo.Trim & "'")
+        Dim vConselho As Integer = ConselhoQueNaoEOPrimeiro()
         Apaga("delete from jalnenex.tbfuncionarios where nome like 'FUNC%" & vSufixo & "'")
         Dim vLido As String = "select coalesce(idconselho, 0) from jalnenex.tbfuncionarios where nome = @n"
         Using msg As New Mensagens, f As New frmFuncionarios
