@@ -197,14 +197,14 @@ Partial Public Class frmExameslaudos
         End If
     End Sub
 
-    ''' <summary>Starts a new property on the next free line and print order.</summary>
+    ''' <summary>Starts a new property on the next free line and print order; the first on line 3, the first row that the result page draws under its header.</summary>
     Private Sub cmdAdd_Click(sender As Object, e As EventArgs) Handles cmdAdd.Click
         If Not IsNumeric(lblIdexamelaudo.Text) Then Exit Sub
         limpaexameslaudospropriedades()
         Dim p As New clnExameslaudospropriedades
         If Dgv1.Rows.Count = 0 Then
             mskordemimpressao.Text = 1
-            msklinha.Text = 1
+            msklinha.Text = 3
         Else
             mskordemimpressao.Text = p.RetornaUltimaOrdem(lblIdexamelaudo.Text) + 1
             msklinha.Text = p.RetornaUltimaLinha(lblIdexamelaudo.Text) + 1

@@ -30,7 +30,7 @@ Public Class LiberacaoEImpressaoTests
         Insere("tbexamepreco", "idexamepreco", "idexame, idtabeladeprecos, valorreal, qtdch", vExame & ", " & vTabela & ", 40, 100")
         Dim vLeiaute As Integer = Insere("tbexameslaudos", "idexamelaudo", "descricao, idexame, idmaterial, ativo, tipoleiaute, modelo", "'LEIAUTE" & vSufixo & "', " & vExame & ", " & vMaterial & ", -1, 0, 0")
         ' Campo numérico, gravado como o editor de leiautes o grava.
-        Dim vCampo As New clnExameslaudospropriedades With {.idexamelaudo = vLeiaute, .descricao = "GLICOSE" & vSufixo, .tipo = 1, .coluna = 1, .linha = 1, .colunavlreferencia = 3,
+        Dim vCampo As New clnExameslaudospropriedades With {.idexamelaudo = vLeiaute, .descricao = "GLICOSE" & vSufixo, .tipo = 1, .coluna = 1, .linha = 3, .colunavlreferencia = 3,
             .tamanho = pTamanho, .imprimir = 1, .editar = 1, .fontedescricao = "Arial", .fontedado = "Arial", .fonteformula = "Arial", .fontereferencia = "Arial"}
         vCampo.Gravar()
         Apaga("delete from tbexameslaudospropriedades where idexamelaudo = " & vLeiaute)
@@ -78,12 +78,27 @@ Public Class LiberacaoEImpressaoTests
     ''' <summary>
     ''' Pedido com o exame liberado impresso pela tela de resultados sem clicar numa linha (a primeira é a mostrada): a pasta
     ''' de exportação dos parâmetros é criada sem aviso e o laudo mostrado. Com os parâmetros do banco novo (db/setup), a página
-    ''' tem o cabeçalho acima da régua dos resultados, e a régua do rodapé na metade de baixo.
+    ''' tem o cabeçalho acima da régua dos resultados, e a régua do rodapé na metade de baixo; os dois campos que o editor de
+    ''' leiautes fez (Novo, com as linhas que oferece), em vermelho, ficam abaixo da régua dos resultados.
     ''' </summary>
     <Fact>
     Public Sub ResultadoImpressoSemAvisoDaPastaDeExportacao()
         Dim vLaudo As Integer
         Dim vPedido As Integer = Pedido(10, vLaudo)
+        Dim vLeiaute As Integer = CInt(Valor("select idexamelaudo from tbpedidosexameslaudos where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo)))
+        cDados.ExecutarComando("delete from tbexameslaudospropriedades where idexamelaudo = @e", New MySqlParameter("@e", vLeiaute))
+        Using msg As New Mensagens, e As New frmExameslaudos
+            e.lblIdexamelaudo.Text = vLeiaute
+            e.Show()
+            For Each vDescricao As String In {"GLICOSE", "UREIA"}
+                Evento(e, "cmdAdd_Click")
+                e.txtdescricaoProp.Text = vDescricao
+                e.btnfontedadocor.BackColor = Drawing.Color.Red
+                Evento(e, "btnGravar_Click")
+            Next
+        End Using
+        cDados.ExecutarComando("insert into tbpedidosexameslaudosresultados (idpedidoexamelaudo, idexamelaudopropriedade, resultadonumerico) select @l, idexamelaudopropriedade, 95.5 from tbexameslaudospropriedades where idexamelaudo = @e",
+                               New MySqlParameter("@l", vLaudo), New MySqlParameter("@e", vLeiaute))
         cDados.ExecutarComando("update tbpedidosexameslaudos set datadigitacao = curdate(), dataliberacao = curdate(), horarioliberacao = '08:00', usuarioliberacao = 1 where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))
         Dim vPaginas As Integer = 0
         Dim vPagina As Drawing.Bitmap = Nothing
@@ -102,6 +117,8 @@ Public Class LiberacaoEImpressaoTests
         Assert.Equal(2, vReguas.Length)
         Assert.True(vTinta.Take(vReguas(0)).Sum > 0, "cabeçalho")
         Assert.True(vReguas(1) > vPagina.Height \ 2, "rodapé")
+        Dim vVermelhas = Enumerable.Range(0, vPagina.Height).Where(Function(y) Enumerable.Range(0, vPagina.Width).Any(Function(x) vPagina.GetPixel(x, y).R > 200 AndAlso vPagina.GetPixel(x, y).G < 100)).ToArray
+        Assert.True(vVermelhas.Length > 0 AndAlso vVermelhas.Min > vReguas(0), "campos abaixo da régua")
         Assert.Equal(Date.Today, CDate(Valor("select dataimpressao from tbpedidosexameslaudos where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))))
     End Sub
 
