@@ -117,7 +117,7 @@ Public Class LiberacaoEImpressaoTests
         Assert.Equal(2, vReguas.Length)
         Assert.True(vTinta.Take(vReguas(0)).Sum > 0, "cabeçalho")
         Assert.True(vReguas(1) > vPagina.Height \ 2, "rodapé")
-        Dim vVermelhas = Enumerable.Range(0, vPagina.Height).Where(Function(y) Enumerable.Range(0, vPagina.Width).Any(Function(x) vPagina.GetPixel(x, y).R > 200 AndAlso vPagina.GetPixel(x, y).G < 100)).ToArray
+        Dim vVermelhas = Enumerable.Range(0, vPagina.Height).Where(Function(y) Enumerable.Range(0, vPagina.Width).Select(Function(x) vPagina.GetPixel(x, y)).Any(Function(c) c.R > 200 AndAlso c.G < 100)).ToArray
         Assert.True(vVermelhas.Length > 0 AndAlso vVermelhas.Min > vReguas(0), "campos abaixo da régua")
         Assert.Equal(Date.Today, CDate(Valor("select dataimpressao from tbpedidosexameslaudos where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))))
     End Sub
