@@ -19,7 +19,7 @@ Public Class AssemblyLoader
     ''' creates a fresh domain.
     ''' </summary>
     Private Sub Dispose(ByVal disposing As Boolean)
-        If Not (appDomain Is Nothing) Then
+        If disposing AndAlso Not (appDomain Is Nothing) Then
             Try
                 AppDomain.Unload(appDomain)
             Catch
@@ -28,7 +28,7 @@ Public Class AssemblyLoader
         End If
     End Sub
     ''' <summary>
-    ''' A finalizer on any single loader also unloads the shared domain.
+    ''' A finalizer on a single loader leaves the shared domain loaded for the other loaders.
     ''' </summary>
     Protected Overrides Sub Finalize()
         Dispose(False)
@@ -58,9 +58,9 @@ Public Class AssemblyLoader
             End If
             Dim processor As ExecutorDeAssembly = Nothing
             ' The key pairs file and type, separated by a space. A pair already in the cache
-            ' returns Nothing rather than a wrapper, so only the first request yields one.
+            ' returns a wrapper around the cached executor.
             If dllcache.TryGetValue(fileName + " " + typeName, processor) Then
-                Return Nothing
+                Return New FunctionWrapper(fileName, typeName, processor)
             End If
             Try
 
@@ -68,11 +68,11 @@ Public Class AssemblyLoader
                     ' Creates the executor inside the secondary domain and returns a proxy to it.
                     processor = CType(appDomain.CreateInstanceAndUnwrap("AppDomainLoader", "AppDomainLoader.ExecutorDeExpressao"), ExecutorDeAssembly)
                 End If
-                ' The key is cached before Load runs, so it stays cached even if Load throws.
-                dllcache.Add(fileName + " " + typeName, processor)
+                ' The key is cached only after Load succeeds, so a failed load can be requested again.
                 If Not dllcache.ContainsKey(fileName) Then
                     processor.Load(fileName, typeName, AppDomain.CurrentDomain)
                 End If
+                dllcache.Add(fileName + " " + typeName, processor)
                 Return New FunctionWrapper(fileName, typeName, processor)
             Catch ex As Exception
                 Throw ex
