@@ -45,7 +45,6 @@ Public Class Lexico
         If Char.IsSeparator(texto(posicao)) Then
             posicao += 1
             While posicao < tamanho AndAlso Char.IsSeparator(texto(posicao))
-                val += texto(posicao)
                 posicao += 1
             End While
             If posicao >= tamanho Then
