@@ -72,6 +72,9 @@ Namespace EvalExpression
                             ' A ")" right after "(" means a call with no arguments, for which
                             ' lista.Count is 0.
                             If lex.lookAhead = Lexico.Token.FECHA_PARENTESIS Then
+                                If t = Lexico.Token.VIRGULA Then
+                                    Throw New Exception(msgErro(lex.getPosicao, "Esperava Expressão", "Tratando Função"))
+                                End If
                                 ' Funcao sem argumento
                                 stack.Push(f)
                                 Dim pf As Delegates = Nothing
@@ -93,13 +96,16 @@ Namespace EvalExpression
                                 ' Skips "(" or "," and parses one argument. exp stops at "," or
                                 ' ")" and leaves the argument on top of the stack.
                                 lex.pegaToken()
+                                If lex.getTokenAtual = Lexico.Token.VIRGULA OrElse lex.getTokenAtual = Lexico.Token.FIM_TEXTO Then
+                                    Throw New Exception(msgErro(lex.getPosicao, "Esperava Expressão", "Tratando Função"))
+                                End If
                                 exp()
                                 f.AddExpressao(stack.Pop)
                                 e = EstadoExpFuncao.DEPOIS_EXPRESSAO
                                 flag = True
                             End If
                         Else
-                            Throw New Exception(msgErro(stack.Peek.posicao, "Esperava Abre Parentesis", "Esperando Abre Parentesis"))
+                            Throw New Exception(msgErro(lex.getPosicao, "Esperava Abre Parentesis", "Esperando Abre Parentesis"))
                         End If
                         Exit Select
                     Case EstadoExpFuncao.DEPOIS_EXPRESSAO
@@ -123,7 +129,7 @@ Namespace EvalExpression
                                 lex.pegaToken()
                                 Return
                             Case Else
-                                Throw New Exception(msgErro(stack.Peek.posicao, "Esperava Fim da Função", "Esperando Fim da Função"))
+                                Throw New Exception(msgErro(lex.getPosicao, "Esperava Fim da Função", "Esperando Fim da Função"))
                         End Select
                         Exit Select
                     Case Else
@@ -183,13 +189,16 @@ Namespace EvalExpression
                                 stack.Push(New Mais(lex.getPosicao, stack.Pop))
                                 Return
                             Case Else
-                                Throw New Exception(msgErro(stack.Peek.posicao, "Esperava Nome, Numero ou Parentesis", "Esperando Expressão unária"))
+                                Throw New Exception(msgErro(lex.getPosicao, "Esperava Nome, Numero ou Parentesis", "Esperando Expressão unária"))
                         End Select
                         Exit Select
                     Case EstadoUnaryExp.DEPOIS_EXPRESSAO_PARENTESIS
                         If t = Lexico.Token.FECHA_PARENTESIS Then
                             ' Pop order matters: the inner expression is on top and the marker is
                             ' under it.
+                            If TypeOf (stack.Peek) Is AbrePar Then
+                                Throw New Exception(msgErro(lex.getPosicao, "Esperava Expressão", "Esperando Fechar Expressão unária"))
+                            End If
                             Dim exp As Expressao = stack.Pop
                             Dim ab = stack.Pop
                             If TypeOf (ab) Is AbrePar Then
@@ -327,7 +336,7 @@ Namespace EvalExpression
                                 level -= 1
                                 Return
                             Case Else
-                                Throw New Exception(msgErro(stack.Peek.posicao, "Esperava Nome, Numero ou Parentesis", "Esperando Expressão unária"))
+                                Throw New Exception(msgErro(lex.getPosicao, "Esperava Nome, Numero ou Parentesis", "Esperando Expressão unária"))
                         End Select
                         Exit Select
                     Case EstadoExp.ESPERA_MULTEXP
@@ -347,6 +356,9 @@ Namespace EvalExpression
                             Case Lexico.Token.SUBTRACAO
                                 Dim flagSubtracao As Boolean = True
                                 lex.pegaToken()
+                                If lex.getTokenAtual = Lexico.Token.FECHA_PARENTESIS OrElse lex.getTokenAtual = Lexico.Token.VIRGULA Then
+                                    Throw New Exception(msgErro(lex.getPosicao, "Esperava Nome, Numero ou Parentesis", "Esperando Expressão unária"))
+                                End If
                                 multExp()
 
                                 ' Folds left like multExp does: 10-3-2 is (10-3)-2 = 5.
@@ -358,6 +370,9 @@ Namespace EvalExpression
                             Case Lexico.Token.ADICAO
                                 Dim flagAdicao As Boolean = True
                                 lex.pegaToken()
+                                If lex.getTokenAtual = Lexico.Token.FECHA_PARENTESIS OrElse lex.getTokenAtual = Lexico.Token.VIRGULA Then
+                                    Throw New Exception(msgErro(lex.getPosicao, "Esperava Nome, Numero ou Parentesis", "Esperando Expressão unária"))
+                                End If
                                 multExp()
 
                                 Dim e1 As Expressao = stack.Pop

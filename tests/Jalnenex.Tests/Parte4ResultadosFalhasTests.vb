@@ -81,6 +81,8 @@ Public Class Parte4ResultadosFalhasTests
         Assert.Equal(-4.0, Avaliador.avalia("inv(4)"))
         Assert.Equal(5.0, Avaliador.avalia("if(0,1,5)"))
         Assert.Contains("Número errado de Parâmetros", Assert.Throws(Of Exception)(Function() Avaliador.avalia("maior(3)")).Message)
+        ' Uma vírgula sem argumento depois dela é erro de sintaxe, não uma chamada com menos argumentos.
+        Assert.Contains("Esperava Expressão", Assert.Throws(Of Exception)(Function() Avaliador.avalia("inv(4,)")).Message)
     End Sub
 
     ''' <summary>
