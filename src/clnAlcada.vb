@@ -180,6 +180,8 @@ Public Class clnAlcada
         sql.Append("delete from jalnenex.tbalcadas")
         sql.Append(" where idusuario=")
         sql.Append(midusuario)
+        sql.Append(" and idformulario=")
+        sql.Append(midformulario)
 
         Dim Dados As New clsDados
         Dados.ExecutarComando(sql.ToString)
