@@ -114,11 +114,10 @@ Public Class clnAlcadasgrupo
         Tipo = ValorAProcurar.GetType
         Dim pDados As clsDados
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbalcadasgrupo Where " & Campo & "=" & "'" & ValorAProcurar & "' and idgrupousuario = " & pIdgrupo & ""
+            sql = "Select * From jalnenex.tbalcadasgrupo Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idgrupousuario = " & pIdgrupo & ""
         Else
             sql = "Select * From jalnenex.tbalcadasgrupo Where " & Campo & "=" & "" & ValorAProcurar & " and idgrupousuario = " & pIdgrupo & ""
         End If
-        sql = Replace(sql, "''", "'")
         Dim RsAlcadasgrupo As DataSet
         pDados = New clsDados
         RsAlcadasgrupo = pDados.RetornarDataSet(sql)
