@@ -59,11 +59,10 @@ Public Class clnBackups
         Dim _tipo As System.Type
         _tipo = ValorAProcurar.GetType
         If _tipo.ToString = "System.String" Or _tipo.ToString = "System.Char" Then
-            _sql = "Select * From jalnenex.tbbackups Where " & Campo & "='" & ValorAProcurar & "'"
+            _sql = "Select * From jalnenex.tbbackups Where " & Campo & "='" & Replace(ValorAProcurar.ToString, "'", "") & "'"
         Else
             _sql = "Select * From jalnenex.tbbackups Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        _sql = Replace(_sql, "''", "'")
         Dim _ds As DataSet
         Dim _db As clsDados = New clsDados()
         _ds = _db.RetornarDataSet(_sql)
@@ -95,11 +94,10 @@ Public Class clnBackups
         Dim _tipo As System.Type
         _tipo = ValorAProcurar.GetType
         If _tipo.ToString = "System.String" Or _tipo.ToString = "System.Char" Then
-            _sql = "Select * From jalnenex.tbbackups Where " & Campo & "='" & ValorAProcurar & "' and idbackup = " & pIdPk & " "
+            _sql = "Select * From jalnenex.tbbackups Where " & Campo & "='" & Replace(ValorAProcurar.ToString, "'", "") & "' and idbackup = " & pIdPk & " "
         Else
             _sql = "Select * From jalnenex.tbbackups Where " & Campo & "=" & ValorAProcurar & "  and idbackup = " & pIdPk & " "
         End If
-        _sql = Replace(_sql, "''", "'")
         Dim _ds As DataSet
         Dim _db As clsDados = New clsDados()
         _ds = _db.RetornarDataSet(_sql)
