@@ -61,11 +61,10 @@ Public Class clnBancos
         Tipo = ValorAProcurar.GetType
         Dim pDados As clsDados
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbbancos Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            sql = "Select * From jalnenex.tbbancos Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "") & "'"
         Else
             sql = "Select * From jalnenex.tbbancos Where " & Campo & "=" & "" & ValorAProcurar & ""
         End If
-        sql = Replace(sql, "''", "'")
         Dim Rsbanco As DataSet
         pDados = New clsDados
         Rsbanco = pDados.RetornarDataSet(sql)
