@@ -449,12 +449,10 @@ Public Class clnCaixamovimento
         NomeTipo = clsTipo.ToString
 
         If NomeTipo = "System.String" Or NomeTipo = "System.Char" Then
-            Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "=" & ValorAProcurar & ""
         End If
-
-        Sql = Replace(Sql, "''", "'")
 
         Dim Tabela As DataSet = db.RetornarDataSet(Sql)
         NumRegistros = Tabela.Tables(0).Rows.Count
@@ -498,12 +496,10 @@ Public Class clnCaixamovimento
         NomeTipo = clsTipo.ToString
 
         If NomeTipo = "System.String" Or NomeTipo = "System.Char" Then
-            Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "='" & ValorAProcurar & "' and idpostodecoleta = " & pIdpostodecoleta & ""
+            Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpostodecoleta = " & pIdpostodecoleta & ""
         Else
             Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "=" & ValorAProcurar & " and idpostodecoleta = " & pIdpostodecoleta & ""
         End If
-
-        Sql = Replace(Sql, "''", "'")
 
         Dim Tabela As DataSet = db.RetornarDataSet(Sql)
         NumRegistros = Tabela.Tables(0).Rows.Count
