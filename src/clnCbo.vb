@@ -68,11 +68,11 @@ Public Class clnCbo
         Dim Sql As String
         tipo = ValorAProcurar.GetType()
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            Sql = "Select * From jalnenex.tbcbo Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbcbo Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Sql = "Select * From jalnenex.tbcbo Where " & Campo & "=" & ValorAProcurar & ""
+            Sql = Replace(Sql, "''", "'")
         End If
-        Sql = Replace(Sql, "''", "'")
         Dim dsCbo As DataSet
         Dim c As New clsDados
         dsCbo = c.RetornarDataSet(Sql)
