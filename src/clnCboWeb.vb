@@ -60,11 +60,10 @@ Public Class clnCboWeb
         Dim VSql As String
         Dim T As Type = ValorAProcurar.GetType
         If T.ToString() = "System.String" Or T.ToString() = "System.Char" Then
-            VSql = "Select * From " & Jalnenex.modJalnenex.vNomeEsquemaWeb & ".tbcbo Where " & Campo & "='" & ValorAProcurar & "'"
+            VSql = "Select * From " & Jalnenex.modJalnenex.vNomeEsquemaWeb & ".tbcbo Where " & Campo & "='" & Replace(ValorAProcurar.ToString, "'", "''") & "'"
         Else
             VSql = "Select * From " & Jalnenex.modJalnenex.vNomeEsquemaWeb & ".tbcbo Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        VSql = Replace(VSql, "''", "'")
         Dim Ds As DataSet
         Dim Dados As New clsDados
         Ds = Dados.RetornarDataSet(VSql)
