@@ -49,11 +49,10 @@ Public Class clnCbogrupo
         Dim Sql As String
         tipo = ValorAProcurar.GetType()
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            Sql = "Select * From jalnenex.tbcbogrupo Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbcbogrupo Where " & Campo & "='" & Replace(ValorAProcurar.ToString(), "'", "''") & "'"
         Else
             Sql = "Select * From jalnenex.tbcbogrupo Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Sql = Replace(Sql, "''", "'")
         Dim dsCbogrupo As DataSet
         Dim c As New clsDados
         dsCbogrupo = c.RetornarDataSet(Sql)
