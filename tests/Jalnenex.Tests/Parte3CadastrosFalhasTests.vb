@@ -54,12 +54,14 @@ Public Class Parte3CadastrosFalhasTests
             f.mskdatanascimento.Text = "10/05/1980"
             f.mskcep.Text = vCep
             PerdeFoco(f.mskcep)
+            f.txtcomplemento.Text = "FUNDOS\"
             f.cmdIncluir.PerformClick()
             Assert.True(msg.Contem("Registro cadastrado com sucesso"), String.Join(" | ", msg.Textos))
             Apaga("delete from jalnenex.tbclientes where idcliente = " & CInt(f.txtCodigo.Text))
             Dim c As DataRow = cDados.RetornarDataSet("select * from jalnenex.tbclientes where idcliente = " & CInt(f.txtCodigo.Text)).Tables(0).Rows(0)
             Assert.Equal("RUA DAS FLORES", c("logradouro"))
             Assert.Equal("SP", c("uf"))
+            Assert.Equal("FUNDOS\", c("complemento"))
             Assert.Equal(vCodMunicipio, CInt(c("codmunibge")))
         End Using
     End Sub
