@@ -81,12 +81,12 @@ Public Class clnCodcontabil
 
         If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
             xSQL = "Select * From jalnenex.tbcodcontabil " & _
-            "Where " & Campo & "='" & ValorAProcurar & "'"
+            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "") & "'"
         Else
             xSQL = "Select * From jalnenex.tbcodcontabil " & _
             "Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        xSQL = Replace(xSQL, "''", "'")
+        If CStr(ValorAProcurar) <> "" Then xSQL = Replace(xSQL, "''", "'")
         Dim Dt As DataSet
         Dim xcon As New clsDados
         Dt = xcon.RetornarDataSet(xSQL)
