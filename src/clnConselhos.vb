@@ -73,12 +73,12 @@ Public Class clnConselhos
 
         If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
             xSQL = "Select * From jalnenex.tbconselhos " & _
-            "Where " & Campo & "='" & ValorAProcurar & "'"
+            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             xSQL = "Select * From jalnenex.tbconselhos " & _
             "Where " & Campo & "=" & ValorAProcurar & ""
+            xSQL = Replace(xSQL, "''", "'")
         End If
-        xSQL = Replace(xSQL, "''", "'")
         Dim Dt As DataSet
         Dim xcon As New clsDados
         Dt = xcon.RetornarDataSet(xSQL)
