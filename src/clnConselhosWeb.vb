@@ -72,8 +72,8 @@ Public Class clnConselhosWeb
        myQuery = "Select * From " & vNomeEsquemaWeb & ".tbconselhos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "") & "'"
      Else
        myQuery = "Select * From " & vNomeEsquemaWeb & ".tbconselhos Where " & Campo & "=" & ValorAProcurar & ""
+       myQuery = Replace(myQuery, "''", "'")
      End If
-     myQuery = Replace(myQuery, "''", "'")
 
      'Instanciando a Classe de Dados
      Dim objBanco As New clsDados
