@@ -104,7 +104,6 @@ Public Class clnConveioexameprecoWeb
      Else
        myQuery = "Select * From " & vNomeEsquemaWeb & ".tbconveioexamepreco Where " & Campo & "=" & ValorAProcurar & ""
      End If
-     myQuery = Replace(myQuery, "''", "'")
 
      'Instanciando a Classe de Dados
      Dim objBanco As New clsDados
@@ -133,7 +132,6 @@ Public Class clnConveioexameprecoWeb
      Else
        myQuery = "Select * From " & vNomeEsquemaWeb & ".tbconveioexamepreco Where " & Campo & "=" & ValorAProcurar & " and IdExame = " & pIdExame & ""
      End If
-     myQuery = Replace(myQuery, "''", "'")
 
      'Instanciando a Classe de Dados
      Dim objBanco As New clsDados
