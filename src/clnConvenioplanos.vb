@@ -96,12 +96,11 @@ Public Class clnConvenioplanos
         param = ValorAProcurar.GetType
 
         If param.ToString = "System.String" Or param.ToString = "System.Char" Then
-            sSQL = "Select * From jalnenex.tbconvenioplanos Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            sSQL = "Select * From jalnenex.tbconvenioplanos Where " & Campo & "=" & "'" & TextoSql(CStr(ValorAProcurar)) & "'"
         Else
             sSQL = "Select * From jalnenex.tbconvenioplanos Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        sSQL = Replace(sSQL, "''", "'")
         Dim dts As DataSet
         Dim objDados As New clsDados
 
