@@ -70,11 +70,11 @@ Public Class clnConvenioplanosWeb
         Dim Tipo As System.Type
         Tipo = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            SQL = "Select * From " & vNomeEsquemaWeb & ".tbconvenioplanos Where " & Campo & "='" & ValorAProcurar & "'"
+            SQL = "Select * From " & vNomeEsquemaWeb & ".tbconvenioplanos Where " & Campo & "='" & Replace(Replace(ValorAProcurar.ToString, "'", ""), "\", "\\") & "'"
         Else
             SQL = "Select * From " & vNomeEsquemaWeb & ".tbconvenioplanos Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        SQL = Replace(SQL, "''", "'")
+        If ValorAProcurar.ToString <> "" Then SQL = Replace(SQL, "''", "'")
         Dim DB As New clsDados
         Dim RS As DataSet
         RS = DB.RetornarDataSet(SQL)
@@ -126,9 +126,9 @@ Public Class clnConvenioplanosWeb
         SQL.Append(" VALUES (")
         SQL.Append(midconvenioplano & "")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mdescricao, "'", ""), "\", "\\") & "'")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mobservacao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mobservacao, "'", ""), "\", "\\") & "'")
         SQL.Append(", ")
         SQL.Append(midconvenio & "")
         SQL.Append(", ")
@@ -145,10 +145,10 @@ Public Class clnConvenioplanosWeb
         SQL.Append("Update " & vNomeEsquemaWeb & ".tbconvenioplanos ")
         SQL.Append("set ")
         SQL.Append("descricao=")
-        SQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mdescricao, "'", ""), "\", "\\") & "'")
         SQL.Append(", ")
         SQL.Append("observacao=")
-        SQL.Append("'" & Replace(mobservacao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mobservacao, "'", ""), "\", "\\") & "'")
         SQL.Append(", ")
         SQL.Append("idconvenio=")
         SQL.Append(midconvenio & "")
