@@ -49,11 +49,10 @@ Public Class clnEspecie
 
 		Dim x As System.Type = ValorAProcurar.GetType
 		If x.ToString = "System.String" Or x.ToString = "System.Char" Then
-			strSQL = "Select * From jalnenex.tbespecie Where " & Campo & "='" & ValorAProcurar & "'"
+			strSQL = "Select * From jalnenex.tbespecie Where " & Campo & "='" & MySqlHelper.EscapeString(CStr(ValorAProcurar)) & "'"
 		Else
 			strSQL = "Select * From jalnenex.tbespecie Where " & Campo & "=" & ValorAProcurar & ""
 		End If
-		strSQL = Replace(strSQL, "''", "'")
 
 		ds = Dados.RetornarDataSet(strSQL)
 
@@ -75,11 +74,10 @@ Public Class clnEspecie
 
 		Dim x As System.Type = ValorAProcurar.GetType
 		If x.ToString = "System.String" Or x.ToString = "System.Char" Then
-			strSQL = "Select * From jalnenex.tbespecie Where " & Campo & "='" & ValorAProcurar & "' and idespecie = " & pIdPk & " "
+			strSQL = "Select * From jalnenex.tbespecie Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idespecie = " & pIdPk & " "
 		Else
 			strSQL = "Select * From jalnenex.tbespecie Where " & Campo & "=" & ValorAProcurar & "  and idespecie = " & pIdPk & " "
 		End If
-			strSQL = Replace(strSQL, "''", "'")
 
 			ds = Dados.RetornarDataSet(strSQL)
 
