@@ -69,11 +69,10 @@ Public Class clnEspecies
 
 		Dim x As System.Type = ValorAProcurar.GetType
 		If x.ToString = "System.String" Or x.ToString = "System.Char" Then
-			strSQL = "Select * From jalnenex.tbespecies Where " & Campo & "='" & ValorAProcurar & "'"
+			strSQL = "Select * From jalnenex.tbespecies Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
 		Else
 			strSQL = "Select * From jalnenex.tbespecies Where " & Campo & "=" & ValorAProcurar & ""
 		End If
-		strSQL = Replace(strSQL, "''", "'")
 
 		ds = Dados.RetornarDataSet(strSQL)
 
