@@ -105,11 +105,10 @@ Public Class clnEstatisticaexames
         Dim tipo As System.Type
         tipo = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "='" & ValorAProcurar & "'"
+            strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        strSql = Replace(strSql, "''", "'")
         Dim MyDados As New clsDados()
         rs = MyDados.RetornarDataSet(strSql)
         NumRegistros = rs.Tables(0).Rows.Count
@@ -131,11 +130,10 @@ Public Class clnEstatisticaexames
         Dim tipo As System.Type
         tipo = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "='" & ValorAProcurar & "' and idestatisticaexame = " & pIdPk & " "
+            strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idestatisticaexame = " & pIdPk & " "
         Else
             strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "=" & ValorAProcurar & "  and idestatisticaexame = " & pIdPk & " "
         End If
-        strSql = Replace(strSql, "''", "'")
         Dim MyDados As New clsDados()
         rs = MyDados.RetornarDataSet(strSql)
         NumRegistros = rs.Tables(0).Rows.Count
