@@ -417,6 +417,10 @@ Public Class clnEtiquetasWeb
         End If
         Return mId
     End Function
+
+    Private Function EscaparTexto(ByVal pTexto As String) As String
+        Return Replace(Replace(pTexto, "\", "\\"), "'", "''")
+    End Function
 	
     Public Sub Buscar(ByVal Campo As String, ByVal ValorAProcurar As Object)
         Dim strSQL As String
@@ -424,11 +428,10 @@ Public Class clnEtiquetasWeb
         Dim dbst As DataSet
         Dim tipo As Type = ValorAProcurar.GetType
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "='" & ValorAProcurar & "'"
+            strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "='" & EscaparTexto(CStr(ValorAProcurar)) & "'"
         Else
             strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        strSQL = Replace(strSQL, "''", "'")
         dbst = objdados.RetornarDataSet(strSQL)
         NumRegistros = dbst.Tables(0).Rows.Count
 		
@@ -481,11 +484,10 @@ Public Class clnEtiquetasWeb
         Dim dbst As DataSet
         Dim tipo As Type = ValorAProcurar.GetType
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "='" & ValorAProcurar & "' and idetiqueta = " & pIdPk & " "
+            strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "='" & EscaparTexto(CStr(ValorAProcurar)) & "' and idetiqueta = " & pIdPk & " "
         Else
             strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "=" & ValorAProcurar & "  and idetiqueta = " & pIdPk & " "
         End If
-        strSQL = Replace(strSQL, "''", "'")
         dbst = objdados.RetornarDataSet(strSQL)
         NumRegistros = dbst.Tables(0).Rows.Count
 		
