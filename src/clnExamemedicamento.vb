@@ -62,13 +62,11 @@ Public Class clnExamemedicamento
         Dim TipoVar As System.Type = ValorAProcurar.GetType
         'Com aspas simples devido ao tipo de dado String e Char
         If TipoVar.ToString = "System.String" Or TipoVar.ToString = "System.Char" Then
-            StrSql = "Select * From jalnenex.tbexamemedicamento Where " & Campo & "='" & ValorAProcurar & "' and idexamelaudo = " & pidExameLaudo & ""
+            StrSql = "Select * From jalnenex.tbexamemedicamento Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idexamelaudo = " & pidExameLaudo & ""
         Else
             'Sem aspas simples pois é numérico
             StrSql = "Select * From jalnenex.tbexamemedicamento Where " & Campo & "=" & ValorAProcurar & " and idexamelaudo = " & pidExameLaudo & ""
         End If
-
-        StrSql = Replace(StrSql, "''", "'")
 
         Dim ds As DataSet
 
