@@ -124,13 +124,11 @@ Public Class clnExamepreco
 
         If lTipo.ToString = "System.String" Or lTipo.ToString = "System.Char" Then
             '--- Se o campo for tipo string
-            SQl = "Select * From jalnenex.tbexamepreco Where " & Campo & "='" & ValorAProcurar & "'"
+            SQl = "Select * From jalnenex.tbexamepreco Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             '--- Numerico
             SQl = "Select * From jalnenex.tbexamepreco Where " & Campo & "=" & ValorAProcurar & ""
         End If
-
-        SQl = Replace(SQl, "''", "'")
 
         Dim TmpDados As New clsDados
 
@@ -164,7 +162,7 @@ Public Class clnExamepreco
             If Not IsDBNull(TmpDataSet.Tables(0).Rows(0).Item("finalvigencia")) Then
                 finalvigencia = CDate(TmpDataSet.Tables(0).Rows(0).Item("finalvigencia"))
                 If finalvigencia.Year > 1900 Then
-                    emvigencia = finalvigencia >= Date.Today 'verifica se a vigencia nao terminou
+                    emvigencia = (IsDBNull(TmpDataSet.Tables(0).Rows(0).Item("iniciovigencia")) OrElse iniciovigencia <= Date.Today) AndAlso finalvigencia >= Date.Today 'verifica se a vigencia nao terminou
                 End If
 
             End If
@@ -186,13 +184,12 @@ Public Class clnExamepreco
 
         If lTipo.ToString = "System.String" Or lTipo.ToString = "System.Char" Then
             '--- Se o campo for tipo string
-            SQl = "Select * From jalnenex.tbexamepreco Where " & Campo & "='" & ValorAProcurar & "' and idexame = " & pIdExame & ""
+            SQl = "Select * From jalnenex.tbexamepreco Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idexame = " & pIdExame & ""
         Else
             '--- Numerico
             SQl = "Select * From jalnenex.tbexamepreco Where " & Campo & "=" & ValorAProcurar & " and idexame = " & pIdExame & ""
         End If
 
-        SQl = Replace(SQl, "''", "'")
 
         Dim TmpDados As New clsDados
 
@@ -226,7 +223,7 @@ Public Class clnExamepreco
             If Not IsDBNull(TmpDataSet.Tables(0).Rows(0).Item("finalvigencia")) Then
                 finalvigencia = CDate(TmpDataSet.Tables(0).Rows(0).Item("finalvigencia"))
                 If finalvigencia.Year > 1900 Then
-                    emvigencia = finalvigencia >= Date.Today 'verifica se a vigencia nao terminou
+                    emvigencia = (IsDBNull(TmpDataSet.Tables(0).Rows(0).Item("iniciovigencia")) OrElse iniciovigencia <= Date.Today) AndAlso finalvigencia >= Date.Today 'verifica se a vigencia nao terminou
                 End If
 
             End If

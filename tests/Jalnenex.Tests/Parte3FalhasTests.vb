@@ -108,6 +108,14 @@ Public Class Parte3FalhasTests
             End Using
             Assert.Equal(Valor("select idpedidoexame from tbpedidosexames where idpedido = " & vPedido),
                          Valor("select idpedidoexame from tbpedidosexameslaudos where idexamelaudo = " & vLaudo))
+            ' Um preço que só começa amanhã ainda não está em vigência, mesmo terminando depois de hoje.
+            cDados.ExecutarComando("update tbexamepreco set iniciovigencia = curdate() + interval 1 day, finalvigencia = curdate() + interval 1 year where idexamepreco = " & vPreco)
+            Using msg As New Mensagens, f As New frmConsultaGrupoExames
+                f.Show(frmPedidos)
+                f.cboidgrupoexame.Text = "GRUPO P3"
+                f.cmdConfirmar.PerformClick()
+                Assert.True(msg.Contem("fora do prazo de vigência"), String.Join(" | ", msg.Textos))
+            End Using
         Finally
             cDados.ExecutarComando("delete from tbpedidosexameslaudos where idexamelaudo = " & vLaudo)
             cDados.ExecutarComando("delete from tbpedidosexames where idpedido = " & vPedido)
