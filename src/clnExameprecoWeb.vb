@@ -136,11 +136,10 @@ Public Class clnExameprecoWeb
         Dim Tipo As Type = ValorAProcurar.GetType()
 
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From " & vNomeEsquemaWeb & ".tbexamepreco" & " Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From " & vNomeEsquemaWeb & ".tbexamepreco" & " Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Sql = "Select * From " & vNomeEsquemaWeb & ".tbexamepreco" & " Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Sql = Replace(Sql, "''", "'")
 
         Dim Ds As DataSet
         Dim clDados As New clsDados
@@ -163,7 +162,7 @@ Public Class clnExameprecoWeb
             If Not IsDBNull(Ds.Tables(0).Rows(0)("finalvigencia")) Then
                 finalvigencia = Ds.Tables(0).Rows(0)("finalvigencia")
                 If finalvigencia.Year > 1900 Then
-                    If finalvigencia >= Date.Today Then
+                    If finalvigencia >= Date.Today AndAlso (IsDBNull(Ds.Tables(0).Rows(0)("iniciovigencia")) OrElse iniciovigencia <= Date.Today) Then
                         emvigencia = 1
                     Else
                         emvigencia = 0
@@ -182,11 +181,10 @@ Public Class clnExameprecoWeb
         Dim Tipo As Type = ValorAProcurar.GetType()
 
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From " & vNomeEsquemaWeb & ".tbexamepreco" & " Where " & Campo & "='" & ValorAProcurar & "' and idexame = " & pIdExame & ""
+            Sql = "Select * From " & vNomeEsquemaWeb & ".tbexamepreco" & " Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idexame = " & pIdExame & ""
         Else
             Sql = "Select * From " & vNomeEsquemaWeb & ".tbexamepreco" & " Where " & Campo & "=" & ValorAProcurar & " and idexame = " & pIdExame & ""
         End If
-        Sql = Replace(Sql, "''", "'")
 
         Dim Ds As DataSet
         Dim clDados As New clsDados
@@ -209,7 +207,7 @@ Public Class clnExameprecoWeb
             If Not IsDBNull(Ds.Tables(0).Rows(0)("finalvigencia")) Then
                 finalvigencia = Ds.Tables(0).Rows(0)("finalvigencia")
                 If finalvigencia.Year > 1900 Then
-                    If finalvigencia >= Date.Today Then
+                    If finalvigencia >= Date.Today AndAlso (IsDBNull(Ds.Tables(0).Rows(0)("iniciovigencia")) OrElse iniciovigencia <= Date.Today) Then
                         emvigencia = 1
                     Else
                         emvigencia = 0
