@@ -474,8 +474,8 @@ Public Class clnExames
         Dim Tipo As System.Type = ValorAProcurar.GetType
 
         If (Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char") And Mid(Campo.ToUpper, 1, 2) <> "ID" Then
-            lstrSQL = "Select * From jalnenex.tbexames Where " & Campo & "='" & ValorAProcurar & "'"
-            If Campo2 <> "" Then lstrSQL = lstrSQL & " and " & Campo2 & "='" & ValorAProcurar2 & "'"
+            lstrSQL = "Select * From jalnenex.tbexames Where " & Campo & "='" & Replace(ValorAProcurar.ToString, "'", "''") & "'"
+            If Campo2 <> "" Then lstrSQL = lstrSQL & " and " & Campo2 & "='" & Replace(ValorAProcurar2, "'", "''") & "'"
         Else
             lstrSQL = "Select * From jalnenex.tbexames Where " & Campo & "=" & ValorAProcurar & ""
             If Campo2 <> "" Then lstrSQL = lstrSQL & " and " & Campo2 & "=" & ValorAProcurar2 & ""
@@ -483,7 +483,6 @@ Public Class clnExames
         If pVet Then
             lstrSQL += " and vet <> 0 "
         End If
-        lstrSQL = Replace(lstrSQL, "''", "'")
         Dim clsDados As New clsDados
         DataSet = clsDados.RetornarDataSet(lstrSQL)
         Me.NumRegistros = DataSet.Tables(0).Rows.Count
@@ -975,7 +974,7 @@ Public Class clnExames
         lstrSQL.Append("      when tbexames.rotina = 4 then ")
         lstrSQL.Append(" 	        'QUARTA' ")
         lstrSQL.Append("      when tbexames.rotina = 5 then ")
-        lstrSQL.Append(" 	        'QUITA' ")
+        lstrSQL.Append(" 	        'QUINTA' ")
         lstrSQL.Append("      when tbexames.rotina = 6 then ")
         lstrSQL.Append(" 	        'SEXTA' ")
         lstrSQL.Append("      when tbexames.rotina = 7 then ")
