@@ -137,12 +137,11 @@ Public Class clnExamesLM
 
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "='" & ValorAProcurar & "'"
+            mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "='" & EscaparTexto(CStr(ValorAProcurar)) & "'"
         Else
             mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "=" & ValorAProcurar & ""
         End If
         mSQL = mSQL & " And idempresa = " & pIdempresa.ToString & ";"
-        mSQL = Replace(mSQL, "''", "'")
         Dim mBanco As New clsDados
         mDataSet = mBanco.RetornarDataSet(mSQL)
         NumRegistros = mDataSet.Tables(0).Rows.Count
@@ -167,12 +166,11 @@ Public Class clnExamesLM
 
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "='" & ValorAProcurar & "'" & " and idexame = " & pIdPk & " "
+            mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "='" & EscaparTexto(CStr(ValorAProcurar)) & "'" & " and idexame = " & pIdPk & " "
         Else
             mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "=" & ValorAProcurar & "" & "  and idexame = " & pIdPk & " "
         End If
         mSQL = mSQL & " And idempresa = " & pIdempresa.ToString & ";"
-        mSQL = Replace(mSQL, "''", "'")
         Dim mBanco As New clsDados
         mDataSet = mBanco.RetornarDataSet(mSQL)
         NumRegistros = mDataSet.Tables(0).Rows.Count
@@ -319,6 +317,10 @@ Public Class clnExamesLM
         Dim mBanco As New clsDados
         mDataSet = mBanco.RetornarDataSet(mSQL.ToString)
         Return (mDataSet)
+    End Function
+
+    Private Function EscaparTexto(ByVal pTexto As String) As String
+        Return Replace(Replace(pTexto, "\", "\\"), "'", "''")
     End Function
 
 End Class
