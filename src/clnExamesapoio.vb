@@ -182,12 +182,11 @@ Public Class clnExamesapoio
         Dim local As System.Type = ValorAProcurar.GetType
         If local.ToString = "System.String" Or local.ToString = "System.Char" Then
             strSql = "Select * From jalnenex.tbexamesapoio " & _
-            "Where " & Campo & "='" & ValorAProcurar & "'"
+            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             strSql = "Select * From jalnenex.tbexamesapoio " & _
             "Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        strSql = Replace(strSql, "''", "'")
 
         Dim ds As DataSet
         Dim x As New clsDados
@@ -254,12 +253,11 @@ Public Class clnExamesapoio
         Dim local As System.Type = ValorAProcurar.GetType
         If local.ToString = "System.String" Or local.ToString = "System.Char" Then
             strSql = "Select * From jalnenex.tbexamesapoio " & _
-            "Where " & Campo & "='" & ValorAProcurar & "' and idexamelaudo = " & pIdexamelaudo & " "
+            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idexamelaudo = " & pIdexamelaudo & " "
         Else
             strSql = "Select * From jalnenex.tbexamesapoio " & _
             "Where " & Campo & "=" & ValorAProcurar & "  and idexamelaudo = " & pIdexamelaudo & " "
         End If
-        strSql = Replace(strSql, "''", "'")
 
         Dim ds As DataSet
         Dim x As New clsDados
@@ -326,12 +324,11 @@ Public Class clnExamesapoio
         Dim local As System.Type = ValorAProcurar.GetType
         If local.ToString = "System.String" Or local.ToString = "System.Char" Then
             strSql = "Select * From jalnenex.tbexamesapoio " & _
-            "Where " & Campo & "='" & ValorAProcurar & "' and idlaboratorioapoio = " & pIdlaboratorioapoio & " "
+            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idlaboratorioapoio = " & pIdlaboratorioapoio & " "
         Else
             strSql = "Select * From jalnenex.tbexamesapoio " & _
             "Where " & Campo & "=" & ValorAProcurar & "  and idlaboratorioapoio = " & pIdlaboratorioapoio & " "
         End If
-        strSql = Replace(strSql, "''", "'")
 
         Dim ds As DataSet
         Dim x As New clsDados
