@@ -113,6 +113,10 @@ Public Class clnExamesapoioparam
         Return pCodRetorno
     End Function
 
+    Private Function EscaparSql(ByVal pValor As String) As String
+        Return Replace(Replace(pValor, "\", "\\"), "'", "''")
+    End Function
+
     Public Sub Buscar(ByVal Campo As String, ByVal ValorAProcurar As Object)
 
         Dim pSql As String
@@ -122,11 +126,10 @@ Public Class clnExamesapoioparam
 
         pTipoObjeto = ValorAProcurar.GetType()
         If pTipoObjeto.ToString = "System.String" Or pTipoObjeto.ToString = "System.Char" Then
-            pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "='" & ValorAProcurar & "'"
+            pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "='" & EscaparSql(CStr(ValorAProcurar)) & "'"
         Else
             pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        pSql = Replace(pSql, "''", "'") 'Caso seja algum campo NULL
         Dim pDados As New clsDados
         ds = pDados.RetornarDataSet(pSql)
 
@@ -174,11 +177,10 @@ Public Class clnExamesapoioparam
 
         pTipoObjeto = ValorAProcurar.GetType()
         If pTipoObjeto.ToString = "System.String" Or pTipoObjeto.ToString = "System.Char" Then
-            pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "='" & ValorAProcurar & "' and idexamesapoioparam = " & pIdPk & " "
+            pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "='" & EscaparSql(CStr(ValorAProcurar)) & "' and idexamesapoioparam = " & pIdPk & " "
         Else
             pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "=" & ValorAProcurar & "  and idexamesapoioparam = " & pIdPk & " "
         End If
-        pSql = Replace(pSql, "''", "'") 'Caso seja algum campo NULL
         Dim pDados As New clsDados
         ds = pDados.RetornarDataSet(pSql)
 
@@ -225,11 +227,10 @@ Public Class clnExamesapoioparam
 
         pTipoObjeto = ValorAProcurar.GetType()
         If pTipoObjeto.ToString = "System.String" Or pTipoObjeto.ToString = "System.Char" Then
-            pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "='" & ValorAProcurar & "' and idexamesapoio = " & pIdexamesapoio & " "
+            pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "='" & EscaparSql(CStr(ValorAProcurar)) & "' and idexamesapoio = " & pIdexamesapoio & " "
         Else
             pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "=" & ValorAProcurar & "  and idexamesapoio = " & pIdexamesapoio & " "
         End If
-        pSql = Replace(pSql, "''", "'") 'Caso seja algum campo NULL
         Dim pDados As New clsDados
         ds = pDados.RetornarDataSet(pSql)
 
@@ -296,7 +297,7 @@ Public Class clnExamesapoioparam
         pSql.Append(", ")
         pSql.Append(CStr(midexame))
         pSql.Append(", ")
-        pSql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        pSql.Append("'" & Replace(Replace(mdescricao, "'", ""), "\", "\\") & "'")
         pSql.Append(", ")
         pSql.Append(formatoBoleano(musarvlrrefdoapoio))
         pSql.Append(", ")
