@@ -31,11 +31,11 @@ Public Class clnExameslaudos
         Dim tipo As Type
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tbexameslaudos Where " + Campo + "='" & ValorAProcurar & "'"
+            xSql = "Select * From jalnenex.tbexameslaudos Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             xSql = "Select * From jalnenex.tbexameslaudos Where " + Campo + "=" & ValorAProcurar & ""
+            xSql = Replace(xSql, "''", "'")
         End If
-        xSql = Replace(xSql, "''", "'")
 
         Dim SQL As New clsDados
         xDataSet = SQL.RetornarDataSet(xSql)
@@ -204,13 +204,13 @@ Public Class clnExameslaudos
         Sql.Append(", ")
         Sql.Append(mmodelo & "")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mdescricao.TrimEnd, "'", "") & "'")
+        Sql.Append("'" & Replace((mdescricao & "").TrimEnd, "'", "") & "'")
         Sql.Append(", ")
         Sql.Append(mtipoleiaute & "")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mnotaderodape.TrimEnd, "'", "") & "'")
+        Sql.Append("'" & Replace((mnotaderodape & "").TrimEnd, "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mobservacaocoleta.TrimEnd, "'", "") & "'")
+        Sql.Append("'" & Replace((mobservacaocoleta & "").TrimEnd, "'", "") & "'")
         Sql.Append(", ")
         Sql.Append(magrupar & "")
         Sql.Append(", ")
@@ -220,9 +220,9 @@ Public Class clnExameslaudos
         Sql.Append(", ")
         Sql.Append("'" & Replace(mvolumelaboratorial, "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(marmazenamento.TrimEnd, "'", "") & "'")
+        Sql.Append("'" & Replace((marmazenamento & "").TrimEnd, "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(minterferentes.TrimEnd, "'", "") & "'")
+        Sql.Append("'" & Replace((minterferentes & "").TrimEnd, "'", "") & "'")
         Sql.Append(", ")
         Sql.Append(midexame & "")
         Sql.Append(");")
