@@ -188,12 +188,11 @@ Public Class clnExameslaudosWeb
         TipodoValor = ValorAProcurar.GetType()
 
         If TipodoValor.ToString = "System.String" Or TipodoValor.ToString = "System.Char" Then
-            cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where " & Campo & "='" & ValorAProcurar & "'"
+            cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where " & Campo & "='" & Replace(ValorAProcurar.ToString, "'", "''") & "'"
         Else
             cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        cmd = Replace(cmd, "''", "'")
         Dim clsBD As New clsDados
         rs = clsBD.RetornarDataSet(cmd)
 
@@ -268,7 +267,7 @@ Public Class clnExameslaudosWeb
         Dim rs As DataSet
 
         If pIdMaterial <> "" Then
-            cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where idexame = " & pIdexame & " and idmaterial = " & pIdMaterial & " and ativo"
+            cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where idexame = " & pIdexame & " and idmaterial = '" & Replace(pIdMaterial, "'", "''") & "' and ativo"
         Else
             cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where idexame = " & pIdexame & " and ativo"
         End If
@@ -318,6 +317,10 @@ Public Class clnExameslaudosWeb
         cmd.Append("armazenamento")
         cmd.Append(", ")
         cmd.Append("idexame")
+        cmd.Append(", ")
+        cmd.Append("naoincrementarlinharef")
+        cmd.Append(", ")
+        cmd.Append("interferentes")
         cmd.Append(") ")
         cmd.Append(" VALUES (")
         cmd.Append(mIdexamelaudo)
@@ -341,7 +344,7 @@ Public Class clnExameslaudosWeb
         cmd.Append("'" & IIf(Not IsNothing(mnotaderodape), Replace(mnotaderodape.TrimEnd, "'", ""), "") & "'")
 
         cmd.Append(", ")
-        cmd.Append("'" & Replace(mobservacaocoleta.TrimEnd, "'", "") & "'")
+        cmd.Append("'" & Replace(If(mobservacaocoleta, "").TrimEnd, "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append(magrupar)
@@ -357,6 +360,12 @@ Public Class clnExameslaudosWeb
 
         cmd.Append(", ")
         cmd.Append(midexame.ToString)
+
+        cmd.Append(", ")
+        cmd.Append(mnaoincrementarlinharef)
+
+        cmd.Append(", ")
+        cmd.Append("'" & Replace(minterferentes, "'", "") & "'")
 
         cmd.Append(");")
 
