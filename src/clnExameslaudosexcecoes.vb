@@ -91,11 +91,10 @@ Public Class clnExameslaudosexcecoes
         Dim t As Type = ValorAProcurar.GetType()
 
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            SQL = "Select * From jalnenex.tbexameslaudosexcecoes Where " & Campo & "='" & ValorAProcurar & "'"
+            SQL = "Select * From jalnenex.tbexameslaudosexcecoes Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "") & "'"
         Else
             SQL = "Select * From jalnenex.tbexameslaudosexcecoes Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        SQL = Replace(SQL, "''", "'")
 
         Dim dados As New clsDados
         Dim ds As DataSet
