@@ -7,11 +7,10 @@ Partial Public Class clnExameslaudospropriedades
         TipoValor = ValorAProcurar.GetType
 
         If (TipoValor.ToString = "System.String" Or TipoValor.ToString = "System.Char") Then
-            sSQL = "Select * From jalnenex.tbexameslaudospropriedades Where " + Campo + "='" & ValorAProcurar & "'"
+            sSQL = "Select * From jalnenex.tbexameslaudospropriedades Where " + Campo + "='" & EscaparValorSQL(ValorAProcurar) & "'"
         Else
             sSQL = "Select * From jalnenex.tbexameslaudospropriedades Where " + Campo + "=" & ValorAProcurar & ""
         End If
-        sSQL = Replace(sSQL, "''", "'")
 
         Dim MyData As System.Data.DataSet
         Dim objDados As New clsDados
@@ -84,11 +83,10 @@ Partial Public Class clnExameslaudospropriedades
         TipoValor = ValorAProcurar.GetType
 
         If (TipoValor.ToString = "System.String" Or TipoValor.ToString = "System.Char") Then
-            sSQL = "Select * From jalnenex.tbexameslaudospropriedades Where " + Campo + "='" & ValorAProcurar & "' order by idexamelaudopropriedade desc limit 1"
+            sSQL = "Select * From jalnenex.tbexameslaudospropriedades Where " + Campo + "='" & EscaparValorSQL(ValorAProcurar) & "' order by idexamelaudopropriedade desc limit 1"
         Else
             sSQL = "Select * From jalnenex.tbexameslaudospropriedades Where " + Campo + "=" & ValorAProcurar & " order by idexamelaudopropriedade desc limit 1"
         End If
-        sSQL = Replace(sSQL, "''", "'")
 
         Dim MyData As System.Data.DataSet
         Dim objDados As New clsDados
@@ -100,5 +98,9 @@ Partial Public Class clnExameslaudospropriedades
             If Not IsDBNull(MyData.Tables(0).Rows(0)("resultadofolhartf")) Then resultadofolhartf = Replace(Replace(CStr(MyData.Tables(0).Rows(0)("resultadofolhartf")), "£", "\"), "¥", "'")
         End If
     End Sub
+
+    Private Shared Function EscaparValorSQL(Valor As Object) As String
+        Return Replace(Replace(CStr(Valor), "\", "\\"), "'", "''")
+    End Function
 
 End Class
