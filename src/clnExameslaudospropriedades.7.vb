@@ -243,7 +243,7 @@ Partial Public Class clnExameslaudospropriedades
             strSQL.Append(" where idexamelaudo = ")
             strSQL.Append(pidexamelaudo & " and ")
             strSQL.Append("tipo = ")
-            strSQL.Append(ptipo & ";")
+            strSQL.Append(If(ptipo = 10, 1, ptipo) & ";")
 
             Dim oConexao As New clsDados
             oConexao.ExecutarComando(strSQL.ToString)
