@@ -163,7 +163,9 @@ Partial Public Class clnExameslaudospropriedades
             numagrupassinaturas = 3
         End If
 
-        lnumlinha = (DsPropriedades.Tables(0).Rows(0)("linha") + numagrupassinaturas) * 17
+        If DsPropriedades.Tables(0).Rows.Count > 0 Then
+            lnumlinha = (DsPropriedades.Tables(0).Rows(0)("linha") + numagrupassinaturas) * 17
+        End If
 
         Return lnumlinha
     End Function
@@ -184,7 +186,9 @@ Partial Public Class clnExameslaudospropriedades
 
         Dim numagrupassinaturas As Integer = 0
 
-        lnumlinha = DsPropriedades.Tables(0).Rows(0)("linha")
+        If DsPropriedades.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(DsPropriedades.Tables(0).Rows(0)("linha")) Then
+            lnumlinha = DsPropriedades.Tables(0).Rows(0)("linha")
+        End If
 
         Return lnumlinha
     End Function
@@ -204,7 +208,9 @@ Partial Public Class clnExameslaudospropriedades
 
         Dim numagrupassinaturas As Integer = 0
 
-        lnumlinha = DsPropriedades.Tables(0).Rows(0)("ordemimpressao")
+        If DsPropriedades.Tables(0).Rows.Count > 0 Then
+            lnumlinha = DsPropriedades.Tables(0).Rows(0)("ordemimpressao")
+        End If
 
         Return lnumlinha
     End Function
