@@ -176,11 +176,11 @@ Public Class clnExameslaudospropriedadesvlref
 
 		Dim ClasseAuxiliar As Type = ValorAProcurar.GetType
 		If ClasseAuxiliar.ToString = "System.String" Or ClasseAuxiliar.ToString = "System.Char" Then
-			strSQL = "Select * From jalnenex.tbexameslaudospropriedadesvlref Where " & Campo & "='" & ValorAProcurar & "'"
+			strSQL = "Select * From jalnenex.tbexameslaudospropriedadesvlref Where " & Campo & "='" & MySqlHelper.EscapeString(ValorAProcurar.ToString) & "'"
 		Else
 			strSQL = "Select * From jalnenex.tbexameslaudospropriedadesvlref Where " & Campo & "=" & ValorAProcurar & ""
 		End If
-		strSQL = Replace(strSQL, "''", "'")
+		If ClasseAuxiliar.ToString <> "System.String" And ClasseAuxiliar.ToString <> "System.Char" Then strSQL = Replace(strSQL, "''", "'")
 
 		Dim dsAuxiliar As DataSet
 
@@ -353,7 +353,7 @@ Public Class clnExameslaudospropriedadesvlref
 		strSql.Append(", ")
 		strSql.Append("'" & Replace(mundidademaxima, "'", "") & "'")
 		strSql.Append(", ")
-		strSql.Append("'" & Replace(mtextocomplementar.TrimEnd, "'", "") & "'")
+		strSql.Append("'" & Replace(If(mtextocomplementar, "").TrimEnd, "'", "") & "'")
 		strSql.Append(", ")
 
 		Dim strDecimal As String = mvalorminimo.ToString
