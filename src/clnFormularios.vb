@@ -129,11 +129,10 @@ Public Class clnFormularios
         Dim t As Type = ValorAProcurar.GetType
 
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            Sql = "Select * From jalnenex.tbformularios Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbformularios Where " & Campo & "='" & Replace(Replace(CStr(ValorAProcurar), "\", "\\"), "'", "''") & "'"
         Else
             Sql = "Select * From jalnenex.tbformularios Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Sql = Replace(Sql, "''", "'")
         Dim Result As DataSet
         Dim Dados As New clsDados
         Result = Dados.RetornarDataSet(Sql)
