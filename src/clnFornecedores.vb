@@ -431,6 +431,7 @@ Public Class clnFornecedores
         vSql = "select * from " & vNomeEsquema & "tbfornecedores where idfornecedor=" & midfornecedor & ""
 
         vDs = Classe.RetornarDataSet(vSql)
+        numregistros = vDs.Tables(0).Rows.Count
         If vDs.Tables(0).Rows.Count > 0 Then
             If Not IsDBNull(vDs.Tables(0).Rows(0)("idfornecedor")) Then
                 idfornecedor = CInt(vDs.Tables(0).Rows(0)("idfornecedor"))
@@ -692,9 +693,9 @@ Public Class clnFornecedores
         Dim vMedcomissao As String = mcomissaomediaconsig.ToString
         Dim vMedMulta As String = mmultamediaatraso.ToString
         Dim vMedJuros As String = mjurosmedioatraso.ToString
-        Dim vCPF As String = mcpf.ToString
-        Dim vCNPJ As String = mcnpj.ToString
-        Dim vNaturezaJur As String = mnaturezajuridica.ToString
+        Dim vCPF As String = If(mcpf, "")
+        Dim vCNPJ As String = If(mcnpj, "")
+        Dim vNaturezaJur As String = If(mnaturezajuridica, "")
 
         'Replace virgulas para pontos
         vMedcomissao = Replace(vMedcomissao, ",", ".")
@@ -896,7 +897,7 @@ Public Class clnFornecedores
     'Busca fornecedor por qualquer campo
     Public Sub BuscarPorCampo(ByVal Campo As String, ByVal ValorAProcurar As Object)
         Dim vSql As String
-        If ValorAProcurar = "" Then Exit Sub
+        If ValorAProcurar Is Nothing OrElse ValorAProcurar.ToString = "" Then Exit Sub
         Dim TipoDado As Type = ValorAProcurar.GetType
         'Montando o select
         If TipoDado.ToString = "System.String" Or TipoDado.ToString = "System.Char" Then
