@@ -324,11 +324,11 @@ Public Class clnFuncionarios
         Dim t As Type
         t = ValorAProcurar.GetType
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            sbBusca = "Select * From jalnenex.tbfuncionarios Where " & Campo & "='" & ValorAProcurar & "'"
+            sbBusca = "Select * From jalnenex.tbfuncionarios Where " & Campo & "='" & Replace(Replace(CStr(ValorAProcurar), "\", "\\"), "'", "''") & "'"
         Else
             sbBusca = "Select * From jalnenex.tbfuncionarios Where " & Campo & "=" & ValorAProcurar & ""
+            sbBusca = Replace(sbBusca, "''", "'")
         End If
-        sbBusca = Replace(sbBusca, "''", "'")
         Dim dsFunc As DataSet
         Dim objBanco As New clsDados
         dsFunc = objBanco.RetornarDataSet(sbBusca)
