@@ -58,12 +58,10 @@ Public Class clnGrupoUsuariosLM
 
         XTipo = ValorAProcurar.GetType()
         If XTipo.ToString = "System.String" Or XTipo.ToString = "System.Char" Then
-            xSql = "Select * From jalnenexmonitor.tbgrupousuarios Where " & Campo & "='" & ValorAProcurar & "' and idempresa = " & pIdempresa & ""
+            xSql = "Select * From jalnenexmonitor.tbgrupousuarios Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "") & "' and idempresa = " & pIdempresa & ""
         Else
             xSql = "Select * From jalnenexmonitor.tbgrupousuarios Where " & Campo & "=" & ValorAProcurar & " and idempresa = " & pIdempresa & ""
         End If
-
-        xSql = Replace(xSql, "''", "'")
 
         Dim oDs As DataSet
         Dim cDados As New clsDados
