@@ -58,12 +58,10 @@ Public Class clnGrupoexames
 
         XTipo = ValorAProcurar.GetType()
         If XTipo.ToString = "System.String" Or XTipo.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "='" & ValorAProcurar & "'"
+            xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "='" & EscaparTexto(ValorAProcurar.ToString) & "'"
         Else
             xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
-
-        xSql = Replace(xSql, "''", "'")
 
         Dim oDs As DataSet
         Dim cDados As New clsDados
@@ -95,12 +93,10 @@ Public Class clnGrupoexames
 
         XTipo = ValorAProcurar.GetType()
         If XTipo.ToString = "System.String" Or XTipo.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "='" & ValorAProcurar & "' and idgrupoexame = " & pIdPk & " "
+            xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "='" & EscaparTexto(ValorAProcurar.ToString) & "' and idgrupoexame = " & pIdPk & " "
         Else
             xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "=" & ValorAProcurar & "  and idgrupoexame = " & pIdPk & " "
         End If
-
-        xSql = Replace(xSql, "''", "'")
 
         Dim oDs As DataSet
         Dim cDados As New clsDados
@@ -212,5 +208,10 @@ Public Class clnGrupoexames
         oDataSet = cdados.RetornarDataSet(sqlRetorno)
 
         Return oDataSet
+    End Function
+
+    Private Function EscaparTexto(ByVal Valor As String) As String
+        If Valor Is Nothing Then Return ""
+        Return Replace(Replace(Valor, "\", "\\"), "'", "''")
     End Function
 End Class
