@@ -58,12 +58,10 @@ Public Class clnGrupoexamesexames
 
         XTipo = ValorAProcurar.GetType()
         If XTipo.ToString = "System.String" Or XTipo.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tbgrupoexamesexames Where " & Campo & "='" & ValorAProcurar & "'"
+            xSql = "Select * From jalnenex.tbgrupoexamesexames Where " & Campo & "='" & Replace(Replace(CStr(ValorAProcurar), "\", "\\"), "'", "''") & "'"
         Else
             xSql = "Select * From jalnenex.tbgrupoexamesexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
-
-        xSql = Replace(xSql, "''", "'")
 
         Dim oDs As DataSet
         Dim cDados As New clsDados
@@ -93,12 +91,10 @@ Public Class clnGrupoexamesexames
 
         XTipo = ValorAProcurar.GetType()
         If XTipo.ToString = "System.String" Or XTipo.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tbgrupoexamesexames Where " & Campo & "='" & ValorAProcurar & "' and idgrupoexameexame = " & pIdPk & " "
+            xSql = "Select * From jalnenex.tbgrupoexamesexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idgrupoexameexame = " & pIdPk & " "
         Else
             xSql = "Select * From jalnenex.tbgrupoexamesexames Where " & Campo & "=" & ValorAProcurar & "  and idgrupoexameexame = " & pIdPk & " "
         End If
-
-        xSql = Replace(xSql, "''", "'")
 
         Dim oDs As DataSet
         Dim cDados As New clsDados
