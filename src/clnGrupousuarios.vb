@@ -67,12 +67,11 @@ Public Class clnGrupousuarios
 
         Tipo = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From jalnenex.tbgrupousuarios Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbgrupousuarios Where " & Campo & "='" & MySqlHelper.EscapeString(ValorAProcurar.ToString) & "'"
         Else
             Sql = "Select * From jalnenex.tbgrupousuarios Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        Sql = Replace(Sql, "''", "'")
 
         Dim Ds As DataSet
         Dim Dados As New clsDados
