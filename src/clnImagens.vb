@@ -127,12 +127,11 @@ Public Class clnImagens
 
         Tipo = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From jalnenex.tbimagens Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbimagens Where " & Campo & "='" & MySqlHelper.EscapeString(CStr(ValorAProcurar)) & "'"
         Else
             Sql = "Select * From jalnenex.tbimagens Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        Sql = Replace(Sql, "''", "'")
 
         Dim Ds As DataSet
         Dim Dados As New clsDados
@@ -212,7 +211,7 @@ Public Class clnImagens
     Public Sub Gravar()
 
         'tratando path de imagem padrao
-        mimagempadrao = Replace(mimagempadrao, "\", "/")
+        mimagempadrao = If(Replace(mimagempadrao, "\", "/"), "")
 
         Dim Sql As New Text.StringBuilder
 
@@ -232,7 +231,7 @@ Public Class clnImagens
         Sql.Append(") ")
         Sql.Append(" VALUES (")
         If mimagempadrao.Trim <> "" Then
-            Sql.Append(" '" & mimagempadrao & "', ")
+            Sql.Append(" '" & MySqlHelper.EscapeString(mimagempadrao) & "', ")
         End If
         Sql.Append("'" & Replace(mimagem, "'", "") & "'")
         Sql.Append(", ")
@@ -273,7 +272,7 @@ Public Class clnImagens
         Sql.Append(mordem)
         Sql.Append(", ")
         Sql.Append("arquivoimagem='")
-        Sql.Append(marquivoimagem)
+        Sql.Append(MySqlHelper.EscapeString(If(marquivoimagem, "")))
         Sql.Append("'")
         Sql.Append(" where idimagem=")
         Sql.Append(midimagem & ";")
