@@ -139,12 +139,11 @@ Public Class clnInstituicoesLM
         Dim mSql As String
         Dim Tipo As Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            mSql = "Select * From jalnenexmonitor.tbinstituicoes Where " & Campo & "='" & ValorAProcurar & "'"
+            mSql = "Select * From jalnenexmonitor.tbinstituicoes Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             mSql = "Select * From jalnenexmonitor.tbinstituicoes Where " & Campo & "=" & ValorAProcurar & ""
         End If
         mSql = mSql & " And idempresa = " & IdEmpresa.ToString & ";"
-        mSql = Replace(mSql, "''", "'")
         Dim dl As New clsDados
         Dim dt As DataSet = dl.RetornarDataSet(mSql)
         NumRegistros = dt.Tables(0).Rows.Count
@@ -177,7 +176,7 @@ Public Class clnInstituicoesLM
                 senhaweb = CStr(dt.Tables(0).Rows(0)("senhaweb"))
             End If
             If Not IsDBNull(dt.Tables(0).Rows(0)("idempresa")) Then
-                Idempresa = CInt(dt.Tables(0).Rows(0)("idempresa"))
+                Me.idempresa = CInt(dt.Tables(0).Rows(0)("idempresa"))
             End If
 
         End If
@@ -188,13 +187,12 @@ Public Class clnInstituicoesLM
         Dim mSql As String
         Dim Tipo As Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            mSql = "Select * From jalnenexmonitor.tbinstituicoes Where " & Campo & "='" & ValorAProcurar & "' and idinstituicao = " & pIdPk & " "
+            mSql = "Select * From jalnenexmonitor.tbinstituicoes Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idinstituicao = " & pIdPk & " "
         Else
             mSql = "Select * From jalnenexmonitor.tbinstituicoes Where " & Campo & "=" & ValorAProcurar & "  and idinstituicao = " & pIdPk & " "
 
         End If
         mSql = mSql & " And idempresa = " & IdEmpresa.ToString & ";"
-        mSql = Replace(mSql, "''", "'")
         Dim dl As New clsDados
         Dim dt As DataSet = dl.RetornarDataSet(mSql)
         NumRegistros = dt.Tables(0).Rows.Count
@@ -227,7 +225,7 @@ Public Class clnInstituicoesLM
                 senhaweb = CStr(dt.Tables(0).Rows(0)("senhaweb"))
             End If
             If Not IsDBNull(dt.Tables(0).Rows(0)("idempresa")) Then
-                Idempresa = CInt(dt.Tables(0).Rows(0)("idempresa"))
+                Me.idempresa = CInt(dt.Tables(0).Rows(0)("idempresa"))
             End If
 
         End If
@@ -257,21 +255,21 @@ Public Class clnInstituicoesLM
         mSql.Append("idempresa")
         mSql.Append(") ")
         mSql.Append(" VALUES (")
-        mSql.Append("'" & Replace(mrazaosocial, "'", "") & "'")
+        mSql.Append("'" & Replace(Replace(mrazaosocial, "\", "\\"), "'", "") & "'")
         mSql.Append(", ")
-        mSql.Append("'" & Replace(mcnpj, "'", "") & "'")
+        mSql.Append("'" & Replace(Replace(mcnpj, "\", "\\"), "'", "") & "'")
         mSql.Append(", ")
-        mSql.Append("'" & Replace(mcnes, "'", "") & "'")
+        mSql.Append("'" & Replace(Replace(mcnes, "\", "\\"), "'", "") & "'")
         mSql.Append(", ")
-        mSql.Append("'" & Replace(mconselho, "'", "") & "'")
+        mSql.Append("'" & Replace(Replace(mconselho, "\", "\\"), "'", "") & "'")
         mSql.Append(", ")
-        mSql.Append("'" & Replace(mnumeroconselho, "'", "") & "'")
+        mSql.Append("'" & Replace(Replace(mnumeroconselho, "\", "\\"), "'", "") & "'")
         mSql.Append(", ")
-        mSql.Append("'" & Replace(mufconselho, "'", "") & "'")
+        mSql.Append("'" & Replace(Replace(mufconselho, "\", "\\"), "'", "") & "'")
         mSql.Append(", ")
-        mSql.Append("'" & Replace(memail, "'", "") & "'")
+        mSql.Append("'" & Replace(Replace(memail, "\", "\\"), "'", "") & "'")
         mSql.Append(", ")
-        mSql.Append("'" & Replace(msenhaweb, "'", "") & "'")
+        mSql.Append("'" & Replace(Replace(msenhaweb, "\", "\\"), "'", "") & "'")
         mSql.Append(", ")
         mSql.Append("" & midempresa & "")
         mSql.Append(");")
