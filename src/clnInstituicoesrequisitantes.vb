@@ -54,11 +54,10 @@ Public Class clnInstituicoesrequisitantes
         Dim SQL As String
         Dim Tipo As Type = pValorAProcurar.GetType()
         If Tipo.ToString() = "System.String" Or Tipo.ToString() = "System.Char" Then
-            SQL = "Select * From jalnenex.tbinstituicoesrequisitantes Where " & pCampo & "='" & pValorAProcurar & "' and " & pCampo2 & "='" & pValorAProcurar2 & "' "
+            SQL = "Select * From jalnenex.tbinstituicoesrequisitantes Where " & pCampo & "='" & Replace(Replace(Convert.ToString(pValorAProcurar), "\", "\\"), "'", "''") & "' and " & pCampo2 & "='" & Replace(Replace(Convert.ToString(pValorAProcurar2), "\", "\\"), "'", "''") & "' "
         Else
             SQL = "Select * From jalnenex.tbinstituicoesrequisitantes Where " & pCampo & "=" & pValorAProcurar & " and " & pCampo2 & "=" & pValorAProcurar2 & " "
         End If
-        SQL = Replace(SQL, "''", "'")
         Dim Obj As New clsDados
         Dim Todos As DataSet = Obj.RetornarDataSet(SQL)
         NumRegistros = Todos.Tables(0).Rows.Count
