@@ -129,6 +129,9 @@ Public Class clnIntegracaoresultadospropriedades
             mNumRegistros = value
         End Set
     End Property
+    Private Function TextoSql(ByVal Valor As Object) As String
+        Return Replace(Replace(CStr(Valor), "\", "\\"), "'", "''")
+    End Function
     Public Function BuscarCod() As Integer
         Dim Sql As String
         Dim db As New clsDados
@@ -146,11 +149,10 @@ Public Class clnIntegracaoresultadospropriedades
         Dim Tipo As Type
         Tipo = ValorAProcurar.GetType()
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & "'" & TextoSql(ValorAProcurar) & "'"
         Else
             Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Sql = Replace(Sql, "''", "'")
         Dim Resultado As DataSet
         Dim dbt As New clsDados
         Resultado = dbt.RetornarDataSet(Sql)
@@ -202,11 +204,10 @@ Public Class clnIntegracaoresultadospropriedades
         Dim Tipo As Type
         Tipo = ValorAProcurar.GetType()
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & "'" & ValorAProcurar & "'" & " and idintegracaoresultadopropriedade = " & pIdPk & " "
+            Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & "'" & TextoSql(ValorAProcurar) & "'" & " and idintegracaoresultadopropriedade = " & pIdPk & " "
         Else
             Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & ValorAProcurar & " " & " and idintegracaoresultadopropriedade = " & pIdPk & " "
         End If
-        Sql = Replace(Sql, "''", "'")
         Dim Resultado As DataSet
         Dim dbt As New clsDados
         Resultado = dbt.RetornarDataSet(Sql)
