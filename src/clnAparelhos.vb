@@ -51,11 +51,10 @@ Public Class clnAparelhos
         Tipo = ValorAProcurar.GetType
         Dim pDados As clsDados
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbaparelhos Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            sql = "Select * From jalnenex.tbaparelhos Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sql = "Select * From jalnenex.tbaparelhos Where " & Campo & "=" & "" & ValorAProcurar & ""
         End If
-        sql = Replace(sql, "''", "'")
         Dim RsAparelhos As DataSet
         pDados = New clsDados
         RsAparelhos = pDados.RetornarDataSet(sql)

@@ -249,11 +249,10 @@ Public Class clnCaixaAbertura
 		Dim MeuTipo As Type 'comando de tipo
 		MeuTipo = ValorAProcurar.GetType()
 		If MeuTipo.ToString = "System.String" Or MeuTipo.ToString = "System.Char" Then
-			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "='" & ValorAProcurar & "'"
+			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
 		Else
 			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "=" & ValorAProcurar & ""
 		End If
-		strSQL = Replace(strSQL, "''", "'")
 		Dim Dados As New clsDados
 		Dim Rst As DataSet = Dados.RetornarDataSet(strSQL)
 		NumRegistros = Rst.Tables(0).Rows.Count
@@ -291,12 +290,11 @@ Public Class clnCaixaAbertura
 		Dim MeuTipo As Type 'comando de tipo
 		MeuTipo = ValorAProcurar.GetType()
 		If MeuTipo.ToString = "System.String" Or MeuTipo.ToString = "System.Char" Then
-			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "='" & ValorAProcurar & "' and idpostodecoleta = " & pIdpostodecoleta & ""
+			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpostodecoleta = " & pIdpostodecoleta & ""
 		Else
 			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "=" & ValorAProcurar & " and idpostodecoleta = " & pIdpostodecoleta & ""
 		End If
 		
-		strSQL = Replace(strSQL, "''", "'")
 		Dim Dados As New clsDados
 		Dim Rst As DataSet = Dados.RetornarDataSet(strSQL)
 		NumRegistros = Rst.Tables(0).Rows.Count

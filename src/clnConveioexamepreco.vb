@@ -106,12 +106,11 @@ Public Class clnConveioexamepreco
         param = ValorAProcurar.GetType
 
         If param.ToString = "System.String" Or param.ToString = "System.Char" Then
-            sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        sSQL = Replace(sSQL, "''", "'")
         Dim dts As DataSet
         Dim objDados As New clsDados
 
@@ -156,12 +155,11 @@ Public Class clnConveioexamepreco
         param = ValorAProcurar.GetType
 
         If param.ToString = "System.String" Or param.ToString = "System.Char" Then
-            sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=" & "'" & ValorAProcurar & "' and IdExame = " & pIdExame & ""
+            sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "' and IdExame = " & pIdExame & ""
         Else
             sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=" & ValorAProcurar & " and IdExame = " & pIdExame & ""
         End If
 
-        sSQL = Replace(sSQL, "''", "'")
         Dim dts As DataSet
         Dim objDados As New clsDados
 

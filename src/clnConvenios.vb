@@ -449,12 +449,11 @@ Public Class clnConvenios
     Public Sub Buscar(ByVal Campo As String, ByVal ValorAProcurar As Object)
         Dim Cmd As String
         If ValorAProcurar.GetType.ToString = "System.String" Or ValorAProcurar.GetType.ToString = "System.Char" Then
-            Cmd = "Select * From jalnenex.tbconvenios Where " & Campo & "='" & ValorAProcurar & "'"
+            Cmd = "Select * From jalnenex.tbconvenios Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Cmd = "Select * From jalnenex.tbconvenios Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        Cmd = Replace(Cmd, "''", "'")
         Dim Ds As DataSet
         Dim Dao As New clsDados
         Ds = Dao.RetornarDataSet(Cmd)

@@ -125,11 +125,10 @@ Public Class clnEmpresasLM
         Dim Strsql As String
         Dim tipo As Type = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "='" & ValorAProcurar & "'"
+            Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Strsql = Replace(Strsql, "''", "'")
 
         Dim MyDataSet As DataSet
         Dim obj As New clsDados
@@ -179,11 +178,10 @@ Public Class clnEmpresasLM
         Dim Strsql As String
         Dim tipo As Type = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "='" & ValorAProcurar & "' and idempresa = " & pIdPk & " "
+            Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idempresa = " & pIdPk & " "
         Else
             Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "=" & ValorAProcurar & "  and idempresa = " & pIdPk & " "
         End If
-        Strsql = Replace(Strsql, "''", "'")
 
         Dim MyDataSet As DataSet
         Dim obj As New clsDados

@@ -288,7 +288,7 @@ Public Class clnInstituicoes
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
             mSql = "Select tbinstituicoes.*, tbmunicipio.descricao as municipio  " &
                 "From tbinstituicoes left join tbmunicipio on tbmunicipio.codmunibge = tbinstituicoes.codmunibge " &
-                "Where " & Campo & "='" & ValorAProcurar & "'"
+                "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             mSql = "Select tbinstituicoes.*, tbmunicipio.descricao as municipio " &
                 "From tbinstituicoes " &
@@ -296,7 +296,6 @@ Public Class clnInstituicoes
                 "Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        mSql = Replace(mSql, "''", "'")
         moDados = New clsDados
         mDs = moDados.RetornarDataSet(mSql)
 

@@ -108,11 +108,10 @@ Public Class clnLaboratoriosapoio
         Dim ssql As String
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "='" & ValorAProcurar & "'"
+            ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        ssql = Replace(ssql, "''", "'")
         Dim ds As DataSet
         Dim objDados As New clsDados
         ds = objDados.RetornarDataSet(ssql)
@@ -133,11 +132,10 @@ Public Class clnLaboratoriosapoio
         Dim ssql As String
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "='" & ValorAProcurar & "' and idlaboratorioapoio = " & pIdPk & " "
+            ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idlaboratorioapoio = " & pIdPk & " "
         Else
             ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "=" & ValorAProcurar & "  and idlaboratorioapoio = " & pIdPk & " "
         End If
-        ssql = Replace(ssql, "''", "'")
         Dim ds As DataSet
         Dim objDados As New clsDados
         ds = objDados.RetornarDataSet(ssql)

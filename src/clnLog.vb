@@ -180,14 +180,13 @@ Public Class clnLog
 
         Dim tipo As Type = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            sqt = "Select * From jalnenex.tblog Where " & Campo & "='" & ValorAProcurar & "'"
+            sqt = "Select * From jalnenex.tblog Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
 
         Else
             sqt = "Select * From jalnenex.tblog Where " & Campo & "=" & ValorAProcurar & ""
 
         End If
 
-        sqt = Replace(sqt, "''", "'")
 
         Dim objDados As New clsDados
         dr = objDados.RetornarDataSet(sqt)
@@ -216,14 +215,13 @@ Public Class clnLog
 
         Dim tipo As Type = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            sqt = "Select * From jalnenex.tblog Where " & Campo & "='" & ValorAProcurar & "' limit 1"
+            sqt = "Select * From jalnenex.tblog Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' limit 1"
 
         Else
             sqt = "Select * From jalnenex.tblog Where " & Campo & "=" & ValorAProcurar & " limit 1"
 
         End If
 
-        sqt = Replace(sqt, "''", "'")
 
         Dim objDados As New clsDados
         dr = objDados.RetornarDataSet(sqt)
@@ -260,14 +258,14 @@ Public Class clnLog
                       "case when acao=1 then 'Acessou a Tela' when acao = 2 then 'Incluiu Registro' when acao = 3 then 'Alterou Registro' " &
                       "when acao = 4 then 'Excluiu registro' when acao = 5 then 'Imprimiu' when acao = 6 then 'Outro' when acao = 9 then 'Erro interno do sistema' else '' end as acao, " &
                       "estacao, idusuario, descoutraacao From jalnenex.tblog " &
-                      "Where " & Campo & "='" & ValorAProcurar & "' " & pCondicao & " " &
+                      "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' " & pCondicao & " " &
                       "order by idlog desc limit " & pLimite & ""
             Else
                 sqt = "Select idlog, nomeform as formulario, idregistro as codigo, usuario, data, horario, " &
                      "case when acao=1 then 'Acessou a Tela' when acao = 2 then 'Incluiu Registro' when acao = 3 then 'Alterou Registro' " &
                      "when acao = 4 then 'Excluiu registro' when acao = 5 then 'Imprimiu' when acao = 6 then 'Outro' when acao = 9 then 'Erro interno do sistema' else '' end as acao, " &
                      "estacao, idusuario, descoutraacao From jalnenex.tblog " &
-                     "Where " & Campo & "='" & ValorAProcurar & "' " &
+                     "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' " &
                      "order by idlog desc limit " & pLimite & ""
             End If
 

@@ -105,13 +105,12 @@ Public Class clnLogregistro
 
         'verifica se precisa de aspas
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            sSQl = "Select * From jalnenex.tblogregistro Where " & Campo & "='" & ValorAProcurar & "'"
+            sSQl = "Select * From jalnenex.tblogregistro Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sSQl = "Select * From jalnenex.tblogregistro Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
         'carrega os dados
-        sSQl = Replace(sSQl, "''", "'")
         ds = objDados.RetornarDataSet(sSQl)
 
         'se existirem linhas

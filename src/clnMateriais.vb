@@ -125,13 +125,12 @@ Public Class clnMateriais
 
         'verifica se precisa de aspas
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            sSQl = "Select * From tbmateriais Where " & Campo & "='" & ValorAProcurar & "'"
+            sSQl = "Select * From tbmateriais Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sSQl = "Select * From tbmateriais Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
         'carrega os dados
-        sSQl = Replace(sSQl, "''", "'")
         ds = objDados.RetornarDataSet(sSQl)
 
         'se existirem linhas
@@ -176,13 +175,12 @@ Public Class clnMateriais
 
         'verifica se precisa de aspas
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            sSQl = "Select * From tbmateriais Where " & Campo & "='" & ValorAProcurar & "' and idmaterial = " & pIdPk & " "
+            sSQl = "Select * From tbmateriais Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idmaterial = " & pIdPk & " "
         Else
             sSQl = "Select * From tbmateriais Where " & Campo & "=" & ValorAProcurar & "  and idmaterial = " & pIdPk & " "
         End If
 
         'carrega os dados
-        sSQl = Replace(sSQl, "''", "'")
         ds = objDados.RetornarDataSet(sSQl)
 
         'se existirem linhas

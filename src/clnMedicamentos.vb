@@ -159,11 +159,10 @@ Public Class clnMedicamentos
         Dim Ds As DataSet
         '
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Comando = "Select * From jalnenex.tbmedicamentos Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            Comando = "Select * From jalnenex.tbmedicamentos Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Comando = "Select * From jalnenex.tbmedicamentos Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Comando = Replace(Comando, "''", "'") 'Replace oculta do usuario, só mantem em background
         '
         '
         Dim UsaDados As New clsDados

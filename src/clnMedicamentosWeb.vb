@@ -119,7 +119,6 @@ Public Class clnMedicamentosWeb
         Else
             Comandos = "Select * From " & modJalnenex.vNomeEsquemaWeb & ".tbmedicamentos Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Comandos = Replace(Comandos, "''", "'")
 
         Dim ds As DataSet
         Dim objConn As New clsDados

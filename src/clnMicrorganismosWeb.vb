@@ -70,12 +70,11 @@ Public Class clnMicrorganismosWeb
         Dim vTipo As System.Type
         vTipo = ValorAProcurar.GetType
         If vTipo.ToString = "System.String" Or vTipo.ToString = "System.Char" Then
-            vSQL = "Select * From jalnenexmonitor.tbmicrorganismos Where " + Campo + "='" & ValorAProcurar & "'"
+            vSQL = "Select * From jalnenexmonitor.tbmicrorganismos Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             vSQL = "Select * From jalnenexmonitor.tbmicrorganismos Where " + Campo + "=" & ValorAProcurar & ""
         End If
         vSQL += " and idempresa = " & pIdempresa.ToString() & "; "
-        vSQL = Replace(vSQL, "''", "'")
         Dim data As clsDados
         Dim dt As DataSet
         data = New clsDados
@@ -105,12 +104,11 @@ Public Class clnMicrorganismosWeb
         Dim vTipo As System.Type
         vTipo = ValorAProcurar.GetType
         If vTipo.ToString = "System.String" Or vTipo.ToString = "System.Char" Then
-            vSQL = "Select * From jalnenexmonitor.tbmicrorganismos Where " + Campo + "='" & ValorAProcurar & "' and idmicrorganismo = " & pIdPk & " "
+            vSQL = "Select * From jalnenexmonitor.tbmicrorganismos Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idmicrorganismo = " & pIdPk & " "
         Else
             vSQL = "Select * From jalnenexmonitor.tbmicrorganismos Where " + Campo + "=" & ValorAProcurar & "  and idmicrorganismo = " & pIdPk & " "
         End If
 
-        vSQL = Replace(vSQL, "''", "'")
         Dim data As clsDados
         Dim dt As DataSet
         data = New clsDados

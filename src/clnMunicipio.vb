@@ -117,13 +117,12 @@ Public Class clnMunicipio
         End If
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
             xSQL = "Select * From jalnenex.tbmunicipio " & _
-                    "Where " & Campo & "='" & ValorAProcurar & "' and coduf = '" & pCodUf & "'"
+                    "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and coduf = '" & pCodUf & "'"
         Else
             xSQL = "Select * From jalnenex.tbmunicipio " & _
                     "Where " & Campo & "=" & ValorAProcurar & " and coduf = '" & pCodUf & "'"
         End If
         If ValorAProcurar <> "" Then
-            xSQL = Replace(xSQL, "''", "'")
         End If
 
         ds = voClassesDados.RetornarDataSet(xSQL)
@@ -158,12 +157,11 @@ Public Class clnMunicipio
         t = ValorAProcurar.GetType
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
             xSQL = "Select * From jalnenex.tbmunicipio " & _
-                    "Where " & Campo & "='" & ValorAProcurar & "'"
+                    "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             xSQL = "Select * From jalnenex.tbmunicipio " & _
                     "Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        xSQL = Replace(xSQL, "''", "'")
         Dim voClassesDados As New clsDados
         ds = voClassesDados.RetornarDataSet(xSQL)
         NumRegistros = ds.Tables(0).Rows.Count

@@ -117,12 +117,11 @@ Public Class clnMunicipioWeb
         End If
 
         If vTipo.ToString = "System.String" Or vTipo.ToString = "System.Char" Then
-            vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "='" & ValorAProcurar & "' and coduf = '" & pCodUf & "'"
+            vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and coduf = '" & pCodUf & "'"
         Else
             vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "=" & ValorAProcurar & " and coduf = '" & pCodUf & "'"
         End If
         If ValorAProcurar <> "" Then
-            vSQL = Replace(vSQL, "''", "'")
         End If
         dt = data.RetornarDataSet(vSQL)
         NumRegistros = dt.Tables(0).Rows.Count
@@ -150,12 +149,11 @@ Public Class clnMunicipioWeb
         Dim vTipo As System.Type
         vTipo = ValorAProcurar.GetType
         If vTipo.ToString = "System.String" Or vTipo.ToString = "System.Char" Then
-            vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "='" & ValorAProcurar & "'"
+            vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "=" & ValorAProcurar & ""
         End If
 
-        vSQL = Replace(vSQL, "''", "'")
         Dim data As clsDados
         Dim dt As DataSet
         data = New clsDados

@@ -179,11 +179,10 @@ Public Class clnOrcamentos
         Dim varSql As String
         Dim CodigoTipo As Type = ValorAProcurar.GetType()
         If CodigoTipo.ToString = "System.String" Or CodigoTipo.ToString = "System.Char" Then
-            varSql = ("Select * From jalnenex.tborcamentos Where " & Campo & "='" & ValorAProcurar & "'")
+            varSql = ("Select * From jalnenex.tborcamentos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'")
         Else
             varSql = ("Select * From jalnenex.tborcamentos Where " & Campo & "=" & ValorAProcurar & "")
         End If
-        varSql = Replace(varSql, "''", "'")
         Dim varDs As DataSet
         With New clsDados
             varDs = .RetornarDataSet(varSql)
@@ -251,11 +250,10 @@ Public Class clnOrcamentos
         Dim varSql As String
         Dim CodigoTipo As Type = ValorAProcurar.GetType()
         If CodigoTipo.ToString = "System.String" Or CodigoTipo.ToString = "System.Char" Then
-            varSql = ("Select * From jalnenex.tborcamentos Where " & Campo & "='" & ValorAProcurar & "' and idorcamento = " & pIdPk & " ")
+            varSql = ("Select * From jalnenex.tborcamentos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idorcamento = " & pIdPk & " ")
         Else
             varSql = ("Select * From jalnenex.tborcamentos Where " & Campo & "=" & ValorAProcurar & "  and idorcamento = " & pIdPk & " ")
         End If
-        varSql = Replace(varSql, "''", "'")
         Dim varDs As DataSet
         With New clsDados
             varDs = .RetornarDataSet(varSql)

@@ -371,11 +371,10 @@ Public Class clnOrcamentosexames
 
         xType = ValorAProcurar.GetType()
         If xType.ToString = "System.String" Or xType.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tborcamentosexames Where " & Campo & "='" & ValorAProcurar & "'"
+            xSql = "Select * From jalnenex.tborcamentosexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             xSql = "Select * From jalnenex.tborcamentosexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        xSql = Replace(xSql, "''", "'")
 
         xDs = xDados.RetornarDataSet(xSql)
         NumRegistros = xDs.Tables(0).Rows.Count
@@ -434,11 +433,10 @@ Public Class clnOrcamentosexames
 
         xType = ValorAProcurar.GetType()
         If xType.ToString = "System.String" Or xType.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tborcamentosexames Where " & Campo & "='" & ValorAProcurar & "' and idorcamentoexame = " & pIdPk & " "
+            xSql = "Select * From jalnenex.tborcamentosexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idorcamentoexame = " & pIdPk & " "
         Else
             xSql = "Select * From jalnenex.tborcamentosexames Where " & Campo & "=" & ValorAProcurar & "  and idorcamentoexame = " & pIdPk & " "
         End If
-        xSql = Replace(xSql, "''", "'")
 
         xDs = xDados.RetornarDataSet(xSql)
         NumRegistros = xDs.Tables(0).Rows.Count

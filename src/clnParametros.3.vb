@@ -4,11 +4,10 @@ Partial Public Class clnParametros
         Dim Tipo As Type
         Tipo = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From jalnenex.tbparametros Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbparametros Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Sql = "Select * From jalnenex.tbparametros Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Sql = Replace(Sql, "''", "'")
         Dim RsD As DataSet
         Dim BD As New clsDados
         Try

@@ -52,12 +52,11 @@ Public Class clnPedidoexameslaudosass
         Dim Tipo As Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
             'Tipo Char, String
-            vsql = "Select * From jalnenex.tbpedidoexameslaudosass Where " + Campo + "='" & ValorAProcurar & "'"
+            vsql = "Select * From jalnenex.tbpedidoexameslaudosass Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             'Tipo Integer, Double, Decimal
             vsql = "Select * From jalnenex.tbpedidoexameslaudosass Where " + Campo + "=" & ValorAProcurar & ""
         End If
-        vsql = Replace(vsql, "''", "'")
         Dim dts As DataSet
         Dim cd As New clsDados
         dts = cd.RetornarDataSet(vsql)

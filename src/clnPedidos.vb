@@ -504,12 +504,11 @@ Partial Public Class clnPedidos
 
         Dim VarType As Type = ValorAProcurar.GetType
         If VarType.ToString = "System.String" Or VarType.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbpedidos Where " & Campo & "='" & ValorAProcurar & "'"
+            sql = "Select * From jalnenex.tbpedidos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sql = "Select * From jalnenex.tbpedidos Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        sql = Replace(sql, "''", "'")
 
         Dados = d.RetornarDataSet(sql)
 

@@ -414,13 +414,12 @@ Public Class clnPedidosWeb
         Dim tipo As Type = ValorAProcurar.GetType()
 
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            SQL = "Select * From " & vNomeEsquemaWeb & ".tbpedidos Where " & Campo & "='" & ValorAProcurar & "'"
+            SQL = "Select * From " & vNomeEsquemaWeb & ".tbpedidos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             SQL = "Select * From " & vNomeEsquemaWeb & ".tbpedidos Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
 
-        SQL = Replace(SQL, "''", "'")
         Dim ds As DataSet
         Dim clsD As New clsDados
         ds = clsD.RetornarDataSet(SQL)

@@ -252,7 +252,7 @@ Public Class clnPedidosexames
 
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            vStringSql = "Select * From jalnenex.tbpedidosexames Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            vStringSql = "Select * From jalnenex.tbpedidosexames Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             vStringSql = "Select * From jalnenex.tbpedidosexames Where " & Campo & "=" & ValorAProcurar & ""
         End If

@@ -236,11 +236,10 @@ Public Class clnPedidosexamesWev
         'Detecta o tipo do parametro
         Dim Tipo As Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From " & vNomeEsquemaWeb & ".tbpedidosexames Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From " & vNomeEsquemaWeb & ".tbpedidosexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Sql = "Select * From " & vNomeEsquemaWeb & ".tbpedidosexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Sql = Replace(Sql, "''", "'")
 
         Dim xDados As New clsDados
         dsRetorno = xDados.RetornarDataSet(Sql)

@@ -357,11 +357,10 @@ Public Class clnPedidosexameslaudos
         Dim meuTipo As Type = ValorAProcurar.GetType()
         ' monta a string de busca
         If meuTipo.ToString = "System.String" Or meuTipo.ToString = "System.Char" Then
-            strSQL = "Select * From tbpedidosexameslaudos Where " & Campo & "='" & ValorAProcurar & "';"
+            strSQL = "Select * From tbpedidosexameslaudos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "';"
         Else
             strSQL = "Select * From tbpedidosexameslaudos Where " & Campo & "=" & ValorAProcurar & ";"
         End If
-        strSQL = Replace(strSQL, "''", "'")
         Dim objDados As New clsDados
         ' passa o objeto de conexo e a string de busca para que
         ' o mtodo retornardataset da classe clsdados monte a
@@ -414,11 +413,11 @@ Public Class clnPedidosexameslaudos
         Dim meuTipo As Type = ValorAProcurar.GetType()
         ' monta a string de busca
         If meuTipo.ToString = "System.String" Or meuTipo.ToString = "System.Char" Then
-            ValorAProcurar = "'" & ValorAProcurar & "'"
+            ValorAProcurar = "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         End If
         meuTipo = ValorAProcurar2.GetType()
         If meuTipo.ToString = "System.String" Or meuTipo.ToString = "System.Char" Then
-            ValorAProcurar2 = "'" & ValorAProcurar2 & "'"
+            ValorAProcurar2 = "'" & Replace(CStr(ValorAProcurar2), "'", "''") & "'"
         End If
         strSQL = "Select * From tbpedidosexameslaudos Where " & Campo & "=" & ValorAProcurar & " and " & Campo2 & "=" & ValorAProcurar2 & ""
         Dim objDados As New clsDados

@@ -274,12 +274,11 @@ Public Class clnPedidosexameslaudosWeb
         Dim strSelect As String
         Dim Tipo As System.Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            strSelect = "Select * From " + vNomeEsquemaWeb + ".tbpedidosexameslaudos Where " + Campo + "='" & ValorAProcurar & "'"
+            strSelect = "Select * From " + vNomeEsquemaWeb + ".tbpedidosexameslaudos Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             strSelect = "Select * From " + vNomeEsquemaWeb + ".tbpedidosexameslaudos Where " + Campo + "=" & ValorAProcurar & ""
         End If
 
-        strSelect = Replace(strSelect, "''", "'")
         Dim objDados As New clsDados
 
         DsConsulta = objDados.RetornarDataSet(strSelect)
@@ -378,12 +377,12 @@ Public Class clnPedidosexameslaudosWeb
 
         Dim Tipo As System.Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            ValorAProcurar = "'" & ValorAProcurar & "'"
+            ValorAProcurar = "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         End If
 
         Tipo = ValorAProcurar2.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            ValorAProcurar2 = "'" & ValorAProcurar2 & "'"
+            ValorAProcurar2 = "'" & Replace(CStr(ValorAProcurar2), "'", "''") & "'"
         End If
 
         strSelect = "Select * From " + vNomeEsquemaWeb + ".tbpedidosexameslaudos " & _

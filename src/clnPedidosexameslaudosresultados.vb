@@ -137,11 +137,10 @@ Public Class clnPedidosexameslaudosresultados
         Dim xTipo As Type
         xTipo = ValorAProcurar.GetType
         If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
-            xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & ValorAProcurar & "'"
+            xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        xSQL = Replace(xSQL, "''", "'")
         Dim objAcessoDados As New clsDados
         Dim ds As DataSet
         ds = objAcessoDados.RetornarDataSet(xSQL)
@@ -197,19 +196,18 @@ Public Class clnPedidosexameslaudosresultados
         If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
             xTipo = ValorAProcurar2.GetType
             If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
-                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & ValorAProcurar & "' and " & Campo2 & "='" & ValorAProcurar2 & "'"
+                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and " & Campo2 & "='" & Replace(CStr(ValorAProcurar2), "'", "''") & "'"
             Else
-                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & ValorAProcurar & "' and " & Campo2 & "=" & ValorAProcurar2 & ""
+                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and " & Campo2 & "=" & ValorAProcurar2 & ""
             End If
         Else
             xTipo = ValorAProcurar2.GetType
             If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
-                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=" & ValorAProcurar & " and " & Campo2 & "='" & ValorAProcurar2 & "'"
+                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=" & ValorAProcurar & " and " & Campo2 & "='" & Replace(CStr(ValorAProcurar2), "'", "''") & "'"
             Else
                 xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=" & ValorAProcurar & " and " & Campo2 & "=" & ValorAProcurar2 & ""
             End If
         End If
-        xSQL = Replace(xSQL, "''", "'")
         Dim objAcessoDados As New clsDados
         Dim ds As DataSet
         ds = objAcessoDados.RetornarDataSet(xSQL)

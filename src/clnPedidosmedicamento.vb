@@ -57,11 +57,10 @@ Public Class clnPedidosmedicamento
         Dim cTipo As Type
         cTipo = ValorAProcurar.GetType
         If (cTipo.ToString = "System.String" Or cTipo.ToString = "System.Char") Then
-            cSQL = "Select * From jalnenex.tbpedidosmedicamento Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "") & "'' and idpedido = " & pIdPedido & ""
+            cSQL = "Select * From jalnenex.tbpedidosmedicamento Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "") & "' and idpedido = " & pIdPedido & ""
         Else
             cSQL = "Select * From jalnenex.tbpedidosmedicamento Where " & Campo & "=" & ValorAProcurar & " and idpedido = " & pIdPedido & ""
         End If
-        cSQL = Replace(cSQL, "''", "'")
 
         Dim cDados As New clsDados
         oDSTabela = cDados.RetornarDataSet(cSQL)

@@ -356,11 +356,10 @@ Public Class clnPedidoswebLM
         Dim sSql As String
         Dim nType As Type = ValorAProcurar.GetType
         If nType.ToString = "System.String" Or nType.ToString = "System.Char" Then
-            sSql = "Select * From jalnenexmonitor.tbpedidosweb Where " & Campo & "='" & ValorAProcurar & "'"
+            sSql = "Select * From jalnenexmonitor.tbpedidosweb Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sSql = "Select * From jalnenexmonitor.tbpedidosweb Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        sSql = Replace(sSql, "''", "'")
         Dim Dataset As DataSet
         Dim clsDados As New clsDados
         Dataset = clsDados.RetornarDataSet(sSql)
@@ -409,11 +408,10 @@ Public Class clnPedidoswebLM
         Dim sSql As String
         Dim nType As Type = ValorAProcurar.GetType
         If nType.ToString = "System.String" Or nType.ToString = "System.Char" Then
-            sSql = "Select * From jalnenexmonitor.tbpedidosweb Where " & Campo & "='" & ValorAProcurar & "' and idpedidoweb = " & pIdPk & " "
+            sSql = "Select * From jalnenexmonitor.tbpedidosweb Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpedidoweb = " & pIdPk & " "
         Else
             sSql = "Select * From jalnenexmonitor.tbpedidosweb Where " & Campo & "=" & ValorAProcurar & "  and idpedidoweb = " & pIdPk & " "
         End If
-        sSql = Replace(sSql, "''", "'")
         Dim Dataset As DataSet
         Dim clsDados As New clsDados
         Dataset = clsDados.RetornarDataSet(sSql)

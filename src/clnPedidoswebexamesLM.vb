@@ -143,11 +143,10 @@ Public Class clnPedidoswebexamesLM
         Dim Tipo As Type = ValorAProcurar.GetType
         Dim Comando As String
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "='" & ValorAProcurar & "'"
+            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Comando = Replace(Comando, "''", "'")
         Dim dt As DataSet
         Dim Dados As New clsDados
         dt = Dados.RetornarDataSet(Comando)
@@ -172,11 +171,10 @@ Public Class clnPedidoswebexamesLM
         Dim Tipo As Type = ValorAProcurar.GetType
         Dim Comando As String
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "='" & ValorAProcurar & "' and idpedidowebexame = " & pIdPk & " "
+            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpedidowebexame = " & pIdPk & " "
         Else
             Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "=" & ValorAProcurar & "  and idpedidowebexame = " & pIdPk & " "
         End If
-        Comando = Replace(Comando, "''", "'")
         Dim dt As DataSet
         Dim Dados As New clsDados
         dt = Dados.RetornarDataSet(Comando)

@@ -98,11 +98,10 @@ Public Class clnPedidoswebexameslogLM
         Dim aTipo As System.Type = ValorAProcurar.GetType
 
         If aTipo.ToString = "System.String" Or aTipo.ToString = "System.Char" Then
-            SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "='" & ValorAProcurar & "'"
+            SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        SQL = Replace(SQL, "''", "'")
 
         Dim dts As DataSet
         Dim aDados As New clsDados
@@ -146,11 +145,10 @@ Public Class clnPedidoswebexameslogLM
         Dim aTipo As System.Type = ValorAProcurar.GetType
 
         If aTipo.ToString = "System.String" Or aTipo.ToString = "System.Char" Then
-            SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "='" & ValorAProcurar & "' and idpedidoswebexameslog = " & pIdPk & " "
+            SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpedidoswebexameslog = " & pIdPk & " "
         Else
             SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "=" & ValorAProcurar & "  and idpedidoswebexameslog = " & pIdPk & " "
         End If
-        SQL = Replace(SQL, "''", "'")
 
         Dim dts As DataSet
         Dim aDados As New clsDados

@@ -64,12 +64,11 @@ Public Class clnPostosdecoleta
         Dim tipoCampo As Type
         tipoCampo = ValorAProcurar.GetType
         If tipoCampo.ToString = "System.String" Or tipoCampo.ToString = "System.Char" Then
-            strSQL = "Select * From jalnenex.tbpostosdecoleta Where " + Campo + "='" & ValorAProcurar & "'"
+            strSQL = "Select * From jalnenex.tbpostosdecoleta Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             strSQL = "Select * From jalnenex.tbpostosdecoleta Where " + Campo + "=" & ValorAProcurar & ""
         End If
 
-        strSQL = Replace(strSQL, "''", "'")
         ds = dbDados.RetornarDataSet(strSQL)
         NumRegistros = ds.Tables(0).Rows.Count()
 

@@ -62,11 +62,10 @@ Public Class clnPostosdecoletaweb
         Dim Dados As System.Type
         Dados = ValorAProcurar.GetType
         If Dados.ToString = "System.String" Or Dados.ToString = "System.Char" Then
-            StrSQL = "Select * From " & vNomeEsquemaWeb & ".tbpostosdecoleta Where " & Campo & "='" & ValorAProcurar & "'"
+            StrSQL = "Select * From " & vNomeEsquemaWeb & ".tbpostosdecoleta Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             StrSQL = "Select * From " & vNomeEsquemaWeb & ".tbpostosdecoleta Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        StrSQL = Replace(StrSQL, "''", "'")
 
         Dim ds As DataSet
         Dim objDados As clsDados

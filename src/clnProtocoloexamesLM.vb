@@ -242,7 +242,6 @@ Public Class clnProtocoloexamesLM
             SQL = "Select * From jalnenexmonitor.tbprotocoloexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
         SQL = SQL & " And idempresa = " & vIdempresa.ToString() & ";"
-        SQL = Replace(SQL, "''", "'")
         Dim objDados As New clsDados
         rst = objDados.RetornarDataSet(SQL)
         NumRegistros = rst.Tables(0).Rows.Count
@@ -361,7 +360,6 @@ Public Class clnProtocoloexamesLM
             SQL = "Select * From jalnenexmonitor.tbprotocoloexames Where " & Campo & "=" & ValorAProcurar & "  and idexame = " & pIdexame & " "
         End If
         SQL = SQL & " And idempresa = " & vIdempresa.ToString & ";"
-        SQL = Replace(SQL, "''", "'")
         Dim objDados As New clsDados
         rst = objDados.RetornarDataSet(SQL)
         NumRegistros = rst.Tables(0).Rows.Count

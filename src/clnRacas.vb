@@ -58,11 +58,10 @@ Public Class clnRacas
         Dim SQL As String
         Dim tipo As Type = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            SQL = "Select * From jalnenex.tbracas Where " & Campo & "='" & ValorAProcurar & "'"
+            SQL = "Select * From jalnenex.tbracas Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             SQL = "Select * From jalnenex.tbracas Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        SQL = Replace(SQL, "''", "'")
         Dim DTS As DataSet
         Dim objBanco As New clsDados
         DTS = objBanco.RetornarDataSet(SQL)
@@ -84,11 +83,10 @@ Public Class clnRacas
         Dim SQL As String
         Dim tipo As Type = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            SQL = "Select * From jalnenex.tbracas Where " & Campo & "='" & ValorAProcurar & "' and idespecie = " & pIdespecie & " "
+            SQL = "Select * From jalnenex.tbracas Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idespecie = " & pIdespecie & " "
         Else
             SQL = "Select * From jalnenex.tbracas Where " & Campo & "=" & ValorAProcurar & "  and idespecie = " & pIdespecie & " "
         End If
-        SQL = Replace(SQL, "''", "'")
         Dim DTS As DataSet
         Dim objBanco As New clsDados
         DTS = objBanco.RetornarDataSet(SQL)
@@ -111,11 +109,10 @@ Public Class clnRacas
         Dim SQL As String
         Dim tipo As Type = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            SQL = "Select * From jalnenex.tbracas Where " & Campo & "='" & ValorAProcurar & "' and idraca = " & pIdFk & " "
+            SQL = "Select * From jalnenex.tbracas Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idraca = " & pIdFk & " "
         Else
             SQL = "Select * From jalnenex.tbracas Where " & Campo & "=" & ValorAProcurar & "  and idraca = " & pIdFk & " "
         End If
-        SQL = Replace(SQL, "''", "'")
         Dim DTS As DataSet
         Dim objBanco As New clsDados
         DTS = objBanco.RetornarDataSet(SQL)

@@ -49,11 +49,10 @@ Public Class clnRamoatuacao
       Dim SQL As String
       Dim tipo As Type = ValorAProcurar.GetType()
       If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-         SQL = "Select * From jalnenex.tbramoatuacao Where " & Campo & "='" & ValorAProcurar & "'"
+         SQL = "Select * From jalnenex.tbramoatuacao Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
       Else
          SQL = "Select * From jalnenex.tbramoatuacao Where " & Campo & "=" & ValorAProcurar & ""
       End If
-      SQL = Replace(SQL, "''", "'")
       Dim DTS As DataSet
       Dim objBanco As New clsDados()
       DTS = objBanco.RetornarDataSet(SQL)

@@ -323,7 +323,7 @@ Public Class clnRelatorios
         Dim ds As DataSet
         Dim strSQL As String
         If tipoCampo = "System.String" Or tipoCampo = "System.Char" Then
-            strSQL = "Select * From jalnenex.tbrelatorios Where " + Campo + "='" & ValorAProcurar & "'"
+            strSQL = "Select * From jalnenex.tbrelatorios Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             strSQL = "Select * From jalnenex.tbrelatorios Where " + Campo + "=" & ValorAProcurar & ""
         End If

@@ -71,11 +71,10 @@ Public Class clnSecoes
         Dim strTipo As Type
         strTipo = ValorAProcurar.GetType
         If strTipo.ToString = "System.String" Or strTipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbsecoes Where " & Campo & "='" & ValorAProcurar & "'"
+            sql = "Select * From jalnenex.tbsecoes Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sql = "Select * From jalnenex.tbsecoes Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        sql = Replace(sql, "''", "'")
 
         Dim Ds As DataSet
 

@@ -60,12 +60,11 @@ Public Class clnSecoesLM
         Dim t As Type
         t = ValorAProcurar.GetType()
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            strSQL = "Select * From jalnenexmonitor.tbsecoes Where " & Campo & "='" & ValorAProcurar & "'"
+            strSQL = "Select * From jalnenexmonitor.tbsecoes Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             strSQL = "Select * From jalnenexmonitor.tbsecoes Where " & Campo & "=" & ValorAProcurar & ""
         End If
         strSQL = strSQL & " And idempresa = " & Idempresa.ToString & ";"
-        strSQL = Replace(strSQL, "''", "'")
 
         Dim ds As DataSet
         Dim objDados As New clsDados
@@ -95,12 +94,11 @@ Public Class clnSecoesLM
         Dim t As Type
         t = ValorAProcurar.GetType()
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            strSQL = "Select * From jalnenexmonitor.tbsecoes Where " & Campo & "='" & ValorAProcurar & "' and idsecao = " & pIdPk & " "
+            strSQL = "Select * From jalnenexmonitor.tbsecoes Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idsecao = " & pIdPk & " "
         Else
             strSQL = "Select * From jalnenexmonitor.tbsecoes Where " & Campo & "=" & ValorAProcurar & "  and idsecao = " & pIdPk & " "
         End If
         strSQL = strSQL & " And idempresa = " & Idempresa.ToString & ";"
-        strSQL = Replace(strSQL, "''", "'")
 
         Dim ds As DataSet
         Dim objDados As New clsDados

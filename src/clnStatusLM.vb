@@ -54,12 +54,11 @@ Public Class clnStatusLM
         Dim Tipo As System.Type = ValorAProcurar.GetType
         Dim vSQL As String
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            vSQL = "Select * From jalnenexmonitor.tbstatus Where " & Campo & "='" & ValorAProcurar & "' and idempresa = " & pIdempresa & ""
+            vSQL = "Select * From jalnenexmonitor.tbstatus Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idempresa = " & pIdempresa & ""
         Else
             vSQL = "Select * From jalnenexmonitor.tbstatus Where " & Campo & "=" & ValorAProcurar & " and idempresa = " & pIdempresa & ""
         End If
 
-        vSQL = Replace(vSQL, "''", "'")
         Dim vObjetoUnit As New clsDados
         Dim vObjDataSet As DataSet = vObjetoUnit.RetornarDataSet(vSQL)
         NumRegistros = vObjDataSet.Tables(0).Rows.Count
@@ -79,12 +78,11 @@ Public Class clnStatusLM
         Dim Tipo As System.Type = ValorAProcurar.GetType
         Dim vSQL As String
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            vSQL = "Select * From jalnenexmonitor.tbstatus Where " & Campo & "='" & ValorAProcurar & "' and idstatus = " & pIdPk & "  and idempresa = " & pIdempresa & ""
+            vSQL = "Select * From jalnenexmonitor.tbstatus Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idstatus = " & pIdPk & "  and idempresa = " & pIdempresa & ""
         Else
             vSQL = "Select * From jalnenexmonitor.tbstatus Where " & Campo & "=" & ValorAProcurar & "  and idstatus = " & pIdPk & " and idempresa = " & pIdempresa & " "
         End If
 
-        vSQL = Replace(vSQL, "''", "'")
         Dim vObjetoUnit As New clsDados
         Dim vObjDataSet As DataSet = vObjetoUnit.RetornarDataSet(vSQL)
         NumRegistros = vObjDataSet.Tables(0).Rows.Count

@@ -60,7 +60,7 @@ Public Class clnStatusamostraLM
         Dim t As Type
         t = ValorAProcurar.GetType()
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            strSQL = "Select * From jalnenexmonitor.tbstatusamostra Where " & Campo & "='" & ValorAProcurar & "' and idempresa = " & pIdempresa & ""
+            strSQL = "Select * From jalnenexmonitor.tbstatusamostra Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idempresa = " & pIdempresa & ""
         Else
             strSQL = "Select * From jalnenexmonitor.tbstatusamostra Where " & Campo & "=" & ValorAProcurar & " and idempresa = " & pIdempresa & ""
         End If
@@ -94,7 +94,7 @@ Public Class clnStatusamostraLM
         Dim t As Type
         t = ValorAProcurar.GetType()
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            strSQL = "Select * From jalnenexmonitor.tbstatusamostra Where " & Campo & "='" & ValorAProcurar & "' and idstatusamostra = " & pIdPk & " and idempresa = " & pIdempresa & ""
+            strSQL = "Select * From jalnenexmonitor.tbstatusamostra Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idstatusamostra = " & pIdPk & " and idempresa = " & pIdempresa & ""
         Else
             strSQL = "Select * From jalnenexmonitor.tbstatusamostra Where " & Campo & "=" & ValorAProcurar & "  and idstatusamostra = " & pIdPk & " and idempresa = " & pIdempresa & ""
         End If

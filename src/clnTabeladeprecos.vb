@@ -70,11 +70,10 @@ Public Class clnTabeladeprecos
         Dim strTipo As Type
         strTipo = ValorAProcurar.GetType
         If strTipo.ToString = "System.String" Or strTipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbtabeladeprecos Where " & Campo & "='" & ValorAProcurar & "'"
+            sql = "Select * From jalnenex.tbtabeladeprecos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sql = "Select * From jalnenex.tbtabeladeprecos Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        sql = Replace(sql, "''", "'")
 
         Dim Ds As DataSet
 

@@ -55,12 +55,11 @@ Public Class clnTabeladeprecosWeb
         Dim vSQL As String
 
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            vSQL = "Select * From " + modJalnenex.vNomeEsquemaWeb + ".tbtabeladeprecos Where " & Campo & "='" & ValorAProcurar & "'"
+            vSQL = "Select * From " + modJalnenex.vNomeEsquemaWeb + ".tbtabeladeprecos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             vSQL = "Select * From " + modJalnenex.vNomeEsquemaWeb + ".tbtabeladeprecos Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        vSQL = Replace(vSQL, "''", "'")
         Dim vObjetoUnit As New clsDados
         Dim vObjDataSet As DataSet = vObjetoUnit.RetornarDataSet(vSQL)
         NumRegistros = vObjDataSet.Tables(0).Rows.Count

@@ -81,11 +81,10 @@ Public Class clnTextoscodificados
         Dim strTipo As Type
         strTipo = ValorAProcurar.GetType
         If strTipo.ToString = "System.String" Or strTipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbtextoscodificados Where " & Campo & "='" & ValorAProcurar & "'"
+            sql = "Select * From jalnenex.tbtextoscodificados Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sql = "Select * From jalnenex.tbtextoscodificados Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        sql = Replace(sql, "''", "'")
 
         Dim Ds As DataSet
 

@@ -71,11 +71,10 @@ Public Class clnTipologradouro
         Dim strTipo As Type
         strTipo = ValorAProcurar.GetType
         If strTipo.ToString = "System.String" Or strTipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbtipologradouro Where " & Campo & "='" & ValorAProcurar & "'"
+            sql = "Select * From jalnenex.tbtipologradouro Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sql = "Select * From jalnenex.tbtipologradouro Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        sql = Replace(sql, "''", "'")
 
         Dim Ds As DataSet
 

@@ -86,7 +86,6 @@ Public Class clnUnidades
             lSql = "Select * From jalnenex.tbunidades Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        lSql = Replace(lSql, "''", "'")
         '- Create object
         Dim ds As DataSet
         Dim cObjeto As New clsDados

@@ -152,7 +152,6 @@ Public Class clnUsuarios
         Else
             lSql = "Select * From jalnenex.tbusuarios Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        lSql = Replace(lSql, "''", "'")
         '- Create object
         Dim ds As DataSet
         Dim cObjeto As New clsDados

@@ -107,7 +107,6 @@ Public Class clnWorkstations
         Else
             strBusca = "Select * From jalnenex.tbworkstations Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        strBusca = Replace(strBusca, "''", "'")
         dadSql = New clsDados
         dTSet = dadSql.RetornarDataSet(strBusca)
         NumRegistros = dTSet.Tables(0).Rows.Count

@@ -95,6 +95,12 @@ Public Class Parte4Tests
             Escolhe(f.cboidrequisitante, Nome("MEDICO"))
             ' O convênio vem do cadastro do paciente; o plano, o único do convênio.
             Assert.Equal(Nome("CONVENIO"), f.cboidconvenio.Text)
+            ' Com o convênio apagado, a crítica o pede (a busca pelo nome vazio não quebra a consulta).
+            f.cboidconvenio.SelectedIndex = -1
+            f.cboidconvenio.Text = ""
+            f.cmdIncluir.PerformClick()
+            Assert.True(msg.Contem("Convenio é obrigatório"), String.Join(" | ", msg.Textos))
+            Escolhe(f.cboidconvenio, Nome("CONVENIO"))
             Assert.Equal(CStr(vPlano), f.lblidconvenioplano.Text)
             Escolhe(f.cboidexame, Nome("EXAME"))
             Evento(f, "cboidexame_LostFocus")
