@@ -74,7 +74,7 @@ Public Class clnAparelhos
         pComando.Append("descricao")
         pComando.Append(") ")
         pComando.Append(" VALUES (")
-        pComando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        pComando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         pComando.Append(");")
         Dim pDados As New clsDados
         pDados.ExecutarComando(pComando.ToString)
@@ -84,7 +84,7 @@ Public Class clnAparelhos
         pComando.Append("Update jalnenex.tbaparelhos ")
         pComando.Append("set ")
         pComando.Append("descricao=")
-        pComando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        pComando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         pComando.Append(" where idaparelho=")
         pComando.Append(midaparelho & ";")
         Dim pDados As New clsDados

@@ -88,9 +88,9 @@ Public Class clnBancos
         pComando.Append("numbanco")
         pComando.Append(") ")
         pComando.Append(" VALUES (")
-        pComando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        pComando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         pComando.Append(", ")
-        pComando.Append("'" & Replace(mnumbanco, "'", "") & "'")
+        pComando.Append("'" & Replace(Replace(mnumbanco, "\", "\\"), "'", "") & "'")
         pComando.Append(");")
         Dim pDados As New clsDados
         pDados.ExecutarComando(pComando.ToString)
@@ -100,10 +100,10 @@ Public Class clnBancos
         pComando.Append("Update jalnenex.tbbancos ")
         pComando.Append("set ")
         pComando.Append("descricao=")
-        pComando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        pComando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         pComando.Append(", ")
         pComando.Append("numbanco=")
-        pComando.Append("'" & Replace(mnumbanco, "'", "") & "'")
+        pComando.Append("'" & Replace(Replace(mnumbanco, "\", "\\"), "'", "") & "'")
         pComando.Append(" where idbanco=")
         pComando.Append(midbanco & ";")
         Dim pDados As New clsDados
@@ -146,7 +146,7 @@ Public Class clnBancos
     End Function
 
     Public Sub buscarnum()
-        Dim sql1 As String = "select * from jalnenex.tbbancos where numbanco='" & Replace(mnumbanco, "'", "") & "'"
+        Dim sql1 As String = "select * from jalnenex.tbbancos where numbanco='" & Replace(Replace(mnumbanco, "\", "\\"), "'", "") & "'"
         Dim rs As DataSet
         Dim pDados1 As New clsDados
         rs = pDados1.RetornarDataSet(sql1)

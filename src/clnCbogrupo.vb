@@ -73,7 +73,7 @@ Public Class clnCbogrupo
         Sql.Append(" VALUES (")
         Sql.Append("" & midcbogrupo & "")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
         Dim c As New clsDados
         c.ExecutarComando(Sql.ToString)
@@ -83,7 +83,7 @@ Public Class clnCbogrupo
         Sql.Append("Update jalnenex.tbcbogrupo ")
         Sql.Append("set ")
         Sql.Append("descricao=")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idcbogrupo=")
         Sql.Append(midcbogrupo & ";")
         Dim c As New clsDados

@@ -114,13 +114,13 @@ Public Class clnCodcontabil
         xSQL.Append(") ")
         xSQL.Append(" VALUES (")
 
-        xSQL.Append("'" & Replace(mcontacontabil, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mcontacontabil, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
 
         xSQL.Append("" & mtipo & "")
         xSQL.Append(", ")
 
-        xSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         xSQL.Append(");")
 
         Dim xcon As New clsDados
@@ -134,13 +134,13 @@ Public Class clnCodcontabil
         xSQL.Append("Update jalnenex.tbcodcontabil ")
         xSQL.Append("set ")
         xSQL.Append("contacontabil=")
-        xSQL.Append("'" & Replace(mcontacontabil, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mcontacontabil, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         xSQL.Append("tipo=")
         xSQL.Append("" & mtipo & "")
         xSQL.Append(", ")
         xSQL.Append("descricao=")
-        xSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         xSQL.Append(" where idcontabil=")
         xSQL.Append(midcontabil & ";")
 

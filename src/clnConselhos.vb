@@ -101,9 +101,9 @@ Public Class clnConselhos
         xSQL.Append("sigla")
         xSQL.Append(") ")
         xSQL.Append(" VALUES (")
-        xSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
-        xSQL.Append("'" & Replace(msigla, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(msigla, "\", "\\"), "'", "") & "'")
         xSQL.Append(");")
 
 
@@ -118,10 +118,10 @@ Public Class clnConselhos
         xSQL.Append("Update jalnenex.tbconselhos ")
         xSQL.Append("set ")
         xSQL.Append("descricao=")
-        xSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         xSQL.Append("sigla=")
-        xSQL.Append("'" & Replace(msigla, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(msigla, "\", "\\"), "'", "") & "'")
         xSQL.Append(" where idconselho=")
         xSQL.Append(midconselho & ";")
 

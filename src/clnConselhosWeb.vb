@@ -105,9 +105,9 @@ Public Class clnConselhosWeb
      mySQL.Append(" VALUES (")
      mySQL.Append(midconselho)
      mySQL.Append(", ")
-     mySQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+     mySQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
      mySQL.Append(", ")
-     mySQL.Append("'" & Replace(msigla, "'", "") & "'")
+     mySQL.Append("'" & Replace(Replace(msigla, "\", "\\"), "'", "") & "'")
      mySQL.Append(");")
 
      Dim objBanco As New clsDados
@@ -120,10 +120,10 @@ Public Class clnConselhosWeb
      mySQL.Append("Update " & vNomeEsquemaWeb & ".tbconselhos ")
      mySQL.Append("set ")
      mySQL.Append("descricao=")
-     mySQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+     mySQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
      mySQL.Append(", ")
      mySQL.Append("sigla=")
-     mySQL.Append("'" & Replace(msigla, "'", "") & "'")
+     mySQL.Append("'" & Replace(Replace(msigla, "\", "\\"), "'", "") & "'")
      mySQL.Append(" where idconselho=")
      mySQL.Append(midconselho & ";")
 

@@ -104,7 +104,7 @@ Public Class clnExamemedicamento
         strSql.Append(" VALUES (")
         strSql.Append("" & midexamelaudo & "")
         strSql.Append(", ")
-        strSql.Append("'" & Replace(mmedicamento, "'", "") & "'")
+        strSql.Append("'" & Replace(Replace(mmedicamento, "\", "\\"), "'", "") & "'")
         strSql.Append(");")
 
         Dim bd As New clsDados()
@@ -120,7 +120,7 @@ Public Class clnExamemedicamento
         strSql.Append("" & midexamelaudo & "")
         strSql.Append(", ")
         strSql.Append("medicamento=")
-        strSql.Append("'" & Replace(mmedicamento, "'", "") & "'")
+        strSql.Append("'" & Replace(Replace(mmedicamento, "\", "\\"), "'", "") & "'")
         strSql.Append(" where idexamemedicamento=")
         strSql.Append(midexamemedicamento & ";")
 

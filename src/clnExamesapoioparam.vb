@@ -335,7 +335,7 @@ Public Class clnExamesapoioparam
         pSql.Append(", ")
 
         pSql.Append("descricao=")
-        pSql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        pSql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         pSql.Append(", ")
         pSql.Append("usarvlrrefdoapoio=")
         pSql.Append("'" & formatoBoleano(musarvlrrefdoapoio) & "'")

@@ -335,13 +335,13 @@ Public Class clnExameslaudosWeb
         cmd.Append(mmodelo)
 
         cmd.Append(", ")
-        cmd.Append("'" & Replace(mdescricao.TrimEnd, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(mdescricao.TrimEnd, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append(mtipoleiaute)
 
         cmd.Append(", ")
-        cmd.Append("'" & IIf(Not IsNothing(mnotaderodape), Replace(mnotaderodape.TrimEnd, "'", ""), "") & "'")
+        cmd.Append("'" & IIf(Not IsNothing(mnotaderodape), Replace(Replace(mnotaderodape.TrimEnd, "\", "\\"), "'", ""), "") & "'")
 
         cmd.Append(", ")
         cmd.Append("'" & Replace(If(mobservacaocoleta, "").TrimEnd, "'", "") & "'")
@@ -353,10 +353,10 @@ Public Class clnExameslaudosWeb
         cmd.Append(mativo)
 
         cmd.Append(", ")
-        cmd.Append("'" & Replace(mvolumelaboratorial, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(mvolumelaboratorial, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
-        cmd.Append("'" & Replace(marmazenamento.TrimEnd, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(marmazenamento.TrimEnd, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append(midexame.ToString)
@@ -365,7 +365,7 @@ Public Class clnExameslaudosWeb
         cmd.Append(mnaoincrementarlinharef)
 
         cmd.Append(", ")
-        cmd.Append("'" & Replace(minterferentes, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(minterferentes, "\", "\\"), "'", "") & "'")
 
         cmd.Append(");")
 
@@ -392,7 +392,7 @@ Public Class clnExameslaudosWeb
 
         cmd.Append(", ")
         cmd.Append("descricao=")
-        cmd.Append("'" & Replace(mdescricao, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append("tipoleiaute=")
@@ -400,11 +400,11 @@ Public Class clnExameslaudosWeb
 
         cmd.Append(", ")
         cmd.Append("notaderodape=")
-        cmd.Append("'" & Replace(mnotaderodape, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(mnotaderodape, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append("observacaocoleta=")
-        cmd.Append("'" & Replace(mobservacaocoleta, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(mobservacaocoleta, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append("agrupar=")
@@ -420,15 +420,15 @@ Public Class clnExameslaudosWeb
 
         cmd.Append(", ")
         cmd.Append("volumelaboratorial=")
-        cmd.Append("'" & Replace(mvolumelaboratorial, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(mvolumelaboratorial, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append("armazenamento=")
-        cmd.Append("'" & Replace(marmazenamento, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(marmazenamento, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append("interferentes=")
-        cmd.Append("'" & Replace(minterferentes, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(minterferentes, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append("idexame=")

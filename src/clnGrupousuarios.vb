@@ -109,9 +109,9 @@ Public Class clnGrupousuarios
         Sql.Append("observacoes")
         Sql.Append(") ")
         Sql.Append(" VALUES (")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mobservacoes, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mobservacoes, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
 
 
@@ -126,10 +126,10 @@ Public Class clnGrupousuarios
         Sql.Append("Update jalnenex.tbgrupousuarios ")
         Sql.Append("set ")
         Sql.Append("descricao=")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("observacoes=")
-        Sql.Append("'" & Replace(mobservacoes, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mobservacoes, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idgrupousuario=")
         Sql.Append(midgrupousuario & ";")
 

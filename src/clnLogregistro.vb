@@ -163,13 +163,13 @@ Public Class clnLogregistro
         sSQl.Append(midlog & "")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mtabela, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mtabela, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
         sSQl.Append(midregistro & "")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mpropriedade, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mpropriedade, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
         sSQl.Append("'" & Replace(Mid(mvaloranterior, 1, 255), "'", "") & "'")
@@ -192,13 +192,13 @@ Public Class clnLogregistro
         sSQl.Append("idlog=" & midlog & "")
         sSQl.Append(", ")
 
-        sSQl.Append("tabela=" & "'" & Replace(mtabela, "'", "") & "'")
+        sSQl.Append("tabela=" & "'" & Replace(Replace(mtabela, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
         sSQl.Append("idregistro=" & midregistro & "")
         sSQl.Append(", ")
 
-        sSQl.Append("propriedade=" & "'" & Replace(mpropriedade, "'", "") & "'")
+        sSQl.Append("propriedade=" & "'" & Replace(Replace(mpropriedade, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
         sSQl.Append("valoranterior=" & "'" & Replace(Mid(mvaloranterior, 1, 255), "'", "") & "'")

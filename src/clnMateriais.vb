@@ -240,25 +240,25 @@ Public Class clnMateriais
         sSQl.Append(") ")
         sSQl.Append(" VALUES (")
 
-        sSQl.Append("'" & Replace(mdescricao, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mcodigoalvaro, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mcodigoalvaro, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mdescricaoalvaro, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricaoalvaro, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mcodigodb, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mcodigodb, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mdescricaodb, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricaodb, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mcodigohpardini, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mcodigohpardini, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mdescricaohpardini, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricaohpardini, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
         sSQl.Append(midempresa & "")
@@ -283,31 +283,31 @@ Public Class clnMateriais
         sSQl.Append("set ")
 
         sSQl.Append("descricao=")
-        sSQl.Append("'" & Replace(mdescricao, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("codigoalvaro=")
-        sSQl.Append("'" & Replace(mcodigoalvaro, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mcodigoalvaro, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("descricaoalvaro=")
-        sSQl.Append("'" & Replace(mdescricaoalvaro, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricaoalvaro, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("codigodb=")
-        sSQl.Append("'" & Replace(mcodigodb, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mcodigodb, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("descricaodb=")
-        sSQl.Append("'" & Replace(mdescricaodb, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricaodb, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("codigohpardini=")
-        sSQl.Append("'" & Replace(mcodigohpardini, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mcodigohpardini, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("descricaohpardini=")
-        sSQl.Append("'" & Replace(mdescricaohpardini, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricaohpardini, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("idempresa=")

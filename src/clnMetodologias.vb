@@ -116,9 +116,9 @@ Public Class clnMetodologias
         Comando.Append("equipamento")
         Comando.Append(") ")
         Comando.Append(" VALUES (")
-        Comando.Append("'" & Replace(mdescricao.Trim(), "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mdescricao.Trim(), "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
-        Comando.Append("'" & Replace(mequipamento.Trim(), "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mequipamento.Trim(), "\", "\\"), "'", "") & "'")
 
         Comando.Append(");")
         '
@@ -135,10 +135,10 @@ Public Class clnMetodologias
         Comando.Append("Update jalnenex.tbmetodologias ")
         Comando.Append("set ")
         Comando.Append("descricao=")
-        Comando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
         Comando.Append("equipamento=")
-        Comando.Append("'" & Replace(mequipamento, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mequipamento, "\", "\\"), "'", "") & "'")
         Comando.Append(" where idmetodologia=")
         Comando.Append(midmetodologia & ";")
 

@@ -146,7 +146,7 @@ Public Class clnMicrorganismosWeb
 
         SQL.Append(") ")
         SQL.Append(" VALUES (")
-        SQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append(mativo & "")
         SQL.Append(", ")
@@ -173,11 +173,11 @@ Public Class clnMicrorganismosWeb
         SQL.Append("Update jalnenexmonitor.tbmicrorganismos ")
         SQL.Append("set ")
         SQL.Append("descricao=")
-        SQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
 
         SQL.Append(", ")
         SQL.Append("ativo=")
-        SQL.Append("'" & Replace(mativo, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mativo, "\", "\\"), "'", "") & "'")
 
         SQL.Append(", ")
         SQL.Append("idempresa=")

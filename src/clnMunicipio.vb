@@ -225,13 +225,13 @@ Public Class clnMunicipio
         sSQL.Append(" VALUES (")
         sSQL.Append(mcodmunibge & "")
         sSQL.Append(", ")
-        sSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        sSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         sSQL.Append(", ")
-        sSQL.Append("'" & Replace(mcoduf, "'", "") & "'")
+        sSQL.Append("'" & Replace(Replace(mcoduf, "\", "\\"), "'", "") & "'")
         sSQL.Append(", ")
-        sSQL.Append("'" & Replace(mnomeuf, "'", "") & "'")
+        sSQL.Append("'" & Replace(Replace(mnomeuf, "\", "\\"), "'", "") & "'")
         sSQL.Append(", ")
-        sSQL.Append("'" & Replace(msiglauf, "'", "") & "'")
+        sSQL.Append("'" & Replace(Replace(msiglauf, "\", "\\"), "'", "") & "'")
         sSQL.Append(");")
 
         Dim voClassesDados As New clsDados
@@ -244,19 +244,19 @@ Public Class clnMunicipio
         sSQL.Append("set ")
         sSQL.Append("descricao=")
 
-        sSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        sSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         sSQL.Append(", ")
         sSQL.Append("coduf=")
 
-        sSQL.Append("'" & Replace(mcoduf, "'", "") & "'")
+        sSQL.Append("'" & Replace(Replace(mcoduf, "\", "\\"), "'", "") & "'")
         sSQL.Append(", ")
         sSQL.Append("nomeuf=")
 
-        sSQL.Append("'" & Replace(mnomeuf, "'", "") & "'")
+        sSQL.Append("'" & Replace(Replace(mnomeuf, "\", "\\"), "'", "") & "'")
         sSQL.Append(", ")
         sSQL.Append("siglauf=")
 
-        sSQL.Append("'" & Replace(msiglauf, "'", "") & "'")
+        sSQL.Append("'" & Replace(Replace(msiglauf, "\", "\\"), "'", "") & "'")
         sSQL.Append(" where idmunicipio=")
         sSQL.Append(midmunicipio & ";")
 

@@ -9,10 +9,10 @@ Partial Public Class clnParametros
             .Append("set ")
             .Append("versaosistema=")
             ' Quotes are removed so they can't close the SQL literal; 1'2 is stored as 12.
-            .Append("'" & Replace(mversaosistema, "'", "") & "'")
+            .Append("'" & Replace(Replace(mversaosistema, "\", "\\"), "'", "") & "'")
             .Append(", ")
             .Append("versaobanco=")
-            .Append("'" & Replace(mversaobanco, "'", "") & "'")
+            .Append("'" & Replace(Replace(mversaobanco, "\", "\\"), "'", "") & "'")
             ' Only the row with this idparametro is updated.
             .Append(" where idparametro = ")
             .Append(midparametro & ";")

@@ -7,10 +7,10 @@ Partial Public Class clnParametrosWeb
         vsql.Append("set ")
         vsql.Append("versaosistema=")
         ' Single quotes are removed rather than escaped, so "2.1'5" is stored as "2.15".
-        vsql.Append("'" & Replace(mversaosistema, "'", "") & "'")
+        vsql.Append("'" & Replace(Replace(mversaosistema, "\", "\\"), "'", "") & "'")
         vsql.Append(", ")
         vsql.Append("versaobanco=")
-        vsql.Append("'" & Replace(mversaobanco, "'", "") & "'")
+        vsql.Append("'" & Replace(Replace(mversaobanco, "\", "\\"), "'", "") & "'")
         ' Only the row matching midparametro changes; an unknown id updates nothing.
         vsql.Append(" where idparametro = ")
         vsql.Append(midparametro & ";")

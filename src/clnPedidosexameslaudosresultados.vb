@@ -294,16 +294,16 @@ Public Class clnPedidosexameslaudosresultados
         xSQL.Append("" & xValorAuxiliar & "")
         xSQL.Append(", ")
         'resultadotextopequeno
-        xSQL.Append("'" & Replace(mresultadotextopequeno, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mresultadotextopequeno, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         'resultadotextogrande
-        xSQL.Append("'" & Replace(mresultadotextogrande, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mresultadotextogrande, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         'resultadotextograndertf
         xSQL.Append("'" & Replace(Replace(Replace(mresultadotextograndertf, "\", "£"), "'", "¥"), "'", "") & "'")
         xSQL.Append(", ")
         'textovalidacao
-        xSQL.Append("'" & Replace(mtextovalidacao, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mtextovalidacao, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         'resultadodata
         xSQL.Append("" & "" & FormatoDataSql(mresultadodata) & "")
@@ -340,11 +340,11 @@ Public Class clnPedidosexameslaudosresultados
         xSQL.Append(", ")
         'resultadotextopequeno
         xSQL.Append("resultadotextopequeno=")
-        xSQL.Append("'" & Replace(mresultadotextopequeno, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mresultadotextopequeno, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         'resultadotextogrande
         xSQL.Append("resultadotextogrande=")
-        xSQL.Append("'" & Replace(mresultadotextogrande, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mresultadotextogrande, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         'resultadotextograndertf
         xSQL.Append("resultadotextograndertf=")
@@ -372,7 +372,7 @@ Public Class clnPedidosexameslaudosresultados
         xSQL.Append("Update jalnenex.tbpedidosexameslaudosresultados ")
         xSQL.Append("set ")
         xSQL.Append("textovalidacao=")
-        xSQL.Append("'" & Replace(mtextovalidacao, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mtextovalidacao, "\", "\\"), "'", "") & "'")
         xSQL.Append(" where idpedidoexamelaudoresultado=")
         xSQL.Append(pidpedidoexamelaudoresultado & ";")
 

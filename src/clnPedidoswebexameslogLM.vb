@@ -203,7 +203,7 @@ Public Class clnPedidoswebexameslogLM
         Sql.Append(", ")
         Sql.Append(mrecusado & "")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mlog, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mlog, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
 
         Dim aDados As New clsDados
@@ -237,11 +237,11 @@ Public Class clnPedidoswebexameslogLM
         Sql.Append(", ")
         'recusado=
         Sql.Append("recusado=")
-        Sql.Append("'" & Replace(mrecusado, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mrecusado, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         'log=
         Sql.Append("log=")
-        Sql.Append("'" & Replace(mlog, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mlog, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idpedidoswebexameslog=")
         Sql.Append(midpedidoswebexameslog & ";")
 

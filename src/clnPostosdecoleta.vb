@@ -96,7 +96,7 @@ Public Class clnPostosdecoleta
         strSql.Append("ativo")
         strSql.Append(") ")
         strSql.Append(" VALUES (")
-        strSql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        strSql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         strSql.Append(", ")
         strSql.Append("" & mativo & "")
 
@@ -113,7 +113,7 @@ Public Class clnPostosdecoleta
         strSQL.Append("Update jalnenex.tbpostosdecoleta ")
         strSQL.Append("set ")
         strSQL.Append("descricao=")
-        strSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("ativo=")
         strSQL.Append("" & mativo & "")

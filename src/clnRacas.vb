@@ -142,7 +142,7 @@ Public Class clnRacas
         SQL.Append(" VALUES (")
         SQL.Append(midespecie & "")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         SQL.Append(");")
         Dim objBanco As New clsDados
         objBanco.ExecutarComando(SQL.ToString)
@@ -160,7 +160,7 @@ Public Class clnRacas
         SQL.Append(midespecie & "")
         SQL.Append(", ")
         SQL.Append("descricao=")
-        SQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         SQL.Append(" where idraca=")
         SQL.Append(midraca & ";")
         Dim objBanco As New clsDados

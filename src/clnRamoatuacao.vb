@@ -74,7 +74,7 @@ Public Class clnRamoatuacao
       SQL.Append("descricao")
       SQL.Append(") ")
       SQL.Append(" VALUES (")
-      SQL.Append(("'" & Replace(mdescricao, "'", "") & "'"))
+      SQL.Append(("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'"))
       SQL.Append(");")
       Dim objBanco As New clsDados
       objBanco.ExecutarComando(SQL.ToString)
@@ -85,7 +85,7 @@ Public Class clnRamoatuacao
       SQL.Append("Update jalnenex.tbramoatuacao ")
       SQL.Append("set ")
       SQL.Append("descricao=")
-      SQL.Append(("'" & Replace(mdescricao, "'", "") & "'"))
+      SQL.Append(("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'"))
       SQL.Append(" where idramoatuacao=")
       SQL.Append((midramoatuacao & ";"))
       Dim objBanco As New clsDados

@@ -105,9 +105,9 @@ Public Class clnSecoes
         Sql.Append("codamb")
         Sql.Append(") ")
         Sql.Append(" VALUES (")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mcodamb, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcodamb, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
 
 
@@ -123,10 +123,10 @@ Public Class clnSecoes
         Sql.Append("set ")
 
         Sql.Append("descricao=")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("codamb=")
-        Sql.Append("'" & Replace(mcodamb, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcodamb, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idsecao=")
         Sql.Append(midsecao & ";")
 

@@ -104,9 +104,9 @@ Public Class clnTabeladeprecos
         Sql.Append("codigotiss")
         Sql.Append(") ")
         Sql.Append(" VALUES (")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mcodigotiss, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcodigotiss, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
 
 
@@ -122,10 +122,10 @@ Public Class clnTabeladeprecos
         Sql.Append("set ")
 
         Sql.Append("descricao=")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("codigotiss=")
-        Sql.Append("'" & Replace(mcodigotiss, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcodigotiss, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idtabeladeprecos=")
         Sql.Append(midtabeladeprecos & ";")
 

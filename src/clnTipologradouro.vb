@@ -105,9 +105,9 @@ Public Class clnTipologradouro
         Sql.Append("descricao")
         Sql.Append(") ")
         Sql.Append(" VALUES (")
-        Sql.Append("'" & Replace(mcodigotiss, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcodigotiss, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
 
 
@@ -123,10 +123,10 @@ Public Class clnTipologradouro
         Sql.Append("set ")
 
         Sql.Append("codigotiss=")
-        Sql.Append("'" & Replace(mcodigotiss, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcodigotiss, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("descricao=")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idtipologradouro=")
         Sql.Append(midtipologradouro & ";")
 

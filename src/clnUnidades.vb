@@ -135,10 +135,10 @@ Public Class clnUnidades
         lComando.Append(") ")
 
         lComando.Append(" VALUES (")
-        lComando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
 
         lComando.Append(", ")
-        lComando.Append("'" & Replace(msigla, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(msigla, "\", "\\"), "'", "") & "'")
 
         lComando.Append(", ")
         lComando.Append(mfracionado & "")
@@ -156,11 +156,11 @@ Public Class clnUnidades
         lComando.Append("Update jalnenex.tbunidades ")
         lComando.Append("set ")
         lComando.Append("descricao=")
-        lComando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         lComando.Append(", ")
 
         lComando.Append("sigla=")
-        lComando.Append("'" & Replace(msigla, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(msigla, "\", "\\"), "'", "") & "'")
         lComando.Append(", ")
 
         lComando.Append("fracionado=")

@@ -267,10 +267,10 @@ Public Class clnUsuarios
         lComando.Append(") ")
 
         lComando.Append(" VALUES (")
-        lComando.Append("'" & Replace(musuario, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(musuario, "\", "\\"), "'", "") & "'")
 
         lComando.Append(", ")
-        lComando.Append("'" & Replace(mnome, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(mnome, "\", "\\"), "'", "") & "'")
 
         lComando.Append(", ")
         lComando.Append(mperfilsistema & "")
@@ -285,10 +285,10 @@ Public Class clnUsuarios
         lComando.Append("" & FormatoDataSql(mdatabloqueio) & "")
 
         lComando.Append(", ")
-        lComando.Append("'" & Replace(mmotivobloqueio, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(mmotivobloqueio, "\", "\\"), "'", "") & "'")
 
         lComando.Append(", ")
-        lComando.Append("'" & Replace(msenhausuario, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(msenhausuario, "\", "\\"), "'", "") & "'")
 
         lComando.Append(", ")
         lComando.Append("" & FormatoDataSql(mdataexpiracaosenha) & "")
@@ -304,11 +304,11 @@ Public Class clnUsuarios
         lComando.Append("Update jalnenex.tbusuarios ")
         lComando.Append("set ")
         lComando.Append("usuario=")
-        lComando.Append("'" & Replace(musuario, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(musuario, "\", "\\"), "'", "") & "'")
         lComando.Append(", ")
 
         lComando.Append("nome=")
-        lComando.Append("'" & Replace(mnome, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(mnome, "\", "\\"), "'", "") & "'")
         lComando.Append(", ")
 
         lComando.Append("perfilsistema=")
@@ -328,11 +328,11 @@ Public Class clnUsuarios
         lComando.Append(", ")
 
         lComando.Append("motivobloqueio=")
-        lComando.Append("'" & Replace(mmotivobloqueio, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(mmotivobloqueio, "\", "\\"), "'", "") & "'")
         lComando.Append(", ")
 
         lComando.Append("senhausuario=")
-        lComando.Append("'" & Replace(msenhausuario, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(msenhausuario, "\", "\\"), "'", "") & "'")
         lComando.Append(", ")
 
         lComando.Append("dataexpiracaosenha=")
@@ -357,7 +357,7 @@ Public Class clnUsuarios
         lComando.Append(", ")
 
         lComando.Append("motivobloqueio=")
-        lComando.Append("'" & Replace(mmotivobloqueio, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(mmotivobloqueio, "\", "\\"), "'", "") & "'")
 
         lComando.Append(" where idusuario=")
         lComando.Append(midusuario & ";")
@@ -445,7 +445,7 @@ Public Class clnUsuarios
         lComando.Append("set ")
 
         lComando.Append("senhausuario=")
-        lComando.Append("'" & Replace(msenhausuario, "'", "") & "'")
+        lComando.Append("'" & Replace(Replace(msenhausuario, "\", "\\"), "'", "") & "'")
         lComando.Append(", ")
 
         lComando.Append("dataexpiracaosenha=")
