@@ -335,16 +335,16 @@ Public Class clnExameslaudosWeb
         cmd.Append(mmodelo)
 
         cmd.Append(", ")
-        cmd.Append("'" & Replace(Replace(mdescricao.TrimEnd, "\", "\\"), "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(If(mdescricao, "").TrimEnd, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append(mtipoleiaute)
 
         cmd.Append(", ")
-        cmd.Append("'" & IIf(Not IsNothing(mnotaderodape), Replace(Replace(mnotaderodape.TrimEnd, "\", "\\"), "'", ""), "") & "'")
+        cmd.Append("'" & Replace(Replace(If(mnotaderodape, "").TrimEnd, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
-        cmd.Append("'" & Replace(If(mobservacaocoleta, "").TrimEnd, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(If(mobservacaocoleta, "").TrimEnd, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append(magrupar)
@@ -356,7 +356,7 @@ Public Class clnExameslaudosWeb
         cmd.Append("'" & Replace(Replace(mvolumelaboratorial, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
-        cmd.Append("'" & Replace(Replace(marmazenamento.TrimEnd, "\", "\\"), "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(If(marmazenamento, "").TrimEnd, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append(midexame.ToString)

@@ -235,7 +235,7 @@ Partial Public Class clnExameslaudospropriedades
             If pAlterarFonte Or pAlterarCor Then
                 strSQL.Append(", ")
             End If
-            strSQL.Append("alinhamento" & ptipostr & "=")
+            strSQL.Append(If(ptipostr = "referencia", "alinhamentoref", "alinhamento" & ptipostr) & "=")
             strSQL.Append(palinhamento & "")
         End If
 

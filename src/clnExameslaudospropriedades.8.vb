@@ -80,7 +80,7 @@ Partial Public Class clnExameslaudospropriedades
         Sql.Append(midexamelaudo)
         Sql.Append(", ")
         Sql.Append("resultadofolha=")
-        Sql.Append("'" & Replace(mresultadofolha, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mresultadofolha, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("resultadofolhartf=")
         Sql.Append("'" & Replace(Replace(mresultadofolhartf, "\", "£"), "'", "¥") & "'")

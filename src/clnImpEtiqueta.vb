@@ -279,7 +279,7 @@ Public Class clnImpEtiqueta
         xSQL.Append("    tbsecoes.descricao as secao")
         xSQL.Append("  FROM ")
         xSQL.Append("     jalnenex.tbetiquetastmp ")
-        xSQL.Append("     JOIN jalnenex.tbpedidosexames tbpedidosexames on (tbpedidosexames.idpedido = tbetiquetastmp.idpedido)  ")
+        xSQL.Append("     JOIN jalnenex.tbpedidosexames tbpedidosexames on (tbpedidosexames.idpedido = tbetiquetastmp.idpedido and tbpedidosexames.idpedidoexame = tbetiquetastmp.idpedidoexame)  ")
         xSQL.Append("     INNER JOIN jalnenex.tbpedidos tbpedidos ON tbpedidosexames.idpedido=tbpedidos.idpedido ")
         xSQL.Append("     INNER JOIN jalnenex.tbexames tbexames ON tbpedidosexames.idexame=tbexames.idexame")
         xSQL.Append("     INNER JOIN jalnenex.tbclientes tbclientes ON tbpedidos.idcliente=tbclientes.idcliente")
