@@ -51,11 +51,10 @@ Public Class clnAparelhos
         Tipo = ValorAProcurar.GetType
         Dim pDados As clsDados
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbaparelhos Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            sql = "Select * From jalnenex.tbaparelhos Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sql = "Select * From jalnenex.tbaparelhos Where " & Campo & "=" & "" & ValorAProcurar & ""
         End If
-        sql = Replace(sql, "''", "'")
         Dim RsAparelhos As DataSet
         pDados = New clsDados
         RsAparelhos = pDados.RetornarDataSet(sql)
@@ -75,7 +74,7 @@ Public Class clnAparelhos
         pComando.Append("descricao")
         pComando.Append(") ")
         pComando.Append(" VALUES (")
-        pComando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        pComando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         pComando.Append(");")
         Dim pDados As New clsDados
         pDados.ExecutarComando(pComando.ToString)
@@ -85,7 +84,7 @@ Public Class clnAparelhos
         pComando.Append("Update jalnenex.tbaparelhos ")
         pComando.Append("set ")
         pComando.Append("descricao=")
-        pComando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        pComando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         pComando.Append(" where idaparelho=")
         pComando.Append(midaparelho & ";")
         Dim pDados As New clsDados

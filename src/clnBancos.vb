@@ -61,11 +61,10 @@ Public Class clnBancos
         Tipo = ValorAProcurar.GetType
         Dim pDados As clsDados
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbbancos Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            sql = "Select * From jalnenex.tbbancos Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "") & "'"
         Else
             sql = "Select * From jalnenex.tbbancos Where " & Campo & "=" & "" & ValorAProcurar & ""
         End If
-        sql = Replace(sql, "''", "'")
         Dim Rsbanco As DataSet
         pDados = New clsDados
         Rsbanco = pDados.RetornarDataSet(sql)
@@ -89,9 +88,9 @@ Public Class clnBancos
         pComando.Append("numbanco")
         pComando.Append(") ")
         pComando.Append(" VALUES (")
-        pComando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        pComando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         pComando.Append(", ")
-        pComando.Append("'" & Replace(mnumbanco, "'", "") & "'")
+        pComando.Append("'" & Replace(Replace(mnumbanco, "\", "\\"), "'", "") & "'")
         pComando.Append(");")
         Dim pDados As New clsDados
         pDados.ExecutarComando(pComando.ToString)
@@ -101,10 +100,10 @@ Public Class clnBancos
         pComando.Append("Update jalnenex.tbbancos ")
         pComando.Append("set ")
         pComando.Append("descricao=")
-        pComando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        pComando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         pComando.Append(", ")
         pComando.Append("numbanco=")
-        pComando.Append("'" & Replace(mnumbanco, "'", "") & "'")
+        pComando.Append("'" & Replace(Replace(mnumbanco, "\", "\\"), "'", "") & "'")
         pComando.Append(" where idbanco=")
         pComando.Append(midbanco & ";")
         Dim pDados As New clsDados
@@ -147,7 +146,7 @@ Public Class clnBancos
     End Function
 
     Public Sub buscarnum()
-        Dim sql1 As String = "select * from jalnenex.tbbancos where numbanco='" & Replace(mnumbanco, "'", "") & "'"
+        Dim sql1 As String = "select * from jalnenex.tbbancos where numbanco='" & Replace(Replace(mnumbanco, "\", "\\"), "'", "") & "'"
         Dim rs As DataSet
         Dim pDados1 As New clsDados
         rs = pDados1.RetornarDataSet(sql1)

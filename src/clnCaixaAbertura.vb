@@ -249,11 +249,10 @@ Public Class clnCaixaAbertura
 		Dim MeuTipo As Type 'comando de tipo
 		MeuTipo = ValorAProcurar.GetType()
 		If MeuTipo.ToString = "System.String" Or MeuTipo.ToString = "System.Char" Then
-			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "='" & ValorAProcurar & "'"
+			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
 		Else
 			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "=" & ValorAProcurar & ""
 		End If
-		strSQL = Replace(strSQL, "''", "'")
 		Dim Dados As New clsDados
 		Dim Rst As DataSet = Dados.RetornarDataSet(strSQL)
 		NumRegistros = Rst.Tables(0).Rows.Count
@@ -291,12 +290,11 @@ Public Class clnCaixaAbertura
 		Dim MeuTipo As Type 'comando de tipo
 		MeuTipo = ValorAProcurar.GetType()
 		If MeuTipo.ToString = "System.String" Or MeuTipo.ToString = "System.Char" Then
-			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "='" & ValorAProcurar & "' and idpostodecoleta = " & pIdpostodecoleta & ""
+			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpostodecoleta = " & pIdpostodecoleta & ""
 		Else
 			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "=" & ValorAProcurar & " and idpostodecoleta = " & pIdpostodecoleta & ""
 		End If
 		
-		strSQL = Replace(strSQL, "''", "'")
 		Dim Dados As New clsDados
 		Dim Rst As DataSet = Dados.RetornarDataSet(strSQL)
 		NumRegistros = Rst.Tables(0).Rows.Count
@@ -458,15 +456,15 @@ Public Class clnCaixaAbertura
 		strSQL.Append(") ")
 		strSQL.Append(" VALUES (")
 
-		strSQL.Append("'" & Replace(mnumerocaixa, "'", "") & "'")
+		strSQL.Append("'" & Replace(Replace(mnumerocaixa, "\", "\\"), "'", "") & "'")
 		strSQL.Append(", ")
-		strSQL.Append("'" & Replace(midcomputador, "'", "") & "'")
+		strSQL.Append("'" & Replace(Replace(midcomputador, "\", "\\"), "'", "") & "'")
 		strSQL.Append(", ")
 		strSQL.Append(CStr(midpostodecoleta))
 		strSQL.Append(", ")
 		strSQL.Append(FormatoDataSql(mdataabertura) & "")
 		strSQL.Append(", ")
-		strSQL.Append("'" & Replace(mhorarioabertura, "'", "") & "'")
+		strSQL.Append("'" & Replace(Replace(mhorarioabertura, "\", "\\"), "'", "") & "'")
 		strSQL.Append(", ")
 		strSQL.Append(CStr(moperadorabertura))
 		strSQL.Append(", ")
@@ -508,10 +506,10 @@ Public Class clnCaixaAbertura
 		strSQL.Append("Update jalnenex.tbcaixa ")
 		strSQL.Append("set ")
 		strSQL.Append("numerocaixa=")
-		strSQL.Append("'" & Replace(mnumerocaixa, "'", "") & "'")
+		strSQL.Append("'" & Replace(Replace(mnumerocaixa, "\", "\\"), "'", "") & "'")
 		strSQL.Append(", ")
 		strSQL.Append("idcomputador=")
-		strSQL.Append("'" & Replace(midcomputador, "'", "") & "'")
+		strSQL.Append("'" & Replace(Replace(midcomputador, "\", "\\"), "'", "") & "'")
 		strSQL.Append(", ")
 		strSQL.Append("idpostodecoleta=")
 		strSQL.Append(CStr(midpostodecoleta))
@@ -520,7 +518,7 @@ Public Class clnCaixaAbertura
 		strSQL.Append(FormatoDataSql(mdataabertura))
 		strSQL.Append(", ")
 		strSQL.Append("horarioabertura=")
-		strSQL.Append("'" & Replace(mhorarioabertura, "'", "") & "'")
+		strSQL.Append("'" & Replace(Replace(mhorarioabertura, "\", "\\"), "'", "") & "'")
 		strSQL.Append(", ")
 		strSQL.Append("operadorabertura=")
 		strSQL.Append(CStr(moperadorabertura))
@@ -575,7 +573,7 @@ Public Class clnCaixaAbertura
 		strSQL.Append(FormatoDataSql(mdatafechamento))
 		strSQL.Append(", ")
 		strSQL.Append("horariofechamento=")
-		strSQL.Append("'" & Replace(mhorariofechamento, "'", "") & "'")
+		strSQL.Append("'" & Replace(Replace(mhorariofechamento, "\", "\\"), "'", "") & "'")
 		strSQL.Append(", ")
 		strSQL.Append("operadorfechamento=")
 		strSQL.Append(CStr(moperadorfechamento))

@@ -449,12 +449,10 @@ Public Class clnCaixamovimento
         NomeTipo = clsTipo.ToString
 
         If NomeTipo = "System.String" Or NomeTipo = "System.Char" Then
-            Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "=" & ValorAProcurar & ""
         End If
-
-        Sql = Replace(Sql, "''", "'")
 
         Dim Tabela As DataSet = db.RetornarDataSet(Sql)
         NumRegistros = Tabela.Tables(0).Rows.Count
@@ -498,12 +496,10 @@ Public Class clnCaixamovimento
         NomeTipo = clsTipo.ToString
 
         If NomeTipo = "System.String" Or NomeTipo = "System.Char" Then
-            Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "='" & ValorAProcurar & "' and idpostodecoleta = " & pIdpostodecoleta & ""
+            Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpostodecoleta = " & pIdpostodecoleta & ""
         Else
             Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "=" & ValorAProcurar & " and idpostodecoleta = " & pIdpostodecoleta & ""
         End If
-
-        Sql = Replace(Sql, "''", "'")
 
         Dim Tabela As DataSet = db.RetornarDataSet(Sql)
         NumRegistros = Tabela.Tables(0).Rows.Count
@@ -676,27 +672,27 @@ Public Class clnCaixamovimento
         SQL.Append(" VALUES (")
         SQL.Append("" & FormatoDataSql(mdatamovimento) & "")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mtipodoc, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mtipodoc, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mnumerodoc, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mnumerodoc, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mhistorico, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mhistorico, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         Dim strDecimal As String = mvalor.ToString
         strDecimal = FormatoDecimalSql(strDecimal)
         SQL.Append(strDecimal)
         SQL.Append(", ")
-        SQL.Append("'" & Replace(moperacao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(moperacao, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("" & mcodcontabil & "")
         SQL.Append(", ")
         SQL.Append("" & midpostodecoleta & "")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mcontok, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mcontok, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("" & mestornado & "")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mmotivoestorno, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mmotivoestorno, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("" & moperadorestorno & "")
         SQL.Append(", ")
@@ -710,7 +706,7 @@ Public Class clnCaixamovimento
         SQL.Append(", ")
         SQL.Append("" & midpedidoexamelaudo & "")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mespecie, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mespecie, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("" & midbanco & "")
         SQL.Append(", ")
@@ -718,9 +714,9 @@ Public Class clnCaixamovimento
         SQL.Append(", ")
         SQL.Append("" & FormatoDataSql(mvenctoch) & "")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mnumcheque, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mnumcheque, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mfavorecido, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mfavorecido, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("" & midcc & "")
         SQL.Append(");")
@@ -745,13 +741,13 @@ Public Class clnCaixamovimento
         SQL.Append(FormatoDataSql(mdatamovimento))
         SQL.Append(", ")
         SQL.Append("tipodoc=")
-        SQL.Append("'" & Replace(mtipodoc, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mtipodoc, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("numerodoc=")
-        SQL.Append("'" & Replace(mnumerodoc, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mnumerodoc, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("historico=")
-        SQL.Append("'" & Replace(mhistorico, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mhistorico, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         Dim strDecimal As String = mvalor.ToString
         strDecimal = FormatoDecimalSql(strDecimal)
@@ -759,7 +755,7 @@ Public Class clnCaixamovimento
         SQL.Append("" & strDecimal & "")
         SQL.Append(", ")
         SQL.Append("operacao=")
-        SQL.Append("'" & Replace(moperacao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(moperacao, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("codcontabil=")
         SQL.Append("" & mcodcontabil & "")
@@ -768,13 +764,13 @@ Public Class clnCaixamovimento
         SQL.Append("" & midpostodecoleta & "")
         SQL.Append(", ")
         SQL.Append("contok=")
-        SQL.Append("'" & Replace(mcontok, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mcontok, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("estornado=")
-        SQL.Append("" & Replace(mestornado, "'", "") & "")
+        SQL.Append("" & Replace(Replace(mestornado, "\", "\\"), "'", "") & "")
         SQL.Append(", ")
         SQL.Append("motivoestorno=")
-        SQL.Append("'" & Replace(mmotivoestorno, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mmotivoestorno, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("operadorestorno=")
         SQL.Append("" & moperadorestorno & "")
@@ -795,7 +791,7 @@ Public Class clnCaixamovimento
         SQL.Append("" & midpedidoexamelaudo & "")
         SQL.Append(", ")
         SQL.Append("especie=")
-        SQL.Append("'" & Replace(mespecie, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mespecie, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("idbanco=")
         SQL.Append("" & midbanco & "")
@@ -807,10 +803,10 @@ Public Class clnCaixamovimento
         SQL.Append(FormatoDataSql(mvenctoch))
         SQL.Append(", ")
         SQL.Append("numcheque=")
-        SQL.Append("'" & Replace(mnumcheque, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mnumcheque, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("favorecido=")
-        SQL.Append("'" & Replace(mfavorecido, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mfavorecido, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("idcc=")
         SQL.Append("" & midcc & "")
@@ -833,10 +829,10 @@ Public Class clnCaixamovimento
         SQL.Append("Update jalnenex.tbcaixamovimento ")
         SQL.Append("set ")
         SQL.Append("estornado=")
-        SQL.Append("" & Replace(mestornado, "'", "") & "")
+        SQL.Append("" & Replace(Replace(mestornado, "\", "\\"), "'", "") & "")
         SQL.Append(", ")
         SQL.Append("motivoestorno=")
-        SQL.Append("'" & Replace(mmotivoestorno, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mmotivoestorno, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("operadorestorno=")
         SQL.Append("" & moperadorestorno & "")

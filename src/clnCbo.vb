@@ -68,11 +68,11 @@ Public Class clnCbo
         Dim Sql As String
         tipo = ValorAProcurar.GetType()
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            Sql = "Select * From jalnenex.tbcbo Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbcbo Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Sql = "Select * From jalnenex.tbcbo Where " & Campo & "=" & ValorAProcurar & ""
+            Sql = Replace(Sql, "''", "'")
         End If
-        Sql = Replace(Sql, "''", "'")
         Dim dsCbo As DataSet
         Dim c As New clsDados
         dsCbo = c.RetornarDataSet(Sql)
@@ -95,11 +95,11 @@ Public Class clnCbo
         Sql.Append("descricao")
         Sql.Append(") ")
         Sql.Append(" VALUES (")
-        Sql.Append("'" & Replace(mcbo, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcbo, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("" & midcbogrupo & "")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
         Dim c As New clsDados
         c.ExecutarComando(Sql.ToString)
@@ -109,13 +109,13 @@ Public Class clnCbo
         Sql.Append("Update jalnenex.tbcbo ")
         Sql.Append("set ")
         Sql.Append("cbo=")
-        Sql.Append("'" & Replace(mcbo, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcbo, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("idcbogrupo=")
         Sql.Append("" & midcbogrupo & "")
         Sql.Append(", ")
         Sql.Append("descricao=")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idcbo=")
         Sql.Append(midcbo & ";")
         Dim c As New clsDados

@@ -60,11 +60,10 @@ Public Class clnCboWeb
         Dim VSql As String
         Dim T As Type = ValorAProcurar.GetType
         If T.ToString() = "System.String" Or T.ToString() = "System.Char" Then
-            VSql = "Select * From " & Jalnenex.modJalnenex.vNomeEsquemaWeb & ".tbcbo Where " & Campo & "='" & ValorAProcurar & "'"
+            VSql = "Select * From " & Jalnenex.modJalnenex.vNomeEsquemaWeb & ".tbcbo Where " & Campo & "='" & Replace(ValorAProcurar.ToString, "'", "''") & "'"
         Else
             VSql = "Select * From " & Jalnenex.modJalnenex.vNomeEsquemaWeb & ".tbcbo Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        VSql = Replace(VSql, "''", "'")
         Dim Ds As DataSet
         Dim Dados As New clsDados
         Ds = Dados.RetornarDataSet(VSql)
@@ -91,11 +90,11 @@ Public Class clnCboWeb
         SQL.Append(" VALUES (")
         SQL.Append(midcbo & "")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mcbo, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mcbo, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append(midcbogrupo & "")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         SQL.Append(");")
         Dim dados As New clsDados
         dados.ExecutarComando(SQL.ToString)
@@ -105,13 +104,13 @@ Public Class clnCboWeb
         SQL.Append("Update " & Jalnenex.modJalnenex.vNomeEsquemaWeb & ".tbcbo ")
         SQL.Append("set ")
         SQL.Append("cbo=")
-        SQL.Append("'" & Replace(mcbo, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mcbo, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("idcbogrupo=")
         SQL.Append(midcbogrupo & "")
         SQL.Append(", ")
         SQL.Append("descricao=")
-        SQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         SQL.Append(" where idcbo=")
         SQL.Append(midcbo & ";")
         Dim dados As New clsDados

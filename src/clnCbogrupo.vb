@@ -49,11 +49,10 @@ Public Class clnCbogrupo
         Dim Sql As String
         tipo = ValorAProcurar.GetType()
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            Sql = "Select * From jalnenex.tbcbogrupo Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbcbogrupo Where " & Campo & "='" & Replace(ValorAProcurar.ToString(), "'", "''") & "'"
         Else
             Sql = "Select * From jalnenex.tbcbogrupo Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Sql = Replace(Sql, "''", "'")
         Dim dsCbogrupo As DataSet
         Dim c As New clsDados
         dsCbogrupo = c.RetornarDataSet(Sql)
@@ -74,7 +73,7 @@ Public Class clnCbogrupo
         Sql.Append(" VALUES (")
         Sql.Append("" & midcbogrupo & "")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
         Dim c As New clsDados
         c.ExecutarComando(Sql.ToString)
@@ -84,7 +83,7 @@ Public Class clnCbogrupo
         Sql.Append("Update jalnenex.tbcbogrupo ")
         Sql.Append("set ")
         Sql.Append("descricao=")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idcbogrupo=")
         Sql.Append(midcbogrupo & ";")
         Dim c As New clsDados

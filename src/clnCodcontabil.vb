@@ -81,12 +81,12 @@ Public Class clnCodcontabil
 
         If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
             xSQL = "Select * From jalnenex.tbcodcontabil " & _
-            "Where " & Campo & "='" & ValorAProcurar & "'"
+            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "") & "'"
         Else
             xSQL = "Select * From jalnenex.tbcodcontabil " & _
             "Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        xSQL = Replace(xSQL, "''", "'")
+        If CStr(ValorAProcurar) <> "" Then xSQL = Replace(xSQL, "''", "'")
         Dim Dt As DataSet
         Dim xcon As New clsDados
         Dt = xcon.RetornarDataSet(xSQL)
@@ -114,13 +114,13 @@ Public Class clnCodcontabil
         xSQL.Append(") ")
         xSQL.Append(" VALUES (")
 
-        xSQL.Append("'" & Replace(mcontacontabil, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mcontacontabil, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
 
         xSQL.Append("" & mtipo & "")
         xSQL.Append(", ")
 
-        xSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         xSQL.Append(");")
 
         Dim xcon As New clsDados
@@ -134,13 +134,13 @@ Public Class clnCodcontabil
         xSQL.Append("Update jalnenex.tbcodcontabil ")
         xSQL.Append("set ")
         xSQL.Append("contacontabil=")
-        xSQL.Append("'" & Replace(mcontacontabil, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mcontacontabil, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         xSQL.Append("tipo=")
         xSQL.Append("" & mtipo & "")
         xSQL.Append(", ")
         xSQL.Append("descricao=")
-        xSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         xSQL.Append(" where idcontabil=")
         xSQL.Append(midcontabil & ";")
 

@@ -73,12 +73,12 @@ Public Class clnConselhos
 
         If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
             xSQL = "Select * From jalnenex.tbconselhos " & _
-            "Where " & Campo & "='" & ValorAProcurar & "'"
+            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             xSQL = "Select * From jalnenex.tbconselhos " & _
             "Where " & Campo & "=" & ValorAProcurar & ""
+            xSQL = Replace(xSQL, "''", "'")
         End If
-        xSQL = Replace(xSQL, "''", "'")
         Dim Dt As DataSet
         Dim xcon As New clsDados
         Dt = xcon.RetornarDataSet(xSQL)
@@ -101,9 +101,9 @@ Public Class clnConselhos
         xSQL.Append("sigla")
         xSQL.Append(") ")
         xSQL.Append(" VALUES (")
-        xSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
-        xSQL.Append("'" & Replace(msigla, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(msigla, "\", "\\"), "'", "") & "'")
         xSQL.Append(");")
 
 
@@ -118,10 +118,10 @@ Public Class clnConselhos
         xSQL.Append("Update jalnenex.tbconselhos ")
         xSQL.Append("set ")
         xSQL.Append("descricao=")
-        xSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         xSQL.Append("sigla=")
-        xSQL.Append("'" & Replace(msigla, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(msigla, "\", "\\"), "'", "") & "'")
         xSQL.Append(" where idconselho=")
         xSQL.Append(midconselho & ";")
 

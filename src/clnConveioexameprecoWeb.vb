@@ -104,7 +104,6 @@ Public Class clnConveioexameprecoWeb
      Else
        myQuery = "Select * From " & vNomeEsquemaWeb & ".tbconveioexamepreco Where " & Campo & "=" & ValorAProcurar & ""
      End If
-     myQuery = Replace(myQuery, "''", "'")
 
      'Instanciando a Classe de Dados
      Dim objBanco As New clsDados
@@ -133,7 +132,6 @@ Public Class clnConveioexameprecoWeb
      Else
        myQuery = "Select * From " & vNomeEsquemaWeb & ".tbconveioexamepreco Where " & Campo & "=" & ValorAProcurar & " and IdExame = " & pIdExame & ""
      End If
-     myQuery = Replace(myQuery, "''", "'")
 
      'Instanciando a Classe de Dados
      Dim objBanco As New clsDados
@@ -177,7 +175,7 @@ Public Class clnConveioexameprecoWeb
      mySQL.Append(", ")
      mySQL.Append(midexamepreco & "")
      mySQL.Append(", ")
-     mySQL.Append("'" & Replace(mcodigonoconvenio, "'", "") & "'")
+     mySQL.Append("'" & Replace(Replace(mcodigonoconvenio, "\", "\\"), "'", "") & "'")
      mySQL.Append(", ")
      mySQL.Append(mnecessitaautorizacao & "")
      mySQL.Append(", ")
@@ -200,7 +198,7 @@ Public Class clnConveioexameprecoWeb
      mySQL.Append(midexamepreco & "")
      mySQL.Append(", ")
      mySQL.Append("codigonoconvenio=")
-     mySQL.Append("'" & Replace(mcodigonoconvenio, "'", "") & "'")
+     mySQL.Append("'" & Replace(Replace(mcodigonoconvenio, "\", "\\"), "'", "") & "'")
      mySQL.Append(", ")
      mySQL.Append("necessitaautorizacao=")
      mySQL.Append(mnecessitaautorizacao & "")
@@ -219,7 +217,7 @@ Public Class clnConveioexameprecoWeb
      mySQL.Append("Update " & vNomeEsquemaWeb & ".tbconveioexamepreco ")
      mySQL.Append("set ")
      mySQL.Append("codigonoconvenio=")
-     mySQL.Append("'" & Replace(mcodigonoconvenio, "'", "") & "'")
+     mySQL.Append("'" & Replace(Replace(mcodigonoconvenio, "\", "\\"), "'", "") & "'")
      mySQL.Append(", ")
      mySQL.Append("necessitaautorizacao=")
      mySQL.Append(mnecessitaautorizacao & "")

@@ -96,12 +96,11 @@ Public Class clnConvenioplanos
         param = ValorAProcurar.GetType
 
         If param.ToString = "System.String" Or param.ToString = "System.Char" Then
-            sSQL = "Select * From jalnenex.tbconvenioplanos Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            sSQL = "Select * From jalnenex.tbconvenioplanos Where " & Campo & "=" & "'" & TextoSql(CStr(ValorAProcurar)) & "'"
         Else
             sSQL = "Select * From jalnenex.tbconvenioplanos Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        sSQL = Replace(sSQL, "''", "'")
         Dim dts As DataSet
         Dim objDados As New clsDados
 
@@ -191,10 +190,10 @@ Public Class clnConvenioplanos
         Sql.Append(") ")
         Sql.Append(" VALUES (")
 
-        Sql.Append("'" & TextoSql(Replace(mdescricao, "'", "")) & "'")
+        Sql.Append("'" & TextoSql(Replace(Replace(mdescricao, "\", "\\"), "'", "")) & "'")
         Sql.Append(", ")
 
-        Sql.Append("'" & TextoSql(Replace(mobservacao, "'", "")) & "'")
+        Sql.Append("'" & TextoSql(Replace(Replace(mobservacao, "\", "\\"), "'", "")) & "'")
         Sql.Append(", ")
 
         Sql.Append("" & midconvenio & "")
@@ -220,11 +219,11 @@ Public Class clnConvenioplanos
         Sql.Append("set ")
 
         Sql.Append("descricao=")
-        Sql.Append("'" & TextoSql(Replace(mdescricao, "'", "")) & "'")
+        Sql.Append("'" & TextoSql(Replace(Replace(mdescricao, "\", "\\"), "'", "")) & "'")
         Sql.Append(", ")
 
         Sql.Append("observacao=")
-        Sql.Append("'" & TextoSql(Replace(mobservacao, "'", "")) & "'")
+        Sql.Append("'" & TextoSql(Replace(Replace(mobservacao, "\", "\\"), "'", "")) & "'")
         Sql.Append(", ")
 
         Sql.Append("idconvenio=" & midconvenio)

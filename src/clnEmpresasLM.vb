@@ -125,11 +125,10 @@ Public Class clnEmpresasLM
         Dim Strsql As String
         Dim tipo As Type = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "='" & ValorAProcurar & "'"
+            Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Strsql = Replace(Strsql, "''", "'")
 
         Dim MyDataSet As DataSet
         Dim obj As New clsDados
@@ -179,11 +178,10 @@ Public Class clnEmpresasLM
         Dim Strsql As String
         Dim tipo As Type = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "='" & ValorAProcurar & "' and idempresa = " & pIdPk & " "
+            Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idempresa = " & pIdPk & " "
         Else
             Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "=" & ValorAProcurar & "  and idempresa = " & pIdPk & " "
         End If
-        Strsql = Replace(Strsql, "''", "'")
 
         Dim MyDataSet As DataSet
         Dim obj As New clsDados
@@ -254,23 +252,23 @@ Public Class clnEmpresasLM
         strSQL.Append(") ")
 
         strSQL.Append(" VALUES (")
-        strSQL.Append("'" & Replace(mnomerazao, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnomerazao, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(mnomefantasia, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnomefantasia, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(mcnpj, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mcnpj, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(msiteweb, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(msiteweb, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(mchaveproduto, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mchaveproduto, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("" & mqtdlicencas & "")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(menderecocompleto, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(menderecocompleto, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(mtelefonescontato, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mtelefonescontato, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(memailprincipal, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(memailprincipal, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("'" & Replace(responsaveltecnico, "'", "") & "'")
         strSQL.Append(");")
@@ -291,34 +289,34 @@ Public Class clnEmpresasLM
         strSQL.Append("Update jalnenexmonitor.tbempresas ")
         strSQL.Append("set ")
         strSQL.Append("nomerazao=")
-        strSQL.Append("'" & Replace(mnomerazao, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnomerazao, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("nomefantasia=")
-        strSQL.Append("'" & Replace(mnomefantasia, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnomefantasia, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("cnpj=")
-        strSQL.Append("'" & Replace(mcnpj, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mcnpj, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("siteweb=")
-        strSQL.Append("'" & Replace(msiteweb, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(msiteweb, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("chaveproduto=")
-        strSQL.Append("'" & Replace(mchaveproduto, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mchaveproduto, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("qtdlicencas=")
         strSQL.Append("" & mqtdlicencas & "")
         strSQL.Append(", ")
         strSQL.Append("enderecocompleto=")
-        strSQL.Append("'" & Replace(menderecocompleto, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(menderecocompleto, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("telefonescontato=")
-        strSQL.Append("'" & Replace(mtelefonescontato, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mtelefonescontato, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("emailprincipal=")
-        strSQL.Append("'" & Replace(memailprincipal, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(memailprincipal, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("responsaveltecnico=")
-        strSQL.Append("'" & Replace(mresponsaveltecnico, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mresponsaveltecnico, "\", "\\"), "'", "") & "'")
         strSQL.Append(" where idempresa=")
         strSQL.Append("" & midempresa & ";")
 

@@ -105,11 +105,10 @@ Public Class clnEstatisticaexames
         Dim tipo As System.Type
         tipo = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "='" & ValorAProcurar & "'"
+            strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        strSql = Replace(strSql, "''", "'")
         Dim MyDados As New clsDados()
         rs = MyDados.RetornarDataSet(strSql)
         NumRegistros = rs.Tables(0).Rows.Count
@@ -131,11 +130,10 @@ Public Class clnEstatisticaexames
         Dim tipo As System.Type
         tipo = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "='" & ValorAProcurar & "' and idestatisticaexame = " & pIdPk & " "
+            strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idestatisticaexame = " & pIdPk & " "
         Else
             strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "=" & ValorAProcurar & "  and idestatisticaexame = " & pIdPk & " "
         End If
-        strSql = Replace(strSql, "''", "'")
         Dim MyDados As New clsDados()
         rs = MyDados.RetornarDataSet(strSql)
         NumRegistros = rs.Tables(0).Rows.Count
@@ -178,13 +176,13 @@ Public Class clnEstatisticaexames
         strSql.Append(", ")
         strSql.Append(midexamelaudopropriedade_imprimir & "")
         strSql.Append(", ")
-        strSql.Append("'" & Replace(mrotulo, "'", "") & "'")
+        strSql.Append("'" & Replace(Replace(mrotulo, "\", "\\"), "'", "") & "'")
         strSql.Append(", ")
         strSql.Append(midexamelaudopropriedade_condicao & "")
         strSql.Append(", ")
-        strSql.Append("'" & Replace(moperador, "'", "") & "'")
+        strSql.Append("'" & Replace(Replace(moperador, "\", "\\"), "'", "") & "'")
         strSql.Append(", ")
-        strSql.Append("'" & Replace(mcondicao, "'", "") & "'")
+        strSql.Append("'" & Replace(Replace(mcondicao, "\", "\\"), "'", "") & "'")
         strSql.Append(", ")
         strSql.Append(midestatistica & "")
         strSql.Append(");")
@@ -206,15 +204,15 @@ Public Class clnEstatisticaexames
         strSql.Append("idexamelaudopropriedade_imprimir=" & midexamelaudopropriedade_imprimir & "")
         strSql.Append(", ")
         strSql.Append("rotulo=")
-        strSql.Append("'" & Replace(mrotulo, "'", "") & "'")
+        strSql.Append("'" & Replace(Replace(mrotulo, "\", "\\"), "'", "") & "'")
         strSql.Append(", ")
         strSql.Append("idexamelaudopropriedade_condicao=" & midexamelaudopropriedade_condicao & "")
         strSql.Append(", ")
         strSql.Append("operador=")
-        strSql.Append("'" & Replace(moperador, "'", "") & "'")
+        strSql.Append("'" & Replace(Replace(moperador, "\", "\\"), "'", "") & "'")
         strSql.Append(", ")
         strSql.Append("condicao=")
-        strSql.Append("'" & Replace(mcondicao, "'", "") & "'")
+        strSql.Append("'" & Replace(Replace(mcondicao, "\", "\\"), "'", "") & "'")
         strSql.Append(", ")
         strSql.Append("idestatistica=" & midestatistica & "")
         strSql.Append(" where idestatisticaexame=")

@@ -417,6 +417,10 @@ Public Class clnEtiquetasWeb
         End If
         Return mId
     End Function
+
+    Private Function EscaparTexto(ByVal pTexto As String) As String
+        Return Replace(Replace(pTexto, "\", "\\"), "'", "''")
+    End Function
 	
     Public Sub Buscar(ByVal Campo As String, ByVal ValorAProcurar As Object)
         Dim strSQL As String
@@ -424,11 +428,10 @@ Public Class clnEtiquetasWeb
         Dim dbst As DataSet
         Dim tipo As Type = ValorAProcurar.GetType
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "='" & ValorAProcurar & "'"
+            strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "='" & EscaparTexto(CStr(ValorAProcurar)) & "'"
         Else
             strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        strSQL = Replace(strSQL, "''", "'")
         dbst = objdados.RetornarDataSet(strSQL)
         NumRegistros = dbst.Tables(0).Rows.Count
 		
@@ -481,11 +484,10 @@ Public Class clnEtiquetasWeb
         Dim dbst As DataSet
         Dim tipo As Type = ValorAProcurar.GetType
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "='" & ValorAProcurar & "' and idetiqueta = " & pIdPk & " "
+            strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "='" & EscaparTexto(CStr(ValorAProcurar)) & "' and idetiqueta = " & pIdPk & " "
         Else
             strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "=" & ValorAProcurar & "  and idetiqueta = " & pIdPk & " "
         End If
-        strSQL = Replace(strSQL, "''", "'")
         dbst = objdados.RetornarDataSet(strSQL)
         NumRegistros = dbst.Tables(0).Rows.Count
 		
@@ -621,7 +623,7 @@ Public Class clnEtiquetasWeb
         strSQL.Append(" VALUES (")
         strSQL.Append(midetiqueta)
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         Dim mp0 As String
         mp0 = Me.mmargemsuperior.ToString
@@ -691,17 +693,17 @@ Public Class clnEtiquetasWeb
         strSQL.Append(", ")
         strSQL.Append("" & mc6 & "")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(mnf1, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnf1, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(mnf2, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnf2, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(mnf3, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnf3, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(mnf4, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnf4, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(mnf5, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnf5, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(mnf6, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnf6, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         Dim mp18 As String
         mp18 = Me.mtf1.ToString
@@ -759,7 +761,7 @@ Public Class clnEtiquetasWeb
         strSQL.Append("Update " & vNomeEsquemaWeb & ".tbetiquetas2 ")
         strSQL.Append("set ")
         strSQL.Append("descricao=")
-        strSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         Dim mp0 As String
         mp0 = Me.mmargemsuperior.ToString
@@ -849,22 +851,22 @@ Public Class clnEtiquetasWeb
         strSQL.Append("" & mc6 & "")
         strSQL.Append(", ")
         strSQL.Append("nf1=")
-        strSQL.Append("'" & Replace(mnf1, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnf1, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("nf2=")
-        strSQL.Append("'" & Replace(mnf2, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnf2, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("nf3=")
-        strSQL.Append("'" & Replace(mnf3, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnf3, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("nf4=")
-        strSQL.Append("'" & Replace(mnf4, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnf4, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("nf5=")
-        strSQL.Append("'" & Replace(mnf5, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnf5, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("nf6=")
-        strSQL.Append("'" & Replace(mnf6, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mnf6, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         Dim mp18 As String
         mp18 = Me.mtf1.ToString

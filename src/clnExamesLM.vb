@@ -137,12 +137,11 @@ Public Class clnExamesLM
 
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "='" & ValorAProcurar & "'"
+            mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "='" & EscaparTexto(CStr(ValorAProcurar)) & "'"
         Else
             mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "=" & ValorAProcurar & ""
         End If
         mSQL = mSQL & " And idempresa = " & pIdempresa.ToString & ";"
-        mSQL = Replace(mSQL, "''", "'")
         Dim mBanco As New clsDados
         mDataSet = mBanco.RetornarDataSet(mSQL)
         NumRegistros = mDataSet.Tables(0).Rows.Count
@@ -167,12 +166,11 @@ Public Class clnExamesLM
 
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "='" & ValorAProcurar & "'" & " and idexame = " & pIdPk & " "
+            mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "='" & EscaparTexto(CStr(ValorAProcurar)) & "'" & " and idexame = " & pIdPk & " "
         Else
             mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "=" & ValorAProcurar & "" & "  and idexame = " & pIdPk & " "
         End If
         mSQL = mSQL & " And idempresa = " & pIdempresa.ToString & ";"
-        mSQL = Replace(mSQL, "''", "'")
         Dim mBanco As New clsDados
         mDataSet = mBanco.RetornarDataSet(mSQL)
         NumRegistros = mDataSet.Tables(0).Rows.Count
@@ -216,15 +214,15 @@ Public Class clnExamesLM
         mSQL.Append("idempresa")
         mSQL.Append(") ")
         mSQL.Append(" VALUES (")
-        mSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        mSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         mSQL.Append(", ")
-        mSQL.Append("'" & Replace(mabreviacao, "'", "") & "'")
+        mSQL.Append("'" & Replace(Replace(mabreviacao, "\", "\\"), "'", "") & "'")
         mSQL.Append(", ")
-        mSQL.Append("'" & Replace(mcodsistemaorigem, "'", "") & "'")
+        mSQL.Append("'" & Replace(Replace(mcodsistemaorigem, "\", "\\"), "'", "") & "'")
         mSQL.Append(", ")
-        mSQL.Append("'" & Replace(mmaterial, "'", "") & "'")
+        mSQL.Append("'" & Replace(Replace(mmaterial, "\", "\\"), "'", "") & "'")
         mSQL.Append(", ")
-        mSQL.Append("'" & Replace(mmetodologia, "'", "") & "'")
+        mSQL.Append("'" & Replace(Replace(mmetodologia, "\", "\\"), "'", "") & "'")
         mSQL.Append(", ")
         mSQL.Append(mtiporesultadoweb & "")
         mSQL.Append(", ")
@@ -252,19 +250,19 @@ Public Class clnExamesLM
         mSQL.Append("Update jalnenexmonitor.tbexames ")
         mSQL.Append("set ")
         mSQL.Append("descricao=")
-        mSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        mSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         mSQL.Append(", ")
         mSQL.Append("abreviacao=")
-        mSQL.Append("'" & Replace(mabreviacao, "'", "") & "'")
+        mSQL.Append("'" & Replace(Replace(mabreviacao, "\", "\\"), "'", "") & "'")
         mSQL.Append(", ")
         mSQL.Append("codsistemaorigem=")
-        mSQL.Append("'" & Replace(mcodsistemaorigem, "'", "") & "'")
+        mSQL.Append("'" & Replace(Replace(mcodsistemaorigem, "\", "\\"), "'", "") & "'")
         mSQL.Append(", ")
         mSQL.Append("material=")
-        mSQL.Append("'" & Replace(mmaterial, "'", "") & "'")
+        mSQL.Append("'" & Replace(Replace(mmaterial, "\", "\\"), "'", "") & "'")
         mSQL.Append(", ")
         mSQL.Append("metodologia=")
-        mSQL.Append("'" & Replace(mmetodologia, "'", "") & "'")
+        mSQL.Append("'" & Replace(Replace(mmetodologia, "\", "\\"), "'", "") & "'")
         mSQL.Append(", ")
         mSQL.Append("tiporesultadoweb=")
         mSQL.Append(mtiporesultadoweb & "")
@@ -319,6 +317,10 @@ Public Class clnExamesLM
         Dim mBanco As New clsDados
         mDataSet = mBanco.RetornarDataSet(mSQL.ToString)
         Return (mDataSet)
+    End Function
+
+    Private Function EscaparTexto(ByVal pTexto As String) As String
+        Return Replace(Replace(pTexto, "\", "\\"), "'", "''")
     End Function
 
 End Class

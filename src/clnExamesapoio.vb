@@ -182,12 +182,11 @@ Public Class clnExamesapoio
         Dim local As System.Type = ValorAProcurar.GetType
         If local.ToString = "System.String" Or local.ToString = "System.Char" Then
             strSql = "Select * From jalnenex.tbexamesapoio " & _
-            "Where " & Campo & "='" & ValorAProcurar & "'"
+            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             strSql = "Select * From jalnenex.tbexamesapoio " & _
             "Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        strSql = Replace(strSql, "''", "'")
 
         Dim ds As DataSet
         Dim x As New clsDados
@@ -254,12 +253,11 @@ Public Class clnExamesapoio
         Dim local As System.Type = ValorAProcurar.GetType
         If local.ToString = "System.String" Or local.ToString = "System.Char" Then
             strSql = "Select * From jalnenex.tbexamesapoio " & _
-            "Where " & Campo & "='" & ValorAProcurar & "' and idexamelaudo = " & pIdexamelaudo & " "
+            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idexamelaudo = " & pIdexamelaudo & " "
         Else
             strSql = "Select * From jalnenex.tbexamesapoio " & _
             "Where " & Campo & "=" & ValorAProcurar & "  and idexamelaudo = " & pIdexamelaudo & " "
         End If
-        strSql = Replace(strSql, "''", "'")
 
         Dim ds As DataSet
         Dim x As New clsDados
@@ -326,12 +324,11 @@ Public Class clnExamesapoio
         Dim local As System.Type = ValorAProcurar.GetType
         If local.ToString = "System.String" Or local.ToString = "System.Char" Then
             strSql = "Select * From jalnenex.tbexamesapoio " & _
-            "Where " & Campo & "='" & ValorAProcurar & "' and idlaboratorioapoio = " & pIdlaboratorioapoio & " "
+            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idlaboratorioapoio = " & pIdlaboratorioapoio & " "
         Else
             strSql = "Select * From jalnenex.tbexamesapoio " & _
             "Where " & Campo & "=" & ValorAProcurar & "  and idlaboratorioapoio = " & pIdlaboratorioapoio & " "
         End If
-        strSql = Replace(strSql, "''", "'")
 
         Dim ds As DataSet
         Dim x As New clsDados
@@ -434,9 +431,9 @@ Public Class clnExamesapoio
         stb.Append(", ")
         stb.Append(midexamelaudo & "")
         stb.Append(", ")
-        stb.Append("'" & Replace(mcodigoapoio, "'", "") & "'")
+        stb.Append("'" & Replace(Replace(mcodigoapoio, "\", "\\"), "'", "") & "'")
         stb.Append(", ")
-        stb.Append("'" & Replace(mmaterialapoio, "'", "") & "'")
+        stb.Append("'" & Replace(Replace(mmaterialapoio, "\", "\\"), "'", "") & "'")
         stb.Append(", ")
         stb.Append(msexoobrigatorio & "")
         stb.Append(", ")
@@ -479,10 +476,10 @@ Public Class clnExamesapoio
         stb.Append(midexamelaudo & "")
         stb.Append(", ")
         stb.Append("codigoapoio=")
-        stb.Append("'" & Replace(mcodigoapoio, "'", "") & "'")
+        stb.Append("'" & Replace(Replace(mcodigoapoio, "\", "\\"), "'", "") & "'")
         stb.Append(", ")
         stb.Append("materialapoio=")
-        stb.Append("'" & Replace(mmaterialapoio, "'", "") & "'")
+        stb.Append("'" & Replace(Replace(mmaterialapoio, "\", "\\"), "'", "") & "'")
         stb.Append(", ")
         stb.Append("sexoobrigatorio=")
         stb.Append(formatoBoleano(msexoobrigatorio))

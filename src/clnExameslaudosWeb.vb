@@ -188,12 +188,11 @@ Public Class clnExameslaudosWeb
         TipodoValor = ValorAProcurar.GetType()
 
         If TipodoValor.ToString = "System.String" Or TipodoValor.ToString = "System.Char" Then
-            cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where " & Campo & "='" & ValorAProcurar & "'"
+            cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where " & Campo & "='" & Replace(ValorAProcurar.ToString, "'", "''") & "'"
         Else
             cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        cmd = Replace(cmd, "''", "'")
         Dim clsBD As New clsDados
         rs = clsBD.RetornarDataSet(cmd)
 
@@ -268,7 +267,7 @@ Public Class clnExameslaudosWeb
         Dim rs As DataSet
 
         If pIdMaterial <> "" Then
-            cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where idexame = " & pIdexame & " and idmaterial = " & pIdMaterial & " and ativo"
+            cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where idexame = " & pIdexame & " and idmaterial = '" & Replace(pIdMaterial, "'", "''") & "' and ativo"
         Else
             cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where idexame = " & pIdexame & " and ativo"
         End If
@@ -318,6 +317,10 @@ Public Class clnExameslaudosWeb
         cmd.Append("armazenamento")
         cmd.Append(", ")
         cmd.Append("idexame")
+        cmd.Append(", ")
+        cmd.Append("naoincrementarlinharef")
+        cmd.Append(", ")
+        cmd.Append("interferentes")
         cmd.Append(") ")
         cmd.Append(" VALUES (")
         cmd.Append(mIdexamelaudo)
@@ -332,16 +335,16 @@ Public Class clnExameslaudosWeb
         cmd.Append(mmodelo)
 
         cmd.Append(", ")
-        cmd.Append("'" & Replace(mdescricao.TrimEnd, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(If(mdescricao, "").TrimEnd, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append(mtipoleiaute)
 
         cmd.Append(", ")
-        cmd.Append("'" & IIf(Not IsNothing(mnotaderodape), Replace(mnotaderodape.TrimEnd, "'", ""), "") & "'")
+        cmd.Append("'" & Replace(Replace(If(mnotaderodape, "").TrimEnd, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
-        cmd.Append("'" & Replace(mobservacaocoleta.TrimEnd, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(If(mobservacaocoleta, "").TrimEnd, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append(magrupar)
@@ -350,13 +353,19 @@ Public Class clnExameslaudosWeb
         cmd.Append(mativo)
 
         cmd.Append(", ")
-        cmd.Append("'" & Replace(mvolumelaboratorial, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(mvolumelaboratorial, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
-        cmd.Append("'" & Replace(marmazenamento.TrimEnd, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(If(marmazenamento, "").TrimEnd, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append(midexame.ToString)
+
+        cmd.Append(", ")
+        cmd.Append(mnaoincrementarlinharef)
+
+        cmd.Append(", ")
+        cmd.Append("'" & Replace(Replace(minterferentes, "\", "\\"), "'", "") & "'")
 
         cmd.Append(");")
 
@@ -383,7 +392,7 @@ Public Class clnExameslaudosWeb
 
         cmd.Append(", ")
         cmd.Append("descricao=")
-        cmd.Append("'" & Replace(mdescricao, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append("tipoleiaute=")
@@ -391,11 +400,11 @@ Public Class clnExameslaudosWeb
 
         cmd.Append(", ")
         cmd.Append("notaderodape=")
-        cmd.Append("'" & Replace(mnotaderodape, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(mnotaderodape, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append("observacaocoleta=")
-        cmd.Append("'" & Replace(mobservacaocoleta, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(mobservacaocoleta, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append("agrupar=")
@@ -411,15 +420,15 @@ Public Class clnExameslaudosWeb
 
         cmd.Append(", ")
         cmd.Append("volumelaboratorial=")
-        cmd.Append("'" & Replace(mvolumelaboratorial, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(mvolumelaboratorial, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append("armazenamento=")
-        cmd.Append("'" & Replace(marmazenamento, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(marmazenamento, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append("interferentes=")
-        cmd.Append("'" & Replace(minterferentes, "'", "") & "'")
+        cmd.Append("'" & Replace(Replace(minterferentes, "\", "\\"), "'", "") & "'")
 
         cmd.Append(", ")
         cmd.Append("idexame=")

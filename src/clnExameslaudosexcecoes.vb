@@ -91,11 +91,10 @@ Public Class clnExameslaudosexcecoes
         Dim t As Type = ValorAProcurar.GetType()
 
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            SQL = "Select * From jalnenex.tbexameslaudosexcecoes Where " & Campo & "='" & ValorAProcurar & "'"
+            SQL = "Select * From jalnenex.tbexameslaudosexcecoes Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "") & "'"
         Else
             SQL = "Select * From jalnenex.tbexameslaudosexcecoes Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        SQL = Replace(SQL, "''", "'")
 
         Dim dados As New clsDados
         Dim ds As DataSet
@@ -130,13 +129,13 @@ Public Class clnExameslaudosexcecoes
         SQL.Append(" VALUES (")
         SQL.Append("" & midexamelaudo & "")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mmensagem, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mmensagem, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mformula1, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mformula1, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(moperador, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(moperador, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mformulacomparacao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mformulacomparacao, "\", "\\"), "'", "") & "'")
         SQL.Append(");")
 
         Dim Dados As New clsDados
@@ -152,16 +151,16 @@ Public Class clnExameslaudosexcecoes
         SQL.Append("" & midexamelaudo & "")
         SQL.Append(", ")
         SQL.Append("mensagem=")
-        SQL.Append("'" & Replace(mmensagem, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mmensagem, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("formula1=")
-        SQL.Append("'" & Replace(mformula1, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mformula1, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("operador=")
-        SQL.Append("'" & Replace(moperador, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(moperador, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("formulacomparacao=")
-        SQL.Append("'" & Replace(mformulacomparacao, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mformulacomparacao, "\", "\\"), "'", "") & "'")
 
         SQL.Append(" where idexamelaudoexecao=")
         SQL.Append(midexamelaudoexecao & ";")

@@ -176,11 +176,11 @@ Public Class clnExameslaudospropriedadesvlref
 
 		Dim ClasseAuxiliar As Type = ValorAProcurar.GetType
 		If ClasseAuxiliar.ToString = "System.String" Or ClasseAuxiliar.ToString = "System.Char" Then
-			strSQL = "Select * From jalnenex.tbexameslaudospropriedadesvlref Where " & Campo & "='" & ValorAProcurar & "'"
+			strSQL = "Select * From jalnenex.tbexameslaudospropriedadesvlref Where " & Campo & "='" & MySqlHelper.EscapeString(ValorAProcurar.ToString) & "'"
 		Else
 			strSQL = "Select * From jalnenex.tbexameslaudospropriedadesvlref Where " & Campo & "=" & ValorAProcurar & ""
 		End If
-		strSQL = Replace(strSQL, "''", "'")
+		If ClasseAuxiliar.ToString <> "System.String" And ClasseAuxiliar.ToString <> "System.Char" Then strSQL = Replace(strSQL, "''", "'")
 
 		Dim dsAuxiliar As DataSet
 
@@ -351,9 +351,9 @@ Public Class clnExameslaudospropriedadesvlref
 		strSql.Append(", ")
 		strSql.Append(midademaxima)
 		strSql.Append(", ")
-		strSql.Append("'" & Replace(mundidademaxima, "'", "") & "'")
+		strSql.Append("'" & Replace(Replace(mundidademaxima, "\", "\\"), "'", "") & "'")
 		strSql.Append(", ")
-		strSql.Append("'" & Replace(mtextocomplementar.TrimEnd, "'", "") & "'")
+		strSql.Append("'" & Replace(If(mtextocomplementar, "").TrimEnd, "'", "") & "'")
 		strSql.Append(", ")
 
 		Dim strDecimal As String = mvalorminimo.ToString
@@ -594,10 +594,10 @@ Public Class clnExameslaudospropriedadesvlref
         strSql.Append(midademaxima)
         strSql.Append(", ")
         strSql.Append("undidademaxima=")
-        strSql.Append("'" & Replace(mundidademaxima, "'", "") & "'")
+        strSql.Append("'" & Replace(Replace(mundidademaxima, "\", "\\"), "'", "") & "'")
         strSql.Append(", ")
         strSql.Append("textocomplementar=")
-        strSql.Append("'" & Replace(mtextocomplementar, "'", "") & "'")
+        strSql.Append("'" & Replace(Replace(mtextocomplementar, "\", "\\"), "'", "") & "'")
         strSql.Append(", ")
         Dim strDecimal As String = mvalorminimo.ToString
         strDecimal = FormatoDecimalSql(strDecimal)

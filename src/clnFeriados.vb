@@ -85,11 +85,10 @@ Public Class clnFeriados
         Dim t As Type = ValorAProcurar.GetType
 
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            Sql = "Select * From jalnenex.tbferiados Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbferiados Where " & Campo & "='" & Replace(Replace(CStr(ValorAProcurar), "\", "\\"), "'", "''") & "'"
         Else
             Sql = "Select * From jalnenex.tbferiados Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Sql = Replace(Sql, "''", "'")
         Dim Result As DataSet
         Dim Dados As New clsDados
         Result = Dados.RetornarDataSet(Sql)
@@ -166,7 +165,7 @@ Public Class clnFeriados
         Sql.Append("abrangencia")
         Sql.Append(") ")
         Sql.Append(" VALUES (")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("" & mdatafixa & "")
         Sql.Append(", ")
@@ -187,7 +186,7 @@ Public Class clnFeriados
         Sql.Append("Update jalnenex.tbferiados ")
         Sql.Append("set ")
         Sql.Append("descricao=")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("datafixa=")
         Sql.Append("" & mdatafixa & "")

@@ -129,11 +129,10 @@ Public Class clnFormularios
         Dim t As Type = ValorAProcurar.GetType
 
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            Sql = "Select * From jalnenex.tbformularios Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbformularios Where " & Campo & "='" & Replace(Replace(CStr(ValorAProcurar), "\", "\\"), "'", "''") & "'"
         Else
             Sql = "Select * From jalnenex.tbformularios Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Sql = Replace(Sql, "''", "'")
         Dim Result As DataSet
         Dim Dados As New clsDados
         Result = Dados.RetornarDataSet(Sql)
@@ -201,11 +200,11 @@ Public Class clnFormularios
         Sql.Append("descricaooutro")
         Sql.Append(") ")
         Sql.Append(" VALUES (")
-        Sql.Append("'" & Replace(mdescricaoform, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricaoform, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mnomeform, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mnomeform, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(msistema, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(msistema, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("" & mtipo & "")
         Sql.Append(", ")
@@ -219,7 +218,7 @@ Public Class clnFormularios
         Sql.Append(", ")
         Sql.Append("" & moutro & "")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mdescricaooutro, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricaooutro, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
         Dim Dados As New clsDados
 
@@ -232,13 +231,13 @@ Public Class clnFormularios
         Sql.Append("Update jalnenex.tbformularios ")
         Sql.Append("set ")
         Sql.Append("descricaoform=")
-        Sql.Append("'" & Replace(mdescricaoform, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricaoform, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("nomeform=")
-        Sql.Append("'" & Replace(mnomeform, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mnomeform, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("sistema=")
-        Sql.Append("'" & Replace(msistema, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(msistema, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("tipo=")
         Sql.Append("" & mtipo & "")
@@ -259,7 +258,7 @@ Public Class clnFormularios
         Sql.Append("" & moutro & "")
         Sql.Append(", ")
         Sql.Append("descricaooutro=")
-        Sql.Append("'" & Replace(mdescricaooutro, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricaooutro, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idformulario=")
         Sql.Append("" & midformulario & ";")
         Dim Dados As New clsDados

@@ -431,6 +431,7 @@ Public Class clnFornecedores
         vSql = "select * from " & vNomeEsquema & "tbfornecedores where idfornecedor=" & midfornecedor & ""
 
         vDs = Classe.RetornarDataSet(vSql)
+        numregistros = vDs.Tables(0).Rows.Count
         If vDs.Tables(0).Rows.Count > 0 Then
             If Not IsDBNull(vDs.Tables(0).Rows(0)("idfornecedor")) Then
                 idfornecedor = CInt(vDs.Tables(0).Rows(0)("idfornecedor"))
@@ -661,7 +662,7 @@ Public Class clnFornecedores
         vSql.Append(mtransportadora)
         vSql.Append(", ")
         vSql.Append("suframa='")
-        vSql.Append(Replace(msuframa, "'", ""))
+        vSql.Append(Replace(Replace(msuframa, "\", "\\"), "'", ""))
         vSql.Append("', dataultimaalteracao=")
         vSql.Append(FormatoDataSql(mdataultimaalteracao))
         vSql.Append("")
@@ -692,9 +693,9 @@ Public Class clnFornecedores
         Dim vMedcomissao As String = mcomissaomediaconsig.ToString
         Dim vMedMulta As String = mmultamediaatraso.ToString
         Dim vMedJuros As String = mjurosmedioatraso.ToString
-        Dim vCPF As String = mcpf.ToString
-        Dim vCNPJ As String = mcnpj.ToString
-        Dim vNaturezaJur As String = mnaturezajuridica.ToString
+        Dim vCPF As String = If(mcpf, "")
+        Dim vCNPJ As String = If(mcnpj, "")
+        Dim vNaturezaJur As String = If(mnaturezajuridica, "")
 
         'Replace virgulas para pontos
         vMedcomissao = Replace(vMedcomissao, ",", ".")
@@ -769,7 +770,7 @@ Public Class clnFornecedores
         vSql.Append(", '" & TratarTexto(mtelefonefax) & "'")
         vSql.Append(", '" & TratarTexto(mtelefonecelular) & "'")
         vSql.Append(", ")
-        vSql.Append("'" & Replace(mcodmunibge, "'", "") & "'")
+        vSql.Append("'" & Replace(Replace(mcodmunibge, "\", "\\"), "'", "") & "'")
         vSql.Append(", " & mprazomedioentrega & "")
         vSql.Append(", " & vMedcomissao & "")
         vSql.Append(", " & vMedMulta & "")
@@ -789,7 +790,7 @@ Public Class clnFornecedores
         vSql.Append(", " & FormatoDataSql(mdatainclusao) & "")
         vSql.Append(", " & musuarioultimaalteracao & "")
         vSql.Append(", ")
-        vSql.Append("'" & Replace(msuframa, "'", "") & "'")
+        vSql.Append("'" & Replace(Replace(msuframa, "\", "\\"), "'", "") & "'")
         vSql.Append(", " & FormatoDataSql(mdataultimaalteracao) & "")
         vSql.Append(");")
         Dim Classe As New clsDados
@@ -896,7 +897,7 @@ Public Class clnFornecedores
     'Busca fornecedor por qualquer campo
     Public Sub BuscarPorCampo(ByVal Campo As String, ByVal ValorAProcurar As Object)
         Dim vSql As String
-        If ValorAProcurar = "" Then Exit Sub
+        If ValorAProcurar Is Nothing OrElse ValorAProcurar.ToString = "" Then Exit Sub
         Dim TipoDado As Type = ValorAProcurar.GetType
         'Montando o select
         If TipoDado.ToString = "System.String" Or TipoDado.ToString = "System.Char" Then

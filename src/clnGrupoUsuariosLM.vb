@@ -58,12 +58,10 @@ Public Class clnGrupoUsuariosLM
 
         XTipo = ValorAProcurar.GetType()
         If XTipo.ToString = "System.String" Or XTipo.ToString = "System.Char" Then
-            xSql = "Select * From jalnenexmonitor.tbgrupousuarios Where " & Campo & "='" & ValorAProcurar & "' and idempresa = " & pIdempresa & ""
+            xSql = "Select * From jalnenexmonitor.tbgrupousuarios Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "") & "' and idempresa = " & pIdempresa & ""
         Else
             xSql = "Select * From jalnenexmonitor.tbgrupousuarios Where " & Campo & "=" & ValorAProcurar & " and idempresa = " & pIdempresa & ""
         End If
-
-        xSql = Replace(xSql, "''", "'")
 
         Dim oDs As DataSet
         Dim cDados As New clsDados
@@ -97,9 +95,9 @@ Public Class clnGrupoUsuariosLM
         xSql.Append("idempresa")
         xSql.Append(") ")
         xSql.Append(" VALUES (")
-        xSql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        xSql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         xSql.Append(", ")
-        xSql.Append("'" & Replace(mobservacoes, "'", "") & "'")
+        xSql.Append("'" & Replace(Replace(mobservacoes, "\", "\\"), "'", "") & "'")
         xSql.Append(", ")
         xSql.Append("" & pIdempresa & "")
         xSql.Append(");")
@@ -114,10 +112,10 @@ Public Class clnGrupoUsuariosLM
         xSql.Append("Update jalnenexmonitor.tbgrupousuarios ")
         xSql.Append("set ")
         xSql.Append("descricao=")
-        xSql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        xSql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         xSql.Append(", ")
         xSql.Append("observacoes=")
-        xSql.Append("'" & Replace(mobservacoes, "'", "") & "'")
+        xSql.Append("'" & Replace(Replace(mobservacoes, "\", "\\"), "'", "") & "'")
 
         xSql.Append(" where idgrupousuario=")
         xSql.Append(midgrupousuario & ";")

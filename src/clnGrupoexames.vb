@@ -58,12 +58,10 @@ Public Class clnGrupoexames
 
         XTipo = ValorAProcurar.GetType()
         If XTipo.ToString = "System.String" Or XTipo.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "='" & ValorAProcurar & "'"
+            xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "='" & EscaparTexto(ValorAProcurar.ToString) & "'"
         Else
             xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
-
-        xSql = Replace(xSql, "''", "'")
 
         Dim oDs As DataSet
         Dim cDados As New clsDados
@@ -95,12 +93,10 @@ Public Class clnGrupoexames
 
         XTipo = ValorAProcurar.GetType()
         If XTipo.ToString = "System.String" Or XTipo.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "='" & ValorAProcurar & "' and idgrupoexame = " & pIdPk & " "
+            xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "='" & EscaparTexto(ValorAProcurar.ToString) & "' and idgrupoexame = " & pIdPk & " "
         Else
             xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "=" & ValorAProcurar & "  and idgrupoexame = " & pIdPk & " "
         End If
-
-        xSql = Replace(xSql, "''", "'")
 
         Dim oDs As DataSet
         Dim cDados As New clsDados
@@ -134,7 +130,7 @@ Public Class clnGrupoexames
         xSql.Append("datacriacao")
         xSql.Append(") ")
         xSql.Append(" VALUES (")
-        xSql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        xSql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         xSql.Append(", ")
         xSql.Append("" & FormatoDataSql(mdatacriacao) & "")
         xSql.Append(");")
@@ -155,7 +151,7 @@ Public Class clnGrupoexames
         xSql.Append("Update jalnenex.tbgrupoexames ")
         xSql.Append("set ")
         xSql.Append("descricao=")
-        xSql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        xSql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         xSql.Append(", ")
         xSql.Append("datacriacao=")
         xSql.Append(FormatoDataSql(mdatacriacao))
@@ -212,5 +208,10 @@ Public Class clnGrupoexames
         oDataSet = cdados.RetornarDataSet(sqlRetorno)
 
         Return oDataSet
+    End Function
+
+    Private Function EscaparTexto(ByVal Valor As String) As String
+        If Valor Is Nothing Then Return ""
+        Return Replace(Replace(Valor, "\", "\\"), "'", "''")
     End Function
 End Class

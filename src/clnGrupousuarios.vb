@@ -67,12 +67,11 @@ Public Class clnGrupousuarios
 
         Tipo = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From jalnenex.tbgrupousuarios Where " & Campo & "='" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbgrupousuarios Where " & Campo & "='" & MySqlHelper.EscapeString(ValorAProcurar.ToString) & "'"
         Else
             Sql = "Select * From jalnenex.tbgrupousuarios Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        Sql = Replace(Sql, "''", "'")
 
         Dim Ds As DataSet
         Dim Dados As New clsDados
@@ -110,9 +109,9 @@ Public Class clnGrupousuarios
         Sql.Append("observacoes")
         Sql.Append(") ")
         Sql.Append(" VALUES (")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mobservacoes, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mobservacoes, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
 
 
@@ -127,10 +126,10 @@ Public Class clnGrupousuarios
         Sql.Append("Update jalnenex.tbgrupousuarios ")
         Sql.Append("set ")
         Sql.Append("descricao=")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("observacoes=")
-        Sql.Append("'" & Replace(mobservacoes, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mobservacoes, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idgrupousuario=")
         Sql.Append(midgrupousuario & ";")
 

@@ -174,15 +174,17 @@ Public Class clnIntegracaoresultados
         End If
         Return retorno
     End Function
+    Private Shared Function EscaparValor(ByVal Valor As Object) As String
+        Return Replace(Replace(CStr(Valor), "\", "\\"), "'", "''")
+    End Function
     Public Sub Buscar(ByVal Campo As String, ByVal ValorAProcurar As Object)
         Dim sSql As String
         Dim Tipo As Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            sSql = "Select * From jalnenex.tbintegracaoresultados Where " & Campo & "='" & ValorAProcurar & "'"
+            sSql = "Select * From jalnenex.tbintegracaoresultados Where " & Campo & "='" & EscaparValor(ValorAProcurar) & "'"
         Else
             sSql = "Select * From jalnenex.tbintegracaoresultados Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        sSql = Replace(sSql, "''", "'")
         Dim ds As DataSet
         Dim conx As New clsDados
         ds = conx.RetornarDataSet(sSql)
@@ -245,11 +247,10 @@ Public Class clnIntegracaoresultados
         Dim sSql As String
         Dim Tipo As Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            sSql = "Select * From jalnenex.tbintegracaoresultados Where " & Campo & "='" & ValorAProcurar & "' and idintegracaoresultado = " & pIdPk & " "
+            sSql = "Select * From jalnenex.tbintegracaoresultados Where " & Campo & "='" & EscaparValor(ValorAProcurar) & "' and idintegracaoresultado = " & pIdPk & " "
         Else
             sSql = "Select * From jalnenex.tbintegracaoresultados Where " & Campo & "=" & ValorAProcurar & "  and idintegracaoresultado = " & pIdPk & " "
         End If
-        sSql = Replace(sSql, "''", "'")
         Dim ds As DataSet
         Dim conx As New clsDados
         ds = conx.RetornarDataSet(sSql)
@@ -345,27 +346,27 @@ Public Class clnIntegracaoresultados
         sSql.Append("incremcolunaposnomenovoexame")
         sSql.Append(") ")
         sSql.Append(" VALUES (")
-        sSql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        sSql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         sSql.Append(", ")
         sSql.Append("" & mtipo & "")
         sSql.Append(", ")
-        sSql.Append("'" & Replace(mextensaoarquivo, "'", "") & "'")
+        sSql.Append("'" & Replace(Replace(mextensaoarquivo, "\", "\\"), "'", "") & "'")
         sSql.Append(", ")
-        sSql.Append("'" & Replace(mdelimitador, "'", "") & "'")
+        sSql.Append("'" & Replace(Replace(mdelimitador, "\", "\\"), "'", "") & "'")
         sSql.Append(", ")
-        sSql.Append("'" & Replace(mcampooriemidpedido, "'", "") & "'")
+        sSql.Append("'" & Replace(Replace(mcampooriemidpedido, "\", "\\"), "'", "") & "'")
         sSql.Append(", ")
         sSql.Append("" & mlinha & "")
         sSql.Append(", ")
         sSql.Append("" & mcoluna & "")
         sSql.Append(", ")
-        sSql.Append("'" & Replace(mcampodata, "'", "") & "'")
+        sSql.Append("'" & Replace(Replace(mcampodata, "\", "\\"), "'", "") & "'")
         sSql.Append(", ")
         sSql.Append("" & mlinhad & "")
         sSql.Append(", ")
         sSql.Append("" & mcolunad & "")
         sSql.Append(", ")
-        sSql.Append("'" & Replace(mcampohorario, "'", "") & "'")
+        sSql.Append("'" & Replace(Replace(mcampohorario, "\", "\\"), "'", "") & "'")
         sSql.Append(", ")
         sSql.Append("" & mlinhah & "")
         sSql.Append(", ")
@@ -390,19 +391,19 @@ Public Class clnIntegracaoresultados
         sSql.Append("Update jalnenex.tbintegracaoresultados ")
         sSql.Append("set ")
         sSql.Append("descricao=")
-        sSql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        sSql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         sSql.Append(", ")
         sSql.Append("tipo=")
         sSql.Append("" & mtipo & "")
         sSql.Append(", ")
         sSql.Append("extensaoarquivo=")
-        sSql.Append("'" & Replace(mextensaoarquivo, "'", "") & "'")
+        sSql.Append("'" & Replace(Replace(mextensaoarquivo, "\", "\\"), "'", "") & "'")
         sSql.Append(", ")
         sSql.Append("delimitador=")
-        sSql.Append("'" & Replace(mdelimitador, "'", "") & "'")
+        sSql.Append("'" & Replace(Replace(mdelimitador, "\", "\\"), "'", "") & "'")
         sSql.Append(", ")
         sSql.Append("campooriemidpedido=")
-        sSql.Append("'" & Replace(mcampooriemidpedido, "'", "") & "'")
+        sSql.Append("'" & Replace(Replace(mcampooriemidpedido, "\", "\\"), "'", "") & "'")
         sSql.Append(", ")
         sSql.Append("linha=")
         sSql.Append("" & mlinha & "")
@@ -411,7 +412,7 @@ Public Class clnIntegracaoresultados
         sSql.Append("" & mcoluna & "")
         sSql.Append(", ")
         sSql.Append("campodata=")
-        sSql.Append("'" & Replace(mcampodata, "'", "") & "'")
+        sSql.Append("'" & Replace(Replace(mcampodata, "\", "\\"), "'", "") & "'")
         sSql.Append(", ")
         sSql.Append("linhad=")
         sSql.Append("" & mlinhad & "")
@@ -420,7 +421,7 @@ Public Class clnIntegracaoresultados
         sSql.Append("" & mcolunad & "")
         sSql.Append(", ")
         sSql.Append("campohorario=")
-        sSql.Append("'" & Replace(mcampohorario, "'", "") & "'")
+        sSql.Append("'" & Replace(Replace(mcampohorario, "\", "\\"), "'", "") & "'")
         sSql.Append(", ")
         sSql.Append("linhah=")
         sSql.Append("" & mlinhah & "")

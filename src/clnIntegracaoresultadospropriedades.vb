@@ -129,6 +129,9 @@ Public Class clnIntegracaoresultadospropriedades
             mNumRegistros = value
         End Set
     End Property
+    Private Function TextoSql(ByVal Valor As Object) As String
+        Return Replace(Replace(CStr(Valor), "\", "\\"), "'", "''")
+    End Function
     Public Function BuscarCod() As Integer
         Dim Sql As String
         Dim db As New clsDados
@@ -146,11 +149,10 @@ Public Class clnIntegracaoresultadospropriedades
         Dim Tipo As Type
         Tipo = ValorAProcurar.GetType()
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & "'" & TextoSql(ValorAProcurar) & "'"
         Else
             Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Sql = Replace(Sql, "''", "'")
         Dim Resultado As DataSet
         Dim dbt As New clsDados
         Resultado = dbt.RetornarDataSet(Sql)
@@ -202,11 +204,10 @@ Public Class clnIntegracaoresultadospropriedades
         Dim Tipo As Type
         Tipo = ValorAProcurar.GetType()
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & "'" & ValorAProcurar & "'" & " and idintegracaoresultadopropriedade = " & pIdPk & " "
+            Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & "'" & TextoSql(ValorAProcurar) & "'" & " and idintegracaoresultadopropriedade = " & pIdPk & " "
         Else
             Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & ValorAProcurar & " " & " and idintegracaoresultadopropriedade = " & pIdPk & " "
         End If
-        Sql = Replace(Sql, "''", "'")
         Dim Resultado As DataSet
         Dim dbt As New clsDados
         Resultado = dbt.RetornarDataSet(Sql)
@@ -286,7 +287,7 @@ Public Class clnIntegracaoresultadospropriedades
         Sql.Append(", ")
         Sql.Append("" & midexamelaudopropriedade & "")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mnomeorigem, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mnomeorigem, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("" & morientacaoorigem & "")
         Sql.Append(", ")
@@ -299,7 +300,7 @@ Public Class clnIntegracaoresultadospropriedades
         Sql.Append(", ")
         Sql.Append("" & tmpfatormultiplicacao & "")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mcampoidentificacaoexame, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcampoidentificacaoexame, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("" & mincremcolunaposnome_resultado & "")
         Sql.Append(", ")
@@ -327,7 +328,7 @@ Public Class clnIntegracaoresultadospropriedades
         Sql.Append("" & midexamelaudopropriedade & "")
         Sql.Append(", ")
         Sql.Append("nomeorigem=")
-        Sql.Append("'" & Replace(mnomeorigem, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mnomeorigem, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("orientacaoorigem=")
         Sql.Append("" & morientacaoorigem & "")
@@ -345,7 +346,7 @@ Public Class clnIntegracaoresultadospropriedades
         Sql.Append("" & tmpfatormultiplicacao & "")
         Sql.Append(", ")
         Sql.Append("campoidentificacaoexame=")
-        Sql.Append("'" & Replace(mcampoidentificacaoexame, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcampoidentificacaoexame, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("incremcolunaposnome_resultado=")
         Sql.Append("" & mincremcolunaposnome_resultado & "")

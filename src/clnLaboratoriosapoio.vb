@@ -108,11 +108,10 @@ Public Class clnLaboratoriosapoio
         Dim ssql As String
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "='" & ValorAProcurar & "'"
+            ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        ssql = Replace(ssql, "''", "'")
         Dim ds As DataSet
         Dim objDados As New clsDados
         ds = objDados.RetornarDataSet(ssql)
@@ -133,11 +132,10 @@ Public Class clnLaboratoriosapoio
         Dim ssql As String
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "='" & ValorAProcurar & "' and idlaboratorioapoio = " & pIdPk & " "
+            ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idlaboratorioapoio = " & pIdPk & " "
         Else
             ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "=" & ValorAProcurar & "  and idlaboratorioapoio = " & pIdPk & " "
         End If
-        ssql = Replace(ssql, "''", "'")
         Dim ds As DataSet
         Dim objDados As New clsDados
         ds = objDados.RetornarDataSet(ssql)
@@ -172,15 +170,15 @@ Public Class clnLaboratoriosapoio
         sql.Append("idempresa")
         sql.Append(") ")
         sql.Append(" VALUES (")
-        sql.Append("'" & Replace(mnome, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(mnome, "\", "\\"), "'", "") & "'")
         sql.Append(", ")
-        sql.Append("'" & Replace(mcnpj, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(mcnpj, "\", "\\"), "'", "") & "'")
         sql.Append(", ")
-        sql.Append("'" & Replace(mtelefonesuporte, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(mtelefonesuporte, "\", "\\"), "'", "") & "'")
         sql.Append(", ")
-        sql.Append("'" & Replace(memailsuporte, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(memailsuporte, "\", "\\"), "'", "") & "'")
         sql.Append(", ")
-        sql.Append("'" & Replace(mcontatosuporte, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(mcontatosuporte, "\", "\\"), "'", "") & "'")
         sql.Append(", ")
         sql.Append("" & mtipointegracao & "")
         sql.Append(", ")
@@ -200,19 +198,19 @@ Public Class clnLaboratoriosapoio
         sql.Append("Update jalnenex.tblaboratoriosapoio ")
         sql.Append("set ")
         sql.Append("nome=")
-        sql.Append("'" & Replace(mnome, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(mnome, "\", "\\"), "'", "") & "'")
         sql.Append(", ")
         sql.Append("cnpj=")
-        sql.Append("'" & Replace(mcnpj, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(mcnpj, "\", "\\"), "'", "") & "'")
         sql.Append(", ")
         sql.Append("telefonesuporte=")
-        sql.Append("'" & Replace(mtelefonesuporte, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(mtelefonesuporte, "\", "\\"), "'", "") & "'")
         sql.Append(", ")
         sql.Append("emailsuporte=")
-        sql.Append("'" & Replace(memailsuporte, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(memailsuporte, "\", "\\"), "'", "") & "'")
         sql.Append(", ")
         sql.Append("contatosuporte=")
-        sql.Append("'" & Replace(mcontatosuporte, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(mcontatosuporte, "\", "\\"), "'", "") & "'")
         sql.Append(", ")
         sql.Append("tipointegracao=")
         sql.Append("" & mtipointegracao & "")

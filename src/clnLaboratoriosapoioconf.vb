@@ -68,11 +68,10 @@ Public Class clnLaboratoriosapoioconf
         Dim ssql As String
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            ssql = "Select * From jalnenex.tblaboratoriosapoioconf Where " & Campo & "='" & ValorAProcurar & "'"
+            ssql = "Select * From jalnenex.tblaboratoriosapoioconf Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             ssql = "Select * From jalnenex.tblaboratoriosapoioconf Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        ssql = Replace(ssql, "''", "'")
         Dim ds As DataSet
         Dim objDados As New clsDados
         ds = objDados.RetornarDataSet(ssql)
@@ -89,11 +88,10 @@ Public Class clnLaboratoriosapoioconf
         Dim ssql As String
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            ssql = "Select * From jalnenex.tblaboratoriosapoioconf Where " & Campo & "='" & ValorAProcurar & "' and idlaboratorioapoio = " & pIdPk & " "
+            ssql = "Select * From jalnenex.tblaboratoriosapoioconf Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idlaboratorioapoio = " & pIdPk & " "
         Else
             ssql = "Select * From jalnenex.tblaboratoriosapoioconf Where " & Campo & "=" & ValorAProcurar & "  and idlaboratorioapoio = " & pIdPk & " "
         End If
-        ssql = Replace(ssql, "''", "'")
         Dim ds As DataSet
         Dim objDados As New clsDados
         ds = objDados.RetornarDataSet(ssql)
@@ -118,9 +116,9 @@ Public Class clnLaboratoriosapoioconf
         sql.Append(" VALUES (")
         sql.Append("" & midlaboratorioapoio & "")
         sql.Append(", ")
-        sql.Append("'" & Replace(mchave, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(mchave, "\", "\\"), "'", "") & "'")
         sql.Append(", ")
-        sql.Append("'" & Replace(mvalor, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(mvalor, "\", "\\"), "'", "") & "'")
         sql.Append(");")
         Dim objDados As New clsDados
         objDados.ExecutarComando(sql.ToString)
@@ -139,10 +137,10 @@ Public Class clnLaboratoriosapoioconf
         sql.Append("" & midlaboratorioapoio & "")
         sql.Append(", ")
         sql.Append("chave=")
-        sql.Append("'" & Replace(mchave, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(mchave, "\", "\\"), "'", "") & "'")
         sql.Append(", ")
         sql.Append("valor=")
-        sql.Append("'" & Replace(mvalor, "'", "") & "'")
+        sql.Append("'" & Replace(Replace(mvalor, "\", "\\"), "'", "") & "'")
         sql.Append(" where idlaboratorioapoioconf=")
         sql.Append(midlaboratorioapoioconf & ";")
         Dim objDados As New clsDados

@@ -105,13 +105,12 @@ Public Class clnLogregistro
 
         'verifica se precisa de aspas
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            sSQl = "Select * From jalnenex.tblogregistro Where " & Campo & "='" & ValorAProcurar & "'"
+            sSQl = "Select * From jalnenex.tblogregistro Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sSQl = "Select * From jalnenex.tblogregistro Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
         'carrega os dados
-        sSQl = Replace(sSQl, "''", "'")
         ds = objDados.RetornarDataSet(sSQl)
 
         'se existirem linhas
@@ -164,13 +163,13 @@ Public Class clnLogregistro
         sSQl.Append(midlog & "")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mtabela, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mtabela, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
         sSQl.Append(midregistro & "")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mpropriedade, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mpropriedade, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
         sSQl.Append("'" & Replace(Mid(mvaloranterior, 1, 255), "'", "") & "'")
@@ -193,13 +192,13 @@ Public Class clnLogregistro
         sSQl.Append("idlog=" & midlog & "")
         sSQl.Append(", ")
 
-        sSQl.Append("tabela=" & "'" & Replace(mtabela, "'", "") & "'")
+        sSQl.Append("tabela=" & "'" & Replace(Replace(mtabela, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
         sSQl.Append("idregistro=" & midregistro & "")
         sSQl.Append(", ")
 
-        sSQl.Append("propriedade=" & "'" & Replace(mpropriedade, "'", "") & "'")
+        sSQl.Append("propriedade=" & "'" & Replace(Replace(mpropriedade, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
         sSQl.Append("valoranterior=" & "'" & Replace(Mid(mvaloranterior, 1, 255), "'", "") & "'")

@@ -125,13 +125,12 @@ Public Class clnMateriais
 
         'verifica se precisa de aspas
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            sSQl = "Select * From tbmateriais Where " & Campo & "='" & ValorAProcurar & "'"
+            sSQl = "Select * From tbmateriais Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sSQl = "Select * From tbmateriais Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
         'carrega os dados
-        sSQl = Replace(sSQl, "''", "'")
         ds = objDados.RetornarDataSet(sSQl)
 
         'se existirem linhas
@@ -176,13 +175,12 @@ Public Class clnMateriais
 
         'verifica se precisa de aspas
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            sSQl = "Select * From tbmateriais Where " & Campo & "='" & ValorAProcurar & "' and idmaterial = " & pIdPk & " "
+            sSQl = "Select * From tbmateriais Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idmaterial = " & pIdPk & " "
         Else
             sSQl = "Select * From tbmateriais Where " & Campo & "=" & ValorAProcurar & "  and idmaterial = " & pIdPk & " "
         End If
 
         'carrega os dados
-        sSQl = Replace(sSQl, "''", "'")
         ds = objDados.RetornarDataSet(sSQl)
 
         'se existirem linhas
@@ -242,25 +240,25 @@ Public Class clnMateriais
         sSQl.Append(") ")
         sSQl.Append(" VALUES (")
 
-        sSQl.Append("'" & Replace(mdescricao, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mcodigoalvaro, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mcodigoalvaro, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mdescricaoalvaro, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricaoalvaro, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mcodigodb, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mcodigodb, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mdescricaodb, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricaodb, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mcodigohpardini, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mcodigohpardini, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
-        sSQl.Append("'" & Replace(mdescricaohpardini, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricaohpardini, "\", "\\"), "'", "") & "'")
         sSQl.Append(", ")
 
         sSQl.Append(midempresa & "")
@@ -285,31 +283,31 @@ Public Class clnMateriais
         sSQl.Append("set ")
 
         sSQl.Append("descricao=")
-        sSQl.Append("'" & Replace(mdescricao, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("codigoalvaro=")
-        sSQl.Append("'" & Replace(mcodigoalvaro, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mcodigoalvaro, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("descricaoalvaro=")
-        sSQl.Append("'" & Replace(mdescricaoalvaro, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricaoalvaro, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("codigodb=")
-        sSQl.Append("'" & Replace(mcodigodb, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mcodigodb, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("descricaodb=")
-        sSQl.Append("'" & Replace(mdescricaodb, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricaodb, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("codigohpardini=")
-        sSQl.Append("'" & Replace(mcodigohpardini, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mcodigohpardini, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("descricaohpardini=")
-        sSQl.Append("'" & Replace(mdescricaohpardini, "'", "") & "'")
+        sSQl.Append("'" & Replace(Replace(mdescricaohpardini, "\", "\\"), "'", "") & "'")
 
         sSQl.Append(", ")
         sSQl.Append("idempresa=")

@@ -87,11 +87,10 @@ Public Class clnMateriaisespeciais
         Dim Ds As DataSet
         '
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Comando = "Select * From jalnenex.tbmateriaisespeciais Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            Comando = "Select * From jalnenex.tbmateriaisespeciais Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Comando = "Select * From jalnenex.tbmateriaisespeciais Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Comando = Replace(Comando, "''", "'") 'Replace oculta do usuario, só mantem em background
         '
         '
         Dim UsaDados As New clsDados
@@ -133,7 +132,7 @@ Public Class clnMateriaisespeciais
         Comando.Append("valoratual")
         Comando.Append(") ")
         Comando.Append(" VALUES (")
-        Comando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
         Comando.Append("" & midunidade & "")
         Comando.Append(", ")
@@ -156,7 +155,7 @@ Public Class clnMateriaisespeciais
         Comando.Append("Update jalnenex.tbmateriaisespeciais ")
         Comando.Append("set ")
         Comando.Append("descricao=")
-        Comando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
         Comando.Append("idunidade=")
         Comando.Append("" & midunidade & "")

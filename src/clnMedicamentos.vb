@@ -159,11 +159,10 @@ Public Class clnMedicamentos
         Dim Ds As DataSet
         '
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Comando = "Select * From jalnenex.tbmedicamentos Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            Comando = "Select * From jalnenex.tbmedicamentos Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Comando = "Select * From jalnenex.tbmedicamentos Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Comando = Replace(Comando, "''", "'") 'Replace oculta do usuario, só mantem em background
         '
         '
         Dim UsaDados As New clsDados
@@ -235,23 +234,23 @@ Public Class clnMedicamentos
         Comando.Append("interferencia")
         Comando.Append(") ")
         Comando.Append(" VALUES (")
-        Comando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
-        Comando.Append("'" & Replace(mlaboratorio, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mlaboratorio, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
-        Comando.Append("'" & Replace(mcodigotiss, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mcodigotiss, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
-        Comando.Append("'" & Replace(mapresentacao, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mapresentacao, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
         Comando.Append("" & mcodaxmed & "")
         Comando.Append(", ")
         Comando.Append("" & mcodauxlab & "")
         Comando.Append(", ")
-        Comando.Append("'" & Replace(mcodauxapr, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mcodauxapr, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
         Comando.Append("" & mtipo & "")
         Comando.Append(", ")
-        Comando.Append("'" & Replace(minterferencia, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(minterferencia, "\", "\\"), "'", "") & "'")
         Comando.Append(");")
         '
         Dim Usadados As New clsDados
@@ -267,16 +266,16 @@ Public Class clnMedicamentos
         Comando.Append("Update jalnenex.tbmedicamentos ")
         Comando.Append("set ")
         Comando.Append("descricao=")
-        Comando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
         Comando.Append("laboratorio=")
-        Comando.Append("'" & Replace(mlaboratorio, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mlaboratorio, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
         Comando.Append("codigotiss=")
-        Comando.Append("'" & Replace(mcodigotiss, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mcodigotiss, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
         Comando.Append("apresentacao=")
-        Comando.Append("'" & Replace(mapresentacao, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mapresentacao, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
         Comando.Append("codaxmed=")
         Comando.Append("" & mcodaxmed & "")
@@ -285,13 +284,13 @@ Public Class clnMedicamentos
         Comando.Append("" & mcodauxlab & "")
         Comando.Append(", ")
         Comando.Append("codauxapr=")
-        Comando.Append("'" & Replace(mcodauxapr, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mcodauxapr, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
         Comando.Append("tipo=")
         Comando.Append("" & mtipo & "")
         Comando.Append(", ")
         Comando.Append("interferencia=")
-        Comando.Append("'" & Replace(minterferencia, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(minterferencia, "\", "\\"), "'", "") & "'")
         Comando.Append(" where idmedicamento=")
         Comando.Append(midmedicamento & ";")
 

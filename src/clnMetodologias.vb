@@ -76,11 +76,10 @@ Public Class clnMetodologias
         Dim Ds As DataSet
         '
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Comando = "Select * From jalnenex.tbmetodologias Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            Comando = "Select * From jalnenex.tbmetodologias Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Comando = "Select * From jalnenex.tbmetodologias Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Comando = Replace(Comando, "''", "'") 'Replace oculta do usuario, só mantem em background
         '
         '
         Dim UsaDados As New clsDados
@@ -117,9 +116,9 @@ Public Class clnMetodologias
         Comando.Append("equipamento")
         Comando.Append(") ")
         Comando.Append(" VALUES (")
-        Comando.Append("'" & Replace(mdescricao.Trim(), "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mdescricao.Trim(), "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
-        Comando.Append("'" & Replace(mequipamento.Trim(), "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mequipamento.Trim(), "\", "\\"), "'", "") & "'")
 
         Comando.Append(");")
         '
@@ -136,10 +135,10 @@ Public Class clnMetodologias
         Comando.Append("Update jalnenex.tbmetodologias ")
         Comando.Append("set ")
         Comando.Append("descricao=")
-        Comando.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Comando.Append(", ")
         Comando.Append("equipamento=")
-        Comando.Append("'" & Replace(mequipamento, "'", "") & "'")
+        Comando.Append("'" & Replace(Replace(mequipamento, "\", "\\"), "'", "") & "'")
         Comando.Append(" where idmetodologia=")
         Comando.Append(midmetodologia & ";")
 

@@ -414,13 +414,12 @@ Public Class clnPedidosWeb
         Dim tipo As Type = ValorAProcurar.GetType()
 
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            SQL = "Select * From " & vNomeEsquemaWeb & ".tbpedidos Where " & Campo & "='" & ValorAProcurar & "'"
+            SQL = "Select * From " & vNomeEsquemaWeb & ".tbpedidos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             SQL = "Select * From " & vNomeEsquemaWeb & ".tbpedidos Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
 
-        SQL = Replace(SQL, "''", "'")
         Dim ds As DataSet
         Dim clsD As New clsDados
         ds = clsD.RetornarDataSet(SQL)
@@ -634,21 +633,21 @@ Public Class clnPedidosWeb
         If mhorario = "" Then
             StrSQL.Append("null")
         Else
-            StrSQL.Append("'" & Replace(mhorario, "'", "") & "'")
+            StrSQL.Append("'" & Replace(Replace(mhorario, "\", "\\"), "'", "") & "'")
         End If
         StrSQL.Append(", ")
-        StrSQL.Append("'" & Replace(mnumeroguiaautorizacao, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mnumeroguiaautorizacao, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("" & mpacienteinternado & "")
         StrSQL.Append(", ")
-        StrSQL.Append("'" & Replace(mnumeroguiaprincipal, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mnumeroguiaprincipal, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("" & FormatoDataSql(mdataautorizacao) & "")
         StrSQL.Append(", ")
         If mhoraautorizacao = "" Then
             StrSQL.Append("null")
         Else
-            StrSQL.Append("'" & Replace(mhoraautorizacao, "'", "") & "'")
+            StrSQL.Append("'" & Replace(Replace(mhoraautorizacao, "\", "\\"), "'", "") & "'")
         End If
         StrSQL.Append(", ")
         StrSQL.Append("" & FormatoDataSql(mprevistaentrega) & "")
@@ -656,10 +655,10 @@ Public Class clnPedidosWeb
         If mhorarioentrega = "" Then
             StrSQL.Append("null")
         Else
-            StrSQL.Append("'" & Replace(mhorarioentrega, "'", "") & "'")
+            StrSQL.Append("'" & Replace(Replace(mhorarioentrega, "\", "\\"), "'", "") & "'")
         End If
         StrSQL.Append(", ")
-        StrSQL.Append("'" & Replace(msenhautorizacao, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(msenhautorizacao, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("" & FormatoDataSql(mvalidadesenha) & "")
         StrSQL.Append(", ")
@@ -669,9 +668,9 @@ Public Class clnPedidosWeb
         StrSQL.Append(", ")
         StrSQL.Append("" & midconvenioplano & "")
         StrSQL.Append(", ")
-        StrSQL.Append("'" & Replace(mcaratersolicitacao, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mcaratersolicitacao, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
-        StrSQL.Append("'" & Replace(mcid10, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mcid10, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("" & mtipoatendimento & "")
         StrSQL.Append(", ")
@@ -679,15 +678,15 @@ Public Class clnPedidosWeb
         StrSQL.Append(", ")
         StrSQL.Append("" & mtipodesaida & "")
         StrSQL.Append(", ")
-        StrSQL.Append("'" & Replace(mtipodedoenca, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mtipodedoenca, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("" & mtempodedoenca & "")
         StrSQL.Append(", ")
-        StrSQL.Append("'" & Replace(mundtempodoenca, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mundtempodoenca, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
-        StrSQL.Append("'" & Replace(mindicacaoclinica, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mindicacaoclinica, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
-        StrSQL.Append("'" & Replace(midadestr, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(midadestr, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("" & midpedido_p & "")
         StrSQL.Append(");")
@@ -786,17 +785,17 @@ Public Class clnPedidosWeb
         If mhorario = "" Then
             StrSQL.Append("null")
         Else
-            StrSQL.Append("'" & Replace(mhorario, "'", "") & "'")
+            StrSQL.Append("'" & Replace(Replace(mhorario, "\", "\\"), "'", "") & "'")
         End If
         StrSQL.Append(", ")
         StrSQL.Append("numeroguiaautorizacao=")
-        StrSQL.Append("'" & Replace(mnumeroguiaautorizacao, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mnumeroguiaautorizacao, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("pacienteinternado=")
         StrSQL.Append("" & mpacienteinternado & "")
         StrSQL.Append(", ")
         StrSQL.Append("numeroguiaprincipal=")
-        StrSQL.Append("'" & Replace(mnumeroguiaprincipal, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mnumeroguiaprincipal, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("dataautorizacao=")
         StrSQL.Append(FormatoDataSql(mdataautorizacao))
@@ -805,7 +804,7 @@ Public Class clnPedidosWeb
         If mhoraautorizacao = "" Then
             StrSQL.Append("null")
         Else
-            StrSQL.Append("'" & Replace(mhoraautorizacao, "'", "") & "'")
+            StrSQL.Append("'" & Replace(Replace(mhoraautorizacao, "\", "\\"), "'", "") & "'")
         End If
         StrSQL.Append(", ")
         StrSQL.Append("previstaentrega=")
@@ -815,11 +814,11 @@ Public Class clnPedidosWeb
         If mhorarioentrega = "" Then
             StrSQL.Append("null")
         Else
-            StrSQL.Append("'" & Replace(mhorarioentrega, "'", "") & "'")
+            StrSQL.Append("'" & Replace(Replace(mhorarioentrega, "\", "\\"), "'", "") & "'")
         End If
         StrSQL.Append(", ")
         StrSQL.Append("senhautorizacao=")
-        StrSQL.Append("'" & Replace(msenhautorizacao, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(msenhautorizacao, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("validadesenha=")
         StrSQL.Append(FormatoDataSql(mvalidadesenha))
@@ -834,10 +833,10 @@ Public Class clnPedidosWeb
         StrSQL.Append("" & midconvenioplano & "")
         StrSQL.Append(", ")
         StrSQL.Append("caratersolicitacao=")
-        StrSQL.Append("'" & Replace(mcaratersolicitacao, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mcaratersolicitacao, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("cid10=")
-        StrSQL.Append("'" & Replace(mcid10, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mcid10, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("tipoatendimento=")
         StrSQL.Append("" & mtipoatendimento & "")
@@ -849,19 +848,19 @@ Public Class clnPedidosWeb
         StrSQL.Append("" & mtipodesaida & "")
         StrSQL.Append(", ")
         StrSQL.Append("tipodedoenca=")
-        StrSQL.Append("'" & Replace(mtipodedoenca, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mtipodedoenca, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("tempodedoenca=")
         StrSQL.Append("" & mtempodedoenca & "")
         StrSQL.Append(", ")
         StrSQL.Append("undtempodoenca=")
-        StrSQL.Append("'" & Replace(mundtempodoenca, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mundtempodoenca, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("indicacaoclinica=")
-        StrSQL.Append("'" & Replace(mindicacaoclinica, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(mindicacaoclinica, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("idadestr=")
-        StrSQL.Append("'" & Replace(midadestr, "'", "") & "'")
+        StrSQL.Append("'" & Replace(Replace(midadestr, "\", "\\"), "'", "") & "'")
         StrSQL.Append(", ")
         StrSQL.Append("idpedido_p=")
         StrSQL.Append("" & midpedido_p & "")

@@ -252,7 +252,7 @@ Public Class clnPedidosexames
 
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            vStringSql = "Select * From jalnenex.tbpedidosexames Where " & Campo & "=" & "'" & ValorAProcurar & "'"
+            vStringSql = "Select * From jalnenex.tbpedidosexames Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             vStringSql = "Select * From jalnenex.tbpedidosexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -432,7 +432,7 @@ Public Class clnPedidosexames
         vStringSql.Append(", ")
         vStringSql.Append(midusuarioinfocoleta)
         vStringSql.Append(", ")
-        vStringSql.Append("'" & Replace(msenhaautorizacaoconvenio, "'", "") & "'")
+        vStringSql.Append("'" & Replace(Replace(msenhaautorizacaoconvenio, "\", "\\"), "'", "") & "'")
         vStringSql.Append(", ")
         vStringSql.Append(menviaremail)
         vStringSql.Append(", ")
@@ -520,7 +520,7 @@ Public Class clnPedidosexames
         vStringSql.Append(midusuarioinfocoleta)
         vStringSql.Append(", ")
         vStringSql.Append("senhaautorizacaoconvenio=")
-        vStringSql.Append("'" & Replace(msenhaautorizacaoconvenio, "'", "") & "'")
+        vStringSql.Append("'" & Replace(Replace(msenhaautorizacaoconvenio, "\", "\\"), "'", "") & "'")
         vStringSql.Append(", ")
         vStringSql.Append("enviaremail=")
         vStringSql.Append(menviaremail)
@@ -595,7 +595,7 @@ Public Class clnPedidosexames
         vStringSql.Append("Update jalnenex.tbpedidosexames ")
         vStringSql.Append("set ")
         vStringSql.Append("senhaautorizacaoconvenio=")
-        vStringSql.Append("'" & Replace(msenhaautorizacaoconvenio, "'", "") & "'")
+        vStringSql.Append("'" & Replace(Replace(msenhaautorizacaoconvenio, "\", "\\"), "'", "") & "'")
         If Year(mdataautorizacao) > 1900 Then
             vStringSql.Append(", ")
             vStringSql.Append("dataautorizacao=")

@@ -274,12 +274,11 @@ Public Class clnPedidosexameslaudosWeb
         Dim strSelect As String
         Dim Tipo As System.Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            strSelect = "Select * From " + vNomeEsquemaWeb + ".tbpedidosexameslaudos Where " + Campo + "='" & ValorAProcurar & "'"
+            strSelect = "Select * From " + vNomeEsquemaWeb + ".tbpedidosexameslaudos Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             strSelect = "Select * From " + vNomeEsquemaWeb + ".tbpedidosexameslaudos Where " + Campo + "=" & ValorAProcurar & ""
         End If
 
-        strSelect = Replace(strSelect, "''", "'")
         Dim objDados As New clsDados
 
         DsConsulta = objDados.RetornarDataSet(strSelect)
@@ -378,12 +377,12 @@ Public Class clnPedidosexameslaudosWeb
 
         Dim Tipo As System.Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            ValorAProcurar = "'" & ValorAProcurar & "'"
+            ValorAProcurar = "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         End If
 
         Tipo = ValorAProcurar2.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            ValorAProcurar2 = "'" & ValorAProcurar2 & "'"
+            ValorAProcurar2 = "'" & Replace(CStr(ValorAProcurar2), "'", "''") & "'"
         End If
 
         strSelect = "Select * From " + vNomeEsquemaWeb + ".tbpedidosexameslaudos " & _
@@ -564,15 +563,15 @@ Public Class clnPedidosexameslaudosWeb
         strInsert.Append(", ")
         strInsert.Append("" & FormatoDataSql(mdataentrega) & "")
         strInsert.Append(", ")
-        strInsert.Append("'" & Replace(mhorarioentrega, "'", "") & "'")
+        strInsert.Append("'" & Replace(Replace(mhorarioentrega, "\", "\\"), "'", "") & "'")
         strInsert.Append(", ")
-        strInsert.Append("'" & Replace(mentreguepara, "'", "") & "'")
+        strInsert.Append("'" & Replace(Replace(mentreguepara, "\", "\\"), "'", "") & "'")
         strInsert.Append(", ")
         strInsert.Append("" & mtipodoc & "")
         strInsert.Append(", ")
         strInsert.Append("" & midcaixamovimento & "")
         strInsert.Append(", ")
-        strInsert.Append("'" & Replace(mnumdoc, "'", "") & "'")
+        strInsert.Append("'" & Replace(Replace(mnumdoc, "\", "\\"), "'", "") & "'")
         strInsert.Append(", ")
         strInsert.Append("" & mpagonaretirada & "")
         strInsert.Append(", ")
@@ -582,9 +581,9 @@ Public Class clnPedidosexameslaudosWeb
         cValorPago = FormatoDecimalSql(cValorPago)
         strInsert.Append("" & cValorPago & "")
         strInsert.Append(", ")
-        strInsert.Append("'" & Replace(mhorarioliberacao, "'", "") & "'")
+        strInsert.Append("'" & Replace(Replace(mhorarioliberacao, "\", "\\"), "'", "") & "'")
         strInsert.Append(", ")
-        strInsert.Append("'" & Replace(marquivopdf, "'", "") & "'")
+        strInsert.Append("'" & Replace(Replace(marquivopdf, "\", "\\"), "'", "") & "'")
         strInsert.Append(", ")
         strInsert.Append("" & midpedidoexamelaudopdf)
         strInsert.Append(");")
@@ -644,16 +643,16 @@ Public Class clnPedidosexameslaudosWeb
         StrEdit.Append("dataentrega=") : StrEdit.Append(FormatoDataSql(mdataentrega)) : StrEdit.Append(", ")
 
         StrEdit.Append("horarioentrega=")
-        StrEdit.Append("'" & Replace(mhorarioentrega, "'", "") & "'")
+        StrEdit.Append("'" & Replace(Replace(mhorarioentrega, "\", "\\"), "'", "") & "'")
         StrEdit.Append(", ")
         StrEdit.Append("entreguepara=")
-        StrEdit.Append("'" & Replace(mentreguepara, "'", "") & "'")
+        StrEdit.Append("'" & Replace(Replace(mentreguepara, "\", "\\"), "'", "") & "'")
         StrEdit.Append(", ")
         StrEdit.Append("tipodoc=")
         StrEdit.Append("" & mtipodoc & "")
         StrEdit.Append(", ")
         StrEdit.Append("numdoc=")
-        StrEdit.Append("'" & Replace(mnumdoc, "'", "") & "'")
+        StrEdit.Append("'" & Replace(Replace(mnumdoc, "\", "\\"), "'", "") & "'")
         StrEdit.Append(", ")
         StrEdit.Append("pagonaretirada=")
         StrEdit.Append("" & mpagonaretirada & "")
@@ -667,10 +666,10 @@ Public Class clnPedidosexameslaudosWeb
         StrEdit.Append("" & cValorPago & "")
         StrEdit.Append(", ")
         StrEdit.Append("horarioliberacao=")
-        StrEdit.Append("'" & Replace(mhorarioliberacao, "'", "") & "'")
+        StrEdit.Append("'" & Replace(Replace(mhorarioliberacao, "\", "\\"), "'", "") & "'")
         StrEdit.Append(", ")
         StrEdit.Append("arquivopdf=")
-        StrEdit.Append("'" & Replace(marquivopdf, "'", "") & "'")
+        StrEdit.Append("'" & Replace(Replace(marquivopdf, "\", "\\"), "'", "") & "'")
         StrEdit.Append(", ")
         StrEdit.Append("idpedidoexamelaudopdf=")
         StrEdit.Append("" & midpedidoexamelaudopdf & "")

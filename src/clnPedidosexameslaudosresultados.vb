@@ -137,11 +137,10 @@ Public Class clnPedidosexameslaudosresultados
         Dim xTipo As Type
         xTipo = ValorAProcurar.GetType
         If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
-            xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & ValorAProcurar & "'"
+            xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        xSQL = Replace(xSQL, "''", "'")
         Dim objAcessoDados As New clsDados
         Dim ds As DataSet
         ds = objAcessoDados.RetornarDataSet(xSQL)
@@ -197,19 +196,18 @@ Public Class clnPedidosexameslaudosresultados
         If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
             xTipo = ValorAProcurar2.GetType
             If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
-                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & ValorAProcurar & "' and " & Campo2 & "='" & ValorAProcurar2 & "'"
+                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and " & Campo2 & "='" & Replace(CStr(ValorAProcurar2), "'", "''") & "'"
             Else
-                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & ValorAProcurar & "' and " & Campo2 & "=" & ValorAProcurar2 & ""
+                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and " & Campo2 & "=" & ValorAProcurar2 & ""
             End If
         Else
             xTipo = ValorAProcurar2.GetType
             If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
-                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=" & ValorAProcurar & " and " & Campo2 & "='" & ValorAProcurar2 & "'"
+                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=" & ValorAProcurar & " and " & Campo2 & "='" & Replace(CStr(ValorAProcurar2), "'", "''") & "'"
             Else
                 xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=" & ValorAProcurar & " and " & Campo2 & "=" & ValorAProcurar2 & ""
             End If
         End If
-        xSQL = Replace(xSQL, "''", "'")
         Dim objAcessoDados As New clsDados
         Dim ds As DataSet
         ds = objAcessoDados.RetornarDataSet(xSQL)
@@ -296,16 +294,16 @@ Public Class clnPedidosexameslaudosresultados
         xSQL.Append("" & xValorAuxiliar & "")
         xSQL.Append(", ")
         'resultadotextopequeno
-        xSQL.Append("'" & Replace(mresultadotextopequeno, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mresultadotextopequeno, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         'resultadotextogrande
-        xSQL.Append("'" & Replace(mresultadotextogrande, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mresultadotextogrande, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         'resultadotextograndertf
         xSQL.Append("'" & Replace(Replace(Replace(mresultadotextograndertf, "\", "£"), "'", "¥"), "'", "") & "'")
         xSQL.Append(", ")
         'textovalidacao
-        xSQL.Append("'" & Replace(mtextovalidacao, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mtextovalidacao, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         'resultadodata
         xSQL.Append("" & "" & FormatoDataSql(mresultadodata) & "")
@@ -342,11 +340,11 @@ Public Class clnPedidosexameslaudosresultados
         xSQL.Append(", ")
         'resultadotextopequeno
         xSQL.Append("resultadotextopequeno=")
-        xSQL.Append("'" & Replace(mresultadotextopequeno, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mresultadotextopequeno, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         'resultadotextogrande
         xSQL.Append("resultadotextogrande=")
-        xSQL.Append("'" & Replace(mresultadotextogrande, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mresultadotextogrande, "\", "\\"), "'", "") & "'")
         xSQL.Append(", ")
         'resultadotextograndertf
         xSQL.Append("resultadotextograndertf=")
@@ -374,7 +372,7 @@ Public Class clnPedidosexameslaudosresultados
         xSQL.Append("Update jalnenex.tbpedidosexameslaudosresultados ")
         xSQL.Append("set ")
         xSQL.Append("textovalidacao=")
-        xSQL.Append("'" & Replace(mtextovalidacao, "'", "") & "'")
+        xSQL.Append("'" & Replace(Replace(mtextovalidacao, "\", "\\"), "'", "") & "'")
         xSQL.Append(" where idpedidoexamelaudoresultado=")
         xSQL.Append(pidpedidoexamelaudoresultado & ";")
 

@@ -143,11 +143,10 @@ Public Class clnPedidoswebexamesLM
         Dim Tipo As Type = ValorAProcurar.GetType
         Dim Comando As String
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "='" & ValorAProcurar & "'"
+            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        Comando = Replace(Comando, "''", "'")
         Dim dt As DataSet
         Dim Dados As New clsDados
         dt = Dados.RetornarDataSet(Comando)
@@ -172,11 +171,10 @@ Public Class clnPedidoswebexamesLM
         Dim Tipo As Type = ValorAProcurar.GetType
         Dim Comando As String
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "='" & ValorAProcurar & "' and idpedidowebexame = " & pIdPk & " "
+            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpedidowebexame = " & pIdPk & " "
         Else
             Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "=" & ValorAProcurar & "  and idpedidowebexame = " & pIdPk & " "
         End If
-        Comando = Replace(Comando, "''", "'")
         Dim dt As DataSet
         Dim Dados As New clsDados
         dt = Dados.RetornarDataSet(Comando)
@@ -233,11 +231,11 @@ Public Class clnPedidoswebexamesLM
         SQL.Append(", ")
         SQL.Append("" & FormatoDataSql(mdatacoleta) & "")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mhorariocoleta, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mhorariocoleta, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mresponsavelcoleta, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mresponsavelcoleta, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
-        SQL.Append("'" & Replace(mareacoleta, "'", "") & "'")
+        SQL.Append("'" & Replace(Replace(mareacoleta, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("" & mmaterialpendente & "")
         SQL.Append(", ")
@@ -270,15 +268,15 @@ Public Class clnPedidoswebexamesLM
         SQL.Append(", ")
         SQL.Append("datacoleta=" & FormatoDataSql(mdatacoleta) & "")
         SQL.Append(", ")
-        SQL.Append("horariocoleta=" & "'" & Replace(mhorariocoleta, "'", "") & "'")
+        SQL.Append("horariocoleta=" & "'" & Replace(Replace(mhorariocoleta, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
-        SQL.Append("responsavelcoleta=" & "'" & Replace(mresponsavelcoleta, "'", "") & "'")
+        SQL.Append("responsavelcoleta=" & "'" & Replace(Replace(mresponsavelcoleta, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
-        SQL.Append("areacoleta=" & "'" & Replace(mareacoleta, "'", "") & "'")
+        SQL.Append("areacoleta=" & "'" & Replace(Replace(mareacoleta, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
-        SQL.Append("materialpendente=" & "'" & Replace(mmaterialpendente, "'", "") & "'")
+        SQL.Append("materialpendente=" & "'" & Replace(Replace(mmaterialpendente, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
-        SQL.Append("priorizar=" & "'" & Replace(mpriorizar, "'", "") & "'")
+        SQL.Append("priorizar=" & "'" & Replace(Replace(mpriorizar, "\", "\\"), "'", "") & "'")
         SQL.Append(", ")
         SQL.Append("idempresa=" & midempresa & "")
         SQL.Append(", ")

@@ -98,11 +98,10 @@ Public Class clnPedidoswebexameslogLM
         Dim aTipo As System.Type = ValorAProcurar.GetType
 
         If aTipo.ToString = "System.String" Or aTipo.ToString = "System.Char" Then
-            SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "='" & ValorAProcurar & "'"
+            SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        SQL = Replace(SQL, "''", "'")
 
         Dim dts As DataSet
         Dim aDados As New clsDados
@@ -146,11 +145,10 @@ Public Class clnPedidoswebexameslogLM
         Dim aTipo As System.Type = ValorAProcurar.GetType
 
         If aTipo.ToString = "System.String" Or aTipo.ToString = "System.Char" Then
-            SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "='" & ValorAProcurar & "' and idpedidoswebexameslog = " & pIdPk & " "
+            SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpedidoswebexameslog = " & pIdPk & " "
         Else
             SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "=" & ValorAProcurar & "  and idpedidoswebexameslog = " & pIdPk & " "
         End If
-        SQL = Replace(SQL, "''", "'")
 
         Dim dts As DataSet
         Dim aDados As New clsDados
@@ -205,7 +203,7 @@ Public Class clnPedidoswebexameslogLM
         Sql.Append(", ")
         Sql.Append(mrecusado & "")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mlog, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mlog, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
 
         Dim aDados As New clsDados
@@ -239,11 +237,11 @@ Public Class clnPedidoswebexameslogLM
         Sql.Append(", ")
         'recusado=
         Sql.Append("recusado=")
-        Sql.Append("'" & Replace(mrecusado, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mrecusado, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         'log=
         Sql.Append("log=")
-        Sql.Append("'" & Replace(mlog, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mlog, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idpedidoswebexameslog=")
         Sql.Append(midpedidoswebexameslog & ";")
 

@@ -64,12 +64,11 @@ Public Class clnPostosdecoleta
         Dim tipoCampo As Type
         tipoCampo = ValorAProcurar.GetType
         If tipoCampo.ToString = "System.String" Or tipoCampo.ToString = "System.Char" Then
-            strSQL = "Select * From jalnenex.tbpostosdecoleta Where " + Campo + "='" & ValorAProcurar & "'"
+            strSQL = "Select * From jalnenex.tbpostosdecoleta Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             strSQL = "Select * From jalnenex.tbpostosdecoleta Where " + Campo + "=" & ValorAProcurar & ""
         End If
 
-        strSQL = Replace(strSQL, "''", "'")
         ds = dbDados.RetornarDataSet(strSQL)
         NumRegistros = ds.Tables(0).Rows.Count()
 
@@ -97,7 +96,7 @@ Public Class clnPostosdecoleta
         strSql.Append("ativo")
         strSql.Append(") ")
         strSql.Append(" VALUES (")
-        strSql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        strSql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         strSql.Append(", ")
         strSql.Append("" & mativo & "")
 
@@ -114,7 +113,7 @@ Public Class clnPostosdecoleta
         strSQL.Append("Update jalnenex.tbpostosdecoleta ")
         strSQL.Append("set ")
         strSQL.Append("descricao=")
-        strSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("ativo=")
         strSQL.Append("" & mativo & "")

@@ -62,11 +62,10 @@ Public Class clnPostosdecoletaweb
         Dim Dados As System.Type
         Dados = ValorAProcurar.GetType
         If Dados.ToString = "System.String" Or Dados.ToString = "System.Char" Then
-            StrSQL = "Select * From " & vNomeEsquemaWeb & ".tbpostosdecoleta Where " & Campo & "='" & ValorAProcurar & "'"
+            StrSQL = "Select * From " & vNomeEsquemaWeb & ".tbpostosdecoleta Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             StrSQL = "Select * From " & vNomeEsquemaWeb & ".tbpostosdecoleta Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        StrSQL = Replace(StrSQL, "''", "'")
 
         Dim ds As DataSet
         Dim objDados As clsDados
@@ -100,7 +99,7 @@ Public Class clnPostosdecoletaweb
         strSQL.Append(" VALUES (")
         strSQL.Append(Me.midpostodecoleta & "")
         strSQL.Append(", ")
-        strSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append(Me.mativo & "")
         strSQL.Append(");")
@@ -115,7 +114,7 @@ Public Class clnPostosdecoletaweb
         strSQL.Append("Update " & vNomeEsquemaWeb & ".tbpostosdecoleta ")
         strSQL.Append("set ")
         strSQL.Append("descricao=")
-        strSQL.Append("'" & Replace(mdescricao, "'", "") & "'")
+        strSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         strSQL.Append(", ")
         strSQL.Append("ativo=")
         strSQL.Append(Me.mativo & "")

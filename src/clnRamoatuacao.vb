@@ -49,11 +49,10 @@ Public Class clnRamoatuacao
       Dim SQL As String
       Dim tipo As Type = ValorAProcurar.GetType()
       If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-         SQL = "Select * From jalnenex.tbramoatuacao Where " & Campo & "='" & ValorAProcurar & "'"
+         SQL = "Select * From jalnenex.tbramoatuacao Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
       Else
          SQL = "Select * From jalnenex.tbramoatuacao Where " & Campo & "=" & ValorAProcurar & ""
       End If
-      SQL = Replace(SQL, "''", "'")
       Dim DTS As DataSet
       Dim objBanco As New clsDados()
       DTS = objBanco.RetornarDataSet(SQL)
@@ -75,7 +74,7 @@ Public Class clnRamoatuacao
       SQL.Append("descricao")
       SQL.Append(") ")
       SQL.Append(" VALUES (")
-      SQL.Append(("'" & Replace(mdescricao, "'", "") & "'"))
+      SQL.Append(("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'"))
       SQL.Append(");")
       Dim objBanco As New clsDados
       objBanco.ExecutarComando(SQL.ToString)
@@ -86,7 +85,7 @@ Public Class clnRamoatuacao
       SQL.Append("Update jalnenex.tbramoatuacao ")
       SQL.Append("set ")
       SQL.Append("descricao=")
-      SQL.Append(("'" & Replace(mdescricao, "'", "") & "'"))
+      SQL.Append(("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'"))
       SQL.Append(" where idramoatuacao=")
       SQL.Append((midramoatuacao & ";"))
       Dim objBanco As New clsDados

@@ -71,11 +71,10 @@ Public Class clnSecoes
         Dim strTipo As Type
         strTipo = ValorAProcurar.GetType
         If strTipo.ToString = "System.String" Or strTipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbsecoes Where " & Campo & "='" & ValorAProcurar & "'"
+            sql = "Select * From jalnenex.tbsecoes Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sql = "Select * From jalnenex.tbsecoes Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        sql = Replace(sql, "''", "'")
 
         Dim Ds As DataSet
 
@@ -106,9 +105,9 @@ Public Class clnSecoes
         Sql.Append("codamb")
         Sql.Append(") ")
         Sql.Append(" VALUES (")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mcodamb, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcodamb, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
 
 
@@ -124,10 +123,10 @@ Public Class clnSecoes
         Sql.Append("set ")
 
         Sql.Append("descricao=")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("codamb=")
-        Sql.Append("'" & Replace(mcodamb, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcodamb, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idsecao=")
         Sql.Append(midsecao & ";")
 

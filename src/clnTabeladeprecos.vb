@@ -70,11 +70,10 @@ Public Class clnTabeladeprecos
         Dim strTipo As Type
         strTipo = ValorAProcurar.GetType
         If strTipo.ToString = "System.String" Or strTipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbtabeladeprecos Where " & Campo & "='" & ValorAProcurar & "'"
+            sql = "Select * From jalnenex.tbtabeladeprecos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sql = "Select * From jalnenex.tbtabeladeprecos Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        sql = Replace(sql, "''", "'")
 
         Dim Ds As DataSet
 
@@ -105,9 +104,9 @@ Public Class clnTabeladeprecos
         Sql.Append("codigotiss")
         Sql.Append(") ")
         Sql.Append(" VALUES (")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mcodigotiss, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcodigotiss, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
 
 
@@ -123,10 +122,10 @@ Public Class clnTabeladeprecos
         Sql.Append("set ")
 
         Sql.Append("descricao=")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("codigotiss=")
-        Sql.Append("'" & Replace(mcodigotiss, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcodigotiss, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idtabeladeprecos=")
         Sql.Append(midtabeladeprecos & ";")
 

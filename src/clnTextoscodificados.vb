@@ -81,11 +81,10 @@ Public Class clnTextoscodificados
         Dim strTipo As Type
         strTipo = ValorAProcurar.GetType
         If strTipo.ToString = "System.String" Or strTipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbtextoscodificados Where " & Campo & "='" & ValorAProcurar & "'"
+            sql = "Select * From jalnenex.tbtextoscodificados Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sql = "Select * From jalnenex.tbtextoscodificados Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        sql = Replace(sql, "''", "'")
 
         Dim Ds As DataSet
 
@@ -119,9 +118,9 @@ Public Class clnTextoscodificados
         Sql.Append("cultura")
         Sql.Append(") ")
         Sql.Append(" VALUES (")
-        Sql.Append("'" & Replace(mtexto, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mtexto, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(matalho, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(matalho, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append(mcultura & "")
         Sql.Append(");")
@@ -139,10 +138,10 @@ Public Class clnTextoscodificados
         Sql.Append("set ")
 
         Sql.Append("texto=")
-        Sql.Append("'" & Replace(mtexto, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mtexto, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("atalho=")
-        Sql.Append("'" & Replace(matalho, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(matalho, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("cultura=")
         Sql.Append(mcultura & "")

@@ -71,11 +71,10 @@ Public Class clnTipologradouro
         Dim strTipo As Type
         strTipo = ValorAProcurar.GetType
         If strTipo.ToString = "System.String" Or strTipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbtipologradouro Where " & Campo & "='" & ValorAProcurar & "'"
+            sql = "Select * From jalnenex.tbtipologradouro Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             sql = "Select * From jalnenex.tbtipologradouro Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        sql = Replace(sql, "''", "'")
 
         Dim Ds As DataSet
 
@@ -106,9 +105,9 @@ Public Class clnTipologradouro
         Sql.Append("descricao")
         Sql.Append(") ")
         Sql.Append(" VALUES (")
-        Sql.Append("'" & Replace(mcodigotiss, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcodigotiss, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(");")
 
 
@@ -124,10 +123,10 @@ Public Class clnTipologradouro
         Sql.Append("set ")
 
         Sql.Append("codigotiss=")
-        Sql.Append("'" & Replace(mcodigotiss, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mcodigotiss, "\", "\\"), "'", "") & "'")
         Sql.Append(", ")
         Sql.Append("descricao=")
-        Sql.Append("'" & Replace(mdescricao, "'", "") & "'")
+        Sql.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         Sql.Append(" where idtipologradouro=")
         Sql.Append(midtipologradouro & ";")
 

@@ -107,7 +107,6 @@ Public Class clnWorkstations
         Else
             strBusca = "Select * From jalnenex.tbworkstations Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        strBusca = Replace(strBusca, "''", "'")
         dadSql = New clsDados
         dTSet = dadSql.RetornarDataSet(strBusca)
         NumRegistros = dTSet.Tables(0).Rows.Count
@@ -156,17 +155,17 @@ Public Class clnWorkstations
         strInsert.Append("horarioultimomovimento")
         strInsert.Append(") ")
         strInsert.Append(" VALUES (")
-        strInsert.Append("'" & Replace(mdescricao, "'", "") & "'")
+        strInsert.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         strInsert.Append(", ")
-        strInsert.Append("'" & Replace(mipatual, "'", "") & "'")
+        strInsert.Append("'" & Replace(Replace(mipatual, "\", "\\"), "'", "") & "'")
         strInsert.Append(", ")
         strInsert.Append("" & FormatoDataSql(mdatacadastro) & "")
         strInsert.Append(", ")
         strInsert.Append("" & FormatoDataSql(mdataultimoacesso) & "")
         strInsert.Append(", ")
-        strInsert.Append("'" & Replace(mhorarioultimoacesso, "'", "") & "'")
+        strInsert.Append("'" & Replace(Replace(mhorarioultimoacesso, "\", "\\"), "'", "") & "'")
         strInsert.Append(", ")
-        strInsert.Append("'" & Replace(mhorarioultimomovimento, "'", "") & "'")
+        strInsert.Append("'" & Replace(Replace(mhorarioultimomovimento, "\", "\\"), "'", "") & "'")
         strInsert.Append(");")
         cDados = New clsDados
         cDados.ExecutarComando(strInsert.ToString)
@@ -179,10 +178,10 @@ Public Class clnWorkstations
         strUpdate.Append("Update jalnenex.tbworkstations ")
         strUpdate.Append("set ")
         strUpdate.Append("descricao=")
-        strUpdate.Append("'" & Replace(mdescricao, "'", "") & "'")
+        strUpdate.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         strUpdate.Append(", ")
         strUpdate.Append("ipatual=")
-        strUpdate.Append("'" & Replace(mipatual, "'", "") & "'")
+        strUpdate.Append("'" & Replace(Replace(mipatual, "\", "\\"), "'", "") & "'")
         strUpdate.Append(", ")
         strUpdate.Append("datacadastro=")
         strUpdate.Append(FormatoDataSql(mdatacadastro))
@@ -191,10 +190,10 @@ Public Class clnWorkstations
         strUpdate.Append(FormatoDataSql(mdataultimoacesso))
         strUpdate.Append(", ")
         strUpdate.Append("horarioultimoacesso=")
-        strUpdate.Append("'" & Replace(mhorarioultimoacesso, "'", "") & "'")
+        strUpdate.Append("'" & Replace(Replace(mhorarioultimoacesso, "\", "\\"), "'", "") & "'")
         strUpdate.Append(", ")
         strUpdate.Append("horarioultimomovimento=")
-        strUpdate.Append("'" & Replace(mhorarioultimomovimento, "'", "") & "'")
+        strUpdate.Append("'" & Replace(Replace(mhorarioultimomovimento, "\", "\\"), "'", "") & "'")
         strUpdate.Append(" where idworkstation=")
         strUpdate.Append("" & midworkstation & ";")
         cDados = New clsDados
