@@ -417,10 +417,6 @@ Public Class clnEtiquetasWeb
         End If
         Return mId
     End Function
-
-    Private Function EscaparTexto(ByVal pTexto As String) As String
-        Return Replace(Replace(pTexto, "\", "\\"), "'", "''")
-    End Function
 	
     Public Sub Buscar(ByVal Campo As String, ByVal ValorAProcurar As Object)
         Dim strSQL As String
@@ -428,7 +424,7 @@ Public Class clnEtiquetasWeb
         Dim dbst As DataSet
         Dim tipo As Type = ValorAProcurar.GetType
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "='" & EscaparTexto(CStr(ValorAProcurar)) & "'"
+            strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "='" & EscapaTextoSQL(CStr(ValorAProcurar)) & "'"
         Else
             strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -484,7 +480,7 @@ Public Class clnEtiquetasWeb
         Dim dbst As DataSet
         Dim tipo As Type = ValorAProcurar.GetType
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "='" & EscaparTexto(CStr(ValorAProcurar)) & "' and idetiqueta = " & pIdPk & " "
+            strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "='" & EscapaTextoSQL(CStr(ValorAProcurar)) & "' and idetiqueta = " & pIdPk & " "
         Else
             strSQL = "Select * From " & vNomeEsquemaWeb & ".tbetiquetas2 Where " & Campo & "=" & ValorAProcurar & "  and idetiqueta = " & pIdPk & " "
         End If

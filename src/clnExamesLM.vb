@@ -137,7 +137,7 @@ Public Class clnExamesLM
 
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "='" & EscaparTexto(CStr(ValorAProcurar)) & "'"
+            mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "='" & EscapaTextoSQL(CStr(ValorAProcurar)) & "'"
         Else
             mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "=" & ValorAProcurar & ""
         End If
@@ -166,7 +166,7 @@ Public Class clnExamesLM
 
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "='" & EscaparTexto(CStr(ValorAProcurar)) & "'" & " and idexame = " & pIdPk & " "
+            mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "='" & EscapaTextoSQL(CStr(ValorAProcurar)) & "'" & " and idexame = " & pIdPk & " "
         Else
             mSQL = "Select * From jalnenexmonitor.tbexames Where " + Campo & "=" & ValorAProcurar & "" & "  and idexame = " & pIdPk & " "
         End If
@@ -317,10 +317,6 @@ Public Class clnExamesLM
         Dim mBanco As New clsDados
         mDataSet = mBanco.RetornarDataSet(mSQL.ToString)
         Return (mDataSet)
-    End Function
-
-    Private Function EscaparTexto(ByVal pTexto As String) As String
-        Return Replace(Replace(pTexto, "\", "\\"), "'", "''")
     End Function
 
 End Class

@@ -113,10 +113,6 @@ Public Class clnExamesapoioparam
         Return pCodRetorno
     End Function
 
-    Private Function EscaparSql(ByVal pValor As String) As String
-        Return Replace(Replace(pValor, "\", "\\"), "'", "''")
-    End Function
-
     Public Sub Buscar(ByVal Campo As String, ByVal ValorAProcurar As Object)
 
         Dim pSql As String
@@ -126,7 +122,7 @@ Public Class clnExamesapoioparam
 
         pTipoObjeto = ValorAProcurar.GetType()
         If pTipoObjeto.ToString = "System.String" Or pTipoObjeto.ToString = "System.Char" Then
-            pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "='" & EscaparSql(CStr(ValorAProcurar)) & "'"
+            pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "='" & EscapaTextoSQL(CStr(ValorAProcurar)) & "'"
         Else
             pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -177,7 +173,7 @@ Public Class clnExamesapoioparam
 
         pTipoObjeto = ValorAProcurar.GetType()
         If pTipoObjeto.ToString = "System.String" Or pTipoObjeto.ToString = "System.Char" Then
-            pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "='" & EscaparSql(CStr(ValorAProcurar)) & "' and idexamesapoioparam = " & pIdPk & " "
+            pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "='" & EscapaTextoSQL(CStr(ValorAProcurar)) & "' and idexamesapoioparam = " & pIdPk & " "
         Else
             pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "=" & ValorAProcurar & "  and idexamesapoioparam = " & pIdPk & " "
         End If
@@ -227,7 +223,7 @@ Public Class clnExamesapoioparam
 
         pTipoObjeto = ValorAProcurar.GetType()
         If pTipoObjeto.ToString = "System.String" Or pTipoObjeto.ToString = "System.Char" Then
-            pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "='" & EscaparSql(CStr(ValorAProcurar)) & "' and idexamesapoio = " & pIdexamesapoio & " "
+            pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "='" & EscapaTextoSQL(CStr(ValorAProcurar)) & "' and idexamesapoio = " & pIdexamesapoio & " "
         Else
             pSql = "Select * From jalnenex.tbexamesapoioparam Where " & Campo & "=" & ValorAProcurar & "  and idexamesapoio = " & pIdexamesapoio & " "
         End If

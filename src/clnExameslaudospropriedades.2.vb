@@ -7,7 +7,7 @@ Partial Public Class clnExameslaudospropriedades
         TipoValor = ValorAProcurar.GetType
 
         If (TipoValor.ToString = "System.String" Or TipoValor.ToString = "System.Char") Then
-            sSQL = "Select * From jalnenex.tbexameslaudospropriedades Where " + Campo + "='" & EscaparValorSQL(ValorAProcurar) & "'"
+            sSQL = "Select * From jalnenex.tbexameslaudospropriedades Where " + Campo + "='" & EscapaTextoSQL(ValorAProcurar) & "'"
         Else
             sSQL = "Select * From jalnenex.tbexameslaudospropriedades Where " + Campo + "=" & ValorAProcurar & ""
         End If
@@ -83,7 +83,7 @@ Partial Public Class clnExameslaudospropriedades
         TipoValor = ValorAProcurar.GetType
 
         If (TipoValor.ToString = "System.String" Or TipoValor.ToString = "System.Char") Then
-            sSQL = "Select * From jalnenex.tbexameslaudospropriedades Where " + Campo + "='" & EscaparValorSQL(ValorAProcurar) & "' order by idexamelaudopropriedade desc limit 1"
+            sSQL = "Select * From jalnenex.tbexameslaudospropriedades Where " + Campo + "='" & EscapaTextoSQL(ValorAProcurar) & "' order by idexamelaudopropriedade desc limit 1"
         Else
             sSQL = "Select * From jalnenex.tbexameslaudospropriedades Where " + Campo + "=" & ValorAProcurar & " order by idexamelaudopropriedade desc limit 1"
         End If
@@ -98,9 +98,5 @@ Partial Public Class clnExameslaudospropriedades
             If Not IsDBNull(MyData.Tables(0).Rows(0)("resultadofolhartf")) Then resultadofolhartf = Replace(Replace(CStr(MyData.Tables(0).Rows(0)("resultadofolhartf")), "£", "\"), "¥", "'")
         End If
     End Sub
-
-    Private Shared Function EscaparValorSQL(Valor As Object) As String
-        Return Replace(Replace(CStr(Valor), "\", "\\"), "'", "''")
-    End Function
 
 End Class

@@ -58,7 +58,7 @@ Public Class clnGrupoexames
 
         XTipo = ValorAProcurar.GetType()
         If XTipo.ToString = "System.String" Or XTipo.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "='" & EscaparTexto(ValorAProcurar.ToString) & "'"
+            xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "='" & EscapaTextoSQL(ValorAProcurar.ToString) & "'"
         Else
             xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -93,7 +93,7 @@ Public Class clnGrupoexames
 
         XTipo = ValorAProcurar.GetType()
         If XTipo.ToString = "System.String" Or XTipo.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "='" & EscaparTexto(ValorAProcurar.ToString) & "' and idgrupoexame = " & pIdPk & " "
+            xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "='" & EscapaTextoSQL(ValorAProcurar.ToString) & "' and idgrupoexame = " & pIdPk & " "
         Else
             xSql = "Select * From jalnenex.tbgrupoexames Where " & Campo & "=" & ValorAProcurar & "  and idgrupoexame = " & pIdPk & " "
         End If
@@ -208,10 +208,5 @@ Public Class clnGrupoexames
         oDataSet = cdados.RetornarDataSet(sqlRetorno)
 
         Return oDataSet
-    End Function
-
-    Private Function EscaparTexto(ByVal Valor As String) As String
-        If Valor Is Nothing Then Return ""
-        Return Replace(Replace(Valor, "\", "\\"), "'", "''")
     End Function
 End Class

@@ -174,14 +174,11 @@ Public Class clnIntegracaoresultados
         End If
         Return retorno
     End Function
-    Private Shared Function EscaparValor(ByVal Valor As Object) As String
-        Return Replace(Replace(CStr(Valor), "\", "\\"), "'", "''")
-    End Function
     Public Sub Buscar(ByVal Campo As String, ByVal ValorAProcurar As Object)
         Dim sSql As String
         Dim Tipo As Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            sSql = "Select * From jalnenex.tbintegracaoresultados Where " & Campo & "='" & EscaparValor(ValorAProcurar) & "'"
+            sSql = "Select * From jalnenex.tbintegracaoresultados Where " & Campo & "='" & EscapaTextoSQL(ValorAProcurar) & "'"
         Else
             sSql = "Select * From jalnenex.tbintegracaoresultados Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -247,7 +244,7 @@ Public Class clnIntegracaoresultados
         Dim sSql As String
         Dim Tipo As Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            sSql = "Select * From jalnenex.tbintegracaoresultados Where " & Campo & "='" & EscaparValor(ValorAProcurar) & "' and idintegracaoresultado = " & pIdPk & " "
+            sSql = "Select * From jalnenex.tbintegracaoresultados Where " & Campo & "='" & EscapaTextoSQL(ValorAProcurar) & "' and idintegracaoresultado = " & pIdPk & " "
         Else
             sSql = "Select * From jalnenex.tbintegracaoresultados Where " & Campo & "=" & ValorAProcurar & "  and idintegracaoresultado = " & pIdPk & " "
         End If

@@ -129,9 +129,6 @@ Public Class clnIntegracaoresultadospropriedades
             mNumRegistros = value
         End Set
     End Property
-    Private Function TextoSql(ByVal Valor As Object) As String
-        Return Replace(Replace(CStr(Valor), "\", "\\"), "'", "''")
-    End Function
     Public Function BuscarCod() As Integer
         Dim Sql As String
         Dim db As New clsDados
@@ -149,7 +146,7 @@ Public Class clnIntegracaoresultadospropriedades
         Dim Tipo As Type
         Tipo = ValorAProcurar.GetType()
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & "'" & TextoSql(ValorAProcurar) & "'"
+            Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & "'" & EscapaTextoSQL(ValorAProcurar) & "'"
         Else
             Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -204,7 +201,7 @@ Public Class clnIntegracaoresultadospropriedades
         Dim Tipo As Type
         Tipo = ValorAProcurar.GetType()
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & "'" & TextoSql(ValorAProcurar) & "'" & " and idintegracaoresultadopropriedade = " & pIdPk & " "
+            Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & "'" & EscapaTextoSQL(ValorAProcurar) & "'" & " and idintegracaoresultadopropriedade = " & pIdPk & " "
         Else
             Sql = "Select * From jalnenex.tbintegracaoresultadospropriedades Where " & Campo & "=" & ValorAProcurar & " " & " and idintegracaoresultadopropriedade = " & pIdPk & " "
         End If
