@@ -71,7 +71,6 @@ Public Class clnCbo
             Sql = "Select * From jalnenex.tbcbo Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             Sql = "Select * From jalnenex.tbcbo Where " & Campo & "=" & ValorAProcurar & ""
-            Sql = Replace(Sql, "''", "'")
         End If
         Dim dsCbo As DataSet
         Dim c As New clsDados

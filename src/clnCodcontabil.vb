@@ -86,7 +86,6 @@ Public Class clnCodcontabil
             xSQL = "Select * From jalnenex.tbcodcontabil " & _
             "Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        If CStr(ValorAProcurar) <> "" Then xSQL = Replace(xSQL, "''", "'")
         Dim Dt As DataSet
         Dim xcon As New clsDados
         Dt = xcon.RetornarDataSet(xSQL)

@@ -77,7 +77,6 @@ Public Class clnConselhos
         Else
             xSQL = "Select * From jalnenex.tbconselhos " & _
             "Where " & Campo & "=" & ValorAProcurar & ""
-            xSQL = Replace(xSQL, "''", "'")
         End If
         Dim Dt As DataSet
         Dim xcon As New clsDados

@@ -72,7 +72,6 @@ Public Class clnConselhosWeb
        myQuery = "Select * From " & vNomeEsquemaWeb & ".tbconselhos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "") & "'"
      Else
        myQuery = "Select * From " & vNomeEsquemaWeb & ".tbconselhos Where " & Campo & "=" & ValorAProcurar & ""
-       myQuery = Replace(myQuery, "''", "'")
      End If
 
      'Instanciando a Classe de Dados

@@ -74,7 +74,6 @@ Public Class clnConvenioplanosWeb
         Else
             SQL = "Select * From " & vNomeEsquemaWeb & ".tbconvenioplanos Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        If ValorAProcurar.ToString <> "" Then SQL = Replace(SQL, "''", "'")
         Dim DB As New clsDados
         Dim RS As DataSet
         RS = DB.RetornarDataSet(SQL)

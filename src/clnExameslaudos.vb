@@ -34,7 +34,6 @@ Public Class clnExameslaudos
             xSql = "Select * From jalnenex.tbexameslaudos Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
         Else
             xSql = "Select * From jalnenex.tbexameslaudos Where " + Campo + "=" & ValorAProcurar & ""
-            xSql = Replace(xSql, "''", "'")
         End If
 
         Dim SQL As New clsDados

@@ -180,7 +180,6 @@ Public Class clnExameslaudospropriedadesvlref
 		Else
 			strSQL = "Select * From jalnenex.tbexameslaudospropriedadesvlref Where " & Campo & "=" & ValorAProcurar & ""
 		End If
-		If ClasseAuxiliar.ToString <> "System.String" And ClasseAuxiliar.ToString <> "System.Char" Then strSQL = Replace(strSQL, "''", "'")
 
 		Dim dsAuxiliar As DataSet
 

@@ -327,7 +327,6 @@ Public Class clnFuncionarios
             sbBusca = "Select * From jalnenex.tbfuncionarios Where " & Campo & "='" & Replace(Replace(CStr(ValorAProcurar), "\", "\\"), "'", "''") & "'"
         Else
             sbBusca = "Select * From jalnenex.tbfuncionarios Where " & Campo & "=" & ValorAProcurar & ""
-            sbBusca = Replace(sbBusca, "''", "'")
         End If
         Dim dsFunc As DataSet
         Dim objBanco As New clsDados

@@ -224,7 +224,6 @@ Public Class clnInstituicoesWeb
         Else
             vSQL = "Select * From " & vNomeEsquemaWeb & ".tbinstituicoes Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        If Not vSQL.EndsWith("=''") Then vSQL = Replace(vSQL, "''", "'")
         Dim vRs As System.Data.DataSet
         Dim vBanco As New clsDados
         vRs = vBanco.RetornarDataSet(vSQL)
