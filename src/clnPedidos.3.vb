@@ -20,10 +20,12 @@ Partial Public Class clnPedidos
         Str.Append("previstaentrega=")
         Str.Append(FormatoDataSql(mprevistaentrega))
         Str.Append(", ")
-        Str.Append("horarioentrega='")
-        If mhorarioentrega = "" Then mhorarioentrega = "null"
-        Str.Append(MySqlHelper.EscapeString(mhorarioentrega))
-        Str.Append("'")
+        Str.Append("horarioentrega=")
+        If mhorarioentrega = "" Then
+            Str.Append("null")
+        Else
+            Str.Append("'" & MySqlHelper.EscapeString(mhorarioentrega) & "'")
+        End If
         Str.Append(" where idpedido = ")
         Str.Append(CStr(CInt(pIdpedido)) & ";")
         Dim dados As New clsDados
@@ -338,7 +340,7 @@ Partial Public Class clnPedidos
         Str.Append("   WHERE " & Campo & " ")
         Str.Append(Parametro & " ")
         Str.Append(Valor)
-        Str.Append("  ORDER BY tbexames.descricao;")
+        Str.Append("  ORDER BY tbpedidos.idpedido;")
         Dim sql As String = Str.ToString
         Dim Ds As DataSet
         Dim dados As New clsDados
