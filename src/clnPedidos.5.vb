@@ -222,7 +222,7 @@ Partial Public Class clnPedidos
                             lFiltroDataEntrega = lFiltroDataEntrega & " (tbpedidosexameslaudosresultados.idexamelaudopropriedade = " &
                                 lEstatisticaExamesD.Tables(0).Rows(i)("idexamelaudopropriedade_condicao").ToString &
                                 " and tbpedidosexameslaudosresultados.resultadonumerico = " &
-                                IIf(IsNumeric(lEstatisticaExamesD.Tables(0).Rows(i)("condicao")), lEstatisticaExamesD.Tables(0).Rows(i)("condicao"), "0") & ") "
+                                If(IsNumeric(lEstatisticaExamesD.Tables(0).Rows(i)("condicao")), CDbl(lEstatisticaExamesD.Tables(0).Rows(i)("condicao")).ToString(System.Globalization.CultureInfo.InvariantCulture), "0") & ") "
 
                             ' The separator depends on the row position, not on whether a later
                             ' row adds a condition. A trailing " or " can therefore be left and is
@@ -362,9 +362,10 @@ Partial Public Class clnPedidos
         ' exam with several matching results yields several rows.
         sql.Append("     INNER JOIN jalnenex.tbpedidosexameslaudosresultados tbpedidosexameslaudosresultados ON tbpedidosexameslaudos.idpedidoexamelaudo=tbpedidosexameslaudosresultados.idpedidoexamelaudo and (" & lFiltroDataEntrega & ") ")
         sql.Append("     INNER JOIN jalnenex.tbexameslaudospropriedades tbexameslaudospropriedades ON tbpedidosexameslaudosresultados.idexamelaudopropriedade=tbexameslaudospropriedades.idexamelaudopropriedade ")
-        ' This matches on the result's property alone. Every statistic-exam row whose print
-        ' property equals it contributes a row and its rotulo.
-        sql.Append("     INNER JOIN jalnenex.tbestatisticaexames tbestatisticaexames ON tbestatisticaexames.idexamelaudopropriedade_imprimir=tbexameslaudospropriedades.idexamelaudopropriedade ")
+        ' This matches on the result's property and, when one statistic was found, on that
+        ' statistic. Every matching statistic-exam row contributes a row and its rotulo.
+        sql.Append("     INNER JOIN jalnenex.tbestatisticaexames tbestatisticaexames ON tbestatisticaexames.idexamelaudopropriedade_imprimir=tbexameslaudospropriedades.idexamelaudopropriedade " &
+                   If(lEstatistica.NumRegistros = 1, " AND tbestatisticaexames.idestatistica = " & lEstatistica.idestatistica & " ", ""))
         sql.Append("     INNER JOIN jalnenex.tbconvenios tbconvenios ON tbconvenioplanos.idconvenio=tbconvenios.idconvenio")
         sql.Append("     INNER JOIN jalnenex.tbconselhos tbconselhos ON tbrequisitantes.idconselho=tbconselhos.idconselho")
         sql.Append(" 	  INNER JOIN jalnenex.tbpostosdecoleta  tbpostosdecoleta ON tbpedidos.idpostodecoleta= tbpostosdecoleta.idpostodecoleta ")
