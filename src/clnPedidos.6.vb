@@ -120,10 +120,10 @@ Partial Public Class clnPedidos
 
         sql.Append(" GROUP BY")
         sql.Append("    	 month(tbpedidos.data), year(tbpedidos.data)")
-        ' Month sorts before year. A range spanning two years lists month 1 of both years before
-        ' month 2 of either.
+        ' Year sorts before month, so a range spanning two years lists its months in calendar
+        ' order.
         sql.Append(" ORDER BY")
-        sql.Append("       month(tbpedidos.data), year(tbpedidos.data)")
+        sql.Append("       year(tbpedidos.data), month(tbpedidos.data)")
 
         Dim comando As String = sql.ToString
         Dim cDados As New clsDados
@@ -236,7 +236,7 @@ Partial Public Class clnPedidos
         sql.Append("    	 month(tbpedidos.data), year(tbpedidos.data), tbexames.descricao")
         sql.Append(" ORDER BY")
         ' Within a month, the most requested exam comes first.
-        sql.Append("       month(tbpedidos.data), year(tbpedidos.data), count(tbpedidos.idpedido) desc")
+        sql.Append("       year(tbpedidos.data), month(tbpedidos.data), count(tbpedidos.idpedido) desc")
 
         Dim comando As String = sql.ToString
         Dim cDados As New clsDados
@@ -346,8 +346,8 @@ Partial Public Class clnPedidos
         sql.Append(" GROUP BY")
         sql.Append("    	 day(tbpedidos.data), month(tbpedidos.data), year(tbpedidos.data)")
         sql.Append(" ORDER BY")
-        ' Day sorts first, so day 1 of every month in the range comes before day 2 of any month.
-        sql.Append("       day(tbpedidos.data), month(tbpedidos.data), year(tbpedidos.data)")
+        ' Year, then month, then day, so the days of the range come in calendar order.
+        sql.Append("       year(tbpedidos.data), month(tbpedidos.data), day(tbpedidos.data)")
 
         Dim comando As String = sql.ToString
         Dim cDados As New clsDados
@@ -463,9 +463,15 @@ Partial Public Class clnPedidos
 
 
         sql.Append(" GROUP BY")
-        sql.Append("    	 day(tbpedidos.data), month(tbpedidos.data), year(tbpedidos.data)")
+        sql.Append("    	 day(tbpedidos.data), month(tbpedidos.data), year(tbpedidos.data),")
+        sql.Append("    case when tbpedidosexames.datacoleta is null then 'Coletar'")
+        sql.Append("         when tbpedidosexameslaudos.datadigitacao is null then 'Digitar'")
+        sql.Append("         when tbpedidosexameslaudos.dataliberacao is null then 'Liberar'")
+        sql.Append("         when tbpedidosexameslaudos.dataimpressao is null then 'Imprimir'")
+        sql.Append("    else 'Entregar'")
+        sql.Append("    end")
         sql.Append(" ORDER BY")
-        sql.Append("       day(tbpedidos.data), month(tbpedidos.data), year(tbpedidos.data)")
+        sql.Append("       year(tbpedidos.data), month(tbpedidos.data), day(tbpedidos.data)")
 
         Dim comando As String = sql.ToString
         Dim cDados As New clsDados
