@@ -113,9 +113,9 @@ Partial Public Class clnPedidos
         End If
 
         txtSQL.Append(" GROUP BY")
-        txtSQL.Append("    	 tbpedidos.horario, day(tbpedidos.data), month(tbpedidos.data), year(tbpedidos.data)")
+        txtSQL.Append("    	 if(mid(tbpedidos.horario,4,2) < '30',concat(mid(tbpedidos.horario,1,3),'00'),concat(mid(tbpedidos.horario,1,3),'30')), day(tbpedidos.data), month(tbpedidos.data), year(tbpedidos.data)")
         txtSQL.Append(" ORDER BY")
-        txtSQL.Append("       tbpedidos.horario, day(tbpedidos.data), month(tbpedidos.data), year(tbpedidos.data)")
+        txtSQL.Append("       if(mid(tbpedidos.horario,4,2) < '30',concat(mid(tbpedidos.horario,1,3),'00'),concat(mid(tbpedidos.horario,1,3),'30')), year(tbpedidos.data), month(tbpedidos.data), day(tbpedidos.data)")
 
         Dim vSQL As String = txtSQL.ToString
         Dim dtb As DataSet
