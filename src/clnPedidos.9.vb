@@ -48,21 +48,21 @@ Partial Public Class clnPedidos
         lSQL.Append("    tbmunicipio.descricao as cidade, ")
         ' The outer TRIM removes the trailing spaces left when the last parts are empty. The
         ' "CEP:" label is added only when cep is not empty. In MySQL, CONCAT gives NULL if any
-        ' argument is NULL, so a patient with no matching municipality gets a NULL endereco.
+        ' argument is NULL, so complemento, municipality and cep are turned into '' when NULL.
         lSQL.Append("    trim(concat(")
         lSQL.Append("    trim(tbclientes.logradouro), ")
         lSQL.Append("    ' ',")
         lSQL.Append("    trim(tbclientes.numero), ")
         lSQL.Append("    ' ',")
-        lSQL.Append("    trim(tbclientes.complemento), ")
+        lSQL.Append("    ifnull(trim(tbclientes.complemento),''), ")
         lSQL.Append("    ' ',")
         lSQL.Append("    trim(tbclientes.bairro), ")
         lSQL.Append("    ' ',")
-        lSQL.Append("    trim(tbmunicipio.descricao), ")
+        lSQL.Append("    ifnull(trim(tbmunicipio.descricao),''), ")
         lSQL.Append("    '/',")
         lSQL.Append("    tbclientes.uf, ")
         lSQL.Append("    if(tbclientes.cep<>'',' CEP: ',''),")
-        lSQL.Append("    tbclientes.cep ")
+        lSQL.Append("    ifnull(tbclientes.cep,'') ")
         lSQL.Append("    )) as endereco, ")
         lSQL.Append("    tbclientes.rg, ")
         lSQL.Append("    tbclientes.cpf, ")
@@ -70,7 +70,7 @@ Partial Public Class clnPedidos
         lSQL.Append("    tbclientes.sexo, ")
         lSQL.Append("    tbpedidos.data as datapedido,")
         lSQL.Append("    tbpedidosexames.percentualpagoconvenio, ")
-        lSQL.Append("    sum(tbpedidos.totaladiantamento) as totaladiantamento,")
+        lSQL.Append("    max(tbpedidos.totaladiantamento) as totaladiantamento,")
         lSQL.Append("    sum(tbpedidosexames.valoracobrar) as valoracobrar, ")
         ' Patient share for each exam: 100 charged at 80 percent coverage gives 100 - 80 = 20. The
         ' order-level discount and addition are outside the SUM, so each output row of the order
@@ -216,21 +216,21 @@ Partial Public Class clnPedidos
         lSQL.Append("    tbclientes.numcartaonacional, ")
         lSQL.Append("    tbclientes.matriculaconvenio, ")
         ' Unlike the grouped query, there is no outer TRIM and the "CEP:" label is always present.
-        ' A NULL municipality still makes the whole CONCAT NULL.
+        ' A NULL complemento, municipality or cep is turned into '' so the CONCAT is not NULL.
         lSQL.Append("    concat(")
         lSQL.Append("    trim(tbclientes.logradouro), ")
         lSQL.Append("    ', ',")
         lSQL.Append("    trim(tbclientes.numero), ")
         lSQL.Append("    ' ',")
-        lSQL.Append("    trim(tbclientes.complemento), ")
+        lSQL.Append("    ifnull(trim(tbclientes.complemento),''), ")
         lSQL.Append("    ' ',")
         lSQL.Append("    trim(tbclientes.bairro), ")
         lSQL.Append("    ' ',")
-        lSQL.Append("    trim(tbmunicipio.descricao), ")
+        lSQL.Append("    ifnull(trim(tbmunicipio.descricao),''), ")
         lSQL.Append("    '/',")
         lSQL.Append("    tbclientes.uf, ")
         lSQL.Append("    ' CEP: ',")
-        lSQL.Append("    tbclientes.cep ")
+        lSQL.Append("    ifnull(tbclientes.cep,'') ")
         lSQL.Append("    ) as endereco, ")
         lSQL.Append("    tbclientes.rg, ")
         lSQL.Append("    tbclientes.cpf, ")
@@ -435,7 +435,7 @@ Partial Public Class clnPedidos
         End If
         ' Sorted by patient name, unlike PesquisarPedidoFaturaDadosClie2, which sorts by patient
         ' id.
-        lSQL.Append(" ORDER BY tbclientes.nome, tbpedidos.idpedido, tbexames.descricao;")
+        lSQL.Append(" ORDER BY tbclientes.nome, tbpedidos.idpedido;")
         Dim vSql As String = lSQL.ToString
 
         Dim vDados As New clsDados
