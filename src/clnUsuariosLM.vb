@@ -465,7 +465,7 @@ Public Class clnUsuariosLM
         SSql.Append("" & Me.midgrupousuario)
         SSql.Append(", ")
         SSql.Append("trocarsenha=")
-        SSql.Append("'" + Replace(Me.mtrocarsenha, "'", "") + "'")
+        SSql.Append("" & Me.mtrocarsenha)
         SSql.Append(", ")
         SSql.Append("idinstituicao=")
         SSql.Append("" & Me.midinstituicao)
