@@ -21,18 +21,20 @@ Public Class frmAtualizaTabelasWeb
         ProgressBar1.Maximum = 12
         ProgressBar1.Step = 1
         If vMetodoArmazenamento = 2 Then
-            Me.Cursor = Cursors.Default
             If sincronizarExamesJalnenexMonitor(Me, 0) = True Then
+                Me.Cursor = Cursors.Default
                 MsgBox("Concluído", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
             Else
+                Me.Cursor = Cursors.Default
                 MsgBox("Erro na execução", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
             End If
 
         Else
-            Me.Cursor = Cursors.Default
             If atualizaTabelasWeb(lblAtual) = True Then
+                Me.Cursor = Cursors.Default
                 MsgBox("Concluído", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
             Else
+                Me.Cursor = Cursors.Default
                 MsgBox("Erro na execução", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
             End If
         End If
