@@ -197,6 +197,7 @@ Partial Public Class frmClientes
                             mun.idmunicipio = mun.idmunicipio
                             mun.Editar()
                         End If
+                        lblcodmunibge.Text = mun.codmunibge
 
 
                     End If
@@ -408,7 +409,19 @@ Partial Public Class frmClientes
         ' AForge releases the frame once the handler returns, so the picture box gets its own
         ' copy.
         Dim bmp As Bitmap = DirectCast(eventArgs.Frame.Clone(), Bitmap)
+        If picCaptura.InvokeRequired Then
+            picCaptura.BeginInvoke(New Action(Sub() MostrarFrame(bmp)))
+        Else
+            MostrarFrame(bmp)
+        End If
+    End Sub
+
+    Private Sub MostrarFrame(bmp As Bitmap)
+        Dim anterior As Image = picCaptura.Image
         picCaptura.Image = bmp
+        If anterior IsNot Nothing Then
+            anterior.Dispose()
+        End If
     End Sub
 
 
