@@ -138,7 +138,7 @@ Public Class frmConsultaContasAPagar
         Dim ds As New DataSet
 
         tipo = ""
-        Select Case Dgv1.Columns.Item(cmbCampo.SelectedIndex).Name.Trim.ToLower
+        Select Case cmbCampo.Text.Trim.ToLower
             Case "vencimento", "datalancamento", "datadoc", "datapgamento"
                 tipo = "System.DateTime"
             Case "numerodoc", "tipodoc", "nome", "descricao", "descricao", "fornecedor"
@@ -196,7 +196,7 @@ Public Class frmConsultaContasAPagar
             mostraItem(Dgv1.CurrentRow.Index)
 
         Catch ex As Exception
-
+            lblCodigo.Text = ""
         End Try
     End Sub
 
@@ -471,6 +471,7 @@ Public Class frmConsultaContasAPagar
         vSaldoAtual = 0
         paginaAtual = 1
         registroAtualConta = 0
+        vdataVencimento = New Date(1900, 1, 1)
 
         vTitulo = "RELATÓRIO DE CONTAS A PAGAR" & " - " & "Período de " & mskvencimentoinicial.Text & " à " & mskvencimentofinal.Text
 
@@ -513,6 +514,7 @@ Public Class frmConsultaContasAPagar
 
             'Seto o evento da impressao da pagina
             AddHandler pdoc.PrintPage, AddressOf rptContasAPagar
+            AddHandler pdoc.BeginPrint, AddressOf iniciaImpressao
 
             'Visualiza resultado da impressao
             Dim ppv As New PrintPreviewDialog
@@ -536,11 +538,24 @@ Public Class frmConsultaContasAPagar
             'Apresenta o dialogo
             ppv.ShowDialog()
 
+            ppv.Dispose()
+            pdoc.Dispose()
+
         Catch ex As Exception
             MsgBox(ex.Message + vbCrLf + ex.StackTrace, MsgBoxStyle.Critical)
 
         End Try
 
+    End Sub
+
+    Private Sub iniciaImpressao(sender As Object, e As PrintEventArgs)
+        vTotal = 0
+        vTotalPago = 0
+        vTotalD = 0
+        vTotalPagoD = 0
+        paginaAtual = 1
+        registroAtualConta = 0
+        vdataVencimento = New Date(1900, 1, 1)
     End Sub
 
     Private Function Cabecalho(Relatorio As System.Drawing.Printing.PrintPageEventArgs, pTitulo As String) As Integer
@@ -655,7 +670,10 @@ Public Class frmConsultaContasAPagar
 
             If stream IsNot Nothing Then
 
-                Relatorio.Graphics.DrawImage(Image.FromStream(stream), pLeft + CInt(vColunaLogo), CInt(vLinhaLogo))
+                vLogo = Image.FromStream(stream)
+                Relatorio.Graphics.DrawImage(vLogo, pLeft + CInt(vColunaLogo), CInt(vLinhaLogo))
+                vLogo.Dispose()
+                stream.Dispose()
             End If
 
 
