@@ -106,14 +106,15 @@ Public Class frmConsultaGrupoExames
 
     ''' <summary>
     ''' Each ticked row is checked, and its problems are added to one shared message list that is
-    ''' never cleared between rows. Once any row adds a message, no later row is written, because
-    ''' every write below tests the whole list.
+    ''' never cleared between rows. Each write below tests only the messages added for its own row,
+    ''' so a problem in one row does not stop later rows.
     ''' </summary>
     Private Sub cmdConfirmar_Click(sender As Object, e As EventArgs) Handles cmdConfirmar.Click
         Dim strmensagem As New System.Text.StringBuilder
         Dim intidpedidoexame As Integer = 0
         Dim intidmaterial As Integer = 0
         Dim intsubgrupo As Integer = 0
+        Dim intinicio As Integer = 0
         Dim strdata As String = Date.Today.ToShortDateString
         ' TimeOfDay carries the date 01/01/0001, so the characters at positions 12 to 16 are the
         ' hour and minutes. For example, "01/01/0001 14:35:20" gives "14:35". This depends on the
@@ -126,6 +127,7 @@ Public Class frmConsultaGrupoExames
         For i = 0 To dgvtbgrupoexamesexames.RowCount - 1
             intsubgrupo = 0
             intidpedidoexame = 0
+            intinicio = strmensagem.Length
             ' Only ticked rows whose hidden idexame is numeric are processed.
             If dgvtbgrupoexamesexames.Rows(i).Cells("selecionado").Value = True And IsNumeric(dgvtbgrupoexamesexames.Rows(i).Cells("idexame").Value) Then
                 intsubgrupo = CInt(dgvtbgrupoexamesexames.Rows(i).Cells("idexame").Value)
@@ -138,6 +140,7 @@ Public Class frmConsultaGrupoExames
                         If objpedidoexames.NumRegistros > 0 Then
                             'se já existe grava ID
                             intidpedidoexame = objpedidoexames.idpedidoexame
+                            intidmaterial = objpedidoexames.idmaterial
                         Else
                             'senão faz idpedidoexame=zero e será novo lançamento
                             intidpedidoexame = 0
@@ -231,7 +234,7 @@ Public Class frmConsultaGrupoExames
 
                         'Testar ate encontrar el que não é de feriado ou véspera de feriado
                         Dim loopData As Boolean = True
-                        ' Only a holiday repeats the check. A weekend shift happens in the same
+                        ' Any shift repeats the check. A weekend shift happens in the same
                         ' pass: a Saturday with neither weekend day worked moves to Sunday and
                         ' then to Monday. If Sundays are worked, it stops on Sunday.
                         Do While loopData
@@ -248,11 +251,13 @@ Public Class frmConsultaGrupoExames
                                 If datadia.DayOfWeek = 6 Then ' se sabado
                                     If vTrabSabados = False Then
                                         datadia = datadia.AddDays(1)
+                                        loopData = True
                                     End If
                                 End If
                                 If datadia.DayOfWeek = 0 Then ' se domingo
                                     If vTrabDomingos = False Then
                                         datadia = datadia.AddDays(1)
+                                        loopData = True
                                     End If
                                 End If
                             End If
@@ -265,7 +270,7 @@ Public Class frmConsultaGrupoExames
                         Exit Sub
                     End If
 
-                    If strmensagem.ToString = "" Then
+                    If strmensagem.Length = intinicio Then
                         'inclui exames
                         'qtd original de cH
                         Dim valorchs As Double = 0
@@ -339,12 +344,12 @@ Public Class frmConsultaGrupoExames
                                 If IsNumeric(frmPedidos.lblidfuncionariocoleta.Text) Then
                                     objpedidosexames.idfuncionariocoleta = CInt(frmPedidos.lblidfuncionariocoleta.Text)
                                 End If
-                                If strmensagem.ToString = "" Then
+                                If strmensagem.Length = intinicio Then
                                     objpedidosexames.EditarBasico()
                                 End If
                             Else
                                 'Neste caso NÃO EXISTE NO PEDIDO   
-                                If strmensagem.ToString = "" Then
+                                If strmensagem.Length = intinicio Then
                                     objpedidosexames.enviaremail = 1
                                     objpedidosexames.Gravar()
                                     ' The link row takes BuscarCod (the last id) as the id of the exam
@@ -483,7 +488,7 @@ Public Class frmConsultaGrupoExames
                 Dim objconveioexamepreco As New clnConveioexamepreco
                 objconveioexamepreco.Buscar("idexamepreco", objexamepreco.idexamepreco)
                 If objconveioexamepreco.NumRegistros = 1 Then
-                    If Not objconveioexamepreco.naocobre Then
+                    If objconveioexamepreco.naocobre = 0 Then
                         valorChs = objexamepreco.valorreal
                         chsAPagar = objexamepreco.qtdch
                     End If
