@@ -38,7 +38,7 @@ Public Class frmConsultaPedidos
     Private Sub frmConsultaPedidos_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Enter acts as Tab on the filter fields.
         If e.KeyChar = Convert.ToChar(13) Then
-            If Not Me.ActiveControl.Name = "Dgv1" Then
+            If Not Me.ActiveControl.Name = "Dgv1C" Then
                 e.Handled = True
                 SendKeys.Send("{TAB}")
             Else
@@ -368,9 +368,8 @@ Public Class frmConsultaPedidos
 
     Private Sub cmbCampo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbCampo.SelectedIndexChanged
         Dim dt As New DataSet
-        ' The combo position is used as a grid column index, so the field list must follow the
-        ' grid's column order.
-        Me.tipoCampo = Me.Dgv1C.Columns(cmbCampo.SelectedIndex).ValueType
+        ' The grid column is found by the field's name, since the list leaves some columns out.
+        Me.tipoCampo = Me.Dgv1C.Columns(cmbCampo.Text).ValueType
         ' Int32 and DateTime fields get the relational operators, String fields get the text ones,
         ' and other types keep the previous list.
         If Me.tipoCampo.ToString.Trim = "System.Int32" Then
