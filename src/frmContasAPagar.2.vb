@@ -52,7 +52,7 @@ Partial Public Class frmContasAPagar
 		Select Case e.KeyCode
 			Case Keys.Escape
 				Me.Close()
-			Case Keys.Back Or Keys.Space Or Keys.Delete Or Keys.Left Or Keys.Right Or Keys.ShiftKey
+			Case Keys.Back, Keys.Space, Keys.Delete, Keys.Left, Keys.Right, Keys.ShiftKey
 				Exit Sub
 		End Select
 		' Key codes 48–57 are the top-row digits and 96–105 the numeric keypad digits; any other
@@ -60,7 +60,7 @@ Partial Public Class frmContasAPagar
 		If (e.KeyValue < 48 Or e.KeyValue > 57) And (e.KeyValue < 96 Or e.KeyValue > 105) Then
 			' 8 is Backspace, which is left alone.
 			If e.KeyValue <> 8 Then
-				txtCodigo.Text = Replace(txtCodigo.Text, Chr(e.KeyValue), "")
+				txtCodigo.Text = System.Text.RegularExpressions.Regex.Replace(txtCodigo.Text, "[^0-9]", "")
 				txtCodigo.SelectionStart = Len(txtCodigo.Text)
 			End If
 		End If
