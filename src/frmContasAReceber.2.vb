@@ -44,8 +44,6 @@ Partial Public Class frmContasAReceber
     ''' rather than blocked.
     ''' </summary>
     Private Sub txtCodigo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyUp
-        Dim n As String
-
         Select Case e.KeyCode
             Case Keys.Next, Keys.Down
 
@@ -53,7 +51,7 @@ Partial Public Class frmContasAReceber
 
             Case Keys.Escape
                 Me.Close()
-            Case Keys.LButton Or Keys.RButton Or Keys.MButton Or Keys.Back Or Keys.ShiftKey Or Keys.Space
+            Case Keys.LButton, Keys.RButton, Keys.MButton, Keys.Back, Keys.ShiftKey, Keys.Space
                 Exit Sub
             Case Keys.Left, Keys.Right
             Case Keys.Delete
@@ -62,11 +60,9 @@ Partial Public Class frmContasAReceber
         End Select
 
         ' Digits are kept from both key rows (48-57 top row, 96-105 keypad), and Backspace (8) is
-        ' kept too. Any other key removes every occurrence of the character whose code equals the
-        ' key code, so only those characters are stripped.
+        ' kept too. Any other key strips every non-digit character (e.g. a typed "a" or ".").
         If ((e.KeyValue < 48) Or (e.KeyValue > 57)) And ((e.KeyValue < 96) Or (e.KeyValue > 105)) And (e.KeyValue <> 8) Then
-            n = Chr(CInt(e.KeyValue))
-            txtCodigo.Text = Replace(txtCodigo.Text, n, "")
+            txtCodigo.Text = System.Text.RegularExpressions.Regex.Replace(txtCodigo.Text, "[^0-9]", "")
             ' Setting Text moves the caret, so it is put back at the end to let typing continue.
             txtCodigo.SelectionStart = Len(txtCodigo.Text)
         End If
