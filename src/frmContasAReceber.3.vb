@@ -10,7 +10,7 @@ Partial Public Class frmContasAReceber
     ''' is told so.
     ''' </summary>
     Private Sub lancapgtonocaixa()
-        If mskvalorpago.Text = 0 Then
+        If Not IsNumeric(mskvalorpago.Text) OrElse CDbl(mskvalorpago.Text) = 0 Then
             MsgBox("A baixa não foi lançada no caixa por não ter sido informado um valor", MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
