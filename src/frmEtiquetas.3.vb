@@ -49,15 +49,15 @@ Partial Public Class frmEtiquetas
             Case Keys.Escape
                 Me.Close()
 
-            Case Keys.LButton Or Keys.RButton Or Keys.MButton Or Keys.Back Or Keys.ShiftKey Or Keys.Space
+            Case Keys.LButton, Keys.RButton, Keys.MButton, Keys.Back, Keys.ShiftKey, Keys.Space
                 Exit Sub
         End Select
 
         ' Key codes 48–57 are the top-row digits, 96–105 the keypad digits, and 8 is Backspace.
-        ' Any other key strips every copy of its character from the text, so "12A3" becomes "123"
-        ' after key 65. The caret then goes back to the end.
+        ' Any other key strips every non-digit character from the text, so "12a3" becomes "123".
+        ' The caret then goes back to the end.
         If (e.KeyValue < 48 Or e.KeyValue > 57) And (e.KeyValue < 96 Or e.KeyValue > 105) And e.KeyValue <> 8 Then
-            txtCodigo.Text = Replace(txtCodigo.Text, Chr(e.KeyValue), "")
+            txtCodigo.Text = System.Text.RegularExpressions.Regex.Replace(txtCodigo.Text, "[^0-9]", "")
             txtCodigo.SelectionStart = Len(txtCodigo.Text)
         End If
     End Sub
