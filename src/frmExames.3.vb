@@ -57,10 +57,10 @@ Partial Public Class frmExames
                 Exit Sub
         End Select
         ' Only top-row digits (48-57), keypad digits (96-105) and Backspace (8) are kept. Any
-        ' other key has its character stripped from the text, e.g. typing "A" (65) removes every
-        ' "A", and the caret is put back at the end.
+        ' other key strips every non-digit character from the text, e.g. typing "a" or "." removes
+        ' it, and the caret is put back at the end.
         If (e.KeyValue < 48 Or e.KeyValue > 57) And (e.KeyValue < 96 Or e.KeyValue > 105) And Not (e.KeyValue = 8) Then
-            txtCodigo.Text = Replace(txtCodigo.Text, Chr(e.KeyValue), "")
+            txtCodigo.Text = System.Text.RegularExpressions.Regex.Replace(txtCodigo.Text, "[^0-9]", "")
             txtCodigo.SelectionStart = Len(txtCodigo.Text)
         End If
     End Sub
