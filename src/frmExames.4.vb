@@ -38,6 +38,9 @@ Partial Public Class frmExames
         ' Completo" gives "leiaute_hemograma_completo.txt". No directory is given, so the file
         ' lands in the process's current directory.
         nomeArquivo = "leiaute_" & Replace(Replace(Replace(pNomeLeiaute.ToLower(), " ", "_"), "*", ""), "\", "") & ".txt"
+        For Each cInvalido As Char In System.IO.Path.GetInvalidFileNameChars()
+            nomeArquivo = nomeArquivo.Replace(cInvalido.ToString(), "")
+        Next
         dst = obj.PesquisaExport("Idexamelaudo", "=", pIdLeiaute, "System.Integer")
 
         ' FileMode.Create replaces any earlier export of a layout with the same name without
@@ -48,6 +51,7 @@ Partial Public Class frmExames
         ' Latin-1 are written as "?".
         Dim enc As Text.Encoding = System.Text.Encoding.GetEncoding("ISO-8859-1")
         Dim sw As New System.IO.StreamWriter(fs, enc)
+        Try
         sw.WriteLine("# Jalnenex versão " & vVersao)
         sw.WriteLine("# Todos os direitos sobre propriedade intelectual reservados para Pedro Almeida Exemplo")
         sw.WriteLine("# LABORATÓRIO: " & vNomeRazao)
@@ -86,7 +90,7 @@ Partial Public Class frmExames
             sbText.Append(sValorTemp)
 
 
-            sValorTemp = MontString(Replace(dst.Tables(0).Rows(iRow)("observacaocoleta"), vbLf, "|"), 512, "C")
+            sValorTemp = MontString(Replace(dst.Tables(0).Rows(iRow)("observacaocoleta"), vbLf, "|").Replace(vbCr, "|"), 512, "C")
             sbText.Append(sValorTemp)
 
             sValorTemp = MontString(dst.Tables(0).Rows(iRow)("agrupar"), 1, "B")
@@ -105,14 +109,14 @@ Partial Public Class frmExames
             sbText.Append(sValorTemp)
 
             If Not IsDBNull(dst.Tables(0).Rows(iRow)("armazenamento")) Then
-                sValorTemp = MontString(Replace(dst.Tables(0).Rows(iRow)("armazenamento"), vbLf, "|"), 512, "C")
+                sValorTemp = MontString(Replace(dst.Tables(0).Rows(iRow)("armazenamento"), vbLf, "|").Replace(vbCr, "|"), 512, "C")
             Else
                 sValorTemp = MontString(" ", 512, "C")
             End If
             sbText.Append(sValorTemp)
 
             If Not IsDBNull(dst.Tables(0).Rows(iRow)("interferentes")) Then
-                sValorTemp = MontString(Replace(dst.Tables(0).Rows(iRow)("interferentes"), vbLf, "|"), 512, "C")
+                sValorTemp = MontString(Replace(dst.Tables(0).Rows(iRow)("interferentes"), vbLf, "|").Replace(vbCr, "|"), 512, "C")
             Else
                 sValorTemp = MontString(" ", 512, "C")
             End If
@@ -271,7 +275,7 @@ Partial Public Class frmExames
                 sValorTemp = MontString(dstProp.Tables(0).Rows(iProp)("usaformula"), 1, "B")
                 sbText.Append(sValorTemp)
 
-                sValorTemp = MontString(Replace(dstProp.Tables(0).Rows(iProp)("formula"), vbLf, "|"), 254, "C")
+                sValorTemp = MontString(Replace(dstProp.Tables(0).Rows(iProp)("formula"), vbLf, "|").Replace(vbCr, "|"), 254, "C")
                 sbText.Append(sValorTemp)
 
                 Dim objUnidade2 As New clnUnidades
@@ -344,7 +348,7 @@ Partial Public Class frmExames
                 sbText.Append(sValorTemp)
 
                 If Not IsDBNull(dstProp.Tables(0).Rows(iProp)("resultadofolhartf")) Then
-                    sValorTemp = MontString(Replace(dstProp.Tables(0).Rows(iProp)("resultadofolhartf"), vbLf, "|"), 512, "T")
+                    sValorTemp = MontString(Replace(dstProp.Tables(0).Rows(iProp)("resultadofolhartf"), vbLf, "|").Replace(vbCr, "|"), 512, "T")
                 Else
                     sValorTemp = MontString(" ", 512, "T")
                 End If
@@ -380,7 +384,7 @@ Partial Public Class frmExames
                     sValorTemp = MontString(dsrVlref.Tables(0).Rows(iRow2)("undidademaxima"), 45, "C")
                     sbText.Append(sValorTemp)
 
-                    sValorTemp = MontString(Replace(dsrVlref.Tables(0).Rows(iRow2)("textocomplementar"), vbLf, "|"), 254, "C")
+                    sValorTemp = MontString(Replace(dsrVlref.Tables(0).Rows(iRow2)("textocomplementar"), vbLf, "|").Replace(vbCr, "|"), 254, "C")
                     sbText.Append(sValorTemp)
 
                     sValorTemp = MontString(dsrVlref.Tables(0).Rows(iRow2)("valorminimo"), 14, "N")
@@ -413,8 +417,9 @@ Partial Public Class frmExames
         ' the FileStream under it.
         sw.Flush()
         sw.Close()
-
+        Finally
         sw.Close()
+        End Try
 
         ProgressBar1.Visible = False
         ProgressBar1.Value = 0
