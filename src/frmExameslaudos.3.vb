@@ -46,13 +46,13 @@ Partial Public Class frmExameslaudos
     End Sub
 
     Private Sub Dgv1_CurrentCellChanged(sender As Object, e As EventArgs) Handles Dgv1.CurrentCellChanged
+        If Dgv1.CurrentRow Is Nothing Then Exit Sub
         Try
-            ' Any exception here is discarded, including a Nothing CurrentRow while the grid is
-            ' being emptied or a failure during the load the label triggers, so a failed load
-            ' shows no message.
+            ' A Nothing CurrentRow while the grid is being emptied is skipped above. A failure
+            ' during the load the label triggers is shown in a message.
             mostraItem(Dgv1.CurrentRow.Index)
         Catch ex As Exception
-
+            MsgBox("Erro carregando propriedade" & vbCr & ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
 
@@ -403,6 +403,7 @@ Partial Public Class frmExameslaudos
                         MsgBox("Arquivo gerado e enviado para ftp", MsgBoxStyle.Information, Me.Text)
                         ' After a successful upload the form is closed.
                         Me.Close()
+                        Exit For
                     End If
                 End If
             Else
@@ -416,6 +417,7 @@ Partial Public Class frmExameslaudos
                 pView.WindowState = FormWindowState.Maximized
                 pView.ShowInTaskbar = True
                 pView.ShowDialog()
+                pView.Dispose()
                 ' This leaves the flag False for the next row and for later calls.
                 imprimePreview = False
             End If
