@@ -187,7 +187,10 @@ Partial Public Class frmExameslaudos
         If vusarcabelcalho Then
             If logo IsNot Nothing Then
                 ' The logo row is absolute, while its column is offset from the left margin.
-                Relatorio.Graphics.DrawImage(Image.FromStream(logo), MargemEsquerda + CInt(vColunaLogo), CSng(CInt(vLinhaLogo)))
+                Using imagemLogo As Image = Image.FromStream(logo)
+                    Relatorio.Graphics.DrawImage(imagemLogo, MargemEsquerda + CInt(vColunaLogo), CSng(CInt(vLinhaLogo)))
+                End Using
+                logo.Dispose()
             End If
             If vimpnomeabaixologo Then Relatorio.Graphics.DrawString(vnomerazao, fontedados, Brushes.Black, MargemEsquerda + CInt(vColunaLogo), CSng(vLinhaRegistro + 3 * AlturaLinha), New StringFormat())
             If vImpFantasia Then Relatorio.Graphics.DrawString(NomeFantasia, fonteFantasia, Brushes.Black, MargemEsquerda + vColunaFantasia, vLinhaFantasia, New StringFormat())
@@ -213,7 +216,7 @@ Partial Public Class frmExameslaudos
             Else
                 If vLinhaTelefone + vColunaTelefone > 0 Then Relatorio.Graphics.DrawString("Telefone: " & vtelefone & " ", fonteTelefone, Brushes.Black, MargemEsquerda + vColunaTelefone, vLinhaTelefone, New StringFormat())
                 If vColunaRt + vLinhaRt > 0 Then Relatorio.Graphics.DrawString("RT: XXXXXXXX Registro: XXXXXXXX", fonteRT, Brushes.Black, MargemEsquerda + vColunaRt, vLinhaRt, New StringFormat())
-                If vColunaRegistro + vLinhaRegistro > 0 Then Relatorio.Graphics.DrawString("Reg. Lab.: " & vsiglaconselho & " " & vnumeroconselho & " CNES Nº " & vcnes & "   CNAE Nº XXXXX", fonteNumReg, Brushes.Black, MargemEsquerda + vColunaRegistro, CSng(vLinhaRegistro + 3 * AlturaLinha), New StringFormat())
+                If vColunaRegistro + vLinhaRegistro > 0 Then Relatorio.Graphics.DrawString("Reg. Lab.: " & vsiglaconselho & " " & vnumeroconselho & " CNES Nº " & vcnes & "   CNAE Nº XXXXX", fonteNumReg, Brushes.Black, MargemEsquerda + vColunaRegistro, vLinhaRegistro, New StringFormat())
             End If
             linhaAtual = linhaAtual + AlturaLinha
             linhaAtual = linhaAtual + 70
@@ -316,13 +319,10 @@ Partial Public Class frmExameslaudos
                 Dim linhasAnteriores As Integer = (paginaAtual - 1) * inicialin
                 Dim linhaNaPagina As Integer = linhaItem - linhasAnteriores
 
-                ' The item belongs to an earlier row than this page covers. The page number
-                ' advances and the method returns before the footer. registroAtualPrint is not
-                ' advanced, so the same row is tried again on the next call.
-                If linhaNaPagina < 1 Then
-                    paginaAtual += 1
-                    Relatorio.HasMorePages = True
-                    Return
+                ' The item belongs to an earlier row than this page covers, so it is placed on
+                ' the first row of this page (row 0, where stored row 3 lands on page 1).
+                If linhaNaPagina < 0 Then
+                    linhaNaPagina = 0
                 End If
 
                 Dim linhasComplemento As Integer = 0
@@ -349,9 +349,7 @@ Partial Public Class frmExameslaudos
                 ' and the same row is retried on the next page, which starts from a higher row
                 ' offset.
                 If linhaNaPagina + linhasItem - 1 > inicialin Then
-                    paginaAtual += 1
-                    Relatorio.HasMorePages = True
-                    Return
+                    Exit Do
                 End If
 
                 ' Despite its name this is the vertical position of the item: the body start
@@ -502,7 +500,12 @@ Partial Public Class frmExameslaudos
                             ' 10 units above. Any load or draw error is ignored so the rest of
                             ' the page still prints.
                             imagem = objDadosImagem.retornaBlobDeArquivoMyEmStream("tbparametros", "idparametro", 1, "logo", "")
-                            If imagem IsNot Nothing Then Relatorio.Graphics.DrawImage(Image.FromStream(imagem), colunaItem, Colunaajuste)
+                            If imagem IsNot Nothing Then
+                                Using imagemItem As Image = Image.FromStream(imagem)
+                                    Relatorio.Graphics.DrawImage(imagemItem, colunaItem, Colunaajuste)
+                                End Using
+                                imagem.Dispose()
+                            End If
                             Relatorio.Graphics.DrawString("EXEMPLO IMAGEM", FonteDescrição, New SolidBrush(corDescricao), colunaItem, Colunaajuste - 10, New StringFormat())
                         Catch ex As Exception
                         End Try
