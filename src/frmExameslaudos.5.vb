@@ -223,9 +223,14 @@ Partial Public Class frmExameslaudos
         If vusarcabelcalho = True Then
 
             ' The logo's X is offset by MarginLeft; its Y is absolute.
-            If logo IsNot Nothing Then Relatorio.Graphics.DrawImage(Image.FromStream(logo), _
-                                                                           MarginLeft + CInt(vColunaLogo), _
-                                                                           CInt(vLinhaLogo))
+            If logo IsNot Nothing Then
+                Using imgLogo As Image = Image.FromStream(logo)
+                    Relatorio.Graphics.DrawImage(imgLogo, _
+                                                 MarginLeft + CInt(vColunaLogo), _
+                                                 CInt(vLinhaLogo))
+                End Using
+                logo.Dispose()
+            End If
 
             ' The company name under the logo shares the registry line position, 3 line heights
             ' below vLinhaRegistro.
@@ -245,7 +250,7 @@ Partial Public Class frmExameslaudos
                 'bairro/cidade/uf
                 If vLinhabairrocidadeuf + vColunabairrocidadeuf > 0 Then Relatorio.Graphics.DrawString(strbairrocidade, fontebairrocidadeuf, Brushes.Black, CSng(MarginLeft + vColunabairrocidadeuf), CSng(vLinhabairrocidadeuf), New StringFormat())
                 'cep
-                If vLinhacep + vLinhacep > 0 Then Relatorio.Graphics.DrawString(strcep, fontecep, Brushes.Black, CSng(MarginLeft + vColunacep), CSng(vLinhacep), New StringFormat())
+                If vLinhacep + vColunacep > 0 Then Relatorio.Graphics.DrawString(strcep, fontecep, Brushes.Black, CSng(MarginLeft + vColunacep), CSng(vLinhacep), New StringFormat())
             End If
             'ponto referencia
             If vLinhapontoref + vColunapontoref > 0 Then Relatorio.Graphics.DrawString(pontoreferencia, fontepontoref, Brushes.Black, CSng(MarginLeft + vColunapontoref), CSng(vLinhapontoref), New StringFormat())
@@ -271,7 +276,7 @@ Partial Public Class frmExameslaudos
                 'RT
                 If vColunaRt + vLinhaRt > 0 Then Relatorio.Graphics.DrawString("RT: XXXXXXXX Registro: XXXXXXXX", fonte_rt, Brushes.Black, CSng(MarginLeft + vColunaRt), CSng(vLinhaRt), New StringFormat())
                 'Registro
-                If vColunaRegistro + vLinhaRegistro > 0 Then Relatorio.Graphics.DrawString("Reg. Lab.: " & strnumeroconselho2 & " " & strnumeroconselho & " CNES Nº " & strcnes & "   CNAE Nº XXXXX", fonte_numreg, Brushes.Black, CSng(MarginLeft + vColunaRegistro), vLinhaRegistro + 3 * vLinhaPapel, New StringFormat())
+                If vColunaRegistro + vLinhaRegistro > 0 Then Relatorio.Graphics.DrawString("Reg. Lab.: " & strnumeroconselho2 & " " & strnumeroconselho & " CNES Nº " & strcnes & "   CNAE Nº XXXXX", fonte_numreg, Brushes.Black, CSng(MarginLeft + vColunaRegistro), CSng(vLinhaRegistro), New StringFormat())
 
             End If
 
@@ -403,6 +408,7 @@ Partial Public Class frmExameslaudos
             ' first row not yet placed.
             While registroAtualPrint <= indexPrint - 1
                 index = registroAtualPrint
+                SBLIN.Length = 0
 
                 ' Stored row numbers start at 3, so row 3 becomes relative row 0. A null keeps the
                 ' default 3 and becomes 0. Unparsable text makes TryParse write 0, which becomes
@@ -418,13 +424,10 @@ Partial Public Class frmExameslaudos
                 ' linhaAtual is 57, linhaNova is 46 and linhasUteis is 11.
                 Dim linhaNova As Integer = (paginaAtual - 1) * qtdLinhasUteisPapel
                 Dim linhasUteis As Integer = (linhaAtual) - (linhaNova)
-                ' A row needs a relative position of 1 or more on the current page. Otherwise the
-                ' page is closed and registroAtualPrint is left as it is, so the same row is tried
-                ' again on the next call with paginaAtual one higher.
-                If linhasUteis < 1 Then
-                    paginaAtual += 1
-                    Relatorio.HasMorePages = True
-                    Return
+                ' A row whose relative position falls before the current page, such as an item
+                ' moved here from the previous page, is placed on the first row of this page.
+                If linhasUteis < 0 Then
+                    linhasUteis = 0
                 End If
 
                 'definia altura para impressao do item atual
@@ -460,9 +463,7 @@ Partial Public Class frmExameslaudos
                 ' lines would end at 47, so the whole item moves to the next page rather than
                 ' being split.
                 If ((linhasUteis) + (qtdlinhasGerar) - 1) > qtdLinhasUteisPapel Then
-                    paginaAtual += 1
-                    Relatorio.HasMorePages = True
-                    Return
+                    Exit While
                 End If
 
 
@@ -549,7 +550,7 @@ Partial Public Class frmExameslaudos
                     ' With chkRevelar ticked and a property id shown, a matching row is drawn in
                     ' red and its stored colours are not read.
                     If chkRevelar.Checked And lblidexamelaudopropriedade.Text <> "" Then
-                        If clientelaudo = lblidexamelaudopropriedade.Text Then
+                        If dsPrint.Tables(0).Rows(index).Item("idexamelaudopropriedade").ToString = lblidexamelaudopropriedade.Text Then
                             corFrente = Color.Red
                             flagselecionado = True
                         End If
@@ -624,7 +625,7 @@ Partial Public Class frmExameslaudos
                     ' cor feeds the blank, rule and image rows, which have no colour of their own.
                     ' It is black unless the row is highlighted.
                     If chkRevelar.Checked And lblidexamelaudopropriedade.Text <> "" Then
-                        If clientelaudo = lblidexamelaudopropriedade.Text Then
+                        If dsPrint.Tables(0).Rows(index).Item("idexamelaudopropriedade").ToString = lblidexamelaudopropriedade.Text Then
                             corFrenteDescricao_ = Color.Red
                             cor = Color.Red
                         End If
@@ -794,7 +795,7 @@ Partial Public Class frmExameslaudos
                             If objprop.NumRegistros >= 1 Then
                                 textoProp = objprop.textocomplementar.Replace("#", vbLf).Replace("|", vbLf)
                                 Dim strProp() = Split(textoProp, vbLf)
-                                QtdLinhasRef = QtdLinhasRef + UBound(strProp)
+                                QtdLinhasRef = UBound(strProp)
                             End If
 
                             Dim alturalinha As Object = fontereferencia.GetHeight(Relatorio.Graphics)
@@ -854,7 +855,12 @@ Partial Public Class frmExameslaudos
                                 ' is swallowed, and the row stays blank or partly drawn.
                                 logo2 = Dados2.retornaBlobDeArquivoMyEmStream("tbparametros", "idparametro", 1, "logo", "")
 
-                                If logo2 IsNot Nothing Then Relatorio.Graphics.DrawImage(Image.FromStream(logo2), indexColunaImpressao, linha)
+                                If logo2 IsNot Nothing Then
+                                    Using imgLogo2 As Image = Image.FromStream(logo2)
+                                        Relatorio.Graphics.DrawImage(imgLogo2, indexColunaImpressao, linha)
+                                    End Using
+                                    logo2.Dispose()
+                                End If
                                 linhasPaginadas = dsPrint.Tables(0).Rows(index).Item("linha") - 3
                                 linha = vLinhaCabecalho + (linhasPaginadas * vLinhaPapel)
                                 Relatorio.Graphics.DrawString("EXEMPLO IMAGEM", fontedescricao, New SolidBrush(cor), indexColunaImpressao, linha - 10, New StringFormat)
@@ -1056,13 +1062,12 @@ Partial Public Class frmExameslaudos
                 End If
 
                 ' The row counter advances only here, after the row has been drawn or skipped.
-                ' Every early return leaves it on the row that did not fit.
+                ' Leaving the loop early leaves it on the row that did not fit.
                 registroAtualPrint += 1
 
             End While
-            ' Reached only once the loop has placed every row. A page closed by one of the early
-            ' returns in the loop ends without this message, the bottom rule, the timestamp and
-            ' the page number.
+            ' Reached on every page, after the last row that fits, so each page gets this
+            ' message, the bottom rule, the timestamp and the page number.
             If strMensagemFundo <> "" Then
                 ' The message sits 50 units above the bottom rule.
                 Relatorio.Graphics.DrawString(strMensagemFundo, FontTexto, Brushes.Black, MarginLeft, MarginBottom - 50, New StringFormat())
