@@ -188,7 +188,7 @@ Public Class clnLocaisdecoletaLM
         sbTexto.Append("'" & MySqlHelper.EscapeString(Replace(mdescricao, "'", "") & "") & "'")
         sbTexto.Append(", ")
         sbTexto.Append("ativo=")
-        sbTexto.Append("'" & Replace(Replace(mativo, "\", "\\"), "'", "") & "'")
+        sbTexto.Append(mativo & "")
         sbTexto.Append(" where idlocaldecoleta=")
         sbTexto.Append(midlocaldecoleta & " And ")
         sbTexto.Append("idempresa=")

@@ -159,7 +159,7 @@ Public Class clnLog
         Dim nIdLog As Integer
 
         sqt = "Select * From jalnenex.tblog " &
-              "Where usuario ='" & Mid(pUsuario, 1, 11) & "' and data = " & FormatoDataSql(pData) & " and horario = '" & pHorario & "' and formulario = '" & pFormulario & "' and acao = " & pAcao & ""
+              "Where usuario ='" & Replace(Replace(Mid(pUsuario, 1, 11), "\", "\\"), "'", "") & "' and data = " & FormatoDataSql(pData) & " and horario = '" & pHorario & "' and formulario = '" & pFormulario & "' and acao = " & pAcao & ""
 
         Dim objDados As New clsDados
         dr = objDados.RetornarDataSet(sqt)
@@ -323,7 +323,7 @@ Public Class clnLog
         sqt.Append("idusuario")
         sqt.Append(") ")
         sqt.Append(" VALUES (")
-        sqt.Append("'" & musuario & "'")
+        sqt.Append("'" & Replace(Replace(musuario, "\", "\\"), "'", "") & "'")
         sqt.Append(", ")
         sqt.Append("'" & Replace(Replace(mnomeusuario, "\", "\\"), "'", "") & "'")
         sqt.Append(", ")
@@ -356,10 +356,10 @@ Public Class clnLog
         sqt.Append("Update jalnenex.tblog ")
         sqt.Append("set ")
         sqt.Append("usuario=")
-        sqt.Append("'" & musuario & "'")
+        sqt.Append("'" & Replace(Replace(musuario, "\", "\\"), "'", "") & "'")
         sqt.Append(", ")
         sqt.Append("estacao=")
-        sqt.Append("'" & mestacao & "'")
+        sqt.Append("'" & Replace(Replace(mestacao, "\", "\\"), "'", "") & "'")
         sqt.Append(", ")
         sqt.Append("nomeusuario=")
         sqt.Append("'" & Replace(Replace(mnomeusuario, "\", "\\"), "'", "") & "'")
@@ -436,7 +436,7 @@ Public Class clnLog
         Dim sqt As String
 
         sqt = "Select * From jalnenex.tblog " &
-              "Where idregistro = " & pIdRegistro & " and data =" & FormatoDataSql(pData) & " and descoutraacao = '" & pTexto & "' " &
+              "Where idregistro = " & pIdRegistro & " and data =" & FormatoDataSql(pData) & " and descoutraacao = '" & Replace(Replace(pTexto, "\", "\\"), "'", "") & "' " &
               "order by data desc"
 
         Dim objDados As New clsDados

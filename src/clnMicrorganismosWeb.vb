@@ -177,7 +177,7 @@ Public Class clnMicrorganismosWeb
 
         SQL.Append(", ")
         SQL.Append("ativo=")
-        SQL.Append("'" & Replace(Replace(mativo, "\", "\\"), "'", "") & "'")
+        SQL.Append(mativo & "")
 
         SQL.Append(", ")
         SQL.Append("idempresa=")

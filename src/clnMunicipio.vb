@@ -87,7 +87,7 @@ Public Class clnMunicipio
         End If
         Dim sSQL As String
         Dim dsRetorno As DataSet
-        sSQL = "select * from jalnenex.tbmunicipio where " & pcampo & "='" & pvalor & "' AND siglauf = '" & psiglauf & "'"
+        sSQL = "select * from jalnenex.tbmunicipio where " & pcampo & "='" & Replace(pvalor, "'", "''") & "' AND siglauf = '" & psiglauf & "'"
         Dim voClassesDados As New clsDados
         dsRetorno = voClassesDados.RetornarDataSet(sSQL)
         NumRegistros = dsRetorno.Tables(0).Rows.Count
@@ -121,8 +121,6 @@ Public Class clnMunicipio
         Else
             xSQL = "Select * From jalnenex.tbmunicipio " & _
                     "Where " & Campo & "=" & ValorAProcurar & " and coduf = '" & pCodUf & "'"
-        End If
-        If ValorAProcurar <> "" Then
         End If
 
         ds = voClassesDados.RetornarDataSet(xSQL)

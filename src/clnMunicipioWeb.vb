@@ -83,7 +83,7 @@ Public Class clnMunicipioWeb
 
         Dim vSQL As String
 
-        vSQL = "select * from " & vNomeEsquemaWeb & ".tbmunicipio where " & pcampo & "='" & pvalor & "' AND siglauf = '" & psiglauf & "'"
+        vSQL = "select * from " & vNomeEsquemaWeb & ".tbmunicipio where " & pcampo & "='" & Replace(pvalor, "'", "''") & "' AND siglauf = '" & psiglauf & "'"
         Dim data As clsDados
         Dim dt As DataSet
         data = New clsDados
@@ -120,8 +120,6 @@ Public Class clnMunicipioWeb
             vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and coduf = '" & pCodUf & "'"
         Else
             vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "=" & ValorAProcurar & " and coduf = '" & pCodUf & "'"
-        End If
-        If ValorAProcurar <> "" Then
         End If
         dt = data.RetornarDataSet(vSQL)
         NumRegistros = dt.Tables(0).Rows.Count

@@ -256,7 +256,6 @@ Public Class clnPedidosexames
         Else
             vStringSql = "Select * From jalnenex.tbpedidosexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
-        vStringSql = Replace(vStringSql, "''", "'", 1)
         Dim c As New clsDados
         dadosLidos = c.RetornarDataSet(vStringSql)
         NumRegistros = dadosLidos.Tables(0).Rows.Count

@@ -369,7 +369,7 @@ Public Class clnPedidosexamesWev
         strSQL.Append(", ")
         strSQL.Append("" & FormatoDataSql(Me.mdataprevistaentreda) & "")
         strSQL.Append(", ")
-        strSQL.Append("" & "'" & mhorariocoleta & "'" & "")
+        strSQL.Append("" & "'" & Replace(Replace(mhorariocoleta, "\", "\\"), "'", "") & "'" & "")
         strSQL.Append(", ")
 
         Dim xValor As String
@@ -458,7 +458,7 @@ Public Class clnPedidosexamesWev
         strSQL.Append(FormatoDataSql(Me.mdataprevistaentreda))
         strSQL.Append(", ")
         strSQL.Append("horariocoleta=")
-        strSQL.Append("" & "'" & mhorariocoleta & "'" & "")
+        strSQL.Append("" & "'" & Replace(Replace(mhorariocoleta, "\", "\\"), "'", "") & "'" & "")
         strSQL.Append(", ")
 
         Dim xValor As String
@@ -560,7 +560,7 @@ Public Class clnPedidosexamesWev
         strSQL.Append(FormatoDataSql(Me.mdataprevistaentreda))
         strSQL.Append(", ")
         strSQL.Append("horariocoleta=")
-        strSQL.Append("" & "'" & mhorariocoleta & "'" & "")
+        strSQL.Append("" & "'" & Replace(Replace(mhorariocoleta, "\", "\\"), "'", "") & "'" & "")
         strSQL.Append(", ")
 
         strSQL.Append("idfuncionariocoleta=")

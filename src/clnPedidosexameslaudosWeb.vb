@@ -603,6 +603,9 @@ Public Class clnPedidosexameslaudosWeb
         StrEdit.Append("Idexamelaudo=")
         StrEdit.Append("" & mIdexamelaudo & "")
         StrEdit.Append(", ")
+        StrEdit.Append("idpostodecoleta_entrega=")
+        StrEdit.Append("" & midpostocoleta_entrega & "")
+        StrEdit.Append(", ")
 
         'Atributo data com hora
         StrEdit.Append("datadigitacao=") : StrEdit.Append(FormatoDataSql(mdatadigitacao)) : StrEdit.Append(", ")
@@ -650,6 +653,9 @@ Public Class clnPedidosexameslaudosWeb
         StrEdit.Append(", ")
         StrEdit.Append("tipodoc=")
         StrEdit.Append("" & mtipodoc & "")
+        StrEdit.Append(", ")
+        StrEdit.Append("idcaixamovimento=")
+        StrEdit.Append("" & midcaixamovimento & "")
         StrEdit.Append(", ")
         StrEdit.Append("numdoc=")
         StrEdit.Append("'" & Replace(Replace(mnumdoc, "\", "\\"), "'", "") & "'")

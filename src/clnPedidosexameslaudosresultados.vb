@@ -539,7 +539,7 @@ Public Class clnPedidosexameslaudosresultados
         xSQL.Append("	LEFT JOIN tbexames tbexames ON tbexameslaudos.idexame=tbexames.idexame ")
         xSQL.Append("	LEFT JOIN tbexamesapoio tbexamesapoio ON (tbexamesapoio.idexame = tbexames.idexame and tbexamesapoio.idlaboratorioapoio = " & pIdlaboratorioapoio & ") ")
         xSQL.Append("	LEFT JOIN tbexamesapoioparam tbexamesapoioparam ON (tbexamesapoioparam.idexamesapoio=tbexamesapoio.idexamesapoio and tbexamesapoioparam.idexamelaudopropriedade=tbexameslaudospropriedades.idexamelaudopropriedade) ")
-        xSQL.Append("WHERE tbpedidos.idpedido = " & pIdpedido & " AND tbexamesapoio.codigoapoio = '" & Replace(pCodigoApoio, "'", "''") & "' AND tbexamesapoioparam.descricao = '" & Replace(pCodigoOuDescricaoParametroApoio, "'", "''") & "' ")
+        xSQL.Append("WHERE tbpedidos.idpedido = " & pIdpedido & " AND tbexamesapoio.codigoapoio = '" & modJalnenex.EscapaTextoSQL(pCodigoApoio) & "' AND tbexamesapoioparam.descricao = '" & modJalnenex.EscapaTextoSQL(pCodigoOuDescricaoParametroApoio) & "' ")
         xSQL.Append(" ORDER BY tbexameslaudospropriedades.ordemimpressao, tbexameslaudospropriedades.coluna ")
         Dim xComando As String = xSQL.ToString
 

@@ -668,7 +668,7 @@ Public Class clnPedidoswebLM
         objSQL.Append("" & mqtdexames & "")
         objSQL.Append(", ")
         objSQL.Append("pacienteinternado=")
-        objSQL.Append("'" & Replace(Replace(mpacienteinternado, "\", "\\"), "'", "") & "'")
+        objSQL.Append("" & mpacienteinternado & "")
         objSQL.Append(", ")
         objSQL.Append("numeroquarto=")
         objSQL.Append("'" & Replace(Replace(mnumeroquarto, "\", "\\"), "'", "") & "'")

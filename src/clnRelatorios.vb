@@ -377,29 +377,29 @@ Public Class clnRelatorios
 
         strSQL.Append("Update jalnenex.tbrelatorios ")
         strSQL.Append("set ")
-        strSQL.Append("" & "ds_relatorio='" & mds_relatorio & "', " _
+        strSQL.Append("" & "ds_relatorio='" & Replace(Replace(mds_relatorio, "\", "\\"), "'", "") & "', " _
                       & "nm_rpt='" & mnm_rpt & "', " _
                       & "tp_selecao='" & mtp_selecao & "', " _
                       & "gp_relatorio='" & mgp_relatorio & "', " _
-                      & "nm_param01='" & mnm_param01 & "', " _
+                      & "nm_param01='" & Replace(Replace(mnm_param01, "\", "\\"), "'", "") & "', " _
                       & "tp_param01='" & mtp_param01 & "', " _
-                      & "nm_param02='" & mnm_param02 & "', " _
+                      & "nm_param02='" & Replace(Replace(mnm_param02, "\", "\\"), "'", "") & "', " _
                       & "tp_param02='" & mtp_param02 & "', " _
-                      & "nm_param03='" & mnm_param03 & "', " _
+                      & "nm_param03='" & Replace(Replace(mnm_param03, "\", "\\"), "'", "") & "', " _
                       & "tp_param03='" & mtp_param03 & "', " _
-                      & "nm_param04='" & mnm_param04 & "', " _
+                      & "nm_param04='" & Replace(Replace(mnm_param04, "\", "\\"), "'", "") & "', " _
                       & "tp_param04='" & mtp_param04 & "', " _
-                      & "nm_param05='" & mnm_param05 & "', " _
+                      & "nm_param05='" & Replace(Replace(mnm_param05, "\", "\\"), "'", "") & "', " _
                       & "tp_param05='" & mtp_param05 & "', " _
-                      & "nm_param06='" & mnm_param06 & "', " _
+                      & "nm_param06='" & Replace(Replace(mnm_param06, "\", "\\"), "'", "") & "', " _
                       & "tp_param06='" & mtp_param06 & "', " _
-                      & "nm_param07='" & mnm_param07 & "', " _
+                      & "nm_param07='" & Replace(Replace(mnm_param07, "\", "\\"), "'", "") & "', " _
                       & "tp_param07='" & mtp_param07 & "', " _
-                      & "nm_param08='" & mnm_param08 & "', " _
+                      & "nm_param08='" & Replace(Replace(mnm_param08, "\", "\\"), "'", "") & "', " _
                       & "tp_param08='" & mtp_param08 & "', " _
-                      & "nm_param09='" & mnm_param09 & "', " _
+                      & "nm_param09='" & Replace(Replace(mnm_param09, "\", "\\"), "'", "") & "', " _
                       & "tp_param09='" & mtp_param09 & "', " _
-                      & "nm_param10='" & mnm_param10 & "', " _
+                      & "nm_param10='" & Replace(Replace(mnm_param10, "\", "\\"), "'", "") & "', " _
                       & "tp_param10='" & mtp_param10 & "', " _
                       & "bl_ativo='" & mbl_ativo & "' " _
                       & "where id_relatorio=" & mid_relatorio & ";")
@@ -449,29 +449,29 @@ Public Class clnRelatorios
         strSql.Append(") ")
         strSql.Append(" VALUES (")
 
-        strSql.Append("  " & "'" & mds_relatorio & "'")
+        strSql.Append("  " & "'" & Replace(Replace(mds_relatorio, "\", "\\"), "'", "") & "'")
         strSql.Append(", " & "'" & mnm_rpt & "'")
         strSql.Append(", " & "'" & mtp_selecao & "'")
         strSql.Append(", " & "'" & mgp_relatorio & "'")
-        strSql.Append(", " & "'" & mnm_param01 & "'")
+        strSql.Append(", " & "'" & Replace(Replace(mnm_param01, "\", "\\"), "'", "") & "'")
         strSql.Append(", " & "'" & mtp_param01 & "'")
-        strSql.Append(", " & "'" & mnm_param02 & "'")
+        strSql.Append(", " & "'" & Replace(Replace(mnm_param02, "\", "\\"), "'", "") & "'")
         strSql.Append(", " & "'" & mtp_param02 & "'")
-        strSql.Append(", " & "'" & mnm_param03 & "'")
+        strSql.Append(", " & "'" & Replace(Replace(mnm_param03, "\", "\\"), "'", "") & "'")
         strSql.Append(", " & "'" & mtp_param03 & "'")
-        strSql.Append(", " & "'" & mnm_param04 & "'")
+        strSql.Append(", " & "'" & Replace(Replace(mnm_param04, "\", "\\"), "'", "") & "'")
         strSql.Append(", " & "'" & mtp_param04 & "'")
-        strSql.Append(", " & "'" & mnm_param05 & "'")
+        strSql.Append(", " & "'" & Replace(Replace(mnm_param05, "\", "\\"), "'", "") & "'")
         strSql.Append(", " & "'" & mtp_param05 & "'")
-        strSql.Append(", " & "'" & mnm_param06 & "'")
+        strSql.Append(", " & "'" & Replace(Replace(mnm_param06, "\", "\\"), "'", "") & "'")
         strSql.Append(", " & "'" & mtp_param06 & "'")
-        strSql.Append(", " & "'" & mnm_param07 & "'")
+        strSql.Append(", " & "'" & Replace(Replace(mnm_param07, "\", "\\"), "'", "") & "'")
         strSql.Append(", " & "'" & mtp_param07 & "'")
-        strSql.Append(", " & "'" & mnm_param08 & "'")
+        strSql.Append(", " & "'" & Replace(Replace(mnm_param08, "\", "\\"), "'", "") & "'")
         strSql.Append(", " & "'" & mtp_param08 & "'")
-        strSql.Append(", " & "'" & mnm_param09 & "'")
+        strSql.Append(", " & "'" & Replace(Replace(mnm_param09, "\", "\\"), "'", "") & "'")
         strSql.Append(", " & "'" & mtp_param09 & "'")
-        strSql.Append(", " & "'" & mnm_param10 & "'")
+        strSql.Append(", " & "'" & Replace(Replace(mnm_param10, "\", "\\"), "'", "") & "'")
         strSql.Append(", " & "'" & mtp_param10 & "'")
         strSql.Append(", " & "'" & mbl_ativo & "'")
         strSql.Append(");")
