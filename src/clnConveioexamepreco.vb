@@ -222,7 +222,7 @@ Public Class clnConveioexamepreco
         Sql.Append("" & midexamepreco & "")
         Sql.Append(", ")
 
-        Sql.Append("'" & TextoSql(Replace(Replace(mcodigonoconvenio, "\", "\\"), "'", "")) & "'")
+        Sql.Append("'" & TextoSql(Replace(mcodigonoconvenio, "'", "")) & "'")
         Sql.Append(", ")
 
         Sql.Append("" & mnecessitaautorizacao & "")
@@ -250,7 +250,7 @@ Public Class clnConveioexamepreco
         Sql.Append(", ")
 
         Sql.Append("codigonoconvenio=")
-        Sql.Append("'" & TextoSql(Replace(Replace(mcodigonoconvenio, "\", "\\"), "'", "")) & "'")
+        Sql.Append("'" & TextoSql(Replace(mcodigonoconvenio, "'", "")) & "'")
         Sql.Append(", ")
 
         Sql.Append("necessitaautorizacao=" & mnecessitaautorizacao)
@@ -275,7 +275,7 @@ Public Class clnConveioexamepreco
         Sql.Append("set ")
 
         Sql.Append("codigonoconvenio=")
-        Sql.Append("'" & TextoSql(Replace(Replace(mcodigonoconvenio, "\", "\\"), "'", "")) & "'")
+        Sql.Append("'" & TextoSql(Replace(mcodigonoconvenio, "'", "")) & "'")
         Sql.Append(", ")
 
         Sql.Append("necessitaautorizacao=" & mnecessitaautorizacao)

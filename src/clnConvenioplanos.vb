@@ -190,10 +190,10 @@ Public Class clnConvenioplanos
         Sql.Append(") ")
         Sql.Append(" VALUES (")
 
-        Sql.Append("'" & TextoSql(Replace(Replace(mdescricao, "\", "\\"), "'", "")) & "'")
+        Sql.Append("'" & TextoSql(Replace(mdescricao, "'", "")) & "'")
         Sql.Append(", ")
 
-        Sql.Append("'" & TextoSql(Replace(Replace(mobservacao, "\", "\\"), "'", "")) & "'")
+        Sql.Append("'" & TextoSql(Replace(mobservacao, "'", "")) & "'")
         Sql.Append(", ")
 
         Sql.Append("" & midconvenio & "")
@@ -219,11 +219,11 @@ Public Class clnConvenioplanos
         Sql.Append("set ")
 
         Sql.Append("descricao=")
-        Sql.Append("'" & TextoSql(Replace(Replace(mdescricao, "\", "\\"), "'", "")) & "'")
+        Sql.Append("'" & TextoSql(Replace(mdescricao, "'", "")) & "'")
         Sql.Append(", ")
 
         Sql.Append("observacao=")
-        Sql.Append("'" & TextoSql(Replace(Replace(mobservacao, "\", "\\"), "'", "")) & "'")
+        Sql.Append("'" & TextoSql(Replace(mobservacao, "'", "")) & "'")
         Sql.Append(", ")
 
         Sql.Append("idconvenio=" & midconvenio)
