@@ -237,7 +237,7 @@ Public Class clnPedidoswebexameslogLM
         Sql.Append(", ")
         'recusado=
         Sql.Append("recusado=")
-        Sql.Append("'" & Replace(Replace(mrecusado, "\", "\\"), "'", "") & "'")
+        Sql.Append(mrecusado & "")
         Sql.Append(", ")
         'log=
         Sql.Append("log=")
