@@ -30,7 +30,7 @@ Partial Public Class frmClientes
                 Exit Sub
         End Select
         If (e.KeyValue < 48 Or e.KeyValue > 57) And (e.KeyValue < 96 Or e.KeyValue > 105) And Not (e.KeyValue = 8) Then
-            txtCodigo.Text = Replace(txtCodigo.Text, Chr(e.KeyValue), "")
+            txtCodigo.Text = System.Text.RegularExpressions.Regex.Replace(txtCodigo.Text, "[^0-9]", "")
             txtCodigo.SelectionStart = Len(txtCodigo.Text)
         End If
     End Sub

@@ -28,15 +28,15 @@ Partial Public Class frmFornecedores
         Select Case e.KeyCode
             Case Keys.Escape
                 Me.Close()
-            Case Keys.LButton Or Keys.RButton Or Keys.MButton Or Keys.Back Or Keys.ShiftKey Or Keys.Space
+            Case Keys.LButton, Keys.RButton, Keys.MButton, Keys.Back, Keys.ShiftKey, Keys.Space
                 Exit Sub
         End Select
-        ' Key codes 48–57 are the top-row digits and 96–105 the numeric keypad. Any other key has
-        ' its character removed from the code, so only digits remain. That character is also
+        ' Key codes 48–57 are the top-row digits and 96–105 the numeric keypad. Any other key
+        ' strips every non-digit from the code, so only digits remain. The key's character is also
         ' stored in frmConsultaPessoas.Tag.
         If (e.KeyValue < 48 Or e.KeyValue > 57) And (e.KeyValue < 96 Or e.KeyValue > 105) Then
             If e.KeyValue <> 8 Then
-                txtcodigo.Text = Replace(txtcodigo.Text, Chr(e.KeyValue), "")
+                txtcodigo.Text = System.Text.RegularExpressions.Regex.Replace(txtcodigo.Text, "[^0-9]", "")
                 ' Replace resets the caret, so it is moved back to the end of the text.
                 txtcodigo.SelectionStart = Len(txtcodigo.Text)
                 frmConsultaPessoas.Tag = Chr(e.KeyValue.ToString().ToUpper)

@@ -66,14 +66,14 @@ Partial Public Class frmOrcamento
         Select Case e.KeyCode
             Case Keys.Escape
                 Me.Close()
-            Case Keys.LButton Or Keys.RButton Or Keys.MButton Or Keys.Back Or Keys.ShiftKey Or Keys.Space
+            Case Keys.LButton, Keys.RButton, Keys.MButton, Keys.Back, Keys.ShiftKey, Keys.Space
                 Exit Sub
         End Select
         ' Codes 48–57 are the top-row digit keys, 96–105 the numeric-keypad digits and 8 is
-        ' Backspace. Any other key strips its character from the box and puts the caret back at
+        ' Backspace. Any other key strips every non-digit from the box and puts the caret back at
         ' the end, so only digits stay.
         If (e.KeyValue < 48 Or e.KeyValue > 57) And (e.KeyValue < 96 Or e.KeyValue > 105) And e.KeyValue <> 8 Then
-            txtCodigo.Text = Replace(txtCodigo.Text, Chr(e.KeyValue), "")
+            txtCodigo.Text = System.Text.RegularExpressions.Regex.Replace(txtCodigo.Text, "[^0-9]", "")
             ' Replacing Text moves the caret to the start, so without this the next digit would be
             ' typed in front of the others.
             txtCodigo.SelectionStart = Len(txtCodigo.Text)

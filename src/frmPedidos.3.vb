@@ -89,13 +89,13 @@ Partial Public Class frmPedidos
         Select Case e.KeyCode
             Case Keys.Escape
                 Me.Close()
-            Case Keys.LButton Or Keys.RButton Or Keys.MButton Or Keys.Back Or Keys.ShiftKey Or Keys.Space
+            Case Keys.LButton, Keys.RButton, Keys.MButton, Keys.Back, Keys.ShiftKey, Keys.Space
                 Exit Sub
         End Select
         ' Only top-row digits (48–57), keypad digits (96–105) and Backspace (8) are kept. For any
-        ' other key, the character whose code equals the key code is stripped from the whole text.
+        ' other key, every non-digit character is stripped from the whole text.
         If (e.KeyValue < 48 Or e.KeyValue > 57) And (e.KeyValue < 96 Or e.KeyValue > 105) And Not (e.KeyValue = 8) Then
-            txtCodigo.Text = Replace(txtCodigo.Text, Chr(e.KeyValue), "")
+            txtCodigo.Text = System.Text.RegularExpressions.Regex.Replace(txtCodigo.Text, "[^0-9]", "")
             ' Replace rewrites the text, so the caret is put back at the end.
             txtCodigo.SelectionStart = Len(txtCodigo.Text)
         End If

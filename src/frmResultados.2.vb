@@ -472,10 +472,10 @@ Partial Public Class frmResultados
                 Exit Sub
         End Select
 
-        ' Key codes 48–57 are the top-row digits and 96–105 the keypad. For any other key, the
-        ' character with that key code is removed from the text and the caret moved to the end.
+        ' Key codes 48–57 are the top-row digits and 96–105 the keypad. For any other key, every
+        ' non-digit character is removed from the text and the caret moved to the end.
         If ((e.KeyValue < 48) Or (e.KeyValue > 57)) And ((e.KeyValue < 96) Or (e.KeyValue > 105)) And (e.KeyValue <> 8) Then
-            txtCodigo.Text = Replace(txtCodigo.Text, Chr(e.KeyValue), "")
+            txtCodigo.Text = System.Text.RegularExpressions.Regex.Replace(txtCodigo.Text, "[^0-9]", "")
             txtCodigo.SelectionStart = Len(txtCodigo.Text)
         End If
 

@@ -194,9 +194,9 @@ Partial Public Class frmResultados
 
     Private Sub txtIdExame_KeyUp(sender As Object, e As KeyEventArgs) Handles txtIdExame.KeyUp
         ' 48–57 are the top-row digit keys, 96–105 the numeric keypad digits, and 8 is Backspace.
-        ' For any other key, the character for its key code is removed from the text.
+        ' For any other key, every non-digit character is removed from the text.
         If (e.KeyValue < 48 Or e.KeyValue > 57) And (e.KeyValue < 96 Or e.KeyValue > 105) And e.KeyValue <> 8 Then
-            txtIdExame.Text = Replace(txtIdExame.Text, Chr(e.KeyValue), "")
+            txtIdExame.Text = System.Text.RegularExpressions.Regex.Replace(txtIdExame.Text, "[^0-9]", "")
             ' Puts the caret back at the end after the text is rewritten.
             txtIdExame.SelectionStart = Len(txtIdExame.Text)
         End If

@@ -358,9 +358,9 @@ Partial Public Class frmContasAPagar
 
     Private Sub mskparcela_KeyUp(sender As Object, e As KeyEventArgs) Handles mskparcela.KeyUp
         ' Key codes 48–57 are the top-row digits, 96–105 the keypad digits and 8 is Backspace. Any
-        ' other key removes every occurrence of Chr of its code from the whole text.
+        ' other key strips every non-digit character from the whole text.
         If (e.KeyValue < 48 Or e.KeyValue > 57) And (e.KeyValue < 96 Or e.KeyValue > 105) And e.KeyValue <> 8 Then
-            mskparcela.Text = Replace(mskparcela.Text, Chr(e.KeyValue), "")
+            mskparcela.Text = System.Text.RegularExpressions.Regex.Replace(mskparcela.Text, "[^0-9]", "")
             mskparcela.SelectionStart = Len(mskparcela.Text)
         End If
     End Sub
