@@ -98,7 +98,7 @@ Partial Public Class clnPedidos
                 comando.Append(" and tbpedidos.idpostodecoleta = " & pidpostodecoleta + " ")
             End If
         End If
-        comando.Append(" ORDER BY tbclientes.nome, tbpedidos.idpedido, tbexames.descricao;")
+        comando.Append(" ORDER BY tbclientes.nome, tbclientes.idcliente;")
         Dim vcomando As String = comando.ToString
         Dim ctReader As New clsDados
         Return ctReader.RetornarDataSet(vcomando)

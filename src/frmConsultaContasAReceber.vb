@@ -210,6 +210,7 @@ Public Class frmConsultaContasAReceber
 
             mostraItem(x)
         Catch ex As Exception
+            lblCodigo.Text = ""
         End Try
     End Sub
 
@@ -428,6 +429,7 @@ Public Class frmConsultaContasAReceber
         vTotalPagoD = 0
         vSaldo = 0
         vSaldoAtual = 0
+        vdataVencimento = New Date(1900, 1, 1)
         vTitulo = "RELATÓRIO DE CONTAS A RECEBER - Período de " & mskvencimentoinicial.Text & " à " & mskvencimentofinal.Text
         If TxtBusca.Text <> "" And campoDaLista(cmbCampo.Text) <> "" Then
             vCampo = campoDaLista(cmbCampo.Text)
@@ -458,6 +460,7 @@ Public Class frmConsultaContasAReceber
             doc.DefaultPageSettings.Margins.Top = 50
             doc.DefaultPageSettings.Margins.Left = 30
             AddHandler doc.PrintPage, AddressOf rptContasAReceber
+            AddHandler doc.BeginPrint, AddressOf iniciaImpressao
             Dim ppreview1 As New PrintPreviewDialog()
             ppreview1.Document = doc
             ppreview1.PrintPreviewControl.Zoom = 1
@@ -466,9 +469,21 @@ Public Class frmConsultaContasAReceber
             ppreview1.WindowState = FormWindowState.Maximized
             ppreview1.ShowInTaskbar = True
             ppreview1.ShowDialog()
+            ppreview1.Dispose()
+            doc.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message & vbNewLine & ex.StackTrace, MsgBoxStyle.Critical, Nothing)
         End Try
+    End Sub
+
+    Private Sub iniciaImpressao(sender As Object, e As PrintEventArgs)
+        vTotal = 0
+        vTotalPago = 0
+        vTotalD = 0
+        vTotalPagoD = 0
+        paginaAtual = 1
+        registroAtualConta = 0
+        vdataVencimento = New Date(1900, 1, 1)
     End Sub
 
     Private Function Cabecalho(ByVal Relatorio As System.Drawing.Printing.PrintPageEventArgs, ByVal pTitulo As String) As Integer
@@ -546,7 +561,10 @@ Public Class frmConsultaContasAReceber
         objParamLogo = Nothing
 
         If vMemoryStream IsNot Nothing Then
-            Relatorio.Graphics.DrawImage(Image.FromStream(vMemoryStream), MargenEsquerda + CInt(vColunaLogo), CInt(vLinhaLogo)) ' coluna, linha
+            Dim vLogo As Image = Image.FromStream(vMemoryStream)
+            Relatorio.Graphics.DrawImage(vLogo, MargenEsquerda + CInt(vColunaLogo), CInt(vLinhaLogo)) ' coluna, linha
+            vLogo.Dispose()
+            vMemoryStream.Dispose()
         End If
 
         Relatorio.Graphics.DrawString(vImpresso3, FonteNomeCooperativa2, Brushes.Black, MargenDireita / 2, vYAtual, New StringFormat)

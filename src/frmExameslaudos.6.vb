@@ -219,7 +219,10 @@ Partial Public Class frmExameslaudos
                 ' Image.FromStream requires its stream to stay open while the image is used, so ms
                 ' must not be disposed before this call. The logo is drawn at its native size. Its
                 ' Y position does not include YMargem.
-                Relatorio.Graphics.DrawImage(Image.FromStream(ms), XMargem + CInt(vColunaLogo), CInt(vLinhaLogo))
+                Using imagemLogo As Image = Image.FromStream(ms)
+                    Relatorio.Graphics.DrawImage(imagemLogo, XMargem + CInt(vColunaLogo), CInt(vLinhaLogo))
+                End Using
+                ms.Dispose()
             End If
 
             If vimpnomeabaixologo = True Then
@@ -326,8 +329,8 @@ Partial Public Class frmExameslaudos
                         New System.Drawing.StringFormat())
                 End If
             Else
-                ' In the split layout the phone and RT use their configured rows unchanged. The
-                ' registration line still adds 3 line heights.
+                ' In the split layout the phone, RT and registration use their configured rows
+                ' unchanged.
                 If vLinhaTelefone + vColunaTelefone > 0 Then
                     Relatorio.Graphics.DrawString("Telefone: " & laboTelefones & " ", FonteTelefone,
                         System.Drawing.Brushes.Black,
@@ -344,7 +347,7 @@ Partial Public Class frmExameslaudos
                 If vColunaRegistro + vLinhaRegistro > 0 Then
                     Relatorio.Graphics.DrawString("Reg. Lab.: " & laboCrmUf & " " & laboCrm & " CNES Nº " & laboCnes & "   CNAE Nº " & "XXXXX", FonteRegistro,
                         System.Drawing.Brushes.Black,
-                        XMargem + vColunaRegistro, vLinhaRegistro + 3 * Chheight,
+                        XMargem + vColunaRegistro, vLinhaRegistro,
                         New System.Drawing.StringFormat())
                 End If
             End If
@@ -976,7 +979,10 @@ Partial Public Class frmExameslaudos
                             Dim ms4 As System.IO.MemoryStream = Nothing
                             ms4 = cls4.retornaBlobDeArquivoMyEmStream("tbparametros", "idparametro", 1, "logo", "")
                             If Not ms4 Is Nothing Then
-                                Relatorio.Graphics.DrawImage(Image.FromStream(ms4), coluna2areaimpressao, DrawPosY)
+                                Using imagemItem As Image = Image.FromStream(ms4)
+                                    Relatorio.Graphics.DrawImage(imagemItem, coluna2areaimpressao, DrawPosY)
+                                End Using
+                                ms4.Dispose()
                             End If
                             DrawPosYcabeIni = dsPrint.Tables(0).Rows(x).Item("linha") - 3
                             DrawPosY = DrawPosYtopo + (DrawPosYcabeIni * Chheight)

@@ -543,6 +543,7 @@ Partial Public Class frmFornecedores
                                     cMun.idmunicipio = cMun.idmunicipio
                                     cMun.Editar()
                                 End If
+                                lblcodibge.Text = cMun.codmunibge
                             End If
                         End If
                         '    aqui deve ter o script para atualizar o CEP

@@ -30,8 +30,20 @@ Public Class frmFoto
 	Private Sub VideoSource_NewFrame(sender As Object, eventArgs As NewFrameEventArgs)
 		' The frame is cloned because AForge reuses the frame bitmap once this handler returns.
 		Dim capturedImage As Bitmap = CType(eventArgs.Frame.Clone(), Bitmap)
-		picCaptura.Image = capturedImage
+		If picCaptura.InvokeRequired Then
+			picCaptura.BeginInvoke(New Action(Sub() MostrarFrame(capturedImage)))
+		Else
+			MostrarFrame(capturedImage)
+		End If
 
+	End Sub
+
+	Private Sub MostrarFrame(bmp As Bitmap)
+		Dim anterior As Image = picCaptura.Image
+		picCaptura.Image = bmp
+		If anterior IsNot Nothing Then
+			anterior.Dispose()
+		End If
 	End Sub
 
 	Private Sub btnSalvar_Click(sender As Object, e As EventArgs) Handles btnSalvar.Click

@@ -548,6 +548,7 @@ Partial Public Class frmParametros
                                     vOmun.idmunicipio = vOmun.idmunicipio
                                     vOmun.Editar()
                                 End If
+                                lblcodmunibge.Text = vOmun.codmunibge
                             End If
 
                         End If
