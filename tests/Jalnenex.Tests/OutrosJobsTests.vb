@@ -88,6 +88,10 @@ Public Class OutrosJobsTests
                 Assert.Equal(80D, CDec(f.mskvalorpago.Text))
                 Escolhe(f.cboespecie, Nome("DINHEIRO"))
                 f.cmdAlterar.PerformClick()
+                ' O código só guarda dígitos, também de uma letra minúscula.
+                f.txtCodigo.Text = "12a"
+                Evento(f, "txtCodigo_KeyUp", New KeyEventArgs(Keys.A))
+                Assert.Equal("12", f.txtCodigo.Text)
             End Using
             Assert.True(msg.Contem("Conta alterada com sucesso"), String.Join(" | ", msg.Textos))
             Dim c As DataRow = cDados.RetornarDataSet("select * from tbcontacorrente where idcc = @id", New MySqlParameter("@id", vIdcc)).Tables(0).Rows(0)
@@ -98,6 +102,14 @@ Public Class OutrosJobsTests
             Assert.Equal("1", m("operacao").ToString)
             Assert.Equal(vEspecie, CInt(m("idespecie")))
             Assert.Equal(vReceita, CInt(m("codcontabil")))
+            ' Baixa confirmada com o valor pago apagado: nada vai ao caixa, e o usuário é avisado.
+            Using f As New frmContasAReceber With {.Tag = CStr(vIdcc)}
+                f.Show()
+                f.cmdPgto.PerformClick()
+                f.mskvalorpago.Text = ""
+                f.cmdAlterar.PerformClick()
+            End Using
+            Assert.True(msg.Contem("não foi lançada no caixa"), String.Join(" | ", msg.Textos))
         End Using
     End Sub
 

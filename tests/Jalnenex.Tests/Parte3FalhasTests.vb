@@ -93,6 +93,7 @@ Public Class Parte3FalhasTests
         Novo("insert into tbgrupoexamesexames (idexame, idgrupoexame) values (" & vExame & ", " & vGrupo & ")", "tbgrupoexamesexames", "idgrupoexameexame")
         Dim vPedido As Integer = Novo("insert into tbpedidos (idconvenio, idpostodecoleta) values (" & vConvenio & ", 1)", "tbpedidos", "idpedido")
         Dim frmPedidos As frmPedidos = Padrao("frmPedidos")
+        Dim vSemPreco As Integer = 0
         Try
             frmPedidos.txtCodigo.Text = vPedido
             frmPedidos.lblidconvenio.Text = vConvenio
@@ -116,6 +117,20 @@ Public Class Parte3FalhasTests
                 f.cmdConfirmar.PerformClick()
                 Assert.True(msg.Contem("fora do prazo de vigência"), String.Join(" | ", msg.Textos))
             End Using
+            ' Um exame sem preço antes dele no grupo não impede que ele seja incluído.
+            cDados.ExecutarComando("update tbexamepreco set iniciovigencia = '2020-01-01', finalvigencia = null where idexamepreco = " & vPreco)
+            vSemPreco = Novo("insert into tbexames (descricao, idmaterial, sexoaqueseaplica, tipoprazoentrega, ativo) values ('EXAME SEM PRECO P3', " & vMaterial & ", 2, 1, 1)", "tbexames", "idexame")
+            cDados.ExecutarComando("delete from tbpedidosexameslaudos where idexamelaudo = " & vLaudo)
+            cDados.ExecutarComando("delete from tbpedidosexames where idpedido = " & vPedido)
+            cDados.ExecutarComando("delete from tbgrupoexamesexames where idgrupoexame = " & vGrupo)
+            cDados.ExecutarComando("insert into tbgrupoexamesexames (idexame, idgrupoexame) values (" & vSemPreco & ", " & vGrupo & "), (" & vExame & ", " & vGrupo & ")")
+            Using msg As New Mensagens, f As New frmConsultaGrupoExames
+                f.Show(frmPedidos)
+                f.cboidgrupoexame.Text = "GRUPO P3"
+                f.cmdConfirmar.PerformClick()
+                Assert.True(msg.Contem("Exame sem preço definido"), String.Join(" | ", msg.Textos))
+            End Using
+            Assert.Equal(vExame, CInt(Valor("select idexame from tbpedidosexames where idpedido = " & vPedido)))
         Finally
             cDados.ExecutarComando("delete from tbpedidosexameslaudos where idexamelaudo = " & vLaudo)
             cDados.ExecutarComando("delete from tbpedidosexames where idpedido = " & vPedido)
@@ -125,7 +140,7 @@ Public Class Parte3FalhasTests
             cDados.ExecutarComando("delete from tbconveioexamepreco where idexamepreco = " & vPreco)
             cDados.ExecutarComando("delete from tbexamepreco where idexamepreco = " & vPreco)
             cDados.ExecutarComando("delete from tbexameslaudos where idexamelaudo = " & vLaudo)
-            cDados.ExecutarComando("delete from tbexames where idexame = " & vExame)
+            cDados.ExecutarComando("delete from tbexames where idexame in (" & vExame & ", " & vSemPreco & ")")
             cDados.ExecutarComando("delete from tbmateriais where idmaterial = " & vMaterial)
             cDados.ExecutarComando("delete from tbconvenioplanos where idconvenio = " & vConvenio)
             cDados.ExecutarComando("delete from tbconvenios where idconvenio = " & vConvenio)

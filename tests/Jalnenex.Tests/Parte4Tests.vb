@@ -111,12 +111,15 @@ Public Class Parte4Tests
             Assert.Equal(1, f.Dgv2.Rows.Count)
             ' 40,00 da tabela; o plano paga 80%, o paciente 8,00.
             Assert.Equal(8D, CDec(f.msktotalcliente.Text))
+            ' Gravado de novo sem hora de entrega: a hora fica vazia, não o texto "null".
+            f.cmdIncluir.PerformClick()
         End Using
         Dim p As DataRow = cDados.RetornarDataSet("select * from tbpedidos where idpedido = @id", New MySqlParameter("@id", vPedido)).Tables(0).Rows(0)
         Assert.Equal(vCliente, CInt(p("idcliente")))
         Assert.Equal(vMedico, CInt(p("idrequisitante")))
         Assert.Equal(vPosto, CInt(p("idpostodecoleta")))
         Assert.Equal(8D, CDec(p("totalcliente")))
+        Assert.True(IsDBNull(p("horarioentrega")), p("horarioentrega").ToString)
         Dim i As DataRow = cDados.RetornarDataSet("select * from tbpedidosexames where idpedido = @id", New MySqlParameter("@id", vPedido)).Tables(0).Rows.Cast(Of DataRow).Single
         Assert.Equal(vExame, CInt(i("idexame")))
         Assert.Equal(40D, CDec(i("valoracobrar")))

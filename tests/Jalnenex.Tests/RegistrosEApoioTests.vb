@@ -35,6 +35,7 @@ Public Class RegistrosEApoioTests
             Assert.Null(Valor(vLido, New MySqlParameter("@n", "DR" & vSufixo)))
 
             CType(f.Controls.Find("cboidconselho", True).Single, ComboBox).SelectedValue = vConselho
+            f.Controls.Find("txtcomplemento", True).Single.Text = "FUNDOS\"
             f.cmdGravar.PerformClick()
             Assert.True(msg.Contem("Registro gravado com sucesso"), String.Join(" | ", msg.Textos))
 
@@ -44,6 +45,7 @@ Public Class RegistrosEApoioTests
             Assert.Equal(2, msg.Textos.Where(Function(t) t.Contains("Informe Conselho")).Count)
         End Using
         Assert.Equal(vConselho, CInt(Valor(vLido, New MySqlParameter("@n", "DR" & vSufixo))))
+        Assert.Equal("FUNDOS\", Valor("select complemento from jalnenex.tbrequisitantes where nome = @n", New MySqlParameter("@n", "DR" & vSufixo)))
         Assert.Null(Valor(vLido, New MySqlParameter("@n", "DR2" & vSufixo)))
     End Sub
 
