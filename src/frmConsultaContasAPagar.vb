@@ -471,7 +471,6 @@ Public Class frmConsultaContasAPagar
         vSaldoAtual = 0
         paginaAtual = 1
         registroAtualConta = 0
-        vdataVencimento = New Date(1900, 1, 1)
 
         vTitulo = "RELATÓRIO DE CONTAS A PAGAR" & " - " & "Período de " & mskvencimentoinicial.Text & " à " & mskvencimentofinal.Text
 

@@ -429,7 +429,6 @@ Public Class frmConsultaContasAReceber
         vTotalPagoD = 0
         vSaldo = 0
         vSaldoAtual = 0
-        vdataVencimento = New Date(1900, 1, 1)
         vTitulo = "RELATÓRIO DE CONTAS A RECEBER - Período de " & mskvencimentoinicial.Text & " à " & mskvencimentofinal.Text
         If TxtBusca.Text <> "" And campoDaLista(cmbCampo.Text) <> "" Then
             vCampo = campoDaLista(cmbCampo.Text)

@@ -100,7 +100,6 @@ Partial Public Class frmExameslaudos
         strHoraLiberado = ""
 
         Dim strNumeroExame As Integer = 99999
-        Dim clientelaudo As Integer = 0
         Dim Datapsp As String = ""
 
         Dim sbLinhasLaudo As New StringBuilder
