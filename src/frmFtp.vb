@@ -44,18 +44,20 @@ Public Class frmFtp
 		vRequisicao.UseBinary = True
 		vRequisicao.Method = WebRequestMethods.Ftp.UploadFile
 		Dim fileContents As Byte()
-		Dim fileStream As FileStream = File.OpenRead(arquivo)
+		Using fileStream As FileStream = File.OpenRead(arquivo)
 		' The upper bound is Length - 1, so the array holds exactly Length bytes, and an empty
 		' file gives an empty array.
 		ReDim fileContents(fileStream.Length - 1)
 		fileStream.Read(fileContents, 0, fileContents.Length)
 
-		fileStream.Close()
+		End Using
 
-		Dim requestStream As Stream = vRequisicao.GetRequestStream()
-		requestStream.Write(fileContents, 0, fileContents.Length)
+		Using requestStream As Stream = vRequisicao.GetRequestStream()
+			requestStream.Write(fileContents, 0, fileContents.Length)
+		End Using
 
-		requestStream.Close()
+		Using vResposta As FtpWebResponse = CType(vRequisicao.GetResponse(), FtpWebResponse)
+		End Using
 	End Sub
 
 End Class
