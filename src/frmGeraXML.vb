@@ -24,6 +24,7 @@ Public Class frmGeraXML
     Dim vPedido As String = ""
     Dim vMesAno As String = ""
     Dim vSecao As String = "" 'utilizado nos exames de secção congelada
+    Dim vErroXML As Boolean = False
 
     Private Sub FrmGeraXML_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ConfigForm(Me)
@@ -73,6 +74,7 @@ Public Class frmGeraXML
         End If
 
         geraXMLResultado()
+        If vErroXML Then Exit Sub
 
         MsgBox("Processo concluído!", MsgBoxStyle.Exclamation, Me.Text)
     End Sub
@@ -403,6 +405,7 @@ Public Class frmGeraXML
         Dim vEnd1, vEnd2, vEnd3, vEnd4 As String
         Dim vEmailLab As String = ""
 
+        vErroXML = False
         Dim vNomeArquivo As String = "c:\temp\resultado_.xml"
         ' Every run writes to the same path and replaces the previous file. Creating the writer
         ' throws if the folder does not exist.
@@ -603,11 +606,10 @@ Public Class frmGeraXML
                     xmlWriter.WriteEndElement()
 
                     xmlWriter.WriteWhitespace(vbLf)
-                End If
 
-                ' This runs for every row, not once per order, and each pass queries every report
+                ' This runs once per order, on its first row, and queries every report
                 ' of vidpedido. An order spread over several rows of DtPedidos therefore gets one
-                ' Exames block per row.
+                ' Exames block.
                 xmlWriter.WriteStartElement("Exames")
 
                 Dim oExameLaudo As clnPedidosexameslaudos = New clnPedidosexameslaudos
@@ -616,6 +618,8 @@ Public Class frmGeraXML
                     ' vBD holds only this report's release date and time, so it is cleared before
                     ' each report.
                     vBD.Clear()
+                    vResponsávelLiberacao = ""
+                    vRegistroLiberacao = ""
 
                     ' The release date is written only when it is set and its year is after 1900;
                     ' otherwise Liberacao_data stays empty. The release time follows after a space
@@ -653,6 +657,8 @@ Public Class frmGeraXML
 
                     Dim oExame As clnExameslaudos = New clnExameslaudos
                     oExame.Buscar("idexamelaudo", DtAux.Tables(0).Rows(laudo)("idexamelaudo"))
+                    vMetodologia = ""
+                    vtipoleiaute = ""
                     If oExame.NumRegistros = 1 Then
                         vobs = oExame.notaderodape
                         ' tipoleiaute is turned into the layout name that Pesquisar receives
@@ -794,10 +800,13 @@ Public Class frmGeraXML
                     xmlWriter.WriteEndElement()
                 Next
                 xmlWriter.WriteEndElement()
+                End If
 
 
             Catch ex As Exception
                 MsgBox("Erro gerando arquivo XML" & vbCr & ex.Message, MsgBoxStyle.Critical, "Geração de arquivo XML")
+                xmlWriter.Close()
+                vErroXML = True
                 Exit Sub
             End Try
 
