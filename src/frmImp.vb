@@ -878,7 +878,7 @@ Public Class frmImp
 
         If IsDBNull(clnParametro.celular) = False Then
             If clnParametro.celular <> "(  )      -" Then
-                vfone = clnParametro.telefone + "/" + clnParametro.celular
+                vfone = If(vfone <> "", vfone + "/", "") + clnParametro.celular
             End If
         End If
         Dim vNomeEmpresa As String = ""
@@ -962,7 +962,7 @@ Public Class frmImp
 
         '*** Abre o LOGOTIPO e grava no disco ***
         Dim vlocal As String = New Uri(IO.Path.GetTempPath + pnomeLogo).AbsoluteUri
-        Dim vlocal2 As String = New Uri(IO.Path.GetTempPath + pnomeLogo).AbsolutePath
+        Dim vlocal2 As String = New Uri(IO.Path.GetTempPath + pnomeLogo).LocalPath
 
         '***-----------------------------------------------------------
 
@@ -1008,7 +1008,7 @@ Public Class frmImp
 
                 ' This changes the shared vPathImagens for the rest of the session, so later calls
                 ' use it as their second attempt.
-                vPathImagens = "c:\temp"
+                vPathImagens = "c:\temp\"
                 If IO.Directory.Exists(vPathImagens) = False Then
 
                     Try
@@ -1056,11 +1056,9 @@ Public Class frmImp
 
         '*** Abre o LOGOTIPO e grava no disco ***
         Dim vlocal As String = New Uri(IO.Path.GetTempPath + pNomeImagem).AbsoluteUri
-        Dim vlocal2 As String = New Uri(IO.Path.GetTempPath + pNomeImagem).AbsolutePath
-        ' "%" is stripped from both the disk path and the URI so they keep naming the same file.
-        ' Otherwise an escape such as %20 would make the URI point elsewhere.
-        vlocal2 = Replace(vlocal2, "%", "")
-        vlocal = Replace(vlocal, "%", "")
+        Dim vlocal2 As String = New Uri(IO.Path.GetTempPath + pNomeImagem).LocalPath
+        ' The disk path is the unescaped local path and the URI keeps its escapes (such as %20),
+        ' so both keep naming the same file.
 
         If IO.File.Exists(vlocal2) Then
             IO.File.Delete(vlocal2)
