@@ -158,6 +158,11 @@ Public Class frmImpClientes
                 printEt.PrinterSettings.PrinterName = nomeimp
             End If
             AddHandler printEt.PrintPage, AddressOf rpEtiqueta
+            Dim clPapel As New clnEtiquetas
+            clPapel.Buscar("idetiqueta", lblidetiqueta.Text)
+            If clPapel.NumRegistros > 0 AndAlso clPapel.largurapapel > 0 AndAlso clPapel.alturapapel > 0 Then
+                printEt.DefaultPageSettings.PaperSize = New PaperSize("Etiqueta", CInt(clPapel.largurapapel / 2.54 * 100), CInt(clPapel.alturapapel / 2.54 * 100))
+            End If
 
             ' When checked, a PrintDialog is shown and the job prints only on OK. When unchecked,
             ' the preview is shown.
@@ -363,20 +368,25 @@ Public Class frmImpClientes
         fontLinha4 = New Font(nf5, tf5, fb5)
         fontLinha5 = New Font(nf6, tf6, fb6)
 
-        totregistros = CInt(Relatorio.MarginBounds.Height / distanciavertical)
+        If distanciavertical <> 0 Then
+            totregistros = CInt(Relatorio.MarginBounds.Height / distanciavertical)
+        End If
 
         qtdRegistros = dsPrint.Tables(0).Rows.Count
         Dim posY As Decimal = margemsuperior
         Dim contLinha As Integer = 0
         Dim linhainicial As Integer = 1
         Dim colunainicial As Integer = 1
+        Dim registroInicioPagina As Integer = registroAtual
 
-        If IsNumeric(txtLinhaInicial.Text) Then
-            linhainicial = CInt(txtLinhaInicial.Text)
-        End If
+        If registroAtual = 0 Then
+            If IsNumeric(txtLinhaInicial.Text) Then
+                linhainicial = CInt(txtLinhaInicial.Text)
+            End If
 
-        If IsNumeric(txtColunaInicial.Text) Then
-            colunainicial = CInt(txtColunaInicial.Text)
+            If IsNumeric(txtColunaInicial.Text) Then
+                colunainicial = CInt(txtColunaInicial.Text)
+            End If
         End If
 
         ' Each pass lays out one row of labels. When this loop ends, the value of HasMorePages set
@@ -550,7 +560,7 @@ Public Class frmImpClientes
             posY += distanciavertical
             paginaAtual += 1
 
-            If contLinha >= linhasporpagina And registroAtual <= (qtdRegistros - 1) Then
+            If contLinha >= linhasporpagina And registroAtual <= (qtdRegistros - 1) And registroAtual > registroInicioPagina Then
                 Relatorio.HasMorePages = True
             Else
                 Relatorio.HasMorePages = False
@@ -629,9 +639,9 @@ Public Class frmImpClientes
             ptexto = IIf(vGrupoSanguineo <> "", "Grupo Sanguíneo/Fator RH: " + vGrupoSanguineo + " " + vFatorRh, "")
         End If
 
-        ' Markers go through the same truncation as text. A computed length under 10 cuts
-        ' "BARRASCLIE" so that it no longer matches the checks in rpEtiqueta.
-        If ptexto <> "" Then
+        ' Text is truncated to the label width. The "BARRASCLIE" marker is kept whole so that it
+        ' still matches the checks in rpEtiqueta.
+        If ptexto <> "" And ptexto <> "BARRASCLIE" Then
             ptexto = Mid(ptexto, 1, tamanhoMaxString(ptexto, pLarguraEtiqueta))
         End If
 
