@@ -110,6 +110,9 @@ Partial Public Class frmImpLaudos
                     objSmtp.Send(Mailmsg)
                     ' Runs only after a successful send, so the next message does not resend these
                     ' files.
+                    For Each vAnexo As Attachment In Mailmsg.Attachments
+                        vAnexo.Dispose()
+                    Next
                     Mailmsg.Attachments.Clear()
                     objSmtp.Dispose()
 
@@ -120,6 +123,11 @@ Partial Public Class frmImpLaudos
 
                     vRetorno = True
                 Catch ex As Exception
+                    For Each vAnexo As Attachment In Mailmsg.Attachments
+                        vAnexo.Dispose()
+                    Next
+                    Mailmsg.Attachments.Clear()
+                    objSmtp.Dispose()
                     MsgBox("Não foi possível enviar o e-mail" & vbCr & ex.Message, MsgBoxStyle.Information, Text)
                     vRetorno = False
                 End Try
@@ -259,11 +267,11 @@ Partial Public Class frmImpLaudos
                                     ' A single non-numeric result turns the chart off for the
                                     ' whole exam, so the history prints as text.
                                     If IsNumeric(vResultado) Then
-                                        ' vTextos holds one entry per numeric result, in the order
-                                        ' found, and the text mode reads from it.
-                                        ReDim Preserve vTextos(vQtdPontos)
+                                        ' vTextos holds one entry per result, in the order found,
+                                        ' and the text mode reads from it.
+                                        If vTextos(vTextos.Length - 1) <> "" Then ReDim Preserve vTextos(vTextos.Length)
                                         If vResultado <> "" Then
-                                            vTextos(vQtdPontos) = vDataDigitacao & " - " & vResultado & " " & vUnidade
+                                            vTextos(vTextos.Length - 1) = vDataDigitacao & " - " & vResultado & " " & vUnidade
                                         End If
 
                                         vIncluir = True
@@ -278,11 +286,22 @@ Partial Public Class frmImpLaudos
                                             vQtdPontos += 1
                                         End If
                                     Else
+                                        If vTextos(vTextos.Length - 1) <> "" Then ReDim Preserve vTextos(vTextos.Length)
+                                        vTextos(vTextos.Length - 1) = vDataDigitacao & " - " & vResultado & " " & vUnidade
                                         pimprimirGrafico = False
+                                    End If
+                                    ' Every result is kept, as only the last vqtdhistorico print, so a
+                                    ' result past that count gives back the line reserved for it.
+                                    If vTextos.Length > vqtdhistorico Then
+                                        pLinhaAtual -= 1
+                                        pPosicaoDalinha = CInt(pposicaoLinhaCab + pLinhaAtual * vAlturaLinha)
+                                        vRetorno = pLinhaAtual
                                     End If
                                 Else
                                     ' An empty result gives back the line reserved for it above.
                                     pLinhaAtual -= 1
+                                    pPosicaoDalinha = CInt(pposicaoLinhaCab + pLinhaAtual * vAlturaLinha)
+                                    vRetorno = pLinhaAtual
                                 End If
                             End If
                         End If
@@ -360,6 +379,9 @@ Partial Public Class frmImpLaudos
             End If
         End If
 
+        fonteNormal.Dispose()
+        fontePequena.Dispose()
+
         Return vRetorno
     End Function
 
@@ -380,6 +402,7 @@ Partial Public Class frmImpLaudos
             Dim vPontosX(0) As Double
             Dim vPontosY(0) As Double
             Dim vPonto As Integer = 0
+            Dim vQtdEixo As Integer = 0
             Dim vTotal As Integer = pDadosX.Length
             Dim vMostrar As Boolean = True
 
@@ -388,10 +411,11 @@ Partial Public Class frmImpLaudos
             For x As Integer = 0 To vTotal
                 If x > 0 Then
                     If pDadosX(x - 1) <> 0 And pDadosY(x - 1) <> 0 Then
-                        ReDim Preserve vEixoX(x - 1)
-                        ReDim Preserve vEixoY(x - 1)
-                        vEixoX(x - 1) = CDbl(pDadosX(x - 1))
-                        vEixoY(x - 1) = CDbl(pDadosY(x - 1))
+                        ReDim Preserve vEixoX(vQtdEixo)
+                        ReDim Preserve vEixoY(vQtdEixo)
+                        vEixoX(vQtdEixo) = CDbl(pDadosX(x - 1))
+                        vEixoY(vQtdEixo) = CDbl(pDadosY(x - 1))
+                        vQtdEixo += 1
                     End If
                 Else
                     ReDim Preserve vEixoX(0)
