@@ -48,6 +48,7 @@ Partial Public Class frmImpLaudos
         fontdado = New Font(vFonte, 10)
         fontobs = New Font(vFonte, 6)
         fontbold = New Font(vFonte, 10, FontStyle.Bold)
+        Dim vFormato As New StringFormat
         ' Line height comes from the 10-point data font measured on the page's own Graphics, so
         ' spacing follows the printer's resolution.
         Dim vAlturaLinha As Object = fontdado.GetHeight(Relatorio.Graphics)
@@ -81,6 +82,7 @@ Partial Public Class frmImpLaudos
 
                     Dim AxisX As Integer = 0
                     Dim AxisY As Integer = 0
+                    Dim vLinhaUsada As Boolean = False
                     For x As Integer = 0 To dtsPropExames.Tables(0).Rows.Count - 1
                         If dtsPropExames.Tables(0).Rows(x).Item("tipo").ToString = "11" Or dtsPropExames.Tables(0).Rows(x).Item("tipo").ToString = "12" Then
                             Dim clnLaudo As New clnPedidosexameslaudosresultados
@@ -120,20 +122,24 @@ Partial Public Class frmImpLaudos
                                 If clnUnidade.NumRegistros = 1 Then
                                     vUnidadeExame1 = clnUnidade.sigla
                                 End If
-                                If Not (AxisX > 0 AndAlso IsNumeric(vTexto1) AndAlso vTexto1 = 0) Then
+                                If Not (AxisY > 0 AndAlso IsNumeric(vTexto1) AndAlso vTexto1 = 0) Then
                                     ' A type 11 value is drawn at pColuna and does not advance the
                                     ' line. The next type 12 value is drawn on the same row at
                                     ' pColuna + 60, so the type 11 property must come before its
                                     ' type 12 partner.
-                                    Relatorio.Graphics.DrawString(vTexto1 & " " & vUnidadeExame1 & vTextoObs.ToString, fontobs, Brushes.Black, pColuna, pPosicaoDalinha, New StringFormat)
+                                    Relatorio.Graphics.DrawString(vTexto1 & " " & vUnidadeExame1 & vTextoObs.ToString, fontobs, Brushes.Black, pColuna, pPosicaoDalinha, vFormato)
+                                    vLinhaUsada = True
                                 End If
                             Else
                                 clnUnidade.Buscar("idunidade", dtsPropExames.Tables(0).Rows(x).Item("idunidade").ToString)
                                 If clnUnidade.NumRegistros = 1 Then
                                     vUnidadeExame2 = clnUnidade.sigla
                                 End If
-                                If Not (AxisY > 0 AndAlso IsNumeric(vTexto1) AndAlso vTexto1 = 0) Then
-                                    Relatorio.Graphics.DrawString(vTexto1 & " " & vUnidadeExame2 & vTextoObs.ToString, fontobs, Brushes.Black, pColuna + 60, pPosicaoDalinha, New StringFormat)
+                                ' A zero is left out only when its type 11 partner was too; otherwise
+                                ' the row is printed and the line advances.
+                                If vLinhaUsada OrElse Not (AxisX > 0 AndAlso IsNumeric(vTexto1) AndAlso vTexto1 = 0) Then
+                                    vLinhaUsada = False
+                                    Relatorio.Graphics.DrawString(vTexto1 & " " & vUnidadeExame2 & vTextoObs.ToString, fontobs, Brushes.Black, pColuna + 60, pPosicaoDalinha, vFormato)
                                     Dim clnValRef As New clnExameslaudospropriedadesvlref
                                     Dim vTextoVlRef As String = ""
 
@@ -149,7 +155,7 @@ Partial Public Class frmImpLaudos
                                         pLinhaAtual += UBound(vdado)
                                     End If
                                     clnValRef = Nothing
-                                    Relatorio.Graphics.DrawString(vTextoVlRef, fontobs, Brushes.Black, pColuna + 140, pPosicaoDalinha, New StringFormat)
+                                    Relatorio.Graphics.DrawString(vTextoVlRef, fontobs, Brushes.Black, pColuna + 140, pPosicaoDalinha, vFormato)
                                     pLinhaAtual += 1
                                     ' The vertical position is always recomputed from the header
                                     ' position and the line count, not accumulated, so rounding
@@ -199,6 +205,10 @@ Partial Public Class frmImpLaudos
         End If
         ' If no type 12 row was printed and no chart was drawn, this is the line that was passed
         ' in.
+        vFormato.Dispose()
+        fontdado.Dispose()
+        fontobs.Dispose()
+        fontbold.Dispose()
         Return vLinhaAtual1
     End Function
 
