@@ -70,14 +70,21 @@ Partial Public Class frmImpLaudos
                 ' later calls print whatever the dialog returns.
                 If vSolicitaImpressora Then
                     If Not vJaEscolheuImpressora Then
-                        If result = DialogResult.OK Then objRptLaudo.Print()
                         vJaEscolheuImpressora = True
+                        If result <> DialogResult.OK Then
+                            dialogoprint.Dispose()
+                            dialogoimpressao.Dispose()
+                            objRptLaudo.Dispose()
+                            Exit Sub
+                        End If
+                        objRptLaudo.Print()
                     Else
                         objRptLaudo.Print()
                     End If
                 Else
                     objRptLaudo.Print()
                 End If
+                dialogoprint.Dispose()
             Else
                 dialogoimpressao.PrintPreviewControl.Zoom = 1
                 dialogoimpressao.WindowState = FormWindowState.Maximized
@@ -85,6 +92,7 @@ Partial Public Class frmImpLaudos
                 dialogoimpressao.Text = "Resultados de Exames"
                 dialogoimpressao.ShowDialog()
             End If
+            objRptLaudo.Dispose()
         Else
             Dim vtextosemsujeira As String = textosemsujeira(lblidcliente.Text)
             checaPastaConvenio(vConvenio)
@@ -107,6 +115,7 @@ Partial Public Class frmImpLaudos
             objRptLaudo.Print()
             objRptLaudo.Dispose()
         End If
+        dialogoimpressao.Dispose()
         registroAtualLaudo += 1
 
         Dim vencontroudatanaoNula As Boolean = False
