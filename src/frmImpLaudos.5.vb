@@ -50,7 +50,9 @@ Partial Public Class frmImpLaudos
         If vModelo = 1 Then
             vNomeFonte = "Courier New"
             vNomeFonteWin = "Courier New"
+            vCaneta.Dispose()
             vCaneta = New Pen(Color.Black, 1)
+            vCanetaNoFill.Dispose()
             vCanetaNoFill = New Pen(Color.Gray, 1)
         End If
 
@@ -464,10 +466,13 @@ Partial Public Class frmImpLaudos
             End If
             Dim vAlturaLogo As Decimal = 0
             If Not arquivoLogo Is Nothing Then
-                Relatorio.Graphics.DrawImage(Image.FromStream(arquivoLogo), vCoordX1 + CInt(vColunaLogo), CInt(vLinhaLogo))
-                ' The name under the logo is placed at the image's pixel height divided by 2.54.
-                ' For example, a 254-pixel logo puts it at y 100.
-                vAlturaLogo = Image.FromStream(arquivoLogo).Height / 2.54#
+                Using vImagemLogo As Image = Image.FromStream(arquivoLogo)
+                    Relatorio.Graphics.DrawImage(vImagemLogo, vCoordX1 + CInt(vColunaLogo), CInt(vLinhaLogo))
+                    ' The name under the logo is placed at the image's pixel height divided by 2.54.
+                    ' For example, a 254-pixel logo puts it at y 100.
+                    vAlturaLogo = vImagemLogo.Height / 2.54#
+                End Using
+                arquivoLogo.Dispose()
             End If
             If vimpnomeabaixologo = True Then
                 Relatorio.Graphics.DrawString(vNomeLab, vFonteTexto, Brushes.Black, vCoordX1 + CInt(vColunaLogo), vAlturaLogo, New StringFormat)
@@ -838,6 +843,7 @@ Partial Public Class frmImpLaudos
             vIdExameLaudoPropriedade = dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("idexamelaudopropriedade")
             vIdPedidoExameLaudo = dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idpedidoexamelaudo")
             vEspacoLinha = 0
+            vGrafPorcentagemLinhaExameGrafico = 0
 
             sbEspacos.Clear()
 
@@ -942,68 +948,72 @@ Partial Public Class frmImpLaudos
                     vCorDadocaracter = ColourFromData(CStr(dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteformulacor")))
                 End If
 
-                vFonteDado = New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter))
+                Dim vPincelDescricao As New SolidBrush(vCorDescricao)
+                Dim vPincelDadocaracter As New SolidBrush(vCorDadocaracter)
+                Dim vPincelReferencia As New SolidBrush(vCorReferencia)
+
+                vFonteDado = TrocarFonte(vFonteDado, New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter)))
                 ' Pairs and the triple are tested before the Else, so inside it at most one style
                 ' flag can be set.
                 If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedadonegrito") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedadoitalico") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedadosublinhado") Then
-                    vFonteDado = New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline)
+                    vFonteDado = TrocarFonte(vFonteDado, New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline))
                 ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedadonegrito") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedadoitalico") Then
-                    vFonteDado = New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Italic)
+                    vFonteDado = TrocarFonte(vFonteDado, New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Italic))
                 ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedadonegrito") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedadosublinhado") Then
-                    vFonteDado = New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Underline)
+                    vFonteDado = TrocarFonte(vFonteDado, New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Underline))
                 ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedadoitalico") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedadosublinhado") Then
-                    vFonteDado = New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Italic Or FontStyle.Underline)
+                    vFonteDado = TrocarFonte(vFonteDado, New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Italic Or FontStyle.Underline))
                 Else
                     If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedadonegrito") Then
-                        vFonteDado = New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Bold)
+                        vFonteDado = TrocarFonte(vFonteDado, New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Bold))
                     End If
                     If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedadoitalico") Then
-                        vFonteDado = New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Italic)
+                        vFonteDado = TrocarFonte(vFonteDado, New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Italic))
                     End If
                     If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedadosublinhado") Then
-                        vFonteDado = New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Underline)
+                        vFonteDado = TrocarFonte(vFonteDado, New Font(vFontDadoCaracter, CSng(vTamanhofonteDadocaracter), FontStyle.Underline))
                     End If
                 End If
 
                 If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteformulanegrito") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteformulaitalico") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteformulasublinhado") Then
-                    vFontePropriedadeExameAtual = New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline)
+                    vFontePropriedadeExameAtual = TrocarFonte(vFontePropriedadeExameAtual, New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline))
                 ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteformulanegrito") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteformulaitalico") Then
-                    vFontePropriedadeExameAtual = New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Italic)
+                    vFontePropriedadeExameAtual = TrocarFonte(vFontePropriedadeExameAtual, New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Italic))
                 ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteformulanegrito") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteformulasublinhado") Then
-                    vFontePropriedadeExameAtual = New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Underline)
+                    vFontePropriedadeExameAtual = TrocarFonte(vFontePropriedadeExameAtual, New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Underline))
                 ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteformulaitalico") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteformulasublinhado") Then
-                    vFontePropriedadeExameAtual = New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Italic Or FontStyle.Underline)
+                    vFontePropriedadeExameAtual = TrocarFonte(vFontePropriedadeExameAtual, New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Italic Or FontStyle.Underline))
                 Else
                     If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteformulanegrito") Then
-                        vFontePropriedadeExameAtual = New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Bold)
+                        vFontePropriedadeExameAtual = TrocarFonte(vFontePropriedadeExameAtual, New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Bold))
                     End If
                     If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteformulaitalico") Then
-                        vFontePropriedadeExameAtual = New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Italic)
+                        vFontePropriedadeExameAtual = TrocarFonte(vFontePropriedadeExameAtual, New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Italic))
                     End If
                     If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteformulasublinhado") Then
-                        vFontePropriedadeExameAtual = New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Underline)
+                        vFontePropriedadeExameAtual = TrocarFonte(vFontePropriedadeExameAtual, New Font(vFontDadoPropriedadeExame, CSng(vTamanhofonteDadocaracter), FontStyle.Underline))
                     End If
                 End If
 
 
-                vFonteDescricao = New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter))
+                vFonteDescricao = TrocarFonte(vFonteDescricao, New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter)))
                 If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedescricaonegrito") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedescricaoitalico") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedescricaosublinhado") Then
-                    vFonteDescricao = New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline)
+                    vFonteDescricao = TrocarFonte(vFonteDescricao, New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline))
                 ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedescricaonegrito") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedescricaoitalico") Then
-                    vFonteDescricao = New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Italic)
+                    vFonteDescricao = TrocarFonte(vFonteDescricao, New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Italic))
                 ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedescricaonegrito") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedescricaosublinhado") Then
-                    vFonteDescricao = New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Underline)
+                    vFonteDescricao = TrocarFonte(vFonteDescricao, New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Bold Or FontStyle.Underline))
                 ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedescricaoitalico") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedescricaosublinhado") Then
-                    vFonteDescricao = New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Italic Or FontStyle.Underline)
+                    vFonteDescricao = TrocarFonte(vFonteDescricao, New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Italic Or FontStyle.Underline))
                 Else
                     If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedescricaonegrito") Then
-                        vFonteDescricao = New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Bold)
+                        vFonteDescricao = TrocarFonte(vFonteDescricao, New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Bold))
                     End If
                     If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedescricaoitalico") Then
-                        vFonteDescricao = New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Italic)
+                        vFonteDescricao = TrocarFonte(vFonteDescricao, New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Italic))
                     End If
                     If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fontedescricaosublinhado") Then
-                        vFonteDescricao = New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Underline)
+                        vFonteDescricao = TrocarFonte(vFonteDescricao, New Font(vFontDescricao, CSng(vTamanhofonteDadocaracter), FontStyle.Underline))
                     End If
                 End If
 
@@ -1016,29 +1026,29 @@ Partial Public Class frmImpLaudos
                 If vtamanhoreferencia = 0 Then
                     vtamanhoreferencia = 10
                 End If
-                vFonteReferencia = New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia))
+                vFonteReferencia = TrocarFonte(vFonteReferencia, New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia)))
                 If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteReferencianegrito") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteReferenciaitalico") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteReferenciasublinhado") Then
-                    vFonteReferencia = New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline)
+                    vFonteReferencia = TrocarFonte(vFonteReferencia, New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline))
                 ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteReferencianegrito") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteReferenciaitalico") Then
-                    vFonteReferencia = New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Bold Or FontStyle.Italic)
+                    vFonteReferencia = TrocarFonte(vFonteReferencia, New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Bold Or FontStyle.Italic))
                 ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteReferencianegrito") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteReferenciasublinhado") Then
-                    vFonteReferencia = New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Bold Or FontStyle.Underline)
+                    vFonteReferencia = TrocarFonte(vFonteReferencia, New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Bold Or FontStyle.Underline))
                 ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteReferenciaitalico") And dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteReferenciasublinhado") Then
-                    vFonteReferencia = New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Italic Or FontStyle.Underline)
+                    vFonteReferencia = TrocarFonte(vFonteReferencia, New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Italic Or FontStyle.Underline))
                 Else
                     If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteReferencianegrito") Then
-                        vFonteReferencia = New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Bold)
+                        vFonteReferencia = TrocarFonte(vFonteReferencia, New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Bold))
                     End If
                     If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteReferenciaitalico") Then
-                        vFonteReferencia = New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Italic)
+                        vFonteReferencia = TrocarFonte(vFonteReferencia, New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Italic))
                     End If
                     If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("fonteReferenciasublinhado") Then
-                        vFonteReferencia = New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Underline)
+                        vFonteReferencia = TrocarFonte(vFonteReferencia, New Font(vFontReferencia, Convert.ToSingle(vtamanhoreferencia), FontStyle.Underline))
                     End If
                 End If
 
                 ' Rotina de fonte específica para os campos
-                Dim vfontetitulo_exame As New Font(vNomeFonte, 10)
+                Dim vfontetitulo_exame As Font
                 ' The exam-name tag uses the fixed bold title font when vUsarfontepadraonomexame
                 ' is on and the description font otherwise.
                 vfontetitulo_exame = vFonteDescricao
@@ -1060,7 +1070,7 @@ Partial Public Class frmImpLaudos
                         ' The font is enlarged only while the heading draws and is restored to 10
                         ' points after. vAltura was measured before the loop, so row spacing does
                         ' not change.
-                        vFonteTexto = New Font(vNomeFonte, CSng(vTamanhofonteDadocaracter))
+                        vFonteTexto = TrocarFonte(vFonteTexto, New Font(vNomeFonte, CSng(vTamanhofonteDadocaracter)))
 
                         ' Alignment 0 centres the heading across the full page width from x 0. Any
                         ' other value draws at the slot column. sbEspacos is empty in this tag, so
@@ -1069,14 +1079,14 @@ Partial Public Class frmImpLaudos
                             Dim rectDescricao As System.Drawing.Rectangle = New System.Drawing.Rectangle(0, vComecaImprimirResultadoNaLinha, Relatorio.PageBounds.Width, Relatorio.PageBounds.Height)
                             Dim strFormatDescricao As StringFormat = New StringFormat
                             strFormatDescricao.Alignment = StringAlignment.Center
-                            Relatorio.Graphics.DrawString(dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("descricao").ToString, vFonteDescricao, New SolidBrush(vCorDescricao), rectDescricao, strFormatDescricao)
+                            Relatorio.Graphics.DrawString(dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("descricao").ToString, vFonteDescricao, vPincelDescricao, rectDescricao, strFormatDescricao)
                         ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("alinhamentodescricao") = 1 Then
-                            Relatorio.Graphics.DrawString(sbEspacos.ToString & dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("descricao").ToString, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(sbEspacos.ToString & dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("descricao").ToString, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                         Else
-                            Relatorio.Graphics.DrawString(dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("descricao").ToString & sbEspacos.ToString, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("descricao").ToString & sbEspacos.ToString, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                         End If
 
-                        vFonteTexto = New Font(vNomeFonte, 10)
+                        vFonteTexto = TrocarFonte(vFonteTexto, New Font(vNomeFonte, 10))
 
                         '###########################################################
                         ' Campo Resultado - TAG 1 - Imprime o resultado propriamente dito
@@ -1144,6 +1154,7 @@ Partial Public Class frmImpLaudos
 
                         Dim vcordododado As Color = vCorDadocaracter
                         If grandeza_formatada = True Then vcordododado = Color.Red
+                        Dim vPincelDado As New SolidBrush(vcordododado)
 
                         ' Rotina de impressão dos dados caracter -*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*-*
 
@@ -1163,7 +1174,7 @@ Partial Public Class frmImpLaudos
                             Dim strFormat As StringFormat = New StringFormat
                             strFormat.Alignment = StringAlignment.Center
 
-                            Relatorio.Graphics.DrawString(vTextoImprimir, vFonteDado, New SolidBrush(vcordododado), rectf, strFormat)
+                            Relatorio.Graphics.DrawString(vTextoImprimir, vFonteDado, vPincelDado, rectf, strFormat)
 
                         ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("alinhamentodado") = 1 Then       'direita
                             ' PadLeft takes the difference as the total width, so spaces appear
@@ -1176,15 +1187,16 @@ Partial Public Class frmImpLaudos
                             Dim rectf As System.Drawing.Rectangle = New System.Drawing.Rectangle(vColunaX, vComecaImprimirResultadoNaLinha, 80, 40)
                             Dim strFormat As StringFormat = New StringFormat
                             strFormat.Alignment = StringAlignment.Far
-                            Relatorio.Graphics.DrawString(vTextoImprimir, vFonteDado, New SolidBrush(vcordododado), rectf, strFormat)
+                            Relatorio.Graphics.DrawString(vTextoImprimir, vFonteDado, vPincelDado, rectf, strFormat)
                         Else
                             ' alinhado a esquerda
                             vTextoImprimir = vTextoImprimir.ToString.PadRight(vEspacoLinha, " "c)
-                            Relatorio.Graphics.DrawString(vTextoImprimir, vFonteDado, New SolidBrush(vcordododado), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(vTextoImprimir, vFonteDado, vPincelDado, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                         End If
 
                         ' imprime a unidade
-                        Relatorio.Graphics.DrawString(vTextoDadoImpresso, vFonteDado, New SolidBrush(vCorDadocaracter), CSng(vColunaX + (dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("tamanho") * 14)), vComecaImprimirResultadoNaLinha, New StringFormat)
+                        Relatorio.Graphics.DrawString(vTextoDadoImpresso, vFonteDado, vPincelDadocaracter, CSng(vColunaX + (dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("tamanho") * 14)), vComecaImprimirResultadoNaLinha, New StringFormat)
+                        vPincelDado.Dispose()
 
                         Dim bkderef As New clnExameslaudospropriedadesvlref
                         Dim vrefTexto As String = ""
@@ -1196,22 +1208,19 @@ Partial Public Class frmImpLaudos
                             vrefTexto = bkderef.textocomplementar.Replace("#", vbLf).Replace("|", vbLf)
                             Dim vrefTextoslit As String() = Split(vrefTexto, vbLf)
                             ' UBound of the split is the number of breaks, e.g. "A#B|C" gives 2.
-                            ' vGrafPorcentagemLinhaExameGrafico is declared before the loop and
-                            ' never reset in it, so the count accumulates over every result line
-                            ' on this page. With 2 breaks on one line and 1 on the next, the
-                            ' second line's box and row advance use 3.
+                            ' vGrafPorcentagemLinhaExameGrafico is reset at the top of each loop
+                            ' pass, so the box and row advance use only this line's breaks.
                             vGrafPorcentagemLinhaExameGrafico = vGrafPorcentagemLinhaExameGrafico + UBound(vrefTextoslit)
 
                         End If
 
-                        ' For result lines the reference font is rebuilt from vNomeFonte at the
-                        ' stored size, or at 10 when the size is 0 or less. The per-property
-                        ' reference font name and style chosen above therefore do not reach this
-                        ' drawing.
+                        ' For result lines the reference font is rebuilt from the per-property
+                        ' reference font name and style chosen above, at the stored size, or at
+                        ' 10 when the size is 0 or less.
                         If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("tamanhofonteref") > 0 Then
-                            vFonteReferencia = New Font(vNomeFonte, CSng(dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("tamanhofonteref")))
+                            vFonteReferencia = TrocarFonte(vFonteReferencia, New Font(vFontReferencia, CSng(dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("tamanhofonteref")), vFonteReferencia.Style))
                         Else
-                            vFonteReferencia = New Font(vNomeFonte, 10)
+                            vFonteReferencia = TrocarFonte(vFonteReferencia, New Font(vFontReferencia, 10, vFonteReferencia.Style))
                         End If
                         Dim vAlturaReferencia As Object = vFonteReferencia.GetHeight(Relatorio.Graphics)
                         ' The box width is the reference line height times the widest reference
@@ -1229,7 +1238,7 @@ Partial Public Class frmImpLaudos
                             End If
                         End If
 
-                        ' The box is as tall as the accumulated break count plus one line. For
+                        ' The box is as tall as this line's break count plus one line. For
                         ' example, a line height of 16 with 2 breaks gives 48.
                         Dim rectReferencia As System.Drawing.Rectangle = New System.Drawing.Rectangle(vcolunareferencia, vComecaImprimirResultadoNaLinha, vTamanhoLinhaReferenciaImpressao + 4, CInt(vAlturaReferencia * IIf(vGrafPorcentagemLinhaExameGrafico > 0, vGrafPorcentagemLinhaExameGrafico + 1, 1)))
 
@@ -1245,7 +1254,7 @@ Partial Public Class frmImpLaudos
                         End If
 
                         If vrefTexto <> "" Then
-                            Relatorio.Graphics.DrawString(vrefTexto, vFonteReferencia, New SolidBrush(vCorReferencia), rectReferencia, strFormatReferencia)
+                            Relatorio.Graphics.DrawString(vrefTexto, vFonteReferencia, vPincelReferencia, rectReferencia, strFormatReferencia)
                         End If
 
                         bkderef = Nothing
@@ -1297,7 +1306,7 @@ Partial Public Class frmImpLaudos
 
                                         vComecaImprimirResultadoNaLinha = CInt(vColunaLaudo + ((vLinha) * vAltura))
                                         If Not IsDBNull(imgobj.titulo) Then
-                                            Relatorio.Graphics.DrawString(imgobj.titulo, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                                            Relatorio.Graphics.DrawString(imgobj.titulo, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                                         End If
 
                                         imgobj = Nothing
@@ -1329,14 +1338,14 @@ Partial Public Class frmImpLaudos
                         ' the padding before it, and any other value puts it after. None of them
                         ' is centred.
                         If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("alinhamentodescricao") = 0 Then
-                            Relatorio.Graphics.DrawString(sbEspacos.ToString & " " & vTextoDescricao, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(sbEspacos.ToString & " " & vTextoDescricao, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
 
                         ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("alinhamentodescricao") = 1 Then
                             ' direita
-                            Relatorio.Graphics.DrawString(sbEspacos.ToString & vTextoDescricao, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(sbEspacos.ToString & vTextoDescricao, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
 
                         Else
-                            Relatorio.Graphics.DrawString(vTextoDescricao & sbEspacos.ToString, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(vTextoDescricao & sbEspacos.ToString, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                         End If
 
                         '###########################################################
@@ -1352,14 +1361,14 @@ Partial Public Class frmImpLaudos
                         Next
 
                         If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("alinhamentodescricao") = 0 Then
-                            Relatorio.Graphics.DrawString(sbEspacos.ToString & " " & vTextoDescricao, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(sbEspacos.ToString & " " & vTextoDescricao, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
 
                         ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("alinhamentodescricao") = 1 Then
                             ' direita
-                            Relatorio.Graphics.DrawString(sbEspacos.ToString & vTextoDescricao, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(sbEspacos.ToString & vTextoDescricao, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
 
                         Else
-                            Relatorio.Graphics.DrawString(vTextoDescricao & sbEspacos.ToString, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(vTextoDescricao & sbEspacos.ToString, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                         End If
 
 
@@ -1381,12 +1390,12 @@ Partial Public Class frmImpLaudos
                         Next
 
                         If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("alinhamentodescricao") = 0 Then
-                            Relatorio.Graphics.DrawString(sbEspacos.ToString & " " & vTextoDescricao, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(sbEspacos.ToString & " " & vTextoDescricao, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
 
                         ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("alinhamentodescricao") = 1 Then
-                            Relatorio.Graphics.DrawString(sbEspacos.ToString & vTextoDescricao, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(sbEspacos.ToString & vTextoDescricao, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                         Else
-                            Relatorio.Graphics.DrawString(vTextoDescricao & sbEspacos.ToString, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(vTextoDescricao & sbEspacos.ToString, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                         End If
 
                         '###########################################################
@@ -1406,16 +1415,16 @@ Partial Public Class frmImpLaudos
                         ' Unlike heading tag 0, here 0 pads on the left and only values above 2
                         ' centre across the page.
                         If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("alinhamentodescricao") = 0 Then
-                            Relatorio.Graphics.DrawString(sbEspacos.ToString & " " & vTextoDescricao, vfontetitulo_exame, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(sbEspacos.ToString & " " & vTextoDescricao, vfontetitulo_exame, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                         ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("alinhamentodescricao") = 1 Then
-                            Relatorio.Graphics.DrawString(sbEspacos.ToString & vTextoDescricao, vfontetitulo_exame, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(sbEspacos.ToString & vTextoDescricao, vfontetitulo_exame, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                         ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("alinhamentodescricao") = 2 Then
-                            Relatorio.Graphics.DrawString(vTextoDescricao & sbEspacos.ToString, vfontetitulo_exame, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(vTextoDescricao & sbEspacos.ToString, vfontetitulo_exame, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                         Else
                             Dim rectExame As System.Drawing.Rectangle = New System.Drawing.Rectangle(0, vComecaImprimirResultadoNaLinha, Relatorio.PageBounds.Width, Relatorio.PageBounds.Height)
                             Dim strFormatExame As StringFormat = New StringFormat
                             strFormatExame.Alignment = StringAlignment.Center
-                            Relatorio.Graphics.DrawString(vTextoDescricao, vfontetitulo_exame, New SolidBrush(vCorDescricao), rectExame, strFormatExame)
+                            Relatorio.Graphics.DrawString(vTextoDescricao, vfontetitulo_exame, vPincelDescricao, rectExame, strFormatExame)
                         End If
 
                         '###########################################################
@@ -1433,11 +1442,11 @@ Partial Public Class frmImpLaudos
                         Next
 
                         If dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("alinhamentodescricao") = 0 Then
-                            Relatorio.Graphics.DrawString(sbEspacos.ToString & " " & vTextoDescricao, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(sbEspacos.ToString & " " & vTextoDescricao, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                         ElseIf dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("alinhamentodescricao") = 1 Then
-                            Relatorio.Graphics.DrawString(sbEspacos.ToString & vTextoDescricao, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(sbEspacos.ToString & vTextoDescricao, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                         Else
-                            Relatorio.Graphics.DrawString(vTextoDescricao & sbEspacos.ToString, vFonteDescricao, New SolidBrush(vCorDescricao), CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
+                            Relatorio.Graphics.DrawString(vTextoDescricao & sbEspacos.ToString, vFonteDescricao, vPincelDescricao, CSng(vColunaX), vComecaImprimirResultadoNaLinha, New StringFormat)
                         End If
 
                         '###########################################################
@@ -1462,11 +1471,14 @@ Partial Public Class frmImpLaudos
                         End If
 
                 End Select
+                vPincelDescricao.Dispose()
+                vPincelDadocaracter.Dispose()
+                vPincelReferencia.Dispose()
                 ' fim Rotina ----------------------------------------------------------------------------------------------------------------------------
             End If
             ' When the exam laudo has naoincrementarlinharef set, no extra rows are added.
             ' Otherwise vLinha grows by vultimaLinhaGrafico, which is kept outside this method,
-            ' plus the running count of reference line breaks. vPorcentagemLinhaExame is also
+            ' plus this line's count of reference line breaks. vPorcentagemLinhaExame is also
             ' added and stays 0 throughout. vLinha is reloaded from the next property's stored row
             ' at the top of the loop, so this advance only affects the loop test, the footer
             ' position below and the paging test after the loop.
@@ -1518,7 +1530,9 @@ Partial Public Class frmImpLaudos
                             Dim arquivoLogo As MemoryStream = Nothing
                             arquivoLogo = myinst.retornaBlobDeArquivoMyEmStream("tbpedidoexameslaudosass", "idpedidosexameslaudo", dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idpedidoexamelaudo"), "assinatura", "")
                             If arquivoLogo IsNot Nothing Then
-                                Dim obj As New Bitmap(Image.FromStream(arquivoLogo))
+                                Dim vImagemAssinatura As Image = Image.FromStream(arquivoLogo)
+                                Dim obj As New Bitmap(vImagemAssinatura)
+                                vImagemAssinatura.Dispose()
                                 ' The colour of pixel (1,1) is made transparent, so the image must
                                 ' be at least 2 by 2 pixels. Every pixel of that colour is
                                 ' cleared, not just the background.
@@ -1530,6 +1544,8 @@ Partial Public Class frmImpLaudos
                                 ' example, vCoordX2 = 800 with offsets 10 and -5 puts it at x 560,
                                 ' y vCoordY2 - 105.
                                 Relatorio.Graphics.DrawImage(obj, vCoordX2 / 2 + 150 + vTextoRodapeBlobsqldiff, vCoordY2 - 100 + vTextoRodapeBlobposi, CSng(vTextoRodapeBloblargura), CSng(vtextoRodapeBlobtamanho))
+                                obj.Dispose()
+                                arquivoLogo.Dispose()
                             End If
                         End If
 
@@ -1591,10 +1607,14 @@ Partial Public Class frmImpLaudos
                             Dim arquivoLogo As MemoryStream = Nothing
                             arquivoLogo = myinst.retornaBlobDeArquivoMyEmStream("tbpedidoexameslaudosass", "idpedidosexameslaudo", dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idpedidoexamelaudo"), "assinatura", "")
                             If arquivoLogo IsNot Nothing Then
-                                Dim obj As New Bitmap(Image.FromStream(arquivoLogo))
+                                Dim vImagemAssinatura As Image = Image.FromStream(arquivoLogo)
+                                Dim obj As New Bitmap(vImagemAssinatura)
+                                vImagemAssinatura.Dispose()
                                 Dim pt As Color = obj.GetPixel(1, 1)
                                 obj.MakeTransparent(pt)
                                 Relatorio.Graphics.DrawImage(obj, vCoordX2 / 2 + 150 + vTextoRodapeBlobsqldiff, vCoordY2 - 100 + vTextoRodapeBlobposi, CSng(vTextoRodapeBloblargura), CSng(vtextoRodapeBlobtamanho))
+                                obj.Dispose()
+                                arquivoLogo.Dispose()
                             End If
 
                         End If
@@ -1700,6 +1720,8 @@ Partial Public Class frmImpLaudos
         vColunaLaudo = CInt(vCoordY1)
 
         Relatorio.Graphics.DrawLine(vCanetaNoFill, vCoordX1, vCoordY2, vCoordX2, vCoordY2)
+        vCaneta.Dispose()
+        vCanetaNoFill.Dispose()
 
         ' The stamp uses the print time, not the release time. The registration text is added only
         ' when the lab name is not printed under the logo.
@@ -1734,5 +1756,9 @@ Partial Public Class frmImpLaudos
 
     End Sub
 
+    Private Shared Function TrocarFonte(ByVal vFonteAnterior As Font, ByVal vFonteNova As Font) As Font
+        If vFonteAnterior IsNot Nothing Then vFonteAnterior.Dispose()
+        Return vFonteNova
+    End Function
 
 End Class
