@@ -39,6 +39,7 @@ Partial Public Class frmImpLaudos
 
                 'imprime assinatura se a mesma estinver ativa....
                 If dsFuncionarios.Tables(0).Rows(l).Item("status") = 0 Then
+                    Funcionarios.cns = "" 'Buscar keeps the previous signer's CNS when this one has none
                     Funcionarios.Buscar("idfuncionario", dsFuncionarios.Tables(0).Rows(l).Item("idfuncionario"))
                     If Funcionarios.NumRegistros = 1 Then
                         If vNomeUsuarioLiberacao <> Funcionarios.nome Then
@@ -90,6 +91,7 @@ Partial Public Class frmImpLaudos
             For l As Integer = 0 To dsPedidosexameslaudosass.Tables(0).Rows.Count - 1
                 'imprime assinatura se ela nao for nula e se tiver um funcionario
                 If Not IsDBNull(dsPedidosexameslaudosass.Tables(0).Rows(l).Item("assinatura")) And dsPedidosexameslaudosass.Tables(0).Rows(l).Item("idfuncionario").ToString <> "" Then
+                    Funcionarios.cns = "" 'Buscar keeps the previous signer's CNS when this one has none
                     Funcionarios.Buscar("idfuncionario", dsPedidosexameslaudosass.Tables(0).Rows(l).Item("idfuncionario"))
                     If Funcionarios.NumRegistros = 1 Then
                         If vNomeUsuarioLiberacao <> Funcionarios.nome Then
@@ -132,11 +134,14 @@ Partial Public Class frmImpLaudos
                                                                                                "assinatura", "")
 
                                 If Not memoryStreamAssinatura Is Nothing Then
-                                    Dim pic1 As New Bitmap(Image.FromStream(memoryStreamAssinatura))
+                                    Using memoryStreamAssinatura
+                                    Using imgAssinatura As Image = Image.FromStream(memoryStreamAssinatura), pic1 As New Bitmap(imgAssinatura)
                                     Dim pixel As System.Drawing.Color
                                     pixel = pic1.GetPixel(1, 1)
                                     pic1.MakeTransparent(pixel)
                                     Relatorio.Graphics.DrawImage(pic1, coluna + 5 + somacoluna, posicaoDaLinha - 30 + somalinha, larguraass, alturaass)
+                                    End Using
+                                    End Using
 
                                 End If
                             End If
@@ -260,7 +265,7 @@ Partial Public Class frmImpLaudos
         request.Credentials = credentials
         request.Method = WebRequestMethods.Ftp.DownloadFile
 
-        Dim stream As New System.IO.StreamReader(request.GetResponse().GetResponseStream())
+        Using response As WebResponse = request.GetResponse(), stream As New System.IO.StreamReader(response.GetResponseStream())
         Dim content As String = stream.ReadToEnd
 
         Dim caminho As String = Path.Combine(dirLocal, Path.GetFileName(arquivoFTP) & ".txt")
@@ -268,7 +273,7 @@ Partial Public Class frmImpLaudos
 
         writer.Write(content)
         writer.Close()
-        stream.Close()
+        End Using
 
     End Sub
 
@@ -278,6 +283,7 @@ Partial Public Class frmImpLaudos
         Dim tentativaenvio As Integer = 0
 
         Do While tentativaenvio <= 3
+            Sucesso = True
             'Se Sucesso = true significa que enviou com sucesso o arquivo. Caso contrário não será enviado e será repetido na próxima execução, até que retorne sucesso na transferência
             Try
                 Dim ftpserver As String = vftpserver
@@ -300,14 +306,16 @@ Partial Public Class frmImpLaudos
                 DirRet.Method = Net.WebRequestMethods.Ftp.UploadFile
                 DirRet.Timeout = 600000
 
-                Dim fs As System.IO.FileStream = System.IO.File.OpenRead(pArquivoPDF) 'abre o arquivo
+                Using fs As System.IO.FileStream = System.IO.File.OpenRead(pArquivoPDF) 'abre o arquivo
                 Dim buffer(CInt(fs.Length - 1)) As Byte
                 fs.Read(buffer, 0, buffer.Length)
                 Dim length As Long = fs.Length
                 fs.Close()
-                Dim rs As System.IO.Stream = DirRet.GetRequestStream()
+                Using rs As System.IO.Stream = DirRet.GetRequestStream()
                 rs.Write(buffer, 0, buffer.Length)
                 rs.Close()
+                End Using
+                End Using
 
             Catch ex As Exception
                 Sucesso = False
@@ -347,8 +355,7 @@ WaitFTPenvio:
                     request.Method = WebRequestMethods.Ftp.DownloadFile
                     request.Credentials = New System.Net.NetworkCredential(pUsuario, pSenha)
 
-                    Dim response As FtpWebResponse = request.GetResponse()
-                    Dim data = response.GetResponseStream()
+                    Using response As FtpWebResponse = request.GetResponse(), data As System.IO.Stream = response.GetResponseStream()
 
                     Using stream = New System.IO.MemoryStream()
                         data.CopyTo(stream)
@@ -358,9 +365,11 @@ WaitFTPenvio:
                         System.IO.File.WriteAllBytes(nomeArquivoDestLocal, contents)
                     End Using
                     response.Close()
+                    End Using
 
                 Catch ex As Exception
                     Sucesso = False
+                    Throw
                 End Try
                 If Not System.IO.File.Exists(nomeArquivoDestLocal) Then
                     Sucesso = False
