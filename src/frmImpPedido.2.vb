@@ -46,6 +46,7 @@ Partial Public Class frmImpPedido
                     ' If the user cancels the print dialog, nothing is printed and no message is
                     ' shown.
                     If DialogoResultado = DialogResult.OK Then docRel.Print()
+                    dlgPrint.Dispose()
                 Else
                     PrintPreview = New PrintPreviewDialog
                     PrintPreview.Document = docRel
@@ -56,7 +57,9 @@ Partial Public Class frmImpPedido
                     PrintPreview.WindowState = FormWindowState.Maximized
                     PrintPreview.ShowInTaskbar = True
                     PrintPreview.ShowDialog()
+                    PrintPreview.Dispose()
                 End If
+                docRel.Dispose()
             Catch Excep As Exception
                 MsgBox(Excep.Message & vbNewLine & Excep.StackTrace, MsgBoxStyle.Critical)
             End Try
@@ -270,7 +273,7 @@ Partial Public Class frmImpPedido
                     PrintPreview = New PrintPreviewDialog
                     PrintPreview.Document = docRel
                     PrintPreview.PrintPreviewControl.Zoom = 1
-                    PrintPreview.Text = "Instruções para Coleta"
+                    PrintPreview.Text = "Ficha de Controle Interno"
                     PrintPreview.ShowIcon = False
                     PrintPreview.WindowState = FormWindowState.Maximized
                     PrintPreview.ShowInTaskbar = True
@@ -301,6 +304,7 @@ Partial Public Class frmImpPedido
         Dim vFonteRotulos As New System.Drawing.Font(vNomeDaFonte, 8)
         Dim vFonteCampos As New System.Drawing.Font(vNomeDaFonte, 10)
         Dim vFonteRegistro As New System.Drawing.Font(vNomeDaFonte, 10, System.Drawing.FontStyle.Bold)
+        vFonteRotulos.Dispose()
         vFonteRotulos = New System.Drawing.Font(vNomeDaFonte, 8)
         Dim vFonteExames As New System.Drawing.Font(vNomeDaFonte, 8)
         Dim vFonterodape As New System.Drawing.Font(vNomeDaFonte, 6)
@@ -418,9 +422,11 @@ Partial Public Class frmImpPedido
         If Not vmArrayByte Is Nothing Then
             ' The logo is drawn at its native pixel size. Its column is offset from vEsquerda,
             ' while its row is taken as an absolute y.
-            Relatorio.Graphics.DrawImage(System.Drawing.Image.FromStream(vmArrayByte), vEsquerda + CInt(vColunaLogo), CInt(vLinhaLogo))
-            Dim vResultadoLargura As Decimal = System.Drawing.Image.FromStream(vmArrayByte).Width
-            Dim vResultadoAltura As Decimal = System.Drawing.Image.FromStream(vmArrayByte).Height
+            Dim vImagemLogo As System.Drawing.Image = System.Drawing.Image.FromStream(vmArrayByte)
+            Relatorio.Graphics.DrawImage(vImagemLogo, vEsquerda + CInt(vColunaLogo), CInt(vLinhaLogo))
+            Dim vResultadoLargura As Decimal = vImagemLogo.Width
+            Dim vResultadoAltura As Decimal = vImagemLogo.Height
+            LiberarRecursos(vImagemLogo, vmArrayByte)
             vResultadoLargura = vResultadoLargura - (vResultadoLargura * 0.8)
             vResultadoAltura = vResultadoAltura - (vResultadoAltura * 0.8)
             vPosicaoRelLogo = vPosicaoRelLogo + vResultadoAltura
@@ -431,7 +437,7 @@ Partial Public Class frmImpPedido
         End If
         'Imprimindo o endereço da empresa
         If vAgruparEndereco Then
-            If vLinhalogradouro + vColunalogradouro > 0 Then
+            If vLinhaEndereco + vColunaEndereco > 0 Then
                 Relatorio.Graphics.DrawString(vEndereco, vFntaEndereco, Brushes.Black, vEsquerda + vColunaEndereco, vLinhaEndereco, New StringFormat)
             End If
         Else
@@ -489,6 +495,7 @@ Partial Public Class frmImpPedido
         ' receives.
         vPosicaoRelLogo = vPosicaoRelLogo + vAlturaDaFonte
         Relatorio.Graphics.DrawLine(vCanetaDesenho, vEsquerda, vPosicaoRelLogo, VDireita, vPosicaoRelLogo)
+        LiberarRecursos(vFonteTitulo, vFonteRotulos, vFonteCampos, vFonteRegistro, vFonteExames, vFonterodape, vCanetaDesenho, vFntaFantasia, vFntaEndereco, vFntaTelefone, vFntaRTLaudos, vFntaRegLab, vFotaIdent, vFntaLograd, vFntaBairro, vFntaCep, vFntaPontoref, vFntaSite, vFntaEmail, vFntaCnpj)
         Return vPosicaoRelLogo
     End Function
 
@@ -514,14 +521,22 @@ Partial Public Class frmImpPedido
             Relatorio.Graphics.DrawString(Date.Now.ToString & " - " & "Jalnenex v." & vVersao, vFonteRodape, Brushes.Black, vEsquerda, vFim + 40, New StringFormat)
             ' paginaAtual is reset to 1 by every print routine before its document starts.
             Relatorio.Graphics.DrawString("Pag. " & paginaAtual.ToString, vFonteRodape, Brushes.Black, VDireita - 50, vFim + 40, New StringFormat)
+            LiberarRecursos(vCanetaDesenho, vFonteRodape)
             Return vFim
         Else
             Relatorio.Graphics.DrawLine(vCanetaDesenho, vEsquerda, pPosicaoDaLinha + 40, VDireita, pPosicaoDaLinha + 40)
             Relatorio.Graphics.DrawString(Date.Now.ToString & " - " & "Jalnenex v." & vVersao, vFonteRodape, Brushes.Black, vEsquerda, pPosicaoDaLinha + 40, New StringFormat)
             Relatorio.Graphics.DrawString("Pag. " & paginaAtual.ToString, vFonteRodape, Brushes.Black, VDireita - 50, pPosicaoDaLinha + 40, New StringFormat)
+            LiberarRecursos(vCanetaDesenho, vFonteRodape)
             Return pPosicaoDaLinha
         End If
     End Function
+
+    Private Sub LiberarRecursos(ByVal ParamArray pRecursos() As IDisposable)
+        For Each vRecurso As IDisposable In pRecursos
+            If vRecurso IsNot Nothing Then vRecurso.Dispose()
+        Next
+    End Sub
 #End Region
 
 End Class
