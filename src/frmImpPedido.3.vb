@@ -284,7 +284,7 @@ Partial Public Class frmImpPedido
         End While
 
         '********************* CRIAR IMPRESSAO ********************************
-        If registroAtual >= dsPrint.Tables(0).Rows.Count - 1 Then
+        If registroAtual >= dsPrint.Tables(0).Rows.Count Then
             'medicamentos
             Dim clpm As New clnPedidosmedicamento
             ' Medications and notes go only on the page that reaches the last row. They are looked
@@ -333,6 +333,13 @@ Partial Public Class frmImpPedido
         Else
             Relatorio.HasMorePages = False
         End If
+
+        fontePequena.Dispose()
+        fonte.Dispose()
+        fontePequenaNegrito.Dispose()
+        fonteNegrito.Dispose()
+        fonteSublinhada.Dispose()
+        canetaFina.Dispose()
 
     End Sub
 
