@@ -67,7 +67,7 @@ Partial Public Class frmImpPedido
 		Dim nomeconvenio As String = dsPrint.Tables(0).Rows(registroAtual).Item("nomeconvenio")
 		Dim nomeplano As String = dsPrint.Tables(0).Rows(registroAtual).Item("descricaoplano")
 		Dim observacoes As String = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("observacoes")), dsPrint.Tables(0).Rows(registroAtual).Item("observacoes"), "")
-		Dim Visita As Boolean = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("vet")), dsPrint.Tables(0).Rows(registroAtual).Item("vet"), "")
+		Dim Visita As Boolean = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("vet")), dsPrint.Tables(0).Rows(registroAtual).Item("vet"), False)
 		Dim especie As String = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("especie")), dsPrint.Tables(0).Rows(registroAtual).Item("especie"), "")
 		Dim raca As String = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("raca")), dsPrint.Tables(0).Rows(registroAtual).Item("raca"), "")
 		Dim numeroQuarto As String = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("numeroquarto")), dsPrint.Tables(0).Rows(registroAtual).Item("numeroquarto"), "")
@@ -389,6 +389,13 @@ Partial Public Class frmImpPedido
 		Else
 			Relatorio.HasMorePages = False
 		End If
+
+		objPen.Dispose()
+		objFont6b.Dispose()
+		objFont8.Dispose()
+		objFont8b.Dispose()
+		objFont8n.Dispose()
+		objFontBarCode.Dispose()
 
 	End Sub
 
