@@ -185,6 +185,7 @@ Partial Public Class frmImpPedido
 
 
             registroAtual += 1
+            sf.Dispose()
         Loop
         linha = vCabecalho + (coluna * font2.GetHeight(Relatorio.Graphics))
         RodapeLab(Relatorio, linha)
@@ -197,6 +198,13 @@ Partial Public Class frmImpPedido
         Else
             Relatorio.HasMorePages = False
         End If
+
+        font1.Dispose()
+        font2.Dispose()
+        font3.Dispose()
+        font4.Dispose()
+        drawPen.Dispose()
+        sfRigth.Dispose()
     End Sub
 
 
