@@ -15,13 +15,15 @@ Partial Public Class frmImpPedido
 
         Dim strTeste As New StringFormat
         strTeste.FormatFlags = StringFormatFlags.DirectionRightToLeft
-        ' These module-level totals are reset on every page call, so the grand totals below add up
-        ' only the exam rows drawn during this call.
+        ' The grand totals are reset only when a print starts at the first row, so the grand totals
+        ' below add up every exam row of the order across pages.
         vValorACobrar = 0
         vTotalCliente = 0
         vTotalConvenio = 0
-        vTotalGCliente = 0
-        vTotalGConvenio = 0
+        If registroAtual = 0 OrElse registroAtual >= dsPrint.Tables(0).Rows.Count Then
+            vTotalGCliente = 0
+            vTotalGConvenio = 0
+        End If
         vTotalAdiantamento = 0
 
         Dim fontExame As Font
@@ -257,9 +259,9 @@ Partial Public Class frmImpPedido
         End If
         contLinha = contLinha + 1
         topExame = CabecalhoCupom(Relatorio, "COMPROVANTE DE PEDIDO DE EXAMES") + (contLinha * fontExameTotais.GetHeight(Relatorio.Graphics))
-        ' This is True once the cursor has reached the last row or gone past it. Otherwise the
+        ' This is True once the cursor has gone past the last row. Otherwise the
         ' page ends after the exam lines and only the footer is drawn.
-        If registroAtual >= qtdRegistros - 1 Then
+        If registroAtual > qtdRegistros - 1 Then
             If vConvenioSUS Then
                 If vNomeConvenio.Trim <> "PARTICULAR" Then
                     Relatorio.Graphics.DrawString(FormatNumber(vTotalGConvenio, 2), fontExameTotais, Brushes.Black, left + 130, topExame, strTeste)
@@ -319,7 +321,7 @@ Partial Public Class frmImpPedido
                 contLinha = contLinha + 1
                 topExame = CabecalhoCupom(Relatorio, "COMPROVANTE DE PEDIDO DE EXAMES") + (contLinha * fontExameTotais.GetHeight(Relatorio.Graphics))
                 Relatorio.Graphics.DrawString("A pagar (cliente): ", fontExameTotais, Brushes.Black, left + PosTotalDesc, topExame, New StringFormat)
-                ' The amount due is the client total for this call minus the advance, and it goes
+                ' The amount due is the client total for the order minus the advance, and it goes
                 ' negative when the advance is larger.
                 Relatorio.Graphics.DrawString(FormatNumber(vTotalGCliente - dsPrint.Tables(0).Rows(0).Item("totaladiantamento"), 2), fontExameTotais, Brushes.Black, left + PosTotalDesc + 100, topExame, strTeste)
                 contLinha = contLinha + 1
@@ -426,6 +428,12 @@ Partial Public Class frmImpPedido
         Else
             Relatorio.HasMorePages = False
         End If
+        fontExame.Dispose()
+        fontExamePrecoAdicional.Dispose()
+        fontExameTotais.Dispose()
+        fontTotal.Dispose()
+        fontExameCodigoBarra.Dispose()
+        linha.Dispose()
     End Sub
 #End Region
 
