@@ -28,6 +28,8 @@ Partial Public Class frmImpPedido
         vFonteRodape = New Font(vFonteTipo, 6)
         Relatorio.Graphics.DrawString(StrDup(100, "-"), vFonteRodape, Brushes.Black, vColunaAtual, pPosicaoDaLinha + 20, New StringFormat)
         Relatorio.Graphics.DrawString(Date.Now.ToString & " - Jalnenex v." & modJalnenex.vVersao, vFonteRodape, Brushes.Black, vColunaAtual, pPosicaoDaLinha + 30, New StringFormat)
+        vFonteRodape.Dispose()
+        vPen.Dispose()
 
         ' Returns the bottom margin, not the position after the footer, so whatever the caller
         ' draws next starts at the page's bottom margin.
@@ -60,6 +62,7 @@ Partial Public Class frmImpPedido
         vFonteDados = New Font(vFonteTipo, 6)
         vFonteRodape = New Font(vFonteTipo, 6)
         Dim vFonteRodape2 As Font = New Font(vFonteTipo, 6, FontStyle.Bold)
+        vFonteDados.Dispose()
         vFonteDados = New Font(vFonteTipo, 6)
         vFontFichaClinica = New Font(vFonteTipo, 6)
         vFonteRTRegistro = New Font(vFonteTipo, 6)
@@ -174,8 +177,9 @@ Partial Public Class frmImpPedido
                 vColunaLogo = CInt(vColunaAtual + 50)
             End If
 
-            Dim vWidthLogo As Decimal = Image.FromStream(vStream).Width
-            Dim vHeightLogo As Decimal = Image.FromStream(vStream).Height
+            Dim vImagemLogo As Image = Image.FromStream(vStream)
+            Dim vWidthLogo As Decimal = vImagemLogo.Width
+            Dim vHeightLogo As Decimal = vImagemLogo.Height
 
             ' Logos 75 px or taller are halved, e.g. 200x100 becomes 100x50.
             If vHeightLogo >= 75 Then
@@ -196,7 +200,9 @@ Partial Public Class frmImpPedido
 
             Dim vRetangulo As New Rectangle(vColunaLogo, vPosicaoAltura, CInt(vWidthLogo), CInt(vHeightLogo))
 
-            Relatorio.Graphics.DrawImage(Image.FromStream(vStream), vRetangulo)
+            Relatorio.Graphics.DrawImage(vImagemLogo, vRetangulo)
+            vImagemLogo.Dispose()
+            vStream.Dispose()
 
         End If
 
@@ -207,20 +213,20 @@ Partial Public Class frmImpPedido
 
         'DRAW STRING
         Relatorio.Graphics.DrawString(vEndereco, vFonteDados, Brushes.Black, vColunaAtual, vPosicaoAltura, New StringFormat)
-        ' Each optional line sits at a fixed offset of 1, 2 or 3 lines, and vTotalLinha counts
-        ' only the lines actually printed, the address included.
+        ' Each optional line sits at a fixed offset of 1, 2 or 3 lines, and vTotalLinha marks
+        ' the line just below the last one printed, the address included.
         If vTelefones <> "" Then
-            vTotalLinha += 1
+            vTotalLinha = 2
             Relatorio.Graphics.DrawString("Telefone: " & vTelefones & " - " & vWeb, vFonteDados, Brushes.Black, vColunaAtual, vPosicaoAltura + vHeightLine, New StringFormat)
         End If
 
         If vColunaRt + vLinhaRt > 0 Then
-            vTotalLinha += 1
+            vTotalLinha = 3
             Relatorio.Graphics.DrawString("RT: " & vNomeRTParametro & " Registro: " & vRegistroRTParametro, vFonteRTRegistro, Brushes.Black, vColunaAtual, vPosicaoAltura + (2 * vHeightLine), New StringFormat)
         End If
 
         If vColunaRegistro + vLinhaRegistro > 0 Then
-            vTotalLinha += 1
+            vTotalLinha = 4
             Relatorio.Graphics.DrawString("Reg. Lab.: " & vConselho & " " & vNumeroConselho & " CNES: " & vCNES & "   CNAE: " & vCNAE, vFonteRTRegistro, Brushes.Black, vColunaAtual, vPosicaoAltura + (3 * vHeightLine), New StringFormat)
         End If
 
@@ -235,6 +241,14 @@ Partial Public Class frmImpPedido
         Relatorio.Graphics.DrawString(StrDup(100, "-"), vFonteDados, Brushes.Black, vColunaAtual, vPosicaoAltura, New StringFormat)
 
         vPosicaoAltura = CInt(vPosicaoAltura + vHeightLine)
+
+        vFonteTituloMaior.Dispose()
+        vFonteDados.Dispose()
+        vFonteRodape.Dispose()
+        vFonteRodape2.Dispose()
+        vFontFichaClinica.Dispose()
+        vFonteRTRegistro.Dispose()
+        vPen.Dispose()
 
         Return vPosicaoAltura
 
