@@ -261,6 +261,8 @@ Partial Public Class frmImpPedidos
 
                 ' Mostra o popDialog
                 popDialog.ShowDialog()
+                popDialog.Dispose()
+                pdocPrint.Dispose()
 
             End If
 
