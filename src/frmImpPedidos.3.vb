@@ -28,6 +28,7 @@ Partial Public Class frmImpPedidos
         ' titulosColunas later replaces it.
         fonteNormal = New Font(fonte, 8)
         fonteSubtitulo = New Font(fonte, 10, FontStyle.Bold)
+        fonteSecao.Dispose()
         fonteSecao = New Font(fonte, 8)
         fonteTres = New Font(fonte, 8)
         fonteObservacao = New Font(fonte, 6)
@@ -72,10 +73,10 @@ Partial Public Class frmImpPedidos
             End If
         End If
         vEndereco = pParametros.endereco
-        ' When celular is filled, this block rebuilds vTelefoneCel as telefone plus "/" plus
-        ' celular, replacing whatever the block above produced.
+        ' When both telefone and celular are filled, this block rebuilds vTelefoneCel as telefone
+        ' plus "/" plus celular, replacing whatever the block above produced.
         If Not IsDBNull(pParametros.celular) Then
-            If pParametros.celular <> "(  )      -" Then
+            If pParametros.celular <> "(  )      -" And pParametros.telefone <> "(  )     -" Then
                 vTelefoneCel = pParametros.telefone + "/" + pParametros.celular
             End If
         End If
@@ -124,7 +125,10 @@ Partial Public Class frmImpPedidos
 
         If Not pappFotoStream Is Nothing Then
             ' The logo is drawn at its own size, 10 units above the header text.
-            Relatorio.Graphics.DrawImage(Image.FromStream(pappFotoStream), margemEsquerda, posicaoTexto - 10)
+            Using imagemLogo As Image = Image.FromStream(pappFotoStream)
+                Relatorio.Graphics.DrawImage(imagemLogo, margemEsquerda, posicaoTexto - 10)
+            End Using
+            pappFotoStream.Dispose()
         End If
 
         ' The text column starts at half the right edge, not at the page centre: a right edge of
@@ -141,6 +145,12 @@ Partial Public Class frmImpPedidos
 
         posicaoTexto += alturaLinha
         Relatorio.Graphics.DrawLine(caneta, margemEsquerda, posicaoTexto, margemDireita, posicaoTexto)
+        fonteTitulo.Dispose()
+        fonteSecao.Dispose()
+        fonteSubtitulo.Dispose()
+        fonteTres.Dispose()
+        fonteObservacao.Dispose()
+        caneta.Dispose()
 
         ' The Y position of the separator line is returned, rounded to Integer, so the caller
         ' knows where the page body starts.
