@@ -301,9 +301,11 @@ Partial Public Class frmImpPedidos
 
                 End If
                 ' vTotalDesconto is not declared in this method. When totaldesconto is DBNull, it
-                ' keeps the value from the previous record.
+                ' is set to zero.
                 If Not IsDBNull(dsPrint.Tables(0).Rows(pRegistroAtual).Item("totaldesconto")) Then
                     vTotalDesconto = dsPrint.Tables(0).Rows(pRegistroAtual).Item("totaldesconto").ToString.Trim
+                Else
+                    vTotalDesconto = 0
                 End If
 
                 Relatorio.Graphics.DrawString(dsPrint.Tables(0).Rows(pRegistroAtual).Item("idpedido"), fonteNormal, Brushes.Black, vEsquerda, pLinha, New StringFormat())
