@@ -167,6 +167,7 @@ Partial Public Class frmImpPedidos
                 If answer = System.Windows.Forms.DialogResult.OK Then
                     PrintDocument1.Print()
                 End If
+                obj.Dispose()
             Else
                 Dim pv As PrintPreviewDialog = New PrintPreviewDialog
                 pv.Document = PrintDocument1
@@ -177,7 +178,9 @@ Partial Public Class frmImpPedidos
                 pv.WindowState = FormWindowState.Maximized
                 pv.ShowInTaskbar = True
                 pv.ShowDialog()
+                pv.Dispose()
             End If
+            PrintDocument1.Dispose()
 
 
         Catch ex As Exception
@@ -420,6 +423,7 @@ Partial Public Class frmImpPedidos
         Dim Caneta As New Pen(Color.Black, 1)
 
         Dim FonteTituloEmpresa As String = "Arial"
+        If fonteNormal IsNot Nothing Then fonteNormal.Dispose()
         fonteNormal = New Font(FonteTituloEmpresa, 12)
 
         Dim vData As String = ""
@@ -446,6 +450,7 @@ Partial Public Class frmImpPedidos
         qtdExames += dsPrint.Tables(0).Rows.Item(pRegistroAtual)("qtd")
 
         pLinha = pLinha + 1
+        Caneta.Dispose()
 
         Return pLinha
     End Function
@@ -523,6 +528,9 @@ Partial Public Class frmImpPedidos
             If registroAtualLaudo > qtdRegistros - 1 Then
                 registroAtualLaudo = 0
                 RodapeBPA(Relatorio)
+                vreg = 0
+                paginaAtual = 1
+                qtdExames = 0
 
                 Exit Sub
             End If
