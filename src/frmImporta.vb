@@ -111,12 +111,12 @@ Public Class frmImporta
 
 
                     Dim plani As Integer
-                    For plani = 0 To 6
+                    For plani = 0 To 5
                         Dim planilha As String = "MEDIC$"
                         If plani = 0 Then
                             planilha = "MEDIC$"
                         ElseIf plani = 1 Then
-                            planilha = "SOL"
+                            planilha = "SOL$"
                         ElseIf plani = 2 Then
                             planilha = "HOSP$"
                         ElseIf plani = 3 Then
@@ -138,7 +138,7 @@ Public Class frmImporta
                         Dim vRegistro As Integer = ds.Tables(0).Rows.Count
 
                         ' verificar se já existe para inclusao ou alteracao
-                        frmMensagens.ProgressBar1.Maximum = vRegistro - 1
+                        ProgressBar1.Maximum = Math.Max(vRegistro - 1, 1)
 
                         Dim m As Integer
                         For m = 0 To ds.Tables(0).Rows.Count - 1
@@ -190,6 +190,7 @@ Public Class frmImporta
                     ' here.
                     Exit Select
                 Finally
+                    If cn IsNot Nothing Then cn.Close()
                     ds = Nothing
                     da = Nothing
                     cn = Nothing
@@ -210,10 +211,10 @@ Public Class frmImporta
                 Dim ldbo As New clsDadosImportacao
 
                 Dim ds As DataSet = ldbo.RetornarDataSet("select * from lab_clie")
-                frmMensagens.ProgressBar1.Maximum = ds.Tables(0).Rows.Count - 1
+                ProgressBar1.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
 
                 If ds.Tables(0).Rows.Count > 0 Then
-                    ' One clnClientes instance is reused for every row of the DOS table. Each
+                    ' A new clnClientes instance is created for every row of the DOS table. Each
                     ' insert sets its fields again.
                     Dim obj As New clnClientes
 
@@ -221,7 +222,9 @@ Public Class frmImporta
 
                     For vvconta = 0 To ds.Tables(0).Rows.Count - 1
 
+                        obj = New clnClientes
                         ProgressBar1.Step = 1
+                        ProgressBar1.PerformStep()
                         ProgressBar1.Refresh()
 
                         ' Apostrophes are stripped both for the lookup and for the stored name, so
@@ -254,7 +257,7 @@ Public Class frmImporta
                             ' other than F is stored as 0.
                             obj.sexo = 2
                             ' A postcode of "000" counts as no postcode.
-                            If ds.Tables(0).Rows(vvconta)("cep").ToString.Trim <> "000" Then obj.cep = ds.Tables(0).Rows(vvconta)("cep")
+                            If ds.Tables(0).Rows(vvconta)("cep").ToString.Trim <> "000" Then obj.cep = ds.Tables(0).Rows(vvconta)("cep").ToString
                             If Not IsDBNull(ds.Tables(0).Rows(vvconta)("nascimento")) Then obj.datanascimento = ds.Tables(0).Rows(vvconta)("nascimento")
                             If Not IsDBNull(ds.Tables(0).Rows(vvconta)("sexo")) Then
                                 If ds.Tables(0).Rows(vvconta)("sexo") = "F" Then
@@ -310,6 +313,7 @@ Public Class frmImporta
                 ProgressBar1.Step = 1
 
                 Dim cnAccess As New OleDb.OleDbConnection
+                Dim syscon As New OleDb.OleDbConnection
                 Dim ds As DataSet
                 Dim da As OleDb.OleDbDataAdapter
 
@@ -328,7 +332,6 @@ Public Class frmImporta
                     Dim tt As Integer
                     Dim pos As Integer
                     Dim vreg As Integer = 0
-                    Dim syscon As New OleDb.OleDbConnection
                     syscon.ConnectionString = strConnection
 
                     syscon.Open()
@@ -374,7 +377,7 @@ Public Class frmImporta
                         ok = True
 
                         If IsDBNull(dr("nome")) = False Then
-                            obj.Buscar("nome", "'" & Mid(dr("nome").ToString.Replace("'", ""), 1, 70) & "'")
+                            obj.Buscar("nome", Replace(Mid(dr("nome").ToString.ToUpper, 1, 60), "'", "").Replace(Chr(10), " ").Replace(Chr(13), " "))
 
                             If obj.NumRegistros = 0 And IsDBNull(dr("nome")) = False Then
 
@@ -531,6 +534,7 @@ Public Class frmImporta
                     Exit Select
                 Finally
                     cnAccess.Close()
+                    syscon.Dispose()
                     ds = Nothing
                     da = Nothing
                     cnAccess = Nothing
