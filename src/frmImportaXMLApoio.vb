@@ -344,6 +344,7 @@ Public Class frmImportaXMLApoio
 
                         If drT IsNot Nothing AndAlso drT.Tables.Count > 0 AndAlso drT.Tables(0).Rows.Count > 0 Then
 
+                            Dim vLancou As Boolean = False
                             For Each drz As DataRow In drT.Tables(0).Rows
 
                                 Dim vResulGra As String = ""
@@ -401,6 +402,7 @@ Public Class frmImportaXMLApoio
                                 End If
 
                                 If lancaResultado Then
+                                    vLancou = True
                                     clsPedidosExameLaudoResultados.idpedidoexamelaudoresultado = drz("idpedidoexamelaudoresultado")
                                     clsPedidosExameLaudoResultados.idpedidoexamelaudo = drz("idpedidoexamelaudo")
                                     clsPedidosExameLaudoResultados.idexamelaudopropriedade = drz("idexamelaudopropriedade")
@@ -430,8 +432,8 @@ Public Class frmImportaXMLApoio
 
                             ' Runs once per result line, for the last report matched in drT. It
                             ' stamps the partner number, file and return time, then sets status D.
-                            ' This also happens when every row was skipped as released.
-                            If vIdPedidoExameLaudo > 0 Then
+                            ' It is skipped when every row was skipped as released.
+                            If vIdPedidoExameLaudo > 0 AndAlso vLancou Then
                                 clspedidosexameslaudos.Buscar("idpedidoexamelaudo", vIdPedidoExameLaudo)
                                 If clspedidosexameslaudos.NumRegistros = 1 Then
                                     clspedidosexameslaudos.numeroapoio = codApo
@@ -616,7 +618,7 @@ Public Class frmImportaXMLApoio
                 Dim clspedidosexameslaudos As New clnPedidosexameslaudos
 
                 ' --- Sanitização robusta ---
-                numeroAtendimento = System.Text.RegularExpressions.Regex.Replace(numeroAtendimento, "[^\d]", "")
+                numeroAtendimento = System.Text.RegularExpressions.Regex.Replace(If(numeroAtendimento, ""), "[^\d]", "")
 
                 ' Tenta converter para inteiro
                 If Not Integer.TryParse(numeroAtendimento, vIdpedidobd) Then
@@ -648,6 +650,7 @@ Public Class frmImportaXMLApoio
                     Dim codExame As String = procedimento("CodigoExameDB")?.InnerText
 
                     Dim vIdpedidoExameLaudo As Integer = 0
+                    Dim vLancou As Boolean = False
 
                     For Each resultado As XmlNode In procedimento.SelectNodes("ListaResultadoTexto/ct_ResultadoTexto_v1")
 
@@ -679,12 +682,17 @@ Public Class frmImportaXMLApoio
 
                                 If convParaNumerico Then
                                     ' Commas become dots before an invariant parse, so "5,2" gives
-                                    ' 5.2. But "1.234,5" becomes "1.234.5" and fails, which leaves
-                                    ' 0. When the parse fails, the text fields also stay empty.
+                                    ' 5.2. "1.234,5" becomes "1.234.5" and fails, so it is read
+                                    ' again as pt-BR. A value that still fails goes to the text fields.
                                     Dim valorSemPontos As String = valorResultado.Replace(",", ".")
                                     Dim valorConvertido As Decimal
                                     If Decimal.TryParse(valorSemPontos, Globalization.NumberStyles.Any, Globalization.CultureInfo.InvariantCulture, valorConvertido) Then
                                         valResulNumerico = valorConvertido
+                                    ElseIf Decimal.TryParse(valorResultado, Globalization.NumberStyles.Any, New Globalization.CultureInfo("pt-BR"), valorConvertido) Then
+                                        valResulNumerico = valorConvertido
+                                    Else
+                                        vResulPeq = valorResultado
+                                        vResulGra = valorResultado
                                     End If
                                 Else
                                     vResulPeq = valorResultado
@@ -707,6 +715,7 @@ Public Class frmImportaXMLApoio
 
                                 If lancaResultado Then
 
+                                    vLancou = True
                                     clsPedidosExameLaudoResultados.idpedidoexamelaudoresultado = rowDr("idpedidoexamelaudoresultado")
                                     clsPedidosExameLaudoResultados.idpedidoexamelaudo = rowDr("idpedidoexamelaudo")
                                     clsPedidosExameLaudoResultados.idexamelaudopropriedade = rowDr("idexamelaudopropriedade")
@@ -737,7 +746,7 @@ Public Class frmImportaXMLApoio
 
                     ' Holds the last report matched across all parameters of this procedure. When
                     ' nothing matched it stays 0, and the status update is skipped.
-                    If vIdpedidoExameLaudo > 0 Then
+                    If vIdpedidoExameLaudo > 0 AndAlso vLancou Then
                         clspedidosexameslaudos.Buscar("idpedidoexamelaudo", vIdpedidoExameLaudo)
                         If clspedidosexameslaudos.NumRegistros = 1 Then
                             If clspedidosexameslaudos.datadigitacao.Year < 1900 Then
