@@ -72,8 +72,8 @@ Public Class frmImportarExcel
         lblmsg.Text = "Carregando arquivo ...."
         lblmsg.Refresh()
 
-        Dim nomeColunaCodigo = cboColunaCodigo.SelectedItem.ToString()
-        Dim nomeColunaDescricao = cboColunaDescricao.SelectedItem.ToString()
+        Dim nomeColunaCodigo = cboColunaCodigo.SelectedItem.ToString().Trim()
+        Dim nomeColunaDescricao = cboColunaDescricao.SelectedItem.ToString().Trim()
         ListaDescricoesFiltradas = New List(Of String)() ' Inicializa a lista de descricoes filtradas
 
         ' The owner must be an frmExameslaudos; this cast runs before the Try, so its failure is
@@ -90,7 +90,7 @@ Public Class frmImportarExcel
                 lblmsg.Refresh()
 
                 Dim col As Integer = 0
-                Do While Not String.IsNullOrWhiteSpace(worksheet.Cell(1, col + 1).GetString())
+                Do While Not String.IsNullOrEmpty(worksheet.Cell(1, col + 1).GetString())
                     col += 1
                 Loop
 
@@ -105,8 +105,7 @@ Public Class frmImportarExcel
 
                 Dim totalRows = worksheet.LastRowUsed.RowNumber
                 For row As Integer = 2 To totalRows ' Considera que a primeira linha é o cabeçalho
-                    ' Header keys are trimmed but the combo items are not, so a header with
-                    ' surrounding spaces has no key and this lookup throws into the Catch.
+                    ' Header keys and the selected combo names are both trimmed before this lookup.
                     Dim codigo = worksheet.Cell(row, columnIndexes(nomeColunaCodigo)).GetString().Trim()
                     Dim descricao = worksheet.Cell(row, columnIndexes(nomeColunaDescricao)).GetString().Trim()
 
