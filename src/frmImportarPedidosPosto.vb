@@ -93,6 +93,7 @@ Public Class frmImportarPedidosPosto
             If pds.Tables(0).Rows.Count = 0 Then
                 MsgBox("Não foram encontrados pedidos fechados no posto selecionado", 64, Me.Text)
                 pds.Dispose()
+                strConexao = strConexaoOriginal
                 Exit Sub
             End If
 
@@ -122,6 +123,7 @@ Public Class frmImportarPedidosPosto
 
         dgv1.Rows.Clear()
         For i = 0 To pds.Tables(0).Rows.Count - 1
+            data = ""
             If Not IsDBNull(pds.Tables(0).Rows(i).Item("data")) Then
                 data = CDate(pds.Tables(0).Rows(i).Item("data")).ToShortDateString
             End If
@@ -156,7 +158,7 @@ Public Class frmImportarPedidosPosto
             ' Cells(1) is the idpedido_p column, read by position. Reordering the columns changes
             ' which value is loaded.
             lblidpedido_p.Text = dgv1.Rows(pLinha).Cells(1).Value.ToString()
-            If IsNumeric(lblidpedidoexame_p.Text) Then
+            If IsNumeric(lblidpedido_p.Text) Then
                 carregaGridExames()
             End If
 
@@ -214,7 +216,7 @@ Public Class frmImportarPedidosPosto
 
 
         Dgv2.Rows.Clear()
-        If Not IsNumeric(lblidpedidoexame_p.Text) Then
+        If Not IsNumeric(lblidpedido_p.Text) Then
             Exit Sub
         End If
 
@@ -498,9 +500,10 @@ Public Class frmImportarPedidosPosto
                 If Not IsDBNull(ds.Tables(0).Rows(0).Item("email")) Then clReq.email = ds.Tables(0).Rows(0).Item("email")
                 If Not IsDBNull(ds.Tables(0).Rows(0).Item("idcbo")) Then clReq.idcbo = ds.Tables(0).Rows(0).Item("idcbo")
 
-                strConexao = strConexaoOriginal
                 ds.Dispose()
             End If
+
+            strConexao = strConexaoOriginal
 
             ' A match keeps its existing lab id, so orders already linked to it are unaffected.
             If clReq.NumRegistros > 0 Then
