@@ -60,6 +60,8 @@ Partial Public Class frmLiberacao
         If vModelo = 1 Then
             vTamFonteCabecalho = "Courier New"
             vTamFonteCabecalhoNegrito = "Courier New"
+            vPenPreta.Dispose()
+            vPenCinza.Dispose()
             vPenPreta = New Pen(Color.Black, 1)
             vPenCinza = New Pen(Color.Gray, 1)
         End If
@@ -77,6 +79,7 @@ Partial Public Class frmLiberacao
         Dim vFontedataliberacao As Font = New Font(vTamFonteCabecalho, 10)
         Dim vFontedatacoleta As Font
 
+        vFonteLaudoCabecalho.Dispose()
         vFonteLaudoCabecalho = New Font(vTamFonteCabecalho, 10)
 
         ' calcula a altura das letras
@@ -256,6 +259,7 @@ Partial Public Class frmLiberacao
 
         ' Registra as fontes dos dados do cabeçalho do laudo
         Dim vFontecabecalho1 = New Font(vTamFonteCabecalho, objDSParametro.tamfontfantasia)
+        vfontecabecalho2.Dispose()
         vfontecabecalho2 = New Font(vTamFonteCabecalho, objDSParametro.tamfontendereco)
         Dim vfontecabecalho3 = New Font(vTamFonteCabecalho, objDSParametro.tamfonttelefone)
         Dim vfontecabecalho4 = New Font(vTamFonteCabecalho, objDSParametro.tamfontrt)
@@ -384,7 +388,9 @@ Partial Public Class frmLiberacao
 
             If Not objArquivoLogo Is Nothing Then
                 ' The logo is offset by the left margin, unlike the patient fields.
-                Relatorio.Graphics.DrawImage(Drawing.Image.FromStream(objArquivoLogo), vMargemEsquerda + CInt(vColunaLogo), CInt(vLinhaLogo))
+                Using vImagemLogo As Drawing.Image = Drawing.Image.FromStream(objArquivoLogo)
+                    Relatorio.Graphics.DrawImage(vImagemLogo, vMargemEsquerda + CInt(vColunaLogo), CInt(vLinhaLogo))
+                End Using
             End If
 
             If vAgruparEndereco Then
@@ -471,7 +477,11 @@ Partial Public Class frmLiberacao
 
 
         If vMostraFotoCabecalho Then
-            If Not objArquivo Is Nothing Then Relatorio.Graphics.DrawImage(Drawing.Image.FromStream(objArquivo), CInt(vColunaData + 30), CInt(vLinhaPaciente), 80, 80)
+            If Not objArquivo Is Nothing Then
+                Using vImagemFoto As Drawing.Image = Drawing.Image.FromStream(objArquivo)
+                    Relatorio.Graphics.DrawImage(vImagemFoto, CInt(vColunaData + 30), CInt(vLinhaPaciente), 80, 80)
+                End Using
+            End If
         End If
 
         ' Patient fields use absolute page coordinates; unlike the lab header, the left margin is
@@ -711,7 +721,7 @@ Partial Public Class frmLiberacao
         Dim objIDPedidosexameslaudosresultados As New clnPedidosexameslaudosresultados
 
 
-        objIDPedidosexameslaudosresultados.Buscar2("idpedidoexamelaudo", vidpedidoexamelaudo, "idexamelaudopropriedade", vidpropriedade)
+        objIDPedidosexameslaudosresultados.Buscar2("idpedidoexamelaudo", CInt(dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idpedidoexamelaudo")), "idexamelaudopropriedade", vidpropriedade)
 
         Dim vLinhasTexto As String
         vLinhasTexto = ""
@@ -778,7 +788,9 @@ Partial Public Class frmLiberacao
                             ' image sits 100 above it, names 40 above, registries 30 above and the
                             ' release date 20 above. The image and release columns start 150 right
                             ' of half the right margin.
-                            Relatorio.Graphics.DrawImage(Drawing.Image.FromStream(objArquivoAssinatura), CSng(vMargemDireita / 2) + 150, CSng(vMargemInferior - 100))
+                            Using vImagemAssinatura As Drawing.Image = Drawing.Image.FromStream(objArquivoAssinatura)
+                                Relatorio.Graphics.DrawImage(vImagemAssinatura, CSng(vMargemDireita / 2) + 150, CSng(vMargemInferior - 100))
+                            End Using
                         End If
                     End If
 
@@ -807,12 +819,14 @@ Partial Public Class frmLiberacao
 
                         Dim data As New clsDados
 
-                        ' The image is fetched by the label's id, while the record check above
-                        ' uses the current row's idpedidoexamelaudo.
-                        objArquivoAssinatura = data.retornaBlobDeArquivoMyEmStream("tbpedidoexameslaudosass", "idpedidosexameslaudo", CInt(lblidpedidoexamelaudo.Text), "assinatura", "")
+                        ' The image is fetched by the current row's idpedidoexamelaudo, the same
+                        ' id used by the record check above.
+                        objArquivoAssinatura = data.retornaBlobDeArquivoMyEmStream("tbpedidoexameslaudosass", "idpedidosexameslaudo", CInt(dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idpedidoexamelaudo")), "assinatura", "")
 
                         If Not objArquivoAssinatura Is Nothing Then
-                            Relatorio.Graphics.DrawImage(Drawing.Image.FromStream(objArquivoAssinatura), CSng(vMargemDireita / 2) + 150, CSng(vMargemInferior - 100))
+                            Using vImagemAssinatura As Drawing.Image = Drawing.Image.FromStream(objArquivoAssinatura)
+                                Relatorio.Graphics.DrawImage(vImagemAssinatura, CSng(vMargemDireita / 2) + 150, CSng(vMargemInferior - 100))
+                            End Using
                         End If
                     End If
 
@@ -909,6 +923,31 @@ Partial Public Class frmLiberacao
                 End If
             End If
         End If
+
+        vFonteLaudoTitulo.Dispose()
+        vFonteLaudoCabecalhoNegrito.Dispose()
+        vFonteLaudoCabecalhoNegritoTitulo.Dispose()
+        vFonteLaudoRodape.Dispose()
+        vFonteLaudoCabecalho.Dispose()
+        vFonteLaudoNotaRodape.Dispose()
+        vfontecabecalho2.Dispose()
+        vFonteImpresso.Dispose()
+        vFontePadrao.Dispose()
+        vFontedataliberacao.Dispose()
+        vFontecabecalho1.Dispose()
+        vfontecabecalho3.Dispose()
+        vfontecabecalho4.Dispose()
+        vfontecabecalho5.Dispose()
+        vfontecabecalho6.Dispose()
+        vfontecabecalho7.Dispose()
+        vfontecabecalho8.Dispose()
+        vfontecabecalho9.Dispose()
+        vfontecabecalho10.Dispose()
+        vfontecabecalho11.Dispose()
+        vfontecabecalho12.Dispose()
+        vfontecabecalho13.Dispose()
+        vPenPreta.Dispose()
+        vPenCinza.Dispose()
 
     End Sub
 
