@@ -4,6 +4,9 @@ Imports System.Text
 Partial Public Class frmLiberacao
     Inherits System.Windows.Forms.Form
 
+    Private registroInicialPagina As Integer = 0
+    Private linhaInicialPagina As Integer = 0
+
     ''' <summary>
     ''' This prints one report page. It draws the lab header, the patient block, one row per dsPrint
     ''' record by its tipo, then signatures and footer, and finally sets HasMorePages from the line
@@ -386,7 +389,10 @@ Partial Public Class frmLiberacao
             End If
             cParametros = Nothing
             If Not imgp Is Nothing Then
-                Relatorio.Graphics.DrawImage(Image.FromStream(imgp), lnOffset + CInt(vColunaLogo), CInt(vLinhaLogo))
+                Using imgLogo As Image = Image.FromStream(imgp)
+                    Relatorio.Graphics.DrawImage(imgLogo, lnOffset + CInt(vColunaLogo), CInt(vLinhaLogo))
+                End Using
+                imgp.Dispose()
             End If
 
             If vimpnomeabaixologo Then
@@ -554,7 +560,10 @@ Partial Public Class frmLiberacao
         'com imagem'
         If vMostraFotoCabecalho = True Then
             If img IsNot Nothing Then
-                Relatorio.Graphics.DrawImage(Image.FromStream(img), CInt(vColunaData + 30), CInt(vLinhaPaciente), 80, 80)
+                Using imgFoto As Image = Image.FromStream(img)
+                    Relatorio.Graphics.DrawImage(imgFoto, CInt(vColunaData + 30), CInt(vLinhaPaciente), 80, 80)
+                End Using
+                img.Dispose()
             End If
         End If
         'Nome sem imagem'
@@ -708,14 +717,14 @@ Partial Public Class frmLiberacao
         Dim str2 As New StringBuilder
         Dim Imagem As String = ""
         Dim Tamdado As Integer = 10
-        Dim i As Integer = 0
+        Dim i As Integer = registroInicialPagina
         Dim icolunadescricao As Integer = 0
         Dim iCont As Integer
         qtdRegistros = dsPrint.Tables(0).Rows.Count
         Dim linha As Integer = 0
 
         ' Rows are drawn in table order until the line counter reaches QtdeLinhas or the rows run
-        ' out. i starts at 0 on every call of this handler.
+        ' out. i starts at the first row that the previous page did not print.
         While (line < QtdeLinhas) AndAlso (i <= qtdRegistros - 1)
             idexamelaudopropriedade = dsPrint.Tables(0).Rows(i).Item("idexamelaudopropriedade")
             Dim iFator As Integer = 0
@@ -724,7 +733,7 @@ Partial Public Class frmLiberacao
             ' exactly at the body start. With linha 10 and a line height of 16, the row is drawn 7
             ' × 16 = 112 units below l_Relatorio. Because line is reset here, whatever the
             ' previous row added to it only affects the loop test and the code after the loop.
-            line = CType(dsPrint.Tables(0).Rows(i).Item("linha") - 3, Integer)
+            line = CType(dsPrint.Tables(0).Rows(i).Item("linha") - 3, Integer) - linhaInicialPagina
             linhas = CType(l_Relatorio + (line * AlturaPadraoLinha), Integer)
             Dim sResultado As String = ""
             icolunadescricao = 0
@@ -1077,12 +1086,15 @@ Partial Public Class frmLiberacao
                                         Dim vimg2 As System.IO.MemoryStream = Nothing
                                         vimg2 = odados9.retornaBlobDeArquivoMyEmStream("tbimagens", "idimagem", ClnPedidosExamesResultados10.idimagem, "imagem", "")
                                         If vimg2 IsNot Nothing Then
-                                            Relatorio.Graphics.DrawImage(Image.FromStream(vimg2), icolunadescricao, linhas)
+                                            Using imgResultado As Image = Image.FromStream(vimg2)
+                                                Relatorio.Graphics.DrawImage(imgResultado, icolunadescricao, linhas)
+                                            End Using
+                                            vimg2.Dispose()
                                         End If
                                         ' This recomputes the same position as at the top of the
                                         ' row, so the title is drawn at the image's top-left
                                         ' corner.
-                                        line = dsPrint.Tables(0).Rows(i).Item("linha") - 3
+                                        line = dsPrint.Tables(0).Rows(i).Item("linha") - 3 - linhaInicialPagina
                                         linhas = CType(l_Relatorio + line * AlturaPadraoLinha, Integer)
                                         If Not IsDBNull(clnimg.titulo) Then
                                             Relatorio.Graphics.DrawString(clnimg.titulo, f10Descricao, New SolidBrush(cordescricao), icolunadescricao, linhas, New StringFormat())
@@ -1259,11 +1271,13 @@ Partial Public Class frmLiberacao
                         '--------------------------------------------------------------------------------------'
                     Case "10" ' Historico
                         Dim historico As Boolean = dsPrint.Tables(0).Rows(i).Item("grafico")
-                        ' CInt(vvcodigo) needs the numeric order code set when the order was
+                        ' The helper runs only with the numeric order code set when the order was
                         ' found. Whatever the helper returns replaces line.
-                        line = historicoResultados(iIdCliente, icolunadescricao, linhas, l_Relatorio, line, CInt(lnOffset), CInt(vvcodigo), vTipoLeiaute, iIdExame, historico, Relatorio)
+                        If IsNumeric(vvcodigo) Then
+                            line = historicoResultados(iIdCliente, icolunadescricao, linhas, l_Relatorio, line, CInt(lnOffset), CInt(vvcodigo), vTipoLeiaute, iIdExame, historico, Relatorio)
+                        End If
                     Case "11" ' Gráfico
-                        If Not iGrafico Then
+                        If Not iGrafico AndAlso IsNumeric(vvcodigo) Then
                             ' The chart is drawn at most once per call. iGrafico is local, so a
                             ' later page may draw it again.
                             line = resultadoGrafico(iIdCliente, icolunadescricao, linhas, l_Relatorio, line, CInt(lnOffset), CInt(vvcodigo), vTipoLeiaute, iIdExame, idade, iSexo, True, Relatorio, idespecie)
@@ -1316,7 +1330,9 @@ Partial Public Class frmLiberacao
                     Dim img2 As System.IO.MemoryStream = Nothing
                     img2 = odadosa.retornaBlobDeArquivoMyEmStream("tbpedidoexameslaudosass", "idpedidosexameslaudo", CInt(lblidpedidoexamelaudo.Text), "assinatura", "")
                     If img2 IsNot Nothing Then
-                        Dim bmp As Bitmap = New Bitmap(Image.FromStream(img2))
+                        Dim imgAssinatura As Image = Image.FromStream(img2)
+                        Dim bmp As Bitmap = New Bitmap(imgAssinatura)
+                        imgAssinatura.Dispose()
                         ' The colour of pixel (1, 1) is taken as the scanned background and made
                         ' transparent, so the signature does not paint a solid box over the
                         ' report. The image must be at least 2 × 2 pixels, or GetPixel throws.
@@ -1326,6 +1342,8 @@ Partial Public Class frmLiberacao
                         ' at 375 + 150 = 525 plus the signer's column offset, 100 above the footer
                         ' line plus the signer's row offset.
                         Relatorio.Graphics.DrawImage(bmp, rtOffset / 2 + 150 + colunacabeca, bmOffset - 100 + linhacabeca, CType(larguracabeca, Single), CType(alturacabeca, Single))
+                        bmp.Dispose()
+                        img2.Dispose()
                     End If
                 End If
                 If vColunaRt + vLinhaRt > 0 Then
@@ -1367,10 +1385,14 @@ Partial Public Class frmLiberacao
                     Dim img2 As System.IO.MemoryStream = Nothing
                     img2 = odadosa.retornaBlobDeArquivoMyEmStream("tbpedidoexameslaudosass", "idpedidosexameslaudo", CInt(lblidpedidoexamelaudo.Text), "assinatura", "")
                     If img2 IsNot Nothing Then
-                        Dim bmp As Bitmap = New Bitmap(Image.FromStream(img2))
+                        Dim imgAssinatura As Image = Image.FromStream(img2)
+                        Dim bmp As Bitmap = New Bitmap(imgAssinatura)
+                        imgAssinatura.Dispose()
                         Dim c As Color = bmp.GetPixel(1, 1)
                         bmp.MakeTransparent(c)
                         Relatorio.Graphics.DrawImage(bmp, rtOffset / 2 + colunacabeca + 150, bmOffset - 100 + linhacabeca, CType(larguracabeca, Single), CType(alturacabeca, Single))
+                        bmp.Dispose()
+                        img2.Dispose()
                     End If
                 End If
                 If vColunaRt + vLinhaRt > 0 Then
@@ -1396,23 +1418,23 @@ Partial Public Class frmLiberacao
                 Dim ofuncionarios2 As New clnFuncionarios
                 Dim dsfuncionarios2 As DataSet = ofuncionarios2.Pesquisar("biomedicofarmaceutico", "=", "-1", "System.Integer")
                 ' Grouped mode prints every active (status 0) employee flagged
-                ' biomedicofarmaceutico -1, in up to four columns. The column follows the row
-                ' index n, which also counts inactive rows, and a fifth row ends the loop only
-                ' when it is active.
+                ' biomedicofarmaceutico -1, in up to four columns. The column follows the count
+                ' of active employees already printed, and a fifth active one ends the loop.
+                Dim iColunaAss As Integer = 0
                 For n As Integer = 0 To dsfuncionarios2.Tables(0).Rows.Count - 1
                     If dsfuncionarios2.Tables(0).Rows(n).Item("status") = 0 Then
                         ofuncionarios2.Buscar("idfuncionario", dsfuncionarios2.Tables(0).Rows(n).Item("idfuncionario"))
                         sNome = ofuncionarios2.nome
                         sRegistroCompleto = ofuncionarios2.registrocompleto
                         ' Columns sit at the left margin, then +160, +318 and +469.
-                        If n = 0 Then
+                        If iColunaAss = 0 Then
                             icolunadescricao = CInt(lnOffset)
-                        ElseIf n = 1 Then
+                        ElseIf iColunaAss = 1 Then
                             icolunadescricao = CInt(lnOffset + 160)
-                        ElseIf n = 2 Then
+                        ElseIf iColunaAss = 2 Then
                             icolunadescricao = CInt(lnOffset + 303)
                             icolunadescricao = icolunadescricao + 15
-                        ElseIf n = 3 Then
+                        ElseIf iColunaAss = 3 Then
                             icolunadescricao = CInt(lnOffset + 444)
                             icolunadescricao = icolunadescricao + 25
                         Else
@@ -1421,6 +1443,7 @@ Partial Public Class frmLiberacao
                         Relatorio.Graphics.DrawString(sNome, f15, Brushes.Black, icolunadescricao, bmOffset - 40, New StringFormat())
 
                         Relatorio.Graphics.DrawString(sRegistroCompleto, f15, Brushes.Black, icolunadescricao, bmOffset - 30, New StringFormat())
+                        iColunaAss = iColunaAss + 1
                     End If
                 Next
                 If s.ToString <> "" Then
@@ -1443,12 +1466,16 @@ Partial Public Class frmLiberacao
         ' next.
         paginaAtual += 1
 
-        ' Another page is requested only when line went past QtdeLinhas with rows still left. A
-        ' line exactly equal to QtdeLinhas stops the loop but ends the document.
-        If (line > QtdeLinhas) And (i <= qtdRegistros - 1) Then
+        ' Another page is requested when line reached QtdeLinhas with rows still left, and that
+        ' page starts from the first row not yet printed.
+        If (line >= QtdeLinhas) And (i <= qtdRegistros - 1) Then
             Relatorio.HasMorePages = True
+            registroInicialPagina = i
+            linhaInicialPagina = CInt(dsPrint.Tables(0).Rows(i).Item("linha")) - 3
         Else
             Relatorio.HasMorePages = False
+            registroInicialPagina = 0
+            linhaInicialPagina = 0
         End If
     End Sub
 
