@@ -244,11 +244,11 @@ Partial Public Class frmLiberacao
 
                                 ' A zero in a tipo 11 row is not drawn once at least one tipo 12
                                 ' value has been collected in this laudo.
-                                If vqtdAbaxo > 0 And CDbl(vValor) = 0 Then
+                                If vqtdAbaxo > 0 AndAlso IsNumeric(vValor) AndAlso CDbl(vValor) = 0 Then
                                 Else
                                     ' Tipo 11 values are drawn at pColuna without advancing the
                                     ' line, so they share a row with the next tipo 12 value.
-                                    Relatorio.Graphics.DrawString(vValor & " " & v1 & vObservacaoResultado.ToString, fntMiudo, Brushes.Black, pColuna, pPosicaoDalinha, New StringFormat())
+                                    Relatorio.Graphics.DrawString(vValor & " " & v1 & vObservacaoResultado.ToString, fntMiudo, Brushes.Black, pColuna, pPosicaoDalinha)
 
                                 End If
 
@@ -260,10 +260,10 @@ Partial Public Class frmLiberacao
                                 ' A zero in a tipo 12 row is not drawn once at least one tipo 11
                                 ' value has been collected in this laudo. In that case the row
                                 ' does not advance either.
-                                If vqtdAcima > 0 And CDbl(vValor) = 0 Then
+                                If vqtdAcima > 0 AndAlso IsNumeric(vValor) AndAlso CDbl(vValor) = 0 Then
 
                                 Else
-                                    Relatorio.Graphics.DrawString(vValor & " " & v2 & vObservacaoResultado.ToString, fntMiudo, Brushes.Black, pColuna + 60, pPosicaoDalinha, New StringFormat())
+                                    Relatorio.Graphics.DrawString(vValor & " " & v2 & vObservacaoResultado.ToString, fntMiudo, Brushes.Black, pColuna + 60, pPosicaoDalinha)
 
                                     ''Valor Referencia 
                                     Dim cExames As New clnExameslaudospropriedadesvlref
@@ -276,7 +276,7 @@ Partial Public Class frmLiberacao
                                     End If
                                     cExames = Nothing
 
-                                    Relatorio.Graphics.DrawString(vvalorReferencia, fntMiudo, Brushes.Black, pColuna + 140, pPosicaoDalinha, New StringFormat())
+                                    Relatorio.Graphics.DrawString(vvalorReferencia, fntMiudo, Brushes.Black, pColuna + 140, pPosicaoDalinha)
 
                                     'próxima linha
                                     pLinhaAtual = pLinhaAtual + 1
@@ -352,6 +352,9 @@ Partial Public Class frmLiberacao
         End If
 
         ' After a tipo 12 row, the returned index already points past it.
+        fnt.Dispose()
+        fntMiudo.Dispose()
+        fait.Dispose()
         Return vLinhaAtual
 
     End Function
@@ -521,7 +524,7 @@ Partial Public Class frmLiberacao
 
                                 ' A zero in a tipo 11 row is not drawn once an earlier tipo 11
                                 ' value in this laudo was collected.
-                                If vqtd4 > 0 And CDbl(vValor) = 0 Then
+                                If vqtd4 > 0 AndAlso IsNumeric(vValor) AndAlso CDbl(vValor) = 0 Then
                                 Else
                                     Relatorio.Graphics.DrawString(vValor & " " & v1 & vObservacaoResultado.ToString, fntMiudo, Brushes.Black, pColuna, pPosicaoDalinha, New StringFormat())
 
@@ -534,7 +537,7 @@ Partial Public Class frmLiberacao
 
                                 ' A zero in a tipo 12 row is not drawn once an earlier tipo 12
                                 ' value in this laudo was collected.
-                                If vqtd5 > 0 And CDbl(vValor) = 0 Then
+                                If vqtd5 > 0 AndAlso IsNumeric(vValor) AndAlso CDbl(vValor) = 0 Then
 
                                 Else
                                     ' Drawn 15 units above the current row, at pColuna + 60, so
