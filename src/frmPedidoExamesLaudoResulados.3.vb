@@ -18,7 +18,7 @@ Partial Public Class frmPedidoExamesLaudoResulados
                     ' Expansion happens only on exactly one match. With no match or several
                     ' matches, the typed text stays as it is.
                     If vDtoTextoCodificado.NumRegistros = 1 Then
-                        If Not IsDBNull(Dgv2.Rows(e.RowIndex).Cells("tamanho")) Then
+                        If Not IsDBNull(Dgv2.Rows(e.RowIndex).Cells("tamanho").Value) Then
                             ' Stored text is cut to the row's "tamanho" length.
                             Dgv2.Rows(e.RowIndex).Cells("resultado").Value = Mid(vDtoTextoCodificado.texto, 1, Dgv2.Rows(e.RowIndex).Cells("tamanho").Value)
                         End If
@@ -31,7 +31,7 @@ Partial Public Class frmPedidoExamesLaudoResulados
                     frmComboResultado.lblidexamelaudopropriedade.Text = Dgv2.Rows(e.RowIndex).Cells("idexamelaudopropriedade").Value
                     frmComboResultado.Text = Dgv2.Rows(e.RowIndex).Cells("descricao").Value
                     frmComboResultado.ShowDialog()
-                    If My.Computer.Clipboard.ContainsText Then
+                    If My.Computer.Clipboard.ContainsText AndAlso Not IsDBNull(Dgv2.Rows(e.RowIndex).Cells("tamanho").Value) Then
                         Dgv2.Rows(e.RowIndex).Cells("resultado").Value = Mid(My.Computer.Clipboard.GetText(), 1, Dgv2.Rows(e.RowIndex).Cells("tamanho").Value)
                     End If
                 End If
@@ -60,12 +60,12 @@ Partial Public Class frmPedidoExamesLaudoResulados
                             End If
                         End If
                     End If
-                    If Dgv2.Rows(e.RowIndex).Cells("resultado").ToString.Trim <> "" Then
+                    If Convert.ToString(Dgv2.Rows(e.RowIndex).Cells("resultado").Value).Trim <> "" Then
                         If Dgv2.Rows(e.RowIndex).Cells("tipodado").Value = 0 Then
                             If Not IsNumeric(Dgv2.Rows(e.RowIndex).Cells("resultado").Value.ToString) Then
                                 Dgv2.Rows(e.RowIndex).Cells("resultado").Value = "0"
                             End If
-                            If Not IsDBNull(Dgv2.Rows(e.RowIndex).Cells("tamanho")) Then
+                            If Not IsDBNull(Dgv2.Rows(e.RowIndex).Cells("tamanho").Value) Then
                                 ' The fractional part of "tamanho" times ten gives the decimal
                                 ' places. For example, 8.2 gives 2 and the format "c2", while a
                                 ' whole number such as 8 gives "n".
