@@ -73,12 +73,24 @@ Partial Public Class frmPedidos
         End If
 
         For vlinha = 0 To ds.Tables(0).Rows.Count - 1
-            ' Unlike mostragridexames, these reads have no DBNull check, so a null in any of these
-            ' four columns raises an exception here.
-            vvalorreal = CDec(ds.Tables(0).Rows(vlinha).Item("valorReal"))
-            vqtdch = CDec(ds.Tables(0).Rows(vlinha).Item("qtdCh"))
-            vvaloracobrar = CDec(ds.Tables(0).Rows(vlinha).Item("valoracobrar"))
-            dscPercentualPgMedico = CDec(ds.Tables(0).Rows(vlinha).Item("percentualpagoconvenio"))
+            ' As in mostragridexames, a null in any of these four columns counts as 0, and a null
+            ' percentage counts as 100.
+            vvalorreal = 0
+            vqtdch = 0
+            vvaloracobrar = 0
+            dscPercentualPgMedico = 100
+            If Not IsDBNull(ds.Tables(0).Rows(vlinha).Item("valorReal")) Then
+                vvalorreal = CDec(ds.Tables(0).Rows(vlinha).Item("valorReal"))
+            End If
+            If Not IsDBNull(ds.Tables(0).Rows(vlinha).Item("qtdCh")) Then
+                vqtdch = CDec(ds.Tables(0).Rows(vlinha).Item("qtdCh"))
+            End If
+            If Not IsDBNull(ds.Tables(0).Rows(vlinha).Item("valoracobrar")) Then
+                vvaloracobrar = CDec(ds.Tables(0).Rows(vlinha).Item("valoracobrar"))
+            End If
+            If Not IsDBNull(ds.Tables(0).Rows(vlinha).Item("percentualpagoconvenio")) Then
+                dscPercentualPgMedico = CDec(ds.Tables(0).Rows(vlinha).Item("percentualpagoconvenio"))
+            End If
 
             valoraCobrarQuandoConvenio = vvaloracobrar
 
