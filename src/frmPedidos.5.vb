@@ -226,7 +226,7 @@ Partial Public Class frmPedidos
             End If
             Dim fConveioexamepreco As New clnConveioexamepreco
             fConveioexamepreco.Buscar("idexamepreco", fExamepreco.idexamepreco)
-            If fConvenios.NumRegistros = 0 Then
+            If fConveioexamepreco.NumRegistros = 0 Then
                 MsgBox("Não existe um valor cadastrado para esse exame nesse convênio", MsgBoxStyle.Critical, Text)
                 Exit Sub
             End If
@@ -262,7 +262,7 @@ Partial Public Class frmPedidos
             ' percentualcliente holds the share paid by the convenio, and the client pays the
             ' rest: 100.00 at 80 adds 20.00 here.
             totalcliente += valortotalcliente - (valortotalcliente * percentualcliente / 100)
-            totalconvenio += valortotalcliente - totalcliente
+            totalconvenio += valortotalcliente * percentualcliente / 100
             ' The column is read as dataprevistaentreda; the dataset must use that exact name.
             If Not IsDBNull(pds.Tables(0).Rows(vlin)("dataprevistaentreda")) Then
                 dataprevistaentrega = FormatDateTime(CDate(pds.Tables(0).Rows(vlin)("dataprevistaentreda")), DateFormat.ShortDate)
