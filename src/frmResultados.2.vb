@@ -302,7 +302,7 @@ Partial Public Class frmResultados
                         vcoluna = "dataliberacao"
                     ElseIf Me.Tag = "COLETA" Then
                         vcoluna = "coleta"
-                    ElseIf Me.Tag = "IMPRESSÃO" Then
+                    ElseIf Me.Tag = "IMPRESSAO" Then
                         vcoluna = "dataimpressao"
                     ElseIf Me.Tag = "ENTREGA" Then
                         vcoluna = "dataentrega"
