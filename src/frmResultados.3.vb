@@ -65,7 +65,7 @@ Partial Public Class frmResultados
                 lblemail.Text = cclientes.email
                 ' A web password is generated and saved only when the client has none stored;
                 ' an existing one is never replaced here.
-                If IsDBNull(cclientes.senhaweb) Or IsNothing(cclientes.senhaweb) Then
+                If IsDBNull(cclientes.senhaweb) Or IsNothing(cclientes.senhaweb) Or cclientes.senhaweb = "" Then
                     If cclientes.senhaweb = "" Then
                         ' The time argument keeps the first 8 characters of the time of day,
                         ' e.g. "14:05:09.1234567" becomes "14:05:09", so seconds are the
@@ -495,6 +495,7 @@ Partial Public Class frmResultados
             End If
         Else
             MsgBox("Desculpe, Você não tem acesso a essa opção", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
+            Exit Sub
         End If
         carregaGridExames()
         gravaLog(vUsuario,
@@ -515,7 +516,7 @@ Partial Public Class frmResultados
 
     Private Sub btnImprimir_Click(sender As Object, e As EventArgs) Handles btnImprimir.Click
 
-        If Not IsNumeric(txtCodigo.Text) Then Exit Sub
+        If Not IsNumeric(txtCodigo.Text) And vidpedidoatual = 0 Then Exit Sub
 
 
         ' The first print switches the form into print mode by setting its tag and title.
@@ -539,6 +540,8 @@ Partial Public Class frmResultados
             chkSolicitaImpressora.Checked = False
 
         End If
+
+        If Not IsNumeric(txtCodigo.Text) Then Exit Sub
 
         Me.Cursor = Cursors.WaitCursor
         criticaSelecao("Impressão")
@@ -564,6 +567,8 @@ Partial Public Class frmResultados
             frmImpLaudos.ShowDialog()
         Else
             MsgBox("Desculpe, Você não tem acesso a essa opção", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End If
 
         carregaGridExames()
