@@ -181,6 +181,10 @@ Partial Public Class frmcaixamovimento
         vTotalEntradas = vTotalEntradas + dsPrint.Tables(0).Rows(pRegistroAtual)("vlentrada") - vEntradaEstorno
         vTotalSaidas = vTotalSaidas + dsPrint.Tables(0).Rows(pRegistroAtual)("vlsaida") - vSaidaEstorno
 
+        printPen.Dispose()
+        nFontBoladoPequeno.Dispose()
+        format.Dispose()
+
         Return linhas + pLinhaAtual
 
     End Function
@@ -224,6 +228,13 @@ Partial Public Class frmcaixamovimento
             vTotalSaidas = 0
         End If
 
+        If qtdRegistros > 0 And registroAtualLaudo > qtdRegistros - 1 Then
+            Espaco = totalizadores(Relatorio, Valor, registroAtualLaudo, Espaco)
+            registroAtualLaudo = 0
+            Rodape(Relatorio)
+            Exit Sub
+        End If
+
         ' With an empty table the loop never runs. Only the headers print, and the totals are
         ' skipped.
         While contador <= dsPrint.Tables(0).Rows.Count - 1 And Posicao < bottomMargin
@@ -240,11 +251,18 @@ Partial Public Class frmcaixamovimento
 
             registroAtualLaudo += 1
 
-            ' After the last record the totals go on this same page. HasMorePages is False at this
+            ' After the last record the totals go on this same page when they fit, else on the next
+            ' one. HasMorePages is False at this
             ' point, so leaving here ends the print job. The reset lets a reprint start from the
             ' first row.
             If registroAtualLaudo > qtdRegistros - 1 Then
                 Posicao = Valor + Espaco * fonteNormal.GetHeight(Relatorio.Graphics)
+                If Posicao + 12 * fonteNormal.GetHeight(Relatorio.Graphics) > bottomMargin Then
+                    Relatorio.HasMorePages = True
+                    Rodape(Relatorio)
+                    paginaAtual += 1
+                    Exit Sub
+                End If
                 Espaco = totalizadores(Relatorio, Posicao, registroAtualLaudo, Espaco)
                 registroAtualLaudo = 0
                 Rodape(Relatorio)
