@@ -214,7 +214,7 @@ Partial Public Class frmContasAPagar
             Exit Sub
         End If
 
-        If IsNumeric(mskmultaperc.Text) Then
+        If IsNumeric(mskmultaperc.Text) And IsDate(mskvencimento.Text) Then
             If CDbl(mskmultaperc.Text) > 0 Then
                 Dim vMulta As Double = 0
                 ' The fine uses the due date in mskvencimento. It is written only when the
@@ -225,6 +225,7 @@ Partial Public Class frmContasAPagar
 
             End If
         End If
+        Call calculaTotal(False, False)
 
     End Sub
 
