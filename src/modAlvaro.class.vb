@@ -347,6 +347,7 @@ Public Class AlvaroService
 
 
         Dim url As String = Me.UrlBase.TrimEnd("/"c)
+        If Not String.IsNullOrWhiteSpace(path) Then url &= "/" & path.TrimStart("/"c)
 
         Dim request As HttpWebRequest = Nothing
         Dim requestStream As Stream = Nothing
