@@ -196,7 +196,7 @@ Partial Module modJalnenex
                                 vCodigoTipo = QuebrarTextoPorPalavras(vCodigoTipo, 130, "#")
                                 clnexameslaudos.Idexamelaudo = vIdexamelaudo
                                 If Not IsDBNull(clnexameslaudos.notaderodape) AndAlso Not IsNothing(clnexameslaudos.notaderodape) Then
-                                    vCodigoTipo = vCodigoTipo & clnexameslaudos.notaderodape & " "
+                                    vCodigoTipo = vCodigoTipo & "#" & clnexameslaudos.notaderodape & " "
                                 End If
                                 clnexameslaudos.notaderodape = vCodigoTipo
                                 clnexameslaudos.AtualizaNota()
@@ -253,6 +253,7 @@ Partial Module modJalnenex
                     End Using
                 End Using
             End Using
+            Return True
 
         Catch ex As Exception
 
