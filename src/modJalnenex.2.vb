@@ -126,7 +126,8 @@ Partial Module modJalnenex
     End Function
     Public Function ConfigSplitContainer(ByVal pSplit As SplitContainer) As Boolean
         Dim c As Control
-        For Each c In pSplit.Controls
+        For Each p As Control In pSplit.Controls
+        For Each c In p.Controls
             If TypeOf c Is TabPage Then
                 CType(c, TabPage).BackColor = vCorFundoFormulario
             Else
@@ -138,6 +139,7 @@ Partial Module modJalnenex
                 CType(c, Button).FlatStyle = FlatStyle.Flat
                 CType(c, Button).FlatAppearance.BorderSize = 0
             End If
+        Next
         Next
         Return True
     End Function
@@ -184,7 +186,7 @@ Partial Module modJalnenex
         Return CInt(tmp)
     End Function
     Public Function horarioValido(ByVal pHorario As String) As Boolean
-        If Val(Mid(pHorario, 4, 2)) > 60 Or Val(Mid(pHorario, 4, 2)) > 60 Or pHorario.Trim = ":" Or pHorario.Trim = "" Or pHorario.Trim.Length < 5 Then
+        If Val(Left(pHorario, 2)) > 23 Or Val(Mid(pHorario, 4, 2)) > 59 Or pHorario.Trim = ":" Or pHorario.Trim = "" Or pHorario.Trim.Length < 5 Then
             Return False
         Else
             Return True
@@ -343,7 +345,7 @@ Partial Module modJalnenex
                 If Cont = 0 Then
                     CamposDad = ArrayComCampos(0) & "=" & ArrayComDados(0)
                 Else
-                    CamposDad = CamposDad & ", " & ArrayComCampos(Cont - 1) & "=" & ArrayComDados(Cont - 1)
+                    CamposDad = CamposDad & ", " & ArrayComCampos(Cont) & "=" & ArrayComDados(Cont)
                 End If
                 If Mid(DadosTabela, DadosTabela.Trim.Length, 1) = "," Then
                     DadosTabela = Mid(DadosTabela, 1, DadosTabela.Trim.Length - 1)
@@ -359,7 +361,9 @@ Partial Module modJalnenex
             Return False
         End If
         If TipoAtu = "I" Then
-            Call GravaDados(TabelaAAtualizar, TipoAtu, DadosTabela, CamposForm, Condicao)
+            If Not GravaDados(TabelaAAtualizar, TipoAtu, DadosTabela, CamposForm, Condicao) Then
+                Return False
+            End If
         ElseIf TipoAtu = "A" Then
             DadosTabela = ""
             If Not GravaDados(TabelaAAtualizar, TipoAtu, DadosTabela, CamposDad, Condicao) Then
