@@ -97,7 +97,7 @@ Partial Module modJalnenex
                         varPontoDoispontos = 1
                     End If
 
-                    vpropriedade = Mid(pArrayAtual(i), 4, varPontoDoispontos - 4)
+                    vpropriedade = Mid(pArrayAtual(i), 4, Math.Max(0, varPontoDoispontos - 4))
                     Dim objLogregistro As New clnLogregistro
                     objLogregistro.idlog = pidLog
                     objLogregistro.tabela = pTabela
@@ -346,7 +346,7 @@ Partial Module modJalnenex
             Dim pingSender As New System.Net.NetworkInformation.Ping()
 
             Dim reply As System.Net.NetworkInformation.PingReply = pingSender.Send(vAddress)
-            vpingResult = True
+            vpingResult = (reply.Status = System.Net.NetworkInformation.IPStatus.Success)
             If mostrarMensagem Then
                 MsgBox("IPAddress: " & reply.Address.ToString() & vbCr &
                            "Tempo de resposta (ms): " & reply.RoundtripTime.ToString() & vbCr &
@@ -488,6 +488,9 @@ Partial Module modJalnenex
                    "Twitter is over capacity", MsgBoxStyle.Critical, "Acesso ao twitter")
             Return Nothing
         Finally
+            If RespReader IsNot Nothing Then
+                RespReader.Close()
+            End If
 
         End Try
     End Function
@@ -497,7 +500,7 @@ Partial Module modJalnenex
         If PingIP("www.twitter.com", False) Then
             Dim uri As String
 
-            uri = String.Format("http://twitter.com/statuses/update.xml?status={0}", pTextoAPostar.Trim & ". por " & vUsuario.Trim)
+            uri = String.Format("http://twitter.com/statuses/update.xml?status={0}", System.Uri.EscapeDataString(pTextoAPostar.Trim & ". por " & vUsuario.Trim))
             PerformRequest("POST", vUsuarioTwitter.Trim, vSenhaTwitter, uri)
         End If
     End Sub
