@@ -140,6 +140,10 @@ Partial Module modJalnenex
                 End If
             Next
 
+            If pNumPalavras = 1 Then
+                msgret.Append(pTextoAReduzir)
+            End If
+
             ' The joined words can still exceed the maximum, so the result is cut. Example: "JOSE
             ' CARLOS DA SILVA" becomes "JO CARL D SILVA", then "JO CARL D SI".
             pTextoAReduzida = Mid(msgret.ToString.Trim, 1, pTamMaximo)
