@@ -73,10 +73,10 @@ Partial Module modJalnenex
             vVariavelMontada = MontString(dadosleiaute.Tables(0).Rows(vNumRegistros)("tipoleiaute"), 10, "I")
             vLinha.Append(vVariavelMontada)
             vVariavelMontada = MontString(Replace(dadosleiaute.Tables(0).Rows(vNumRegistros)("notaderodape"), vbLf, "|"), 512, "T")
-            vVariavelMontada = MontString(Replace(dadosleiaute.Tables(0).Rows(vNumRegistros)("notaderodape"), vbCr, "|"), 512, "T")
+            vVariavelMontada = MontString(Replace(Replace(dadosleiaute.Tables(0).Rows(vNumRegistros)("notaderodape"), vbLf, "|"), vbCr, "|"), 512, "T")
             vLinha.Append(vVariavelMontada)
             vVariavelMontada = MontString(Replace(dadosleiaute.Tables(0).Rows(vNumRegistros)("observacaocoleta"), vbLf, "|"), 512, "C")
-            vVariavelMontada = MontString(Replace(dadosleiaute.Tables(0).Rows(vNumRegistros)("observacaocoleta"), vbCr, "|"), 512, "C")
+            vVariavelMontada = MontString(Replace(Replace(dadosleiaute.Tables(0).Rows(vNumRegistros)("observacaocoleta"), vbLf, "|"), vbCr, "|"), 512, "C")
             vLinha.Append(vVariavelMontada)
             vVariavelMontada = MontString(dadosleiaute.Tables(0).Rows(vNumRegistros)("agrupar"), 1, "B")
             vLinha.Append(vVariavelMontada)
@@ -94,14 +94,14 @@ Partial Module modJalnenex
             If Not IsDBNull(dadosleiaute.Tables(0).Rows(vNumRegistros)("armazenamento")) Then
                 ' Line feeds become "|" so that multi-line text stays inside the one line this
                 ' record gets from WriteLine.
-                vVariavelMontada = MontString(Replace(dadosleiaute.Tables(0).Rows(vNumRegistros)("armazenamento"), vbLf, "|"), 512, "C")
+                vVariavelMontada = MontString(Replace(Replace(dadosleiaute.Tables(0).Rows(vNumRegistros)("armazenamento"), vbLf, "|"), vbCr, "|"), 512, "C")
                 vLinha.Append(vVariavelMontada)
             Else
                 vVariavelMontada = MontString(" ", 512, "C")
                 vLinha.Append(vVariavelMontada)
             End If
             If Not IsDBNull(dadosleiaute.Tables(0).Rows(vNumRegistros)("interferentes")) Then
-                vVariavelMontada = MontString(Replace(dadosleiaute.Tables(0).Rows(vNumRegistros)("interferentes"), vbLf, "|"), 512, "C")
+                vVariavelMontada = MontString(Replace(Replace(dadosleiaute.Tables(0).Rows(vNumRegistros)("interferentes"), vbLf, "|"), vbCr, "|"), 512, "C")
                 vLinha.Append(vVariavelMontada)
             Else
                 vVariavelMontada = MontString(" ", 512, "C")
@@ -234,7 +234,7 @@ Partial Module modJalnenex
                 vLinha.Append(vVariavelMontada)
                 vVariavelMontada = MontString(dadosproplaudo.Tables(0).Rows(vIndice)("usaformula"), 1, "B")
                 vLinha.Append(vVariavelMontada)
-                vVariavelMontada = MontString(Replace(dadosproplaudo.Tables(0).Rows(vIndice)("formula"), vbLf, "|"), 254, "C")
+                vVariavelMontada = MontString(Replace(Replace(dadosproplaudo.Tables(0).Rows(vIndice)("formula"), vbLf, "|"), vbCr, "|"), 254, "C")
                 vLinha.Append(vVariavelMontada)
                 unidade = New clnUnidades
                 unidade.Buscar("idunidade", dadosproplaudo.Tables(0).Rows(vIndice)("idunidaderesultformula"))
@@ -288,7 +288,7 @@ Partial Module modJalnenex
                 vVariavelMontada = MontString(dadosproplaudo.Tables(0).Rows(vIndice)("tamanhofonteref"), 10, "I")
                 vLinha.Append(vVariavelMontada)
                 If Not IsDBNull(dadosproplaudo.Tables(0).Rows(vIndice)("resultadofolhartf")) Then
-                    vVariavelMontada = MontString(Replace(dadosproplaudo.Tables(0).Rows(vIndice)("resultadofolhartf"), vbLf, "|"), 512, "T")
+                    vVariavelMontada = MontString(Replace(Replace(dadosproplaudo.Tables(0).Rows(vIndice)("resultadofolhartf"), vbLf, "|"), vbCr, "|"), 512, "T")
                     vLinha.Append(vVariavelMontada)
                 Else
                     vVariavelMontada = MontString(" ", 512, "T")
@@ -315,7 +315,7 @@ Partial Module modJalnenex
                     vLinha.Append(vVariavelMontada)
                     vVariavelMontada = MontString(dadopropvlref.Tables(0).Rows(vTam)("undidademaxima"), 45, "C")
                     vLinha.Append(vVariavelMontada)
-                    vVariavelMontada = MontString(Replace(dadopropvlref.Tables(0).Rows(vTam)("textocomplementar"), vbLf, "|"), 254, "C")
+                    vVariavelMontada = MontString(Replace(Replace(dadopropvlref.Tables(0).Rows(vTam)("textocomplementar"), vbLf, "|"), vbCr, "|"), 254, "C")
                     vLinha.Append(vVariavelMontada)
                     vVariavelMontada = MontString(dadopropvlref.Tables(0).Rows(vTam)("valorminimo"), 14, "N")
                     vLinha.Append(vVariavelMontada)
@@ -412,8 +412,8 @@ Partial Module modJalnenex
         dadosleiaute = leiaute.PesquisaExport("Idexamelaudo", "=", pIdLeiaute, "System.Integer")
         Dim objLeiaute As Leiaute = MontarObjetoLeiaute(dadosleiaute, pIdLeiaute)
 
-        ' MontarObjetoLeiaute can return Nothing. In that case no XML is written here, but the
-        ' upload block below still runs.
+        ' MontarObjetoLeiaute can return Nothing. In that case no XML is written here, and the
+        ' upload block below is skipped.
         If objLeiaute IsNot Nothing Then
             ExportaLeiauteParaXML(objLeiaute, vPastaExportacaoLeiautes & "\" & vNomeArquivoGerado)
             MsgBox("Exportação realizada com sucesso.")
@@ -424,7 +424,7 @@ Partial Module modJalnenex
         leiaute = Nothing
         dadosleiaute.Dispose()
         If modJalnenex.ObtemIP.ObtemHostName = "ESTACAO-DEV" And ExisteConexaoInternet("http://www.autor-exemplo.example") Then
-            If File.Exists(vPastaExportacaoLeiautes & "\" & vNomeArquivoGerado) Then
+            If objLeiaute IsNot Nothing AndAlso File.Exists(vPastaExportacaoLeiautes & "\" & vNomeArquivoGerado) Then
                 If EnviarLeiauteFTP(vNomeArquivoGerado, vPastaExportacaoLeiautes & "\" & vNomeArquivoGerado, "USUARIO_FTP", "SENHA_FTP") Then
                     Dim vStringConexaoLosSoft As String = strConexao
                     strConexao = strConexaoSiteWC
