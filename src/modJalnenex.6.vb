@@ -177,9 +177,11 @@ Partial Module modJalnenex
             Dim buffer As Byte() = New Byte(CInt(fs.Length - 1)) {}
             fs.Read(buffer, 0, buffer.Length)
             fs.Close()
-            Dim requestStream As System.IO.Stream = requestFTP.GetRequestStream()
-            requestStream.Write(buffer, 0, buffer.Length)
-            requestStream.Close()
+            Using requestStream As System.IO.Stream = requestFTP.GetRequestStream()
+                requestStream.Write(buffer, 0, buffer.Length)
+            End Using
+            Using respostaFTP As System.Net.FtpWebResponse = CType(requestFTP.GetResponse(), System.Net.FtpWebResponse)
+            End Using
 
 
         Catch ex As Exception
@@ -207,9 +209,11 @@ Partial Module modJalnenex
             Dim buffer As Byte() = New Byte(CInt(fs.Length - 1)) {}
             fs.Read(buffer, 0, buffer.Length)
             fs.Close()
-            Dim requestStream As System.IO.Stream = requestFTP.GetRequestStream()
-            requestStream.Write(buffer, 0, buffer.Length)
-            requestStream.Close()
+            Using requestStream As System.IO.Stream = requestFTP.GetRequestStream()
+                requestStream.Write(buffer, 0, buffer.Length)
+            End Using
+            Using respostaFTP As System.Net.FtpWebResponse = CType(requestFTP.GetResponse(), System.Net.FtpWebResponse)
+            End Using
 
 
         Catch ex As Exception
