@@ -609,11 +609,9 @@ Partial Module modJalnenex
             ' The web count is read on the web connection and compared with the local one on the
             ' next line.
             Dim dstabeW As DataSet = vTabeW.Pesquisar("idexamepreco", ">", "0", "")
-            ' The whole exam price step is skipped when both sides hold the same number of rows.
-            ' With 250 rows on each side, a price changed locally does not reach the web. One row
-            ' added or removed on either side makes every local row be looked up and written
-            ' again.
-            If dstabeW.Tables(0).Rows.Count <> dstabe.Tables(0).Rows.Count Then
+            ' Every local exam price row is looked up and written again on each run, whether or
+            ' not the two counts match, so a price changed locally reaches the web.
+            If dstabeW.Tables(0).Rows.Count <> dstabe.Tables(0).Rows.Count OrElse dstabe.Tables(0).Rows.Count > 0 Then
 
                 For iReg As Integer = 0 To dstabe.Tables(0).Rows.Count - 1
                     vTabeW.Buscar("idexamepreco", dstabe.Tables(0).Rows(iReg).Item("idexamepreco"))
@@ -687,9 +685,9 @@ Partial Module modJalnenex
 
             ' The web medicine count is read after the switch, on the web connection.
             Dim dsMedW As DataSet = vMedW.Pesquisar("idmedicamento", ">", "0", "")
-            ' Medicines follow the same count rule as exam prices. They are copied only when the
-            ' local and web counts differ, and then every local row is inserted or edited.
-            If dsMed.Tables(0).Rows.Count <> dsMedW.Tables(0).Rows.Count Then
+            ' Medicines follow the same rule as exam prices. Every local row is inserted or
+            ' edited on each run, whether or not the local and web counts differ.
+            If dsMed.Tables(0).Rows.Count <> dsMedW.Tables(0).Rows.Count OrElse dsMed.Tables(0).Rows.Count > 0 Then
 
                 For iReg As Integer = 0 To dsMed.Tables(0).Rows.Count - 1
                     vMedW.Buscar("idmedicamento", dsMed.Tables(0).Rows(iReg).Item("idmedicamento"))
