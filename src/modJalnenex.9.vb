@@ -58,9 +58,9 @@ Partial Module modJalnenex
 
             strConexao = strConexaoResidente
         Catch ex As Exception
-            ' Errors while logging are swallowed. The caller gets no sign that the refusal was not
-            ' recorded.
+            ' Errors while logging are passed on to the caller once the connection is restored.
             strConexao = strConexaoResidente
+            Throw
         End Try
 
 
@@ -99,6 +99,7 @@ Partial Module modJalnenex
 
             clnformularios = Nothing
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -521,7 +522,7 @@ Partial Module modJalnenex
                                 clnNotas.Idexamelaudo = idExameLaudo
                                 If Not IsDBNull(clnNotas.notaderodape) Then
                                     If Not IsNothing(clnNotas.notaderodape) Then
-                                        nota = nota & clnNotas.notaderodape & " "
+                                        nota = nota & " " & clnNotas.notaderodape.ToString().Replace("#", " ")
                                     End If
                                 End If
                                 ' Lines are cut at 130 characters and marked with "#".
@@ -559,8 +560,8 @@ Partial Module modJalnenex
                                             clnvrdoapoio.Gravar()
 
                                             ' The "Referências" entry reuses the parameter's item
-                                            ' number (contaItem - 1), not a new one.
-                                            gravaNovaPropriedadeLabApoiof(idExameLaudo, "Valores de Referência", contaSequencia, "Referências", contaItem - 1, 3, 0, indentacao, 0, 30, 0, 3)
+                                            ' number (contaItem), not a new one.
+                                            gravaNovaPropriedadeLabApoiof(idExameLaudo, "Valores de Referência", contaSequencia, "Referências", contaItem, 3, 0, indentacao, 0, 30, 0, 3)
                                             contaSequencia += 1
 
                                         End If
@@ -608,6 +609,7 @@ Partial Module modJalnenex
 
             End Using
 
+            blnSelecao = True
         Catch ex As Exception
             MessageBox.Show("Erro ao montar o leiaute do exame: " & ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
