@@ -284,7 +284,7 @@ Partial Module modJalnenex
             If vVersao.ToString.Trim <> vControle.versaosistema.Trim Then
                 ' Any difference where the application's number is not greater falls to the Else
                 ' branch, which ends the process.
-                If vvervisual > vverbanco Then
+                If CompararVersoes(vVersao.ToString, vControle.versaosistema) > 0 Then
 
                     ' When AtualizaVersaoBanco returns False, the parameter row is left unchanged,
                     ' so the same upgrade is tried again on the next start.
@@ -319,6 +319,16 @@ Partial Module modJalnenex
         ' Also reached when BuscarVersao finds anything other than exactly one row. In that case
         ' no version check happens at all.
         Return vRetorno
+    End Function
+    Private Function CompararVersoes(ByVal a As String, ByVal b As String) As Integer
+        Dim pa() As String = a.Trim.Split("."c)
+        Dim pb() As String = b.Trim.Split("."c)
+        For i As Integer = 0 To Math.Max(pa.Length, pb.Length) - 1
+            Dim na As Long = If(i < pa.Length AndAlso pa(i).Trim <> "", CLng(pa(i).Trim), 0L)
+            Dim nb As Long = If(i < pb.Length AndAlso pb(i).Trim <> "", CLng(pb(i).Trim), 0L)
+            If na <> nb Then Return If(na > nb, 1, -1)
+        Next
+        Return 0
     End Function
     Public Sub RemoveAlinhamentoCentralizado()
         Dim strsql As String
