@@ -530,9 +530,11 @@ Partial Public Class frmExameslaudos
         Dim iQuebraLinha As Integer
         Dim nCaracteres As String = ""
         Dim TamExames As Integer = 10
-        x = 0
+        x = registroAtualPrint
         coluna2areaimpressao = 0
         qtdRegistros = dsPrint.Tables(0).Rows.Count
+        Dim linhaInicioPagina As Integer = 0
+        If x > 0 Then linhaInicioPagina = dsPrint.Tables(0).Rows(x).Item("linha") - 3
 
         Dim iInserirLinhaExame As Integer = 0
         ' Rows are drawn until the line counter passes the page budget or the rows run out. The
@@ -541,11 +543,12 @@ Partial Public Class frmExameslaudos
         Do While DrawPosYcabeIni < QtdlinhaporPagina AndAlso Not (x > qtdRegistros - 1)
             comprimentoLinha = 0
             linhasFormatada.Clear()
+            iInserirLinhaExame = 0
             iIndice = dsPrint.Tables(0).Rows(x).Item("idexamelaudopropriedade")
             ' The row's "linha" value sets its vertical slot. Subtracting 3 makes linha 3 land on
             ' DrawPosYtopo. For example, linha 8 with Chheight 16 gives DrawPosY = DrawPosYtopo +
             ' 80.
-            DrawPosYcabeIni = dsPrint.Tables(0).Rows(x).Item("linha") - 3
+            DrawPosYcabeIni = dsPrint.Tables(0).Rows(x).Item("linha") - 3 - linhaInicioPagina
             DrawPosY = DrawPosYtopo + (DrawPosYcabeIni * Chheight)
             y = ""
             'deslocamento linha coluna
@@ -622,6 +625,7 @@ Partial Public Class frmExameslaudos
                 ' Base regular font. The style checks below replace it when any style flag is set.
                 Dim fonteexameNome As String = dsPrint.Tables(0).Rows(x).Item("fontedado")
                 FonteExames = New System.Drawing.Font(fonteexameNome, TamExames)
+                Dim fonteExamesBase As Font = FonteExames
 
                 Dim bRevelar As Boolean = False
                 Dim corRevelacao As Color = System.Drawing.Color.Black
@@ -685,6 +689,7 @@ Partial Public Class frmExameslaudos
                 End If
 
                 Dim fonteformulanome As String = dsPrint.Tables(0).Rows(x).Item("fonteformula")
+                Dim fonteFormulaBase As Font = FonteFormula
 
                 ' The formula font uses the data size (TamExames), not a size of its own.
                 If (dsPrint.Tables(0).Rows(x).Item("fonteformulanegrito") And
@@ -719,6 +724,7 @@ Partial Public Class frmExameslaudos
 
                 Dim fontedescricaonome As String = dsPrint.Tables(0).Rows(x).Item("fontedescricao")
                 FonteExameslabel = New System.Drawing.Font(fontedescricaonome, TamExames)
+                Dim fonteLabelBase As Font = FonteExameslabel
                 ' Description text uses the stored colour or red. Types 2, 3 and 4 use
                 ' fontecordesc, which stays black unless the row is revealed.
                 Dim colorderevelada As Color = fontecorDescricao
@@ -767,6 +773,7 @@ Partial Public Class frmExameslaudos
                 ' are kept.
                 If TamVlReferencia = 0 Then TamVlReferencia = 10
                 FonteVlRef = New System.Drawing.Font(fonteVlReferencianame, TamVlReferencia)
+                Dim fonteVlRefBase As Font = FonteVlRef
                 If (dsPrint.Tables(0).Rows(x).Item("fonteReferencianegrito") And
                     dsPrint.Tables(0).Rows(x).Item("fonteReferenciaitalico") And
                     dsPrint.Tables(0).Rows(x).Item("fonteReferenciasublinhado")) Then
@@ -793,7 +800,12 @@ Partial Public Class frmExameslaudos
                     End If
                 End If
 
-                Dim fontedescricao As Font = New Font(fontNomeEmpresa, 10)
+                Dim fontedescricao As Font
+                Dim pincelRevelada As New SolidBrush(colorderevelada)
+                Dim pincelExames As New SolidBrush(fontecorExames)
+                Dim pincelDescricao As New SolidBrush(fontecorDescricao)
+                Dim pincelVlRef As New SolidBrush(fontecorVlRef)
+                Dim pincelDesc As New SolidBrush(fontecordesc)
                 fontedescricao = FonteExameslabel
 
                 If vUsarfontepadraonomexame = True Then
@@ -827,7 +839,7 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(dsPrint.Tables(0).Rows(x).Item("descricao").ToString,
-                            FonteExameslabel, New SolidBrush(colorderevelada), currentRowBounds, drawFormat2)
+                            FonteExameslabel, pincelRevelada, currentRowBounds, drawFormat2)
 
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodescricao") = 1 Then
 
@@ -839,11 +851,11 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & dsPrint.Tables(0).Rows(x).Item("descricao").ToString,
-                            FonteExameslabel, New SolidBrush(colorderevelada), currentRowBounds, drawFormat3)
+                            FonteExameslabel, pincelRevelada, currentRowBounds, drawFormat3)
 
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodescricao") = 2 Then
 
-                            Relatorio.Graphics.DrawString(dsPrint.Tables(0).Rows(x).Item("descricao").ToString & linhasFormatada.ToString, FonteExameslabel, New SolidBrush(colorderevelada),
+                            Relatorio.Graphics.DrawString(dsPrint.Tables(0).Rows(x).Item("descricao").ToString & linhasFormatada.ToString, FonteExameslabel, pincelRevelada,
                             coluna2areaimpressao, DrawPosY, New StringFormat)
                         Else
                             ' The centring rectangle spans the whole page width, not the margins.
@@ -856,11 +868,12 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & dsPrint.Tables(0).Rows(x).Item("descricao").ToString,
-                            FonteExameslabel, New SolidBrush(colorderevelada),
+                            FonteExameslabel, pincelRevelada,
                             currentRowBounds, drawFormat4)
                         End If
                         ' The 10-point font is rebuilt in the current model's family. Type 2 rows
                         ' draw with it.
+                        FonteCelular.Dispose()
                         FonteCelular = New System.Drawing.Font(fontNomeEmpresa, 10)
 
                     Case "1" '=dado
@@ -887,7 +900,7 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(y,
-                                FonteExames, New SolidBrush(fontecorExames), currentRowBounds, drawFormat2)
+                                FonteExames, pincelExames, currentRowBounds, drawFormat2)
 
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodado") = 1 Then
 
@@ -899,12 +912,12 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(y,
-                                FonteExames, New SolidBrush(fontecorExames), currentRowBounds, drawFormat3)
+                                FonteExames, pincelExames, currentRowBounds, drawFormat3)
 
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodado") = 2 Then
 
                             Relatorio.Graphics.DrawString(y & linhasFormatada.ToString,
-                                FonteExames, New SolidBrush(fontecorExames), coluna2areaimpressao, DrawPosY, New StringFormat)
+                                FonteExames, pincelExames, coluna2areaimpressao, DrawPosY, New StringFormat)
                         Else
                             Dim currentRowBounds As New Rectangle(0, DrawPosY, Relatorio.PageBounds.Width,
                                 Relatorio.PageBounds.Height)
@@ -915,13 +928,13 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(y,
-                                FonteExames, New SolidBrush(fontecorExames),
+                                FonteExames, pincelExames,
                                 currentRowBounds, drawFormat4)
                         End If
 
                         ' The unit is placed at column + tamanho * 14. For example, tamanho 10
                         ' puts it 140 units right of the value column.
-                        Relatorio.Graphics.DrawString(siglaUnidade, FonteExames, New SolidBrush(fontecorExames),
+                        Relatorio.Graphics.DrawString(siglaUnidade, FonteExames, pincelExames,
                             coluna2areaimpressao + dsPrint.Tables(0).Rows(x).Item("tamanho") * 14, DrawPosY, New StringFormat())
 
                         Dim vlref As New clnExameslaudospropriedadesvlref
@@ -961,14 +974,15 @@ Partial Public Class frmExameslaudos
                         End If
                         If textoReferencia <> "" Then
                             If destacapaginaimpar Then Relatorio.Graphics.DrawRectangle(minhaCaneta, areaReferencia)
-                            Relatorio.Graphics.DrawString(textoReferencia, FonteVlRef, New SolidBrush(fontecorVlRef), areaReferencia, formatoReferencia)
+                            Relatorio.Graphics.DrawString(textoReferencia, FonteVlRef, pincelVlRef, areaReferencia, formatoReferencia)
                         End If
                     Case "2"
                         ' A single space is drawn: the row takes its slot but leaves no ink.
-                        Relatorio.Graphics.DrawString(" ", FonteCelular, New SolidBrush(fontecordesc), coluna2areaimpressao, DrawPosY, New StringFormat())
+                        Relatorio.Graphics.DrawString(" ", FonteCelular, pincelDesc, coluna2areaimpressao, DrawPosY, New StringFormat())
                     Case "3"
                         ' The replaced pen is kept after the row. The footer rule at the end of
                         ' the page is drawn with the colour of the last type 3 row.
+                        minhaCaneta.Dispose()
                         minhaCaneta = New Pen(fontecordesc, 1)
                         Relatorio.Graphics.DrawLine(minhaCaneta, XMargem, DrawPosY, LarguraMargem, DrawPosY)
                     Case "4"
@@ -984,10 +998,10 @@ Partial Public Class frmExameslaudos
                                 End Using
                                 ms4.Dispose()
                             End If
-                            DrawPosYcabeIni = dsPrint.Tables(0).Rows(x).Item("linha") - 3
+                            DrawPosYcabeIni = dsPrint.Tables(0).Rows(x).Item("linha") - 3 - linhaInicioPagina
                             DrawPosY = DrawPosYtopo + (DrawPosYcabeIni * Chheight)
                             ' The caption is raised 10 units above the row slot.
-                            Relatorio.Graphics.DrawString("EXEMPLO IMAGEM", FonteExameslabel, New SolidBrush(fontecordesc), coluna2areaimpressao, DrawPosY - 10, New StringFormat())
+                            Relatorio.Graphics.DrawString("EXEMPLO IMAGEM", FonteExameslabel, pincelDesc, coluna2areaimpressao, DrawPosY - 10, New StringFormat())
                         Catch ex As Exception
 
                         End Try
@@ -1008,7 +1022,7 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & " " & nCaracteres,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao), currentRowBounds, drawFormat2)
+                                FonteExameslabel, pincelDescricao, currentRowBounds, drawFormat2)
 
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodescricao") = 1 Then
 
@@ -1020,12 +1034,12 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & nCaracteres,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao), currentRowBounds, drawFormat3)
+                                FonteExameslabel, pincelDescricao, currentRowBounds, drawFormat3)
 
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodescricao") = 2 Then
 
                             Relatorio.Graphics.DrawString(nCaracteres & linhasFormatada.ToString,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao), coluna2areaimpressao, DrawPosY, New StringFormat)
+                                FonteExameslabel, pincelDescricao, coluna2areaimpressao, DrawPosY, New StringFormat)
                         Else
                             Dim currentRowBounds As New Rectangle(0, DrawPosY, Relatorio.PageBounds.Width,
                                 Relatorio.PageBounds.Height)
@@ -1036,7 +1050,7 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & nCaracteres,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao), currentRowBounds, drawFormat4)
+                                FonteExameslabel, pincelDescricao, currentRowBounds, drawFormat4)
                         End If
                     Case "6"
 
@@ -1056,7 +1070,7 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & " " & nCaracteres,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao), currentRowBounds, drawFormat2)
+                                FonteExameslabel, pincelDescricao, currentRowBounds, drawFormat2)
 
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodescricao") = 1 Then
 
@@ -1068,12 +1082,12 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & nCaracteres,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao), currentRowBounds, drawFormat3)
+                                FonteExameslabel, pincelDescricao, currentRowBounds, drawFormat3)
 
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodescricao") = 2 Then
 
                             Relatorio.Graphics.DrawString(nCaracteres & linhasFormatada.ToString,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao), coluna2areaimpressao, DrawPosY, New StringFormat)
+                                FonteExameslabel, pincelDescricao, coluna2areaimpressao, DrawPosY, New StringFormat)
                         Else
                             Dim currentRowBounds As New Rectangle(0, DrawPosY, Relatorio.PageBounds.Width,
                                 Relatorio.PageBounds.Height)
@@ -1084,7 +1098,7 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & nCaracteres,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao),
+                                FonteExameslabel, pincelDescricao,
                                 currentRowBounds, drawFormat4)
                         End If
                     Case "7"
@@ -1108,7 +1122,7 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & " " & nCaracteres,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao), currentRowBounds, drawFormat2)
+                                FonteExameslabel, pincelDescricao, currentRowBounds, drawFormat2)
                             nCaracteres2 = linhasFormatada.ToString & " " & nCaracteres
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodescricao") = 1 Then
 
@@ -1120,12 +1134,12 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & nCaracteres,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao), currentRowBounds, drawFormat3)
+                                FonteExameslabel, pincelDescricao, currentRowBounds, drawFormat3)
                             nCaracteres2 = linhasFormatada.ToString & nCaracteres
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodescricao") = 2 Then
 
                             Relatorio.Graphics.DrawString(nCaracteres & linhasFormatada.ToString,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao), coluna2areaimpressao, DrawPosY, New StringFormat)
+                                FonteExameslabel, pincelDescricao, coluna2areaimpressao, DrawPosY, New StringFormat)
                             nCaracteres2 = nCaracteres & linhasFormatada.ToString
                         Else
                             Dim currentRowBounds As New Rectangle(0, DrawPosY, Relatorio.PageBounds.Width,
@@ -1137,7 +1151,7 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & nCaracteres,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao),
+                                FonteExameslabel, pincelDescricao,
                                 currentRowBounds, drawFormat4)
                         End If
                     Case "8"
@@ -1157,7 +1171,7 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & " " & nCaracteres,
-                                fontedescricao, New SolidBrush(colorderevelada), currentRowBounds, drawFormat2)
+                                fontedescricao, pincelRevelada, currentRowBounds, drawFormat2)
 
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodescricao") = 1 Then
 
@@ -1169,12 +1183,12 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & nCaracteres,
-                                fontedescricao, New SolidBrush(colorderevelada), currentRowBounds, drawFormat3)
+                                fontedescricao, pincelRevelada, currentRowBounds, drawFormat3)
 
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodescricao") = 2 Then
 
                             Relatorio.Graphics.DrawString(nCaracteres & linhasFormatada.ToString,
-                                fontedescricao, New SolidBrush(colorderevelada), coluna2areaimpressao, DrawPosY, New StringFormat)
+                                fontedescricao, pincelRevelada, coluna2areaimpressao, DrawPosY, New StringFormat)
                         Else
                             Dim currentRowBounds As New Rectangle(0, DrawPosY, Relatorio.PageBounds.Width,
                                 Relatorio.PageBounds.Height)
@@ -1185,7 +1199,7 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & nCaracteres,
-                                fontedescricao, New SolidBrush(colorderevelada),
+                                fontedescricao, pincelRevelada,
                                 currentRowBounds, drawFormat4)
                         End If
                     Case "9"
@@ -1211,7 +1225,7 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & " " & nCaracteres,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao), currentRowBounds, drawFormat2)
+                                FonteExameslabel, pincelDescricao, currentRowBounds, drawFormat2)
 
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodescricao") = 1 Then
 
@@ -1223,12 +1237,12 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & nCaracteres,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao), currentRowBounds, drawFormat3)
+                                FonteExameslabel, pincelDescricao, currentRowBounds, drawFormat3)
 
                         ElseIf dsPrint.Tables(0).Rows(x).Item("alinhamentodescricao") = 2 Then
 
                             Relatorio.Graphics.DrawString(nCaracteres & linhasFormatada.ToString,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao), coluna2areaimpressao, DrawPosY, New StringFormat)
+                                FonteExameslabel, pincelDescricao, coluna2areaimpressao, DrawPosY, New StringFormat)
                         Else
                             Dim currentRowBounds As New Rectangle(0, DrawPosY, Relatorio.PageBounds.Width,
                                 Relatorio.PageBounds.Height)
@@ -1239,7 +1253,7 @@ Partial Public Class frmExameslaudos
 
                             ' Draw string to screen.
                             Relatorio.Graphics.DrawString(linhasFormatada.ToString & nCaracteres,
-                                FonteExameslabel, New SolidBrush(fontecorDescricao),
+                                FonteExameslabel, pincelDescricao,
                                 currentRowBounds, drawFormat4)
                         End If
                     Case "10"
@@ -1255,7 +1269,18 @@ Partial Public Class frmExameslaudos
                             graficoImpresso = True
                         End If
                 End Select
-
+                If fonteExamesBase IsNot FonteExames Then fonteExamesBase.Dispose()
+                If fonteFormulaBase IsNot FonteFormula Then fonteFormulaBase.Dispose()
+                If fonteLabelBase IsNot FonteExameslabel Then fonteLabelBase.Dispose()
+                If fonteVlRefBase IsNot FonteVlRef Then fonteVlRefBase.Dispose()
+                FonteExames.Dispose()
+                FonteExameslabel.Dispose()
+                FonteVlRef.Dispose()
+                pincelRevelada.Dispose()
+                pincelExames.Dispose()
+                pincelDescricao.Dispose()
+                pincelVlRef.Dispose()
+                pincelDesc.Dispose()
 
             End If
 
@@ -1297,12 +1322,14 @@ Partial Public Class frmExameslaudos
         ' on the next page.
         paginaAtual += 1
 
-        ' More pages are requested only when the line counter went past the budget and at least
+        ' More pages are requested only when the line counter reached the budget and at least
         ' one row was not reached.
-        If DrawPosYcabeIni > QtdlinhaporPagina And x <= qtdRegistros - 1 Then
+        If DrawPosYcabeIni >= QtdlinhaporPagina And x <= qtdRegistros - 1 Then
             Relatorio.HasMorePages = True
+            registroAtualPrint = x
         Else
             Relatorio.HasMorePages = False
+            registroAtualPrint = 0
         End If
 
     End Sub

@@ -135,7 +135,7 @@ Partial Public Class frmFornecedores
             ' characters.
             cboNaturezaJuridica.Text = "1 – Pessoa Jurídica"
             cboStatus.Text = "1 – Ativo"
-            mskDataBloqueio.Text = Date.Today
+            mskDataBloqueio.Text = ""
             ParaGravar(GroupBox2)
 
         End If

@@ -15,6 +15,7 @@ Public Class frmFoto
 		picCaptura.SizeMode = PictureBoxSizeMode.StretchImage
 
 		videoDevices = New FilterInfoCollection(FilterCategory.VideoInputDevice)
+		If videoDevices.Count = 0 Then Return
 
 		If videoSource IsNot Nothing AndAlso videoSource.IsRunning Then
 			videoSource.SignalToStop()
@@ -80,9 +81,11 @@ Public Class frmFoto
 	End Sub
 
 	Private Sub frmFoto_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
-		' SignalToStop asks the camera to stop but does not wait for it.
+		' SignalToStop asks the camera to stop; WaitForStop waits for it, so no frame arrives after closing.
 		If videoSource IsNot Nothing AndAlso videoSource.IsRunning Then
+			RemoveHandler videoSource.NewFrame, AddressOf VideoSource_NewFrame
 			videoSource.SignalToStop()
+			videoSource.WaitForStop()
 			videoSource = Nothing
 		End If
 	End Sub

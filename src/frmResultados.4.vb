@@ -184,12 +184,12 @@ Partial Public Class frmResultados
             frmEntregar.lblidpedido.Text = txtCodigo.Text
             frmEntregar.lblidcliente.Text = Me.lblidcliente.Text
             frmEntregar.ShowDialog()
+            gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 5, "Entrega de Resultado de Exame. Pedido: " & txtCodigo.Text, txtCodigo.Text, vdadosoriginais, vdadosatuais, "tbpedidosexameslaudos", varCodUsuario)
         Else
             MsgBox("Desculpe, Você não tem acesso a essa opção", MsgBoxStyle.Exclamation, Me.Text)
         End If
         ' Reloads the grid after the dialog closes so new delivery dates are shown.
         carregaGridExames()
-        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 5, "Entrega de Resultado de Exame. Pedido: " & txtCodigo.Text, txtCodigo.Text, vdadosoriginais, vdadosatuais, "tbpedidosexameslaudos", varCodUsuario)
     End Sub
 
     Private Sub txtIdExame_KeyUp(sender As Object, e As KeyEventArgs) Handles txtIdExame.KeyUp
@@ -231,7 +231,7 @@ Partial Public Class frmResultados
                             End If
                         End If
                     Catch ex As Exception
-                        Exit Sub
+                        MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
                     End Try
                 End If
             Next
