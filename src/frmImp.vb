@@ -988,7 +988,7 @@ Public Class frmImp
                 ' pnomeLogo is appended to vPathImagens with no separator, so the folder value has
                 ' to end with one.
                 vlocal = New Uri(vPathImagens + pnomeLogo).AbsoluteUri
-                vlocal2 = New Uri(vPathImagens + pnomeLogo).AbsolutePath
+                vlocal2 = New Uri(vPathImagens + pnomeLogo).LocalPath
 
                 '***-----------------------------------------------------------
                 If IO.File.Exists(vlocal2) Then
@@ -1020,7 +1020,7 @@ Public Class frmImp
                 End If
 
                 vlocal = New Uri(vPathImagens + pnomeLogo).AbsoluteUri
-                vlocal2 = New Uri(vPathImagens + pnomeLogo).AbsolutePath
+                vlocal2 = New Uri(vPathImagens + pnomeLogo).LocalPath
 
                 '***-----------------------------------------------------------
                 If IO.File.Exists(vlocal2) Then

@@ -182,12 +182,19 @@ Partial Public Class frmImpLaudos
                                 e.Print()
                             End If
                             vJaEscolheuImpressora = True
+                            If retorno <> Windows.Forms.DialogResult.OK Then
+                                PrintDialog1.Dispose()
+                                ppvImprimir.Dispose()
+                                e.Dispose()
+                                Exit Sub
+                            End If
                         Else
                             e.Print()
                         End If
                     Else
                         e.Print()
                     End If
+                    PrintDialog1.Dispose()
                 Else
                     ' Without a printer request the report is only previewed, maximized at 100%
                     ' zoom.
@@ -197,6 +204,7 @@ Partial Public Class frmImpLaudos
                     ppvImprimir.Text = "Resultados de Exames"
                     ppvImprimir.ShowDialog()
                 End If
+                e.Dispose()
             Else
                 Dim vCliet As String = textosemsujeira(lblidcliente.Text)
 
@@ -227,6 +235,7 @@ Partial Public Class frmImpLaudos
                 e.Print()
                 e.Dispose()
             End If
+            ppvImprimir.Dispose()
 
             ' The status loop below walks every row with x and does not use this counter.
             registroAtualLaudo += 1
@@ -390,12 +399,19 @@ Partial Public Class frmImpLaudos
                                 e.Print()
                             End If
                             vJaEscolheuImpressora = True
+                            If retorno <> Windows.Forms.DialogResult.OK Then
+                                PrintDialog1.Dispose()
+                                ppvImprimir.Dispose()
+                                e.Dispose()
+                                Exit Sub
+                            End If
                         Else
                             e.Print()
                         End If
                     Else
                         e.Print()
                     End If
+                    PrintDialog1.Dispose()
                 Else
                     ppvImprimir.PrintPreviewControl.Zoom = 1
                     ppvImprimir.WindowState = FormWindowState.Maximized
@@ -403,6 +419,7 @@ Partial Public Class frmImpLaudos
                     ppvImprimir.Text = "Resultados de Exames"
                     ppvImprimir.ShowDialog()
                 End If
+                e.Dispose()
             Else
                 Dim vCliet As String = textosemsujeira(lblidcliente.Text)
                 ' Stamp example: the date as yyyyMMdd followed by the short time without colons,
@@ -424,7 +441,9 @@ Partial Public Class frmImpLaudos
                 e.PrinterSettings.PrintFileName = vNomeArquivoPDFImpressao.Replace("\", IO.Path.DirectorySeparatorChar)
                 e.PrinterSettings.PrintToFile = True
                 e.Print()
+                e.Dispose()
             End If
+            ppvImprimir.Dispose()
 
 
             registroAtualLaudo += 1

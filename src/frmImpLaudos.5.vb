@@ -1456,7 +1456,9 @@ Partial Public Class frmImpLaudos
                         ' The history routine draws its own block and returns the new row counter.
                         ' The row's grafico flag is passed as the overlap switch.
                         Dim vlinhasobreposicao As Boolean = dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("grafico")
-                        vLinha = historicoResultados(objPaciente.idcliente, vColunaX, vComecaImprimirResultadoNaLinha, vColunaLaudo, vLinha, CInt(vCoordX1), CInt(vAtendimento), vnomeleiaute, vexameatual, vlinhasobreposicao, Relatorio)
+                        If IsNumeric(vAtendimento) Then
+                            vLinha = historicoResultados(objPaciente.idcliente, vColunaX, vComecaImprimirResultadoNaLinha, vColunaLaudo, vLinha, CInt(vCoordX1), CInt(vAtendimento), vnomeleiaute, vexameatual, vlinhasobreposicao, Relatorio)
+                        End If
 
                         '###########################################################
                         ' Campo Gráfico de Resultados - Será tratado de forma especifica -11
@@ -1464,7 +1466,7 @@ Partial Public Class frmImpLaudos
                     Case "11"
                         ' The chart prints at most once per page call. vJaImprimiuGrafico is a
                         ' local, so the next page may print it again.
-                        If vJaImprimiuGrafico = False Then
+                        If vJaImprimiuGrafico = False AndAlso IsNumeric(vAtendimento) Then
                             ' para evitar de ficar trazendo o nome dos outros itens  se ja trouxe uma vez retorna vazio
                             vLinha = resultadoGrafico(objPaciente.idcliente, vColunaX, vComecaImprimirResultadoNaLinha, vColunaLaudo, vLinha, CInt(vCoordX1), CInt(vAtendimento), vnomeleiaute, vexameatual, vIdadeNumero, vGenero, True, Relatorio, vIdEspecie)
                             vJaImprimiuGrafico = True

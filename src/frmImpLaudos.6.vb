@@ -515,9 +515,11 @@ Partial Public Class frmImpLaudos
             If vIMGCab IsNot Nothing Then
 
                 ' The institution logo, when found, replaces the lab logo loaded just above.
-                Relatorio.Graphics.DrawImage(Image.FromStream(vIMGCab), vnCol + CInt(vColunaLogo), CInt(vLinhaLogo))
+                Using vImagemLogo As Image = Image.FromStream(vIMGCab)
+                Relatorio.Graphics.DrawImage(vImagemLogo, vnCol + CInt(vColunaLogo), CInt(vLinhaLogo))
 
-                vLinhalogo = Image.FromStream(vIMGCab).Height / 2.54
+                vLinhalogo = vImagemLogo.Height / 2.54
+                End Using
 
             End If
 
@@ -1066,7 +1068,7 @@ Partial Public Class frmImpLaudos
 
                         vIMGass = dados.retornaBlobDeArquivoMyEmStream("tbpedidoexameslaudosass", "idpedidosexameslaudo", CInt(lblidpedidoexamelaudo.Text), "assinatura", "")
                         If vIMGass IsNot Nothing Then
-                            Dim imag As Bitmap = New Bitmap(Image.FromStream(vIMGass))
+                            Using vImagemAss As Image = Image.FromStream(vIMGass), imag As New Bitmap(vImagemAss)
 
                             ' The colour of pixel (1,1) is taken as the background and made
                             ' transparent. The image must be at least 2 by 2 pixels, or GetPixel
@@ -1078,6 +1080,7 @@ Partial Public Class frmImpLaudos
                             ' somalinhaass. The size is larguraass by alturaass, or 130 by 130
                             ' when that employee has no signature file.
                             Relatorio.Graphics.DrawImage(imag, (vnColFimRodape / 2) + 150 + vquantidadeColunasAssin, vnLinRodape - 100 + vquantidadeLinhasAssin, vColunaTextoAss, vLinhaTextoAss)
+                            End Using
 
                         End If
                     End If
@@ -1155,14 +1158,15 @@ Partial Public Class frmImpLaudos
                         Dim vIMGass As System.IO.MemoryStream = Nothing
 
 
-                        vIMGass = dados.retornaBlobDeArquivoMyEmStream("tbpedidoexameslaudosass", "idpedidosexameslaudo", CInt(lblidpedidoexamelaudo.Text), "assinatura", "")
+                        vIMGass = dados.retornaBlobDeArquivoMyEmStream("tbpedidoexameslaudosass", "idpedidosexameslaudo", vIdPedidoCab, "assinatura", "")
                         If vIMGass IsNot Nothing Then
-                            Dim imag As Bitmap = New Bitmap(Image.FromStream(vIMGass))
+                            Using vImagemAss As Image = Image.FromStream(vIMGass), imag As New Bitmap(vImagemAss)
 
                             Dim cor As Color = imag.GetPixel(1, 1)
                             imag.MakeTransparent(cor)
 
                             Relatorio.Graphics.DrawImage(imag, (vnColFimRodape / 2) + 150 + vquantidadeColunasAssin, vnLinRodape - 100 + vquantidadeLinhasAssin, vColunaTextoAss, vLinhaTextoAss)
+                            End Using
 
                         End If
                     End If

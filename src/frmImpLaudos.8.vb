@@ -409,10 +409,12 @@ Partial Public Class frmImpLaudos
 
             Dim altLogo As Decimal = 0
             If bufferParaLogo IsNot Nothing Then
-                Relatorio.Graphics.DrawImage(System.Drawing.Image.FromStream(bufferParaLogo), vXnova + CInt(vColunaLogo), CInt(vLinhaLogo))
+                Using vImagemLogo As System.Drawing.Image = System.Drawing.Image.FromStream(bufferParaLogo)
+                Relatorio.Graphics.DrawImage(vImagemLogo, vXnova + CInt(vColunaLogo), CInt(vLinhaLogo))
                 ' The name under the logo is placed at y = image height / 2.54. For example, a
                 ' logo 254 pixels high puts the name at y 100.
-                altLogo = System.Drawing.Image.FromStream(bufferParaLogo).Height / 2.54
+                altLogo = vImagemLogo.Height / 2.54
+                End Using
             End If
 
             If vimpnomeabaixologo = True Then
@@ -670,6 +672,7 @@ Partial Public Class frmImpLaudos
                 idpedido = dslaudo.Tables(0).Rows(registroAtualLaudo)("idpedidoexamelaudo")
                 Dim coundigito As Integer = 0
                 strBuildere.Clear()
+                incrementador = 0
                 intInner = dsPrint.Tables(0).Rows(coluna)("linha") - 3
                 linhadesenho = linhaatual + (intInner * alturalinha)
                 resultados = ""
@@ -1151,9 +1154,9 @@ Partial Public Class frmImpLaudos
                 ' Only the last field's value survives the loop. After it, intInner points one
                 ' line below that field, plus any extra lines counted.
                 intInner = intInner + 1
-                ' incrementador and linhando are running totals for the exam. They are added
-                ' after every field unless the exam's naoincrementarlinharef flag (feito) is
-                ' set.
+                ' incrementador counts this field's extra reference lines and linhando is a
+                ' running total for the exam. They are added after every field unless the
+                ' exam's naoincrementarlinharef flag (feito) is set.
                 If feito = False Then
                     intInner = intInner + (linhando + incrementador)
                 End If
@@ -1182,7 +1185,7 @@ Partial Public Class frmImpLaudos
 
                         If fotoassinatura IsNot Nothing Then
                             If veassinatura = True Then
-                                Dim bmp As New Bitmap(System.Drawing.Image.FromStream(fotoassinatura))
+                                Using vImagemAss As System.Drawing.Image = System.Drawing.Image.FromStream(fotoassinatura), bmp As New Bitmap(vImagemAss)
                                 ' The pixel at (1,1) is taken as the background and made
                                 ' transparent, so the image must be at least 2 by 2 pixels.
                                 Dim corfundo As System.Drawing.Color = bmp.GetPixel(1, 1)
@@ -1191,6 +1194,7 @@ Partial Public Class frmImpLaudos
                                 ' edge. Its size comes from the releasing employee, 130 by 130
                                 ' unless that record sets otherwise.
                                 Relatorio.Graphics.DrawImage(bmp, (vwNova / 2) + 200, linhadesenho - 20, larguraaass, alturaaass)
+                                End Using
                             End If
                         End If
                         If nomeassinatura <> "" Then
@@ -1259,12 +1263,13 @@ Partial Public Class frmImpLaudos
                                 Dim fotoassinatura As System.IO.MemoryStream = Nothing
                                 fotoassinatura = dsx.retornaBlobDeArquivoMyEmStream("tbpedidoexameslaudosass", "idpedidosexameslaudo", CInt(dslaudo.Tables(0).Rows(registroAtualLaudo - 1)("idpedidoexamelaudo")), "assinatura", "")
                                 If fotoassinatura IsNot Nothing Then
-                                    Dim bmp As New Bitmap(System.Drawing.Image.FromStream(fotoassinatura))
+                                    Using vImagemAss As System.Drawing.Image = System.Drawing.Image.FromStream(fotoassinatura), bmp As New Bitmap(vImagemAss)
                                     Dim corfundo As System.Drawing.Color = bmp.GetPixel(1, 1)
                                     bmp.MakeTransparent(corfundo)
                                     ' Anchored 100 units above the bottom line and shifted by
                                     ' the employee's own row and column offsets.
                                     Relatorio.Graphics.DrawImage(bmp, (vwNova / 2) + 150 + somacolunaass, (vZNova - 100) + somalinhaass, larguraaass, alturaaass)
+                                    End Using
                                 End If
                             End If
                             Dim dsAssinatura As New clnUsuarios

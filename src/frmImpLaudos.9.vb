@@ -199,6 +199,7 @@ Partial Public Class frmImpLaudos
         Dim dsFuncionarios As System.Data.DataSet
         '---------
         dsFuncionarios = Funcionarios.Pesquisar("biomedicofarmaceutico", "=", "-1", "System.Integer")
+        Dim vColunaAss As Integer = 0
 
         For l As Integer = 0 To dsFuncionarios.Tables(0).Rows.Count - 1
 
@@ -208,19 +209,20 @@ Partial Public Class frmImpLaudos
                 vNomeUsuarioLiberacao = Funcionarios.nome
                 vRegistroUsuarioLiberacao = Funcionarios.registrocompleto
                 'Imprime assinatura e nome do medico 
-                If l = 0 Then
+                If vColunaAss = 0 Then
                     coluna = margemesq
-                ElseIf l = 1 Then
+                ElseIf vColunaAss = 1 Then
                     coluna = margemesq + 160
-                ElseIf l = 2 Then
+                ElseIf vColunaAss = 2 Then
                     coluna = margemesq + 303
                     coluna += 15
-                ElseIf l = 3 Then
+                ElseIf vColunaAss = 3 Then
                     coluna = margemesq + 444
                     coluna += 25
                 Else
                     Exit For       'imprime apenas 4 nomes....
                 End If
+                vColunaAss += 1
                 linhaAtual = linhaAtual + 1
                 Relatorio.Graphics.DrawString(vNomeUsuarioLiberacao, fontepequena, Brushes.Black, coluna, posicaoDaLinha + 30, New StringFormat)
                 Relatorio.Graphics.DrawString(vRegistroUsuarioLiberacao, fontepequena, Brushes.Black, coluna, posicaoDaLinha + 40, New StringFormat)
@@ -315,6 +317,8 @@ Partial Public Class frmImpLaudos
                 rs.Write(buffer, 0, buffer.Length)
                 rs.Close()
                 End Using
+                End Using
+                Using vResposta As Net.FtpWebResponse = CType(DirRet.GetResponse(), Net.FtpWebResponse)
                 End Using
 
             Catch ex As Exception

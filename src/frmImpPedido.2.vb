@@ -114,6 +114,7 @@ Partial Public Class frmImpPedido
                     If vImpCupom <> "" Then docRel.PrinterSettings.PrinterName = vImpCupom
                     DialogoResultado = dlgPrint.ShowDialog()
                     If DialogoResultado = DialogResult.OK Then docRel.Print()
+                    dlgPrint.Dispose()
                 Else
                     PrintPreview = New PrintPreviewDialog
                     PrintPreview.Document = docRel
@@ -126,7 +127,9 @@ Partial Public Class frmImpPedido
                     PrintPreview.WindowState = FormWindowState.Maximized
                     PrintPreview.ShowInTaskbar = True
                     PrintPreview.ShowDialog()
+                    PrintPreview.Dispose()
                 End If
+                docRel.Dispose()
             Catch Excep As Exception
                 ' This matches the exact framework message for an invalid printer named NENHUMA.
                 ' It only matches when the framework messages are in Portuguese and the stored
@@ -169,6 +172,7 @@ Partial Public Class frmImpPedido
                     dlgPrint.Document = docRel
                     DialogoResultado = dlgPrint.ShowDialog()
                     If DialogoResultado = DialogResult.OK Then docRel.Print()
+                    dlgPrint.Dispose()
                 Else
                     PrintPreview = New PrintPreviewDialog
                     PrintPreview.Document = docRel
@@ -178,7 +182,9 @@ Partial Public Class frmImpPedido
                     PrintPreview.WindowState = FormWindowState.Maximized
                     PrintPreview.ShowInTaskbar = True
                     PrintPreview.ShowDialog()
+                    PrintPreview.Dispose()
                 End If
+                docRel.Dispose()
             Catch Excep As Exception
                 MsgBox(Excep.Message & vbNewLine & Excep.StackTrace, MsgBoxStyle.Critical)
             End Try
@@ -227,6 +233,7 @@ Partial Public Class frmImpPedido
                     dlgPrint.Document = docRel
                     DialogoResultado = dlgPrint.ShowDialog()
                     If DialogoResultado = DialogResult.OK Then docRel.Print()
+                    dlgPrint.Dispose()
                 Else
                     PrintPreview = New PrintPreviewDialog
                     PrintPreview.Document = docRel
@@ -236,7 +243,9 @@ Partial Public Class frmImpPedido
                     PrintPreview.WindowState = FormWindowState.Maximized
                     PrintPreview.ShowInTaskbar = True
                     PrintPreview.ShowDialog()
+                    PrintPreview.Dispose()
                 End If
+                docRel.Dispose()
             Catch Excep As Exception
                 MsgBox(Excep.Message & vbNewLine & Excep.StackTrace, MsgBoxStyle.Critical)
             End Try
@@ -269,6 +278,7 @@ Partial Public Class frmImpPedido
                     dlgPrint.Document = docRel
                     DialogoResultado = dlgPrint.ShowDialog()
                     If DialogoResultado = DialogResult.OK Then docRel.Print()
+                    dlgPrint.Dispose()
                 Else
                     PrintPreview = New PrintPreviewDialog
                     PrintPreview.Document = docRel
@@ -278,7 +288,9 @@ Partial Public Class frmImpPedido
                     PrintPreview.WindowState = FormWindowState.Maximized
                     PrintPreview.ShowInTaskbar = True
                     PrintPreview.ShowDialog()
+                    PrintPreview.Dispose()
                 End If
+                docRel.Dispose()
             Catch Excep As Exception
                 MsgBox(Excep.Message & vbNewLine & Excep.StackTrace, MsgBoxStyle.Critical)
             End Try
@@ -347,7 +359,7 @@ Partial Public Class frmImpPedido
             ' A cell value equal to the bare mask text counts as not entered, so only a filled-in
             ' cell is appended after a slash.
             If objParametro.celular <> "(  )      -" Then
-                vTelef = objParametro.telefone & "/" & objParametro.celular
+                vTelef = If(objParametro.telefone <> "(  )     -", objParametro.telefone & "/", "") & objParametro.celular
             End If
         End If
         vNascimento = (objParametro.nascimento <> 0)

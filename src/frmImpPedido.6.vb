@@ -88,7 +88,7 @@ Partial Public Class frmImpPedido
 		Dim CIP As String = ""
 		Dim DataHoraEntrega As String = ""
 		Dim vcodPaciente As String = dsPrint.Tables(0).Rows(registroAtual).Item("idcliente")
-		Dim vIsVet As Boolean = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("vet")), dsPrint.Tables(0).Rows(registroAtual).Item("vet"), "")
+		Dim vIsVet As Boolean = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("vet")), dsPrint.Tables(0).Rows(registroAtual).Item("vet"), False)
 		Dim especie As String = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("especie")), dsPrint.Tables(0).Rows(registroAtual).Item("especie"), "")
 		Dim raca As String = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("raca")), dsPrint.Tables(0).Rows(registroAtual).Item("raca"), "")
 		Dim protocolo As String = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("protocolo")), dsPrint.Tables(0).Rows(registroAtual).Item("protocolo"), "")
@@ -252,8 +252,10 @@ Partial Public Class frmImpPedido
 		vValorACobrar = 0
 		vTotalCliente = 0
 		vTotalConvenio = 0
-		vTotalGCliente = 0
-		vTotalGConvenio = 0
+		If registroAtual = 0 Then
+			vTotalGCliente = 0
+			vTotalGConvenio = 0
+		End If
 		vTotalAdiantamento = 0
 
 		Dim exibeNota As Boolean = False
@@ -312,8 +314,8 @@ Partial Public Class frmImpPedido
 		Dim valor As Decimal
 		Dim valorC As Decimal
 		' The closing block (totals, codes, billing, messages) is drawn only once registroAtual
-		' has reached at least the last index.
-		If registroAtual >= (qtdRegistros - 1) Then
+		' has gone past the last index.
+		If registroAtual > (qtdRegistros - 1) Then
 			If valores = True Then
 				If vConvenio.Trim <> "PARTICULAR" And vConvenio.Trim <> "SUS" Then
 
@@ -486,6 +488,12 @@ Partial Public Class frmImpPedido
 		Else
 			Relatorio.HasMorePages = False
 		End If
+		fonteArial8.Dispose()
+		fonteArial10.Dispose()
+		FonteTahoma8.Dispose()
+		FonteTahoma10Bold.Dispose()
+		fonteBarcode.Dispose()
+		caneta.Dispose()
 	End Sub
 
 

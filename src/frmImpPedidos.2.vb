@@ -232,6 +232,7 @@ Partial Public Class frmImpPedidos
                         ' Printing.PrintDocument
                         pdocPrint.Print()
                     End If
+                    pd.Dispose()
 
                 Else
 
@@ -262,9 +263,9 @@ Partial Public Class frmImpPedidos
                 ' Mostra o popDialog
                 popDialog.ShowDialog()
                 popDialog.Dispose()
-                pdocPrint.Dispose()
 
             End If
+            pdocPrint.Dispose()
 
 
         Catch ex As Exception

@@ -88,6 +88,8 @@ Partial Public Class frmImpPedidos
             If registroAtualLaudo > qtdRegistros - 1 Then
                 registroAtualLaudo = 0
                 Rodape(Relatorio)
+                vreg = 0
+                paginaAtual = 1
 
                 Exit Sub
             End If

@@ -55,6 +55,8 @@ Partial Public Class frmImpPedidos
             If registroAtualLaudo > qtdRegistros - 1 Then
                 registroAtualLaudo = 0
                 Me.Rodape(Relatorio)
+                vreg = 0
+                paginaAtual = 1
                 Return
             End If
             ' When the section changes and page skipping is on, the next section starts on a new
@@ -131,6 +133,7 @@ Partial Public Class frmImpPedidos
                     If aa = DialogResult.OK Then
                         doc.Print()
                     End If
+                    ThePrinterDialog.Dispose()
                 Else
                     doc.PrinterSettings.PrinterName = "Microsoft Print to PDF"
                     doc.PrinterSettings.PrintFileName = "c:\backup\mapa3.pdf"
@@ -149,7 +152,9 @@ Partial Public Class frmImpPedidos
                 oPrintPreviewDialog.ShowInTaskbar = True
 
                 oPrintPreviewDialog.ShowDialog()
+                oPrintPreviewDialog.Dispose()
             End If
+            doc.Dispose()
 
         Catch caught As Exception
             MsgBox(caught.Message & vbCrLf & caught.StackTrace, vbCritical)

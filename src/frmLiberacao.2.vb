@@ -853,27 +853,27 @@ Partial Public Class frmLiberacao
                     ' biomedicofarmaceutico = -1 and status 0 are listed side by side.
                     Dim dsparametros As DataSet = objFuncionariosAss.Pesquisar("biomedicofarmaceutico", "=", "-1", "System.Integer")
 
+                    Dim vColunaAss As Integer = 0
                     For i As Integer = 0 To dsparametros.Tables(0).Rows.Count - 1
                         If dsparametros.Tables(0).Rows(i).Item("status") = 0 Then
                             objFuncionariosAss.Buscar("idfuncionario", dsparametros.Tables(0).Rows(i).Item("idfuncionario"))
                             vNomeLiberacao = objFuncionariosAss.nome
                             vRegistroLiberacao = objFuncionariosAss.registrocompleto
 
-                            ' The column depends on the row index i, not on how many names were
-                            ' printed. A row skipped for its status leaves its slot empty, and a
-                            ' fifth row or later ends the loop. Slots are left, +160, +318 (303 +
+                            ' The column follows the count of active names already printed, and
+                            ' a fifth active one ends the loop. Slots are left, +160, +318 (303 +
                             ' 15) and +469 (444 + 25).
-                            If i = 0 Then
+                            If vColunaAss = 0 Then
                                 vPosicaoHorizontalAssinaturas = vMargemEsquerda
 
-                            ElseIf i = 1 Then
+                            ElseIf vColunaAss = 1 Then
                                 vPosicaoHorizontalAssinaturas = vMargemEsquerda + 160
 
-                            ElseIf i = 2 Then
+                            ElseIf vColunaAss = 2 Then
                                 vPosicaoHorizontalAssinaturas = vMargemEsquerda + 303
                                 vPosicaoHorizontalAssinaturas = vPosicaoHorizontalAssinaturas + 15
 
-                            ElseIf i = 3 Then
+                            ElseIf vColunaAss = 3 Then
                                 vPosicaoHorizontalAssinaturas = vMargemEsquerda + 444
                                 vPosicaoHorizontalAssinaturas = vPosicaoHorizontalAssinaturas + 25
                             Else
@@ -881,6 +881,7 @@ Partial Public Class frmLiberacao
                             End If
                             Relatorio.Graphics.DrawString(vNomeLiberacao, vFonteImpresso, Brushes.Black, vPosicaoHorizontalAssinaturas, vMargemInferior - 40, New StringFormat())
                             Relatorio.Graphics.DrawString(vRegistroLiberacao, vFonteImpresso, Brushes.Black, vPosicaoHorizontalAssinaturas, vMargemInferior - 30, New StringFormat())
+                            vColunaAss = vColunaAss + 1
                         End If
                     Next
 

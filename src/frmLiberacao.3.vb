@@ -729,6 +729,7 @@ Partial Public Class frmLiberacao
             idexamelaudopropriedade = dsPrint.Tables(0).Rows(i).Item("idexamelaudopropriedade")
             Dim iFator As Integer = 0
             sb.Clear()
+            linha = 0
             ' Each row carries its own target line in "linha", offset by 3 so that linha 3 sits
             ' exactly at the body start. With linha 10 and a line height of 16, the row is drawn 7
             ' × 16 = 112 units below l_Relatorio. Because line is reset here, whatever the
@@ -1024,8 +1025,8 @@ Partial Public Class frmLiberacao
                             StrObservacao = clnPedidosExamesPropvlref.textocomplementar.Replace("#", vbLf).Replace("|", vbLf)
                             Dim array As String() = Split(StrObservacao, vbLf)
                             ' UBound of the split gives the number of breaks, which is lines minus
-                            ' one, so a three-line reference text adds 2. The count accumulates in
-                            ' linha across all rows of the page.
+                            ' one, so a three-line reference text adds 2. The count is kept in
+                            ' linha for this row.
                             linha = linha + UBound(array)
                         End If
 
@@ -1289,9 +1290,7 @@ Partial Public Class frmLiberacao
                 End Select
             End If
             ' Unless the exam layout sets naoincrementarlinharef, the extra reference-text lines
-            ' are added to line. linha is never reset inside the loop, so it is a running total
-            ' for the whole page. It can end the loop early and push the signature position and
-            ' the page-break test further down.
+            ' of this row are added to line.
             If Not naoIncrementarLinha Then
                 line = line + (linhaAdicional + linha)
             End If

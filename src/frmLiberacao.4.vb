@@ -174,6 +174,7 @@ Partial Public Class frmLiberacao
                     ' once for the whole call.
                     Dim vqtdAbaxo As Integer = 0
                     Dim vqtdAcima As Integer = 0
+                    Dim vLinhaUsada As Boolean = False
                     ''itens referente ao laudo
                     For vpos1 As Integer = 0 To dPedidoExamesLaudosPropriedades.Tables(0).Rows.Count - 1
 
@@ -249,6 +250,7 @@ Partial Public Class frmLiberacao
                                     ' Tipo 11 values are drawn at pColuna without advancing the
                                     ' line, so they share a row with the next tipo 12 value.
                                     Relatorio.Graphics.DrawString(vValor & " " & v1 & vObservacaoResultado.ToString, fntMiudo, Brushes.Black, pColuna, pPosicaoDalinha)
+                                    vLinhaUsada = True
 
                                 End If
 
@@ -257,12 +259,13 @@ Partial Public Class frmLiberacao
                                 cUnidades.Buscar("idunidade", (dPedidoExamesLaudosPropriedades.Tables(0).Rows(vpos1)("idunidade").ToString))
                                 If cUnidades.NumRegistros = 1 Then v2 = cUnidades.sigla
 
-                                ' A zero in a tipo 12 row is not drawn once at least one tipo 11
-                                ' value has been collected in this laudo. In that case the row
-                                ' does not advance either.
-                                If vqtdAcima > 0 AndAlso IsNumeric(vValor) AndAlso CDbl(vValor) = 0 Then
+                                ' A zero in a tipo 12 row whose tipo 11 partner was left out is not
+                                ' drawn once at least one tipo 11 value has been collected in this
+                                ' laudo. In that case the row does not advance either.
+                                If Not vLinhaUsada AndAlso vqtdAcima > 0 AndAlso IsNumeric(vValor) AndAlso CDbl(vValor) = 0 Then
 
                                 Else
+                                    vLinhaUsada = False
                                     Relatorio.Graphics.DrawString(vValor & " " & v2 & vObservacaoResultado.ToString, fntMiudo, Brushes.Black, pColuna + 60, pPosicaoDalinha)
 
                                     ''Valor Referencia 

@@ -118,7 +118,7 @@ Partial Module modJalnenex
             Dim anexo As String = ""
 
             If pRetorno = "pv" Then
-                anexo = "u=" & u & "&p=" & p & "&msg=" & msg & "&to=" & vto
+                anexo = "u=" & u & "&p=" & p & "&msg=" & Uri.EscapeDataString(If(msg, "")) & "&to=" & vto
             ElseIf pRetorno = "cr" Then
                 anexo = "u=" & u & "&p=" & p
             End If
