@@ -43,8 +43,8 @@ Public Class LiberacaoEImpressaoTests
     End Function
 
     ''' <summary>Tela de resultados com o pedido carregado, como ao digitar o código e sair do campo.</summary>
-    Private Shared Function Resultados(ByVal pPedido As Integer) As frmResultados
-        Dim f As New frmResultados With {.Tag = "DIGITACAO"}
+    Private Shared Function Resultados(ByVal pPedido As Integer, Optional ByVal pTag As String = "DIGITACAO") As frmResultados
+        Dim f As New frmResultados With {.Tag = pTag}
         f.Show()
         f.txtCodigo.Text = CStr(pPedido)
         Evento(f, "txtCodigo_LostFocus")
@@ -120,6 +120,32 @@ Public Class LiberacaoEImpressaoTests
         Dim vVermelhas = Enumerable.Range(0, vPagina.Height).Where(Function(y) Enumerable.Range(0, vPagina.Width).Select(Function(x) vPagina.GetPixel(x, y)).Any(Function(c) c.R > 200 AndAlso c.G < 100)).ToArray
         Assert.True(vVermelhas.Length > 0 AndAlso vVermelhas.Min > vReguas(0), "campos abaixo da régua")
         Assert.Equal(Date.Today, CDate(Valor("select dataimpressao from tbpedidosexameslaudos where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))))
+        ' Na tela de impressão com "Confirmar impressora" marcado, cancelar a escolha da impressora não marca o resultado como
+        ' impresso, no leiaute (tipo 0), na folha (tipo 1) e no genérico (tipo 2). O PrintDialog abre um formulário interno
+        ' (DialogForm), cancelado pelo seu botão Cancelar.
+        For Each vTipo As Integer In {0, 1, 2}
+            cDados.ExecutarComando("update tbexameslaudos set tipoleiaute = @t where idexamelaudo = @e", New MySqlParameter("@t", vTipo), New MySqlParameter("@e", vLeiaute))
+            cDados.ExecutarComando("update tbpedidosexameslaudos set dataimpressao = null where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))
+            Dim vCancelou As Boolean = False
+            Try
+                Using f As frmResultados = Resultados(vPedido, "IMPRESSAO"), vRelogio As New Timer With {.Interval = 100}
+                    f.chkTodos.Checked = True
+                    f.chkSolicitaImpressora.Checked = True
+                    AddHandler vRelogio.Tick, Sub()
+                                                  For Each d As Form In Application.OpenForms.OfType(Of Form).Where(Function(x) x.Visible AndAlso x.GetType.Name = "DialogForm").ToList
+                                                      vCancelou = True
+                                                      d.CancelButton.PerformClick()
+                                                  Next
+                                              End Sub
+                    vRelogio.Start()
+                    f.btnImprimir.PerformClick()
+                End Using
+            Finally
+                Descarta("frmImpLaudos")
+            End Try
+            Assert.True(vCancelou, "diálogo da impressora, tipo " & vTipo)
+            Assert.True(IsDBNull(Valor("select dataimpressao from tbpedidosexameslaudos where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))), "marcado como impresso, tipo " & vTipo)
+        Next
     End Sub
 
 End Class

@@ -37,6 +37,9 @@ Public Class Parte3FalhasTests
             Assert.Equal(CInt(Valor("select idunidade from tbunidades where sigla = 'fb3/dL'")),
                          CInt(Valor("select idunidade from tbexameslaudospropriedades where idexamelaudopropriedade = @p", New MySqlParameter("@p", vParametro))))
             Assert.Equal(vParametro, CInt(Valor("select idexamelaudopropriedade from tbexameslaudospropriedadesvlref where textocomplementar like 'VR FB3%'")))
+            ' No leiaute do DB, a linha "Valores de Referência" fica na mesma linha do parâmetro, não na do item anterior.
+            If pApoio = "db" Then Assert.Equal(CInt(Valor("select linha from tbexameslaudospropriedades where idexamelaudopropriedade = @p", New MySqlParameter("@p", vParametro))),
+                         CInt(Valor("select linha from tbexameslaudospropriedades where idexamelaudo = @l and descricao = 'Valores de Referência'", New MySqlParameter("@l", vLaudo))))
         Finally
             cDados.ExecutarComando("delete from tbexameslaudospropriedadesvlref where textocomplementar like 'VR FB3%'")
             cDados.ExecutarComando("delete from tbexameslaudospropriedades where idexamelaudo = @l", New MySqlParameter("@l", vLaudo))

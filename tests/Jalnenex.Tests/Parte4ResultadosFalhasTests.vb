@@ -127,6 +127,35 @@ Public Class Parte4ResultadosFalhasTests
         Assert.Equal(1, vPaginas)
         Assert.Equal(Date.Today, CDate(Valor("select dataliberacao from tbpedidosexameslaudos where idpedidoexame = @i", New MySqlParameter("@i", vItem))))
         Assert.Equal(vImagem, CType(Valor("select assinatura from tbpedidoexameslaudosass where idpedidosexameslaudo = @l", New MySqlParameter("@l", vLaudo)), Byte()))
+        ' Com mais linhas do que cabem numa página (70 linhas, tipo 3, nas linhas 4, 6, ..., 142), o laudo mostrado tem poucas
+        ' páginas, não páginas sem fim (contadas até 20). A assinatura de teste (que não é imagem) sai antes.
+        cDados.ExecutarComando("delete from tbpedidoexameslaudosass where idpedidosexameslaudo = @l", New MySqlParameter("@l", vLaudo))
+        Apaga("delete from tbexameslaudospropriedades where idexamelaudo = " & vLeiaute)
+        For k As Integer = 1 To 70
+            Dim p As New clnExameslaudospropriedades With {.idexamelaudo = vLeiaute, .descricao = "LINHA " & k & vSufixo, .tipo = 3, .coluna = 1, .linha = 2 + 2 * k, .colunavlreferencia = 3,
+                .imprimir = 1, .fontedescricao = "Arial", .fontedado = "Arial", .fonteformula = "Arial", .fontereferencia = "Arial"}
+            p.Gravar()
+        Next
+        Try
+            Using f As New frmResultados With {.Tag = "DIGITACAO"}
+                f.Show()
+                f.txtCodigo.Text = CStr(vPedido)
+                Evento(f, "txtCodigo_LostFocus")
+                Evento(f, "Dgv2_CellClick", New DataGridViewCellEventArgs(0, 0))
+                NoDialogo(Of frmLiberacao)(Sub() f.btnLiberar.PerformClick(),
+                    Sub(d)
+                        Dim vContadas As Integer = 0
+                        AddHandler d.dlgVisualiza.Document.PrintPage, Sub(s, e)
+                                                                          vContadas += 1
+                                                                          If vContadas >= 20 Then e.HasMorePages = False
+                                                                      End Sub
+                        vPaginas = Paginas(d.dlgVisualiza.Document)
+                    End Sub)
+            End Using
+        Finally
+            Descarta("frmLiberacao")
+        End Try
+        Assert.Equal(3, vPaginas)
     End Sub
 
     ''' <summary>Orçamento com dois exames escolhidos na lista da tela; sem exame escolhido, a inclusão é recusada; um segundo orçamento na mesma tela.</summary>

@@ -74,6 +74,8 @@ Public Class Parte6Tests
                 f.cmdPgto.PerformClick()
                 Digita(f.mskjurosperc, "300")
                 Digita(f.mskmultaperc, "200")
+                ' O total já inclui a multa assim que ela é digitada, como nos juros e no desconto.
+                Assert.Equal(103D, CDec(f.lblMontante.Text))
                 f.mskvalorpago.Text = ""
                 f.btnSoma.PerformClick()
                 Assert.Equal(103D, CDec(f.lblMontante.Text))

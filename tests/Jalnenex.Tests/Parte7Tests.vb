@@ -56,6 +56,11 @@ Public Class Parte7Tests
     Public Sub ImportaClientesDoSistemaDOSPelaFonteOdbc()
         Dim sufixo As String = Date.Now.Ticks.ToString
         FonteLabDos("MARIA DOS " & sufixo, "JOAO D'AVILA " & sufixo)
+        ' Um terceiro cliente sem CEP e sem nascimento, depois dos que os têm.
+        Using cn As New Data.Odbc.OdbcConnection("Dsn=lab_dos"), cmd As New Data.Odbc.OdbcCommand("insert into lab_clie values ('ANA SEM CEP " & sufixo & "', 'Rua C, 30', 'Centro', 'BELEM', null, null, 'F')", cn)
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
         Using f As New frmImporta, msg As New Mensagens
             f.Show()
             f.cmdOK.PerformClick()
@@ -73,6 +78,8 @@ Public Class Parte7Tests
         Assert.Equal(1, ds.Tables(0).Rows.Count)
         Assert.Equal(0, CInt(ds.Tables(0).Rows(0)("sexo")))
         Assert.Equal("", ds.Tables(0).Rows(0)("cep"))
+        Assert.Equal(DBNull.Value, Valor("select datanascimento from jalnenex.tbclientes where nome = @n", New MySqlParameter("@n", "JOAO DAVILA " & sufixo)))
+        Assert.Equal("", Valor("select cep from jalnenex.tbclientes where nome = @n", New MySqlParameter("@n", "ANA SEM CEP " & sufixo)))
     End Sub
 
     <Fact>
@@ -206,6 +213,18 @@ Public Class Parte7Tests
         End Using
         Assert.Equal(87.3D, CDec(Valor("select resultadonumerico from jalnenex.tbpedidosexameslaudosresultados where idpedidoexamelaudo = @id", New MySqlParameter("@id", p(2)))))
         Assert.Equal(1L, CLng(Valor("select count(*) from jalnenex.tblotesdb where numerolote = @l", New MySqlParameter("@l", lote))))
+
+        ' Outro lote cujo primeiro nó não traz o número do pedido: o nó seguinte ainda é importado.
+        IO.File.WriteAllText(arquivo, IO.File.ReadAllText(arquivo).Replace("<NumeroLote>" & lote, "<NumeroLote>8" & p(0)).Replace("87,3", "91,2").Replace("<ListaResultados>", "<ListaResultados><ct_Resultado_v1><ListaResultadoProcedimentos/></ct_Resultado_v1>"))
+        Using f As New frmImportaXMLApoio, msg As New Mensagens
+            f.Show()
+            Try
+                f.ImportarResultadosDB(arquivo, strConexao, 1)
+            Catch ex As System.ComponentModel.Win32Exception
+            End Try
+            Assert.True(msg.Textos.Exists(Function(t) t.StartsWith("Importação DB Diagnósticos concluída")), String.Join(" | ", msg.Textos))
+        End Using
+        Assert.Equal(91.2D, CDec(Valor("select resultadonumerico from jalnenex.tbpedidosexameslaudosresultados where idpedidoexamelaudo = @id", New MySqlParameter("@id", p(2)))))
     End Sub
 
     <Fact>
@@ -241,6 +260,11 @@ Public Class Parte7Tests
         Dim idreq As Integer = Inserir("insert into jalnenex.tbrequisitantes (nome, idconselho, numeronoconselho) values ('Dr XML P7', " & idcons & ", '77')")
         Dim idcli As Integer = Inserir("insert into jalnenex.tbclientes (nome, datanascimento, sexo, cpf) values ('Paciente XML P7', '1970-03-04', 0, '')")
         c.ExecutarComando("update jalnenex.tbpedidos set idcliente = " & idcli & ", idconvenio = " & idconv & ", idconvenioplano = " & idplano & ", idrequisitante = " & idreq & ", idpostodecoleta = 1 where idpedido = " & p(0))
+        ' Um segundo exame no pedido, os dois coletados e com os laudos liberados e selecionados.
+        Dim q() As Integer = PedidoComExame("Triglicerides XML P7")
+        c.ExecutarComando("update jalnenex.tbpedidosexames set idpedido = " & p(0) & ", datacoleta = curdate() where idpedido in (" & p(0) & ", " & q(0) & ")")
+        c.ExecutarComando("update jalnenex.tbpedidosexameslaudos set dataliberacao = curdate(), selecionado = 1 where idpedidoexamelaudo in (" & p(2) & ", " & q(2) & ")")
+        c.ExecutarComando("update jalnenex.tbexameslaudospropriedades set imprimir = 1, tipodado = 0, tamanho = 3, idunidade = 0 where idexamelaudopropriedade in (" & p(1) & ", " & q(1) & ")")
         ' A tela grava sempre em c:\temp\resultado_.xml (a pasta deve existir); no Mono o caminho fica relativo à pasta atual.
         Dim arquivo As String = IO.Path.GetFullPath("c:\temp\resultado_.xml")
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(arquivo))
@@ -258,6 +282,9 @@ Public Class Parte7Tests
         xml.Load(arquivo)
         Assert.Equal("pedidos", xml.DocumentElement.Name)
         Assert.Contains("<Nome_paciente>Paciente XML P7</Nome_paciente>", xml.OuterXml)
+        Dim pedido As String = "/pedidos/pedido[Dados_Pedido/Numero_pedido='" & p(0).ToString("000000") & "']"
+        Assert.Equal(1, xml.SelectNodes(pedido & "/Exames").Count)
+        Assert.Equal(2, xml.SelectNodes(pedido & "/Exames/Exame").Count)
     End Sub
 
     <Fact>
