@@ -39,6 +39,7 @@ Partial Public Class frmImpLaudos
 
                 'imprime assinatura se a mesma estinver ativa....
                 If dsFuncionarios.Tables(0).Rows(l).Item("status") = 0 Then
+                    Funcionarios.cns = "" 'Buscar keeps the previous signer's CNS when this one has none
                     Funcionarios.Buscar("idfuncionario", dsFuncionarios.Tables(0).Rows(l).Item("idfuncionario"))
                     If Funcionarios.NumRegistros = 1 Then
                         If vNomeUsuarioLiberacao <> Funcionarios.nome Then
@@ -90,6 +91,7 @@ Partial Public Class frmImpLaudos
             For l As Integer = 0 To dsPedidosexameslaudosass.Tables(0).Rows.Count - 1
                 'imprime assinatura se ela nao for nula e se tiver um funcionario
                 If Not IsDBNull(dsPedidosexameslaudosass.Tables(0).Rows(l).Item("assinatura")) And dsPedidosexameslaudosass.Tables(0).Rows(l).Item("idfuncionario").ToString <> "" Then
+                    Funcionarios.cns = "" 'Buscar keeps the previous signer's CNS when this one has none
                     Funcionarios.Buscar("idfuncionario", dsPedidosexameslaudosass.Tables(0).Rows(l).Item("idfuncionario"))
                     If Funcionarios.NumRegistros = 1 Then
                         If vNomeUsuarioLiberacao <> Funcionarios.nome Then
@@ -132,11 +134,14 @@ Partial Public Class frmImpLaudos
                                                                                                "assinatura", "")
 
                                 If Not memoryStreamAssinatura Is Nothing Then
-                                    Dim pic1 As New Bitmap(Image.FromStream(memoryStreamAssinatura))
+                                    Using memoryStreamAssinatura
+                                    Using imgAssinatura As Image = Image.FromStream(memoryStreamAssinatura), pic1 As New Bitmap(imgAssinatura)
                                     Dim pixel As System.Drawing.Color
                                     pixel = pic1.GetPixel(1, 1)
                                     pic1.MakeTransparent(pixel)
                                     Relatorio.Graphics.DrawImage(pic1, coluna + 5 + somacoluna, posicaoDaLinha - 30 + somalinha, larguraass, alturaass)
+                                    End Using
+                                    End Using
 
                                 End If
                             End If
@@ -194,6 +199,7 @@ Partial Public Class frmImpLaudos
         Dim dsFuncionarios As System.Data.DataSet
         '---------
         dsFuncionarios = Funcionarios.Pesquisar("biomedicofarmaceutico", "=", "-1", "System.Integer")
+        Dim vColunaAss As Integer = 0
 
         For l As Integer = 0 To dsFuncionarios.Tables(0).Rows.Count - 1
 
@@ -203,19 +209,20 @@ Partial Public Class frmImpLaudos
                 vNomeUsuarioLiberacao = Funcionarios.nome
                 vRegistroUsuarioLiberacao = Funcionarios.registrocompleto
                 'Imprime assinatura e nome do medico 
-                If l = 0 Then
+                If vColunaAss = 0 Then
                     coluna = margemesq
-                ElseIf l = 1 Then
+                ElseIf vColunaAss = 1 Then
                     coluna = margemesq + 160
-                ElseIf l = 2 Then
+                ElseIf vColunaAss = 2 Then
                     coluna = margemesq + 303
                     coluna += 15
-                ElseIf l = 3 Then
+                ElseIf vColunaAss = 3 Then
                     coluna = margemesq + 444
                     coluna += 25
                 Else
                     Exit For       'imprime apenas 4 nomes....
                 End If
+                vColunaAss += 1
                 linhaAtual = linhaAtual + 1
                 Relatorio.Graphics.DrawString(vNomeUsuarioLiberacao, fontepequena, Brushes.Black, coluna, posicaoDaLinha + 30, New StringFormat)
                 Relatorio.Graphics.DrawString(vRegistroUsuarioLiberacao, fontepequena, Brushes.Black, coluna, posicaoDaLinha + 40, New StringFormat)
@@ -260,7 +267,7 @@ Partial Public Class frmImpLaudos
         request.Credentials = credentials
         request.Method = WebRequestMethods.Ftp.DownloadFile
 
-        Dim stream As New System.IO.StreamReader(request.GetResponse().GetResponseStream())
+        Using response As WebResponse = request.GetResponse(), stream As New System.IO.StreamReader(response.GetResponseStream())
         Dim content As String = stream.ReadToEnd
 
         Dim caminho As String = Path.Combine(dirLocal, Path.GetFileName(arquivoFTP) & ".txt")
@@ -268,7 +275,7 @@ Partial Public Class frmImpLaudos
 
         writer.Write(content)
         writer.Close()
-        stream.Close()
+        End Using
 
     End Sub
 
@@ -278,6 +285,7 @@ Partial Public Class frmImpLaudos
         Dim tentativaenvio As Integer = 0
 
         Do While tentativaenvio <= 3
+            Sucesso = True
             'Se Sucesso = true significa que enviou com sucesso o arquivo. Caso contrário não será enviado e será repetido na próxima execução, até que retorne sucesso na transferência
             Try
                 Dim ftpserver As String = vftpserver
@@ -300,14 +308,18 @@ Partial Public Class frmImpLaudos
                 DirRet.Method = Net.WebRequestMethods.Ftp.UploadFile
                 DirRet.Timeout = 600000
 
-                Dim fs As System.IO.FileStream = System.IO.File.OpenRead(pArquivoPDF) 'abre o arquivo
+                Using fs As System.IO.FileStream = System.IO.File.OpenRead(pArquivoPDF) 'abre o arquivo
                 Dim buffer(CInt(fs.Length - 1)) As Byte
                 fs.Read(buffer, 0, buffer.Length)
                 Dim length As Long = fs.Length
                 fs.Close()
-                Dim rs As System.IO.Stream = DirRet.GetRequestStream()
+                Using rs As System.IO.Stream = DirRet.GetRequestStream()
                 rs.Write(buffer, 0, buffer.Length)
                 rs.Close()
+                End Using
+                End Using
+                Using vResposta As Net.FtpWebResponse = CType(DirRet.GetResponse(), Net.FtpWebResponse)
+                End Using
 
             Catch ex As Exception
                 Sucesso = False
@@ -347,8 +359,7 @@ WaitFTPenvio:
                     request.Method = WebRequestMethods.Ftp.DownloadFile
                     request.Credentials = New System.Net.NetworkCredential(pUsuario, pSenha)
 
-                    Dim response As FtpWebResponse = request.GetResponse()
-                    Dim data = response.GetResponseStream()
+                    Using response As FtpWebResponse = request.GetResponse(), data As System.IO.Stream = response.GetResponseStream()
 
                     Using stream = New System.IO.MemoryStream()
                         data.CopyTo(stream)
@@ -358,9 +369,11 @@ WaitFTPenvio:
                         System.IO.File.WriteAllBytes(nomeArquivoDestLocal, contents)
                     End Using
                     response.Close()
+                    End Using
 
                 Catch ex As Exception
                     Sucesso = False
+                    Throw
                 End Try
                 If Not System.IO.File.Exists(nomeArquivoDestLocal) Then
                     Sucesso = False

@@ -46,6 +46,7 @@ Partial Public Class frmImpPedido
                     ' If the user cancels the print dialog, nothing is printed and no message is
                     ' shown.
                     If DialogoResultado = DialogResult.OK Then docRel.Print()
+                    dlgPrint.Dispose()
                 Else
                     PrintPreview = New PrintPreviewDialog
                     PrintPreview.Document = docRel
@@ -56,7 +57,9 @@ Partial Public Class frmImpPedido
                     PrintPreview.WindowState = FormWindowState.Maximized
                     PrintPreview.ShowInTaskbar = True
                     PrintPreview.ShowDialog()
+                    PrintPreview.Dispose()
                 End If
+                docRel.Dispose()
             Catch Excep As Exception
                 MsgBox(Excep.Message & vbNewLine & Excep.StackTrace, MsgBoxStyle.Critical)
             End Try
@@ -111,6 +114,7 @@ Partial Public Class frmImpPedido
                     If vImpCupom <> "" Then docRel.PrinterSettings.PrinterName = vImpCupom
                     DialogoResultado = dlgPrint.ShowDialog()
                     If DialogoResultado = DialogResult.OK Then docRel.Print()
+                    dlgPrint.Dispose()
                 Else
                     PrintPreview = New PrintPreviewDialog
                     PrintPreview.Document = docRel
@@ -123,7 +127,9 @@ Partial Public Class frmImpPedido
                     PrintPreview.WindowState = FormWindowState.Maximized
                     PrintPreview.ShowInTaskbar = True
                     PrintPreview.ShowDialog()
+                    PrintPreview.Dispose()
                 End If
+                docRel.Dispose()
             Catch Excep As Exception
                 ' This matches the exact framework message for an invalid printer named NENHUMA.
                 ' It only matches when the framework messages are in Portuguese and the stored
@@ -166,6 +172,7 @@ Partial Public Class frmImpPedido
                     dlgPrint.Document = docRel
                     DialogoResultado = dlgPrint.ShowDialog()
                     If DialogoResultado = DialogResult.OK Then docRel.Print()
+                    dlgPrint.Dispose()
                 Else
                     PrintPreview = New PrintPreviewDialog
                     PrintPreview.Document = docRel
@@ -175,7 +182,9 @@ Partial Public Class frmImpPedido
                     PrintPreview.WindowState = FormWindowState.Maximized
                     PrintPreview.ShowInTaskbar = True
                     PrintPreview.ShowDialog()
+                    PrintPreview.Dispose()
                 End If
+                docRel.Dispose()
             Catch Excep As Exception
                 MsgBox(Excep.Message & vbNewLine & Excep.StackTrace, MsgBoxStyle.Critical)
             End Try
@@ -224,6 +233,7 @@ Partial Public Class frmImpPedido
                     dlgPrint.Document = docRel
                     DialogoResultado = dlgPrint.ShowDialog()
                     If DialogoResultado = DialogResult.OK Then docRel.Print()
+                    dlgPrint.Dispose()
                 Else
                     PrintPreview = New PrintPreviewDialog
                     PrintPreview.Document = docRel
@@ -233,7 +243,9 @@ Partial Public Class frmImpPedido
                     PrintPreview.WindowState = FormWindowState.Maximized
                     PrintPreview.ShowInTaskbar = True
                     PrintPreview.ShowDialog()
+                    PrintPreview.Dispose()
                 End If
+                docRel.Dispose()
             Catch Excep As Exception
                 MsgBox(Excep.Message & vbNewLine & Excep.StackTrace, MsgBoxStyle.Critical)
             End Try
@@ -266,16 +278,19 @@ Partial Public Class frmImpPedido
                     dlgPrint.Document = docRel
                     DialogoResultado = dlgPrint.ShowDialog()
                     If DialogoResultado = DialogResult.OK Then docRel.Print()
+                    dlgPrint.Dispose()
                 Else
                     PrintPreview = New PrintPreviewDialog
                     PrintPreview.Document = docRel
                     PrintPreview.PrintPreviewControl.Zoom = 1
-                    PrintPreview.Text = "Instruções para Coleta"
+                    PrintPreview.Text = "Ficha de Controle Interno"
                     PrintPreview.ShowIcon = False
                     PrintPreview.WindowState = FormWindowState.Maximized
                     PrintPreview.ShowInTaskbar = True
                     PrintPreview.ShowDialog()
+                    PrintPreview.Dispose()
                 End If
+                docRel.Dispose()
             Catch Excep As Exception
                 MsgBox(Excep.Message & vbNewLine & Excep.StackTrace, MsgBoxStyle.Critical)
             End Try
@@ -301,6 +316,7 @@ Partial Public Class frmImpPedido
         Dim vFonteRotulos As New System.Drawing.Font(vNomeDaFonte, 8)
         Dim vFonteCampos As New System.Drawing.Font(vNomeDaFonte, 10)
         Dim vFonteRegistro As New System.Drawing.Font(vNomeDaFonte, 10, System.Drawing.FontStyle.Bold)
+        vFonteRotulos.Dispose()
         vFonteRotulos = New System.Drawing.Font(vNomeDaFonte, 8)
         Dim vFonteExames As New System.Drawing.Font(vNomeDaFonte, 8)
         Dim vFonterodape As New System.Drawing.Font(vNomeDaFonte, 6)
@@ -343,7 +359,7 @@ Partial Public Class frmImpPedido
             ' A cell value equal to the bare mask text counts as not entered, so only a filled-in
             ' cell is appended after a slash.
             If objParametro.celular <> "(  )      -" Then
-                vTelef = objParametro.telefone & "/" & objParametro.celular
+                vTelef = If(objParametro.telefone <> "(  )     -", objParametro.telefone & "/", "") & objParametro.celular
             End If
         End If
         vNascimento = (objParametro.nascimento <> 0)
@@ -418,9 +434,11 @@ Partial Public Class frmImpPedido
         If Not vmArrayByte Is Nothing Then
             ' The logo is drawn at its native pixel size. Its column is offset from vEsquerda,
             ' while its row is taken as an absolute y.
-            Relatorio.Graphics.DrawImage(System.Drawing.Image.FromStream(vmArrayByte), vEsquerda + CInt(vColunaLogo), CInt(vLinhaLogo))
-            Dim vResultadoLargura As Decimal = System.Drawing.Image.FromStream(vmArrayByte).Width
-            Dim vResultadoAltura As Decimal = System.Drawing.Image.FromStream(vmArrayByte).Height
+            Dim vImagemLogo As System.Drawing.Image = System.Drawing.Image.FromStream(vmArrayByte)
+            Relatorio.Graphics.DrawImage(vImagemLogo, vEsquerda + CInt(vColunaLogo), CInt(vLinhaLogo))
+            Dim vResultadoLargura As Decimal = vImagemLogo.Width
+            Dim vResultadoAltura As Decimal = vImagemLogo.Height
+            LiberarRecursos(vImagemLogo, vmArrayByte)
             vResultadoLargura = vResultadoLargura - (vResultadoLargura * 0.8)
             vResultadoAltura = vResultadoAltura - (vResultadoAltura * 0.8)
             vPosicaoRelLogo = vPosicaoRelLogo + vResultadoAltura
@@ -431,7 +449,7 @@ Partial Public Class frmImpPedido
         End If
         'Imprimindo o endereço da empresa
         If vAgruparEndereco Then
-            If vLinhalogradouro + vColunalogradouro > 0 Then
+            If vLinhaEndereco + vColunaEndereco > 0 Then
                 Relatorio.Graphics.DrawString(vEndereco, vFntaEndereco, Brushes.Black, vEsquerda + vColunaEndereco, vLinhaEndereco, New StringFormat)
             End If
         Else
@@ -489,6 +507,7 @@ Partial Public Class frmImpPedido
         ' receives.
         vPosicaoRelLogo = vPosicaoRelLogo + vAlturaDaFonte
         Relatorio.Graphics.DrawLine(vCanetaDesenho, vEsquerda, vPosicaoRelLogo, VDireita, vPosicaoRelLogo)
+        LiberarRecursos(vFonteTitulo, vFonteRotulos, vFonteCampos, vFonteRegistro, vFonteExames, vFonterodape, vCanetaDesenho, vFntaFantasia, vFntaEndereco, vFntaTelefone, vFntaRTLaudos, vFntaRegLab, vFotaIdent, vFntaLograd, vFntaBairro, vFntaCep, vFntaPontoref, vFntaSite, vFntaEmail, vFntaCnpj)
         Return vPosicaoRelLogo
     End Function
 
@@ -514,14 +533,22 @@ Partial Public Class frmImpPedido
             Relatorio.Graphics.DrawString(Date.Now.ToString & " - " & "Jalnenex v." & vVersao, vFonteRodape, Brushes.Black, vEsquerda, vFim + 40, New StringFormat)
             ' paginaAtual is reset to 1 by every print routine before its document starts.
             Relatorio.Graphics.DrawString("Pag. " & paginaAtual.ToString, vFonteRodape, Brushes.Black, VDireita - 50, vFim + 40, New StringFormat)
+            LiberarRecursos(vCanetaDesenho, vFonteRodape)
             Return vFim
         Else
             Relatorio.Graphics.DrawLine(vCanetaDesenho, vEsquerda, pPosicaoDaLinha + 40, VDireita, pPosicaoDaLinha + 40)
             Relatorio.Graphics.DrawString(Date.Now.ToString & " - " & "Jalnenex v." & vVersao, vFonteRodape, Brushes.Black, vEsquerda, pPosicaoDaLinha + 40, New StringFormat)
             Relatorio.Graphics.DrawString("Pag. " & paginaAtual.ToString, vFonteRodape, Brushes.Black, VDireita - 50, pPosicaoDaLinha + 40, New StringFormat)
+            LiberarRecursos(vCanetaDesenho, vFonteRodape)
             Return pPosicaoDaLinha
         End If
     End Function
+
+    Private Sub LiberarRecursos(ByVal ParamArray pRecursos() As IDisposable)
+        For Each vRecurso As IDisposable In pRecursos
+            If vRecurso IsNot Nothing Then vRecurso.Dispose()
+        Next
+    End Sub
 #End Region
 
 End Class

@@ -232,6 +232,7 @@ Partial Public Class frmImpPedidos
                         ' Printing.PrintDocument
                         pdocPrint.Print()
                     End If
+                    pd.Dispose()
 
                 Else
 
@@ -261,8 +262,10 @@ Partial Public Class frmImpPedidos
 
                 ' Mostra o popDialog
                 popDialog.ShowDialog()
+                popDialog.Dispose()
 
             End If
+            pdocPrint.Dispose()
 
 
         Catch ex As Exception

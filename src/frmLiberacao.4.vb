@@ -174,6 +174,7 @@ Partial Public Class frmLiberacao
                     ' once for the whole call.
                     Dim vqtdAbaxo As Integer = 0
                     Dim vqtdAcima As Integer = 0
+                    Dim vLinhaUsada As Boolean = False
                     ''itens referente ao laudo
                     For vpos1 As Integer = 0 To dPedidoExamesLaudosPropriedades.Tables(0).Rows.Count - 1
 
@@ -244,11 +245,12 @@ Partial Public Class frmLiberacao
 
                                 ' A zero in a tipo 11 row is not drawn once at least one tipo 12
                                 ' value has been collected in this laudo.
-                                If vqtdAbaxo > 0 And CDbl(vValor) = 0 Then
+                                If vqtdAbaxo > 0 AndAlso IsNumeric(vValor) AndAlso CDbl(vValor) = 0 Then
                                 Else
                                     ' Tipo 11 values are drawn at pColuna without advancing the
                                     ' line, so they share a row with the next tipo 12 value.
-                                    Relatorio.Graphics.DrawString(vValor & " " & v1 & vObservacaoResultado.ToString, fntMiudo, Brushes.Black, pColuna, pPosicaoDalinha, New StringFormat())
+                                    Relatorio.Graphics.DrawString(vValor & " " & v1 & vObservacaoResultado.ToString, fntMiudo, Brushes.Black, pColuna, pPosicaoDalinha)
+                                    vLinhaUsada = True
 
                                 End If
 
@@ -257,13 +259,14 @@ Partial Public Class frmLiberacao
                                 cUnidades.Buscar("idunidade", (dPedidoExamesLaudosPropriedades.Tables(0).Rows(vpos1)("idunidade").ToString))
                                 If cUnidades.NumRegistros = 1 Then v2 = cUnidades.sigla
 
-                                ' A zero in a tipo 12 row is not drawn once at least one tipo 11
-                                ' value has been collected in this laudo. In that case the row
-                                ' does not advance either.
-                                If vqtdAcima > 0 And CDbl(vValor) = 0 Then
+                                ' A zero in a tipo 12 row whose tipo 11 partner was left out is not
+                                ' drawn once at least one tipo 11 value has been collected in this
+                                ' laudo. In that case the row does not advance either.
+                                If Not vLinhaUsada AndAlso vqtdAcima > 0 AndAlso IsNumeric(vValor) AndAlso CDbl(vValor) = 0 Then
 
                                 Else
-                                    Relatorio.Graphics.DrawString(vValor & " " & v2 & vObservacaoResultado.ToString, fntMiudo, Brushes.Black, pColuna + 60, pPosicaoDalinha, New StringFormat())
+                                    vLinhaUsada = False
+                                    Relatorio.Graphics.DrawString(vValor & " " & v2 & vObservacaoResultado.ToString, fntMiudo, Brushes.Black, pColuna + 60, pPosicaoDalinha)
 
                                     ''Valor Referencia 
                                     Dim cExames As New clnExameslaudospropriedadesvlref
@@ -276,7 +279,7 @@ Partial Public Class frmLiberacao
                                     End If
                                     cExames = Nothing
 
-                                    Relatorio.Graphics.DrawString(vvalorReferencia, fntMiudo, Brushes.Black, pColuna + 140, pPosicaoDalinha, New StringFormat())
+                                    Relatorio.Graphics.DrawString(vvalorReferencia, fntMiudo, Brushes.Black, pColuna + 140, pPosicaoDalinha)
 
                                     'próxima linha
                                     pLinhaAtual = pLinhaAtual + 1
@@ -352,6 +355,9 @@ Partial Public Class frmLiberacao
         End If
 
         ' After a tipo 12 row, the returned index already points past it.
+        fnt.Dispose()
+        fntMiudo.Dispose()
+        fait.Dispose()
         Return vLinhaAtual
 
     End Function
@@ -521,7 +527,7 @@ Partial Public Class frmLiberacao
 
                                 ' A zero in a tipo 11 row is not drawn once an earlier tipo 11
                                 ' value in this laudo was collected.
-                                If vqtd4 > 0 And CDbl(vValor) = 0 Then
+                                If vqtd4 > 0 AndAlso IsNumeric(vValor) AndAlso CDbl(vValor) = 0 Then
                                 Else
                                     Relatorio.Graphics.DrawString(vValor & " " & v1 & vObservacaoResultado.ToString, fntMiudo, Brushes.Black, pColuna, pPosicaoDalinha, New StringFormat())
 
@@ -534,7 +540,7 @@ Partial Public Class frmLiberacao
 
                                 ' A zero in a tipo 12 row is not drawn once an earlier tipo 12
                                 ' value in this laudo was collected.
-                                If vqtd5 > 0 And CDbl(vValor) = 0 Then
+                                If vqtd5 > 0 AndAlso IsNumeric(vValor) AndAlso CDbl(vValor) = 0 Then
 
                                 Else
                                     ' Drawn 15 units above the current row, at pColuna + 60, so
