@@ -174,13 +174,11 @@ Partial Public Class frmImpLaudos
                     'escolher impressora
                     Dim retorno As DialogResult = PrintDialog1.ShowDialog
                     ' vJaEscolheuImpressora is set after the first dialog whatever its result.
-                    ' Only that first time does printing depend on OK. From then on the dialog is
-                    ' still shown, but the document prints without checking its answer.
+                    ' Only that first time does its answer count: a cancel ends the call, so nothing
+                    ' is printed or marked printed. From then on the dialog is still shown, but the
+                    ' document prints without checking its answer.
                     If vSolicitaImpressora = True Then
                         If Not vJaEscolheuImpressora Then
-                            If retorno = Windows.Forms.DialogResult.OK Then
-                                e.Print()
-                            End If
                             vJaEscolheuImpressora = True
                             If retorno <> Windows.Forms.DialogResult.OK Then
                                 PrintDialog1.Dispose()
@@ -188,6 +186,7 @@ Partial Public Class frmImpLaudos
                                 e.Dispose()
                                 Exit Sub
                             End If
+                            e.Print()
                         Else
                             e.Print()
                         End If
@@ -395,9 +394,6 @@ Partial Public Class frmImpLaudos
                     ' is checked.
                     If vSolicitaImpressora = True Then
                         If Not vJaEscolheuImpressora Then
-                            If retorno = Windows.Forms.DialogResult.OK Then
-                                e.Print()
-                            End If
                             vJaEscolheuImpressora = True
                             If retorno <> Windows.Forms.DialogResult.OK Then
                                 PrintDialog1.Dispose()
@@ -405,6 +401,7 @@ Partial Public Class frmImpLaudos
                                 e.Dispose()
                                 Exit Sub
                             End If
+                            e.Print()
                         Else
                             e.Print()
                         End If
