@@ -8,7 +8,7 @@ Imports Jalnenex.EvalExpression
 ''' únicos e são apagados ao fim.
 ''' </summary>
 <Collection("Banco")>
-Public Class Parte4ResultadosFalhasTests
+Public Class FormulaLiberacaoEOrcamentoFalhasTests
     Inherits ComLimpeza
 
     Private ReadOnly vSufixo As String = " R4" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper

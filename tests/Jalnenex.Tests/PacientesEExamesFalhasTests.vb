@@ -8,7 +8,7 @@ Imports MySql.Data.MySqlClient
 ''' pela tela e confere as linhas gravadas. Os registros de cada teste têm nomes únicos e são apagados ao fim.
 ''' </summary>
 <Collection("Banco")>
-Public Class Parte3CadastrosFalhasTests
+Public Class PacientesEExamesFalhasTests
     Inherits ComLimpeza
 
     Private ReadOnly vSufixo As String = " C3" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper

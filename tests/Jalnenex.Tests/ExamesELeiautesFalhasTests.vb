@@ -2,7 +2,7 @@ Imports MySql.Data.MySqlClient
 
 ''' <summary>Parte 3: falhas achadas nos cadastros de exames e leiautes, cada uma pelo código do programa.</summary>
 <Collection("Banco")>
-Public Class Parte3FalhasTests
+Public Class ExamesELeiautesFalhasTests
 
     Private ReadOnly cDados As New clsDados
 

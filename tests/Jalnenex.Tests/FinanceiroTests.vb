@@ -8,7 +8,7 @@ Imports MySql.Data.MySqlClient
 ''' contábil e posto de coleta, de nomes únicos, e os apaga ao fim.
 ''' </summary>
 <Collection("Banco")>
-Public Class Parte6Tests
+Public Class FinanceiroTests
     Inherits ComNomesUnicos
     Implements IDisposable
 

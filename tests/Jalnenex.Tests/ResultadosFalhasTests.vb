@@ -7,7 +7,7 @@ Imports MySql.Data.MySqlClient
 ''' Os registros do teste levam um sufixo único e são apagados ao fim.
 ''' </summary>
 <Collection("Banco")>
-Public Class Parte4FalhasTests
+Public Class ResultadosFalhasTests
     Inherits ComNomesUnicos
     Implements IDisposable
 

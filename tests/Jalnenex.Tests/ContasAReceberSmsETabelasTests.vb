@@ -8,7 +8,7 @@ Imports MySql.Data.MySqlClient
 ''' pela tela e registro do sistema. Cada teste cria os seus dados, de nomes únicos, e os apaga ao fim.
 ''' </summary>
 <Collection("Banco")>
-Public Class OutrosJobsTests
+Public Class ContasAReceberSmsETabelasTests
     Inherits ComNomesUnicos
     Implements IDisposable
 

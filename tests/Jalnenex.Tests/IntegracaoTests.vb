@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 <Collection("Banco")>
-Public Class Parte7Tests
+Public Class IntegracaoTests
 
     Private ReadOnly c As New clsDados
 

@@ -6,7 +6,7 @@ Imports MySql.Data.MySqlClient
 ''' pela tela do programa e confere as linhas gravadas. Os registros de cada teste têm nomes únicos e são apagados.
 ''' </summary>
 <Collection("Banco")>
-Public Class Parte27FalhasTests
+Public Class CadastrosEIntegracaoFalhasTests
     Inherits ComLimpeza
 
     Private ReadOnly vSufixo As String = " F27" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper

@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 
 ''' <summary>Parte 3: convênios, exames e leiautes, etiquetas, laboratórios de apoio (pelas telas).</summary>
 <Collection("Banco")>
-Public Class Parte3Tests
+Public Class ConveniosEExamesTests
 
     Private ReadOnly cDados As New clsDados
 

@@ -7,7 +7,7 @@ Imports MySql.Data.MySqlClient
 ''' (tabela de preços e plano de 80%) e exame com leiaute de um campo, de nomes únicos, apagados ao fim.
 ''' </summary>
 <Collection("Banco")>
-Public Class Parte4Tests
+Public Class PedidosEResultadosTests
     Inherits ComNomesUnicos
     Implements IDisposable
 

@@ -7,7 +7,7 @@ Imports MySql.Data.MySqlClient
 ''' tela ou classe do programa e confere o id gravado ou enviado. Os registros de cada teste têm nomes únicos e são apagados.
 ''' </summary>
 <Collection("Banco")>
-Public Class Parte567FalhasTests
+Public Class ImpressaoFinanceiroEIntegracaoFalhasTests
     Inherits ComLimpeza
 
     Private ReadOnly vSufixo As String = " F5" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 
 ''' <summary>Parte 1: falhas simples achadas nos trabalhos de início e sistema, cada uma com o caso que a mostrava.</summary>
 <Collection("Banco")>
-Public Class Parte1FalhasTests
+Public Class ParametrosEAuditoriaFalhasTests
 
     Public Sub New(banco As BancoDeTeste)
         EntraComoAdmin()

@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 
 ''' <summary>Parte 1 (início e sistema): login, usuários, grupos, telas e permissões, auditoria, cópia de segurança, servidor.</summary>
 <Collection("Banco")>
-Public Class Parte1Tests
+Public Class AcessoECopiaDeSegurancaTests
 
     Public Sub New(banco As BancoDeTeste)
         EntraComoAdmin()

@@ -7,7 +7,7 @@ Imports MySql.Data.MySqlClient
 ''' servidor SMTP nesta máquina), as notas da versão e a ajuda contextual de uma tela.
 ''' </summary>
 <Collection("Banco")>
-Public Class Parte1JobsTests
+Public Class ParametrosESuporteTests
 
     Private ReadOnly cDados As New clsDados
 
