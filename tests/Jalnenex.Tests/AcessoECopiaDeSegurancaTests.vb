@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
-''' <summary>Parte 1 (início e sistema): login, usuários, grupos, telas e permissões, auditoria, cópia de segurança, servidor.</summary>
+''' <summary>Início e sistema: login, usuários, grupos, telas e permissões, auditoria, cópia de segurança, servidor.</summary>
 <Collection("Banco")>
 Public Class AcessoECopiaDeSegurancaTests
 

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Falhas corrigidas nos cadastros (parte 2), no sistema (parte 1) e na integração (parte 7): cada teste faz o trabalho
+''' Falhas corrigidas nos cadastros, nos usuários e na integração: cada teste faz o trabalho
 ''' pela tela do programa e confere as linhas gravadas. Os registros de cada teste têm nomes únicos e são apagados.
 ''' </summary>
 <Collection("Banco")>
@@ -29,7 +29,7 @@ Public Class CadastrosEIntegracaoFalhasTests
         Return vArquivo
     End Function
 
-    ' ---------------------------------------------------------------- Parte 2: cadastros com itens e imagens
+    ' ---------------------------------------------------------------- cadastros com itens e imagens
 
     <Fact>
     Public Sub GrupoDeExamesExcluidoLevaOsSeusExames()
@@ -95,7 +95,7 @@ Public Class CadastrosEIntegracaoFalhasTests
         Assert.Equal(IO.File.ReadAllBytes(vArquivo), CType(Valor("select logo from jalnenex.tbinstituicoes where idinstituicao = @id", New MySqlParameter("@id", vId)), Byte()))
     End Sub
 
-    ' ---------------------------------------------------------------- Parte 7: Jalnenex Monitor e tabelas na internet
+    ' ---------------------------------------------------------------- Jalnenex Monitor e tabelas na internet
 
     <Fact>
     Public Sub SemPrePedidosOsExamesDoLaboratorioVaoAoMonitor()
@@ -142,7 +142,7 @@ Public Class CadastrosEIntegracaoFalhasTests
         Assert.Equal("22", Valor("select codigotiss from jalnenexweb.tbtabeladeprecos where idtabeladeprecos = @id", New MySqlParameter("@id", vNova)))
     End Sub
 
-    ' ---------------------------------------------------------------- Parte 1: usuários e janela principal
+    ' ---------------------------------------------------------------- usuários e janela principal
 
     <Fact>
     Public Sub DoisUsuariosDoMesmoGrupoUmDepoisDoOutroNaMesmaTela()

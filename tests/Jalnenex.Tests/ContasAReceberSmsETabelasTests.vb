@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Trabalhos que nenhum outro teste cobre: contas a receber (lançar, receber, consultar), envio de SMS aos clientes
+''' Contas a receber (lançar, receber, consultar), envio de SMS aos clientes
 ''' com resultados liberados, tabela de preços (cadastro com itens e impressão), impressão das tabelas, estatísticas
 ''' pela tela e registro do sistema. Cada teste cria os seus dados, de nomes únicos, e os apaga ao fim.
 ''' </summary>

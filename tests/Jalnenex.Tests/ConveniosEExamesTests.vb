@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
-''' <summary>Parte 3: convênios, exames e leiautes, etiquetas, laboratórios de apoio (pelas telas).</summary>
+''' <summary>Convênios, exames e leiautes, etiquetas, laboratórios de apoio (pelas telas).</summary>
 <Collection("Banco")>
 Public Class ConveniosEExamesTests
 

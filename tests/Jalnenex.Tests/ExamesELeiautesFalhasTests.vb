@@ -1,6 +1,6 @@
 Imports MySql.Data.MySqlClient
 
-''' <summary>Parte 3: falhas achadas nos cadastros de exames e leiautes, cada uma pelo código do programa.</summary>
+''' <summary>Falhas achadas nos cadastros de exames e leiautes, cada uma pelo código do programa.</summary>
 <Collection("Banco")>
 Public Class ExamesELeiautesFalhasTests
 

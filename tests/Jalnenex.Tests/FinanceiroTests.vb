@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Parte 6 (financeiro): contas a pagar (lançar, pagar com juros e multa, repetir, consultar), caixa (abertura,
+''' Financeiro: contas a pagar (lançar, pagar com juros e multa, repetir, consultar), caixa (abertura,
 ''' lançamento manual, fechamento) e um cadastro (bancos). Cada teste cria o seu fornecedor, espécie, código
 ''' contábil e posto de coleta, de nomes únicos, e os apaga ao fim.
 ''' </summary>

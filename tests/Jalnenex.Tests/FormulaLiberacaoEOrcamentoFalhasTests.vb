@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 Imports Jalnenex.EvalExpression
 
 ''' <summary>
-''' Parte 4, falhas consertadas na digitação (fórmula das propriedades), na liberação e no orçamento: cada teste faz o
+''' Falhas consertadas na digitação (fórmula das propriedades), na liberação e no orçamento: cada teste faz o
 ''' trabalho pela tela ou classe do programa e confere as linhas gravadas ou a página mostrada. Os registros têm nomes
 ''' únicos e são apagados ao fim.
 ''' </summary>

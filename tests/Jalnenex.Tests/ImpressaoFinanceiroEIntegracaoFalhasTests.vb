@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Falhas corrigidas nas partes 5 (impressão de laudos), 6 (financeiro) e 7 (integração): cada teste faz o trabalho pela
+''' Falhas corrigidas na impressão de laudos, no financeiro e na integração: cada teste faz o trabalho pela
 ''' tela ou classe do programa e confere o id gravado ou enviado. Os registros de cada teste têm nomes únicos e são apagados.
 ''' </summary>
 <Collection("Banco")>
@@ -36,7 +36,7 @@ Public Class ImpressaoFinanceiroEIntegracaoFalhasTests
         Return vIdcc
     End Function
 
-    ' ---------------------------------------------------------------- Parte 6: o log do pagamento aponta o movimento de caixa criado
+    ' ---------------------------------------------------------------- o log do pagamento aponta o movimento de caixa criado
 
     <Fact>
     Public Sub PagamentoDeContaRegistraNoLogOMovimentoDeCaixaCriado()
@@ -81,7 +81,7 @@ Public Class ImpressaoFinanceiroEIntegracaoFalhasTests
         Assert.Equal(vIdcaixa, CInt(Valor("select idregistro from jalnenex.tblog where descoutraacao = @d order by idlog desc limit 1", New MySqlParameter("@d", "ABERTURA DO CAIXA " & vDia.ToShortDateString))))
     End Sub
 
-    ' ---------------------------------------------------------------- Parte 6: ramo de atuação incluído no cadastro de fornecedores
+    ' ---------------------------------------------------------------- ramo de atuação incluído no cadastro de fornecedores
 
     <Fact>
     Public Sub RamoIncluidoNoFornecedorMostraOProprioCodigo()
@@ -147,7 +147,7 @@ Public Class ImpressaoFinanceiroEIntegracaoFalhasTests
         Assert.Equal(CInt(Valor("select idexamesapoio from jalnenex.tbexamesapoio where codigoapoio = @c", New MySqlParameter("@c", "AP" & vSufixo))), vId)
     End Sub
 
-    ' ---------------------------------------------------------------- Parte 5: relatório de pedidos
+    ' ---------------------------------------------------------------- relatório de pedidos
 
     <Fact>
     Public Sub RelatorioDePedidosLevaOTituloDoRelatorioEscolhido()
@@ -170,7 +170,7 @@ Public Class ImpressaoFinanceiroEIntegracaoFalhasTests
         Assert.Equal("Relação de Exames por Período", vTitulo)
     End Sub
 
-    ' ---------------------------------------------------------------- Parte 5: parciais de cultura enviadas ao Jalnenex Monitor
+    ' ---------------------------------------------------------------- parciais de cultura enviadas ao Jalnenex Monitor
 
     <Fact>
     Public Sub ParciaisDeCulturaVaoAoMonitorNoProtocoloDoPedido()

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Parte 3, falhas corrigidas nos cadastros de pacientes, exames, leiautes e laboratórios de apoio: cada teste faz o trabalho
+''' Falhas corrigidas nos cadastros de pacientes, exames, leiautes e laboratórios de apoio: cada teste faz o trabalho
 ''' pela tela e confere as linhas gravadas. Os registros de cada teste têm nomes únicos e são apagados ao fim.
 ''' </summary>
 <Collection("Banco")>

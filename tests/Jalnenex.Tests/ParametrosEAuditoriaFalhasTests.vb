@@ -1,6 +1,6 @@
 Imports System.Windows.Forms
 
-''' <summary>Parte 1: falhas simples achadas nos trabalhos de início e sistema, cada uma com o caso que a mostrava.</summary>
+''' <summary>Falhas simples achadas nos trabalhos de início e sistema, cada uma com o caso que a mostrava.</summary>
 <Collection("Banco")>
 Public Class ParametrosEAuditoriaFalhasTests
 

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Parte 1, os trabalhos que os outros testes não tocam: parâmetros gravados e mostrados de novo, a estação contada
+''' Início e sistema: parâmetros gravados e mostrados de novo, a estação contada
 ''' nas licenças, o aviso de novo usuário, os e-mails ao suporte (solicitação e pagamento da licença, recebidos por um
 ''' servidor SMTP nesta máquina), as notas da versão e a ajuda contextual de uma tela.
 ''' </summary>

@@ -2,8 +2,8 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Parte 4 (pedidos, orçamentos e resultados): pedido com exame, preço pela tabela do convênio, consultas de pessoas e
-''' pedidos, coleta, digitação, liberação, entrega, orçamento; e, da parte 3, o cadastro do paciente com foto da câmera. Cada teste parte de um posto, paciente, médico, convênio
+''' Pedidos, orçamentos e resultados: pedido com exame, preço pela tabela do convênio, consultas de pessoas e
+''' pedidos, coleta, digitação, liberação, entrega, orçamento; e o cadastro do paciente com foto da câmera. Cada teste parte de um posto, paciente, médico, convênio
 ''' (tabela de preços e plano de 80%) e exame com leiaute de um campo, de nomes únicos, apagados ao fim.
 ''' </summary>
 <Collection("Banco")>
@@ -335,7 +335,7 @@ Public Class PedidosEResultadosTests
         Assert.Equal(40D, CDec(i("valoracobrar")))
     End Sub
 
-    ' ---------------------------------------------------------------- paciente (parte 3)
+    ' ---------------------------------------------------------------- paciente
 
     <Fact>
     Public Sub PacienteGravadoComFotoDaCameraESemNomeRecusado()

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Parte 4, falhas consertadas: cada teste passa pelo código do programa no ponto em que ele dava o resultado errado.
+''' Falhas consertadas nos resultados: cada teste passa pelo código do programa no ponto em que ele dava o resultado errado.
 ''' Os registros do teste levam um sufixo único e são apagados ao fim.
 ''' </summary>
 <Collection("Banco")>

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Issue 19, pontos 1 a 3: o segundo registro na mesma tela aberta guarda as suas escolhas, uma data não informada
+''' O segundo registro na mesma tela aberta guarda as suas escolhas, uma data não informada
 ''' fica vazia e cada pré-pedido importado guarda a sua entrega. Nomes únicos, apagados ao fim.
 ''' </summary>
 <Collection("Banco")>
