@@ -26,11 +26,10 @@ Public Class ContasAReceberSmsETabelasTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Dim p As New MySqlParameter("@c", vCliente), x As New MySqlParameter("@x", vExame)
-        cDados.ExecutarComando("delete from tbcaixamovimento where idcc in (select idcc from tbcontacorrente where idpessoa = @c and tipo = 'R')", p)
+        cDados.ExecutarComando("delete from tbcaixamovimento where idcc in (select idcc from tbcontacorrente where idpessoa = @c and tipo = 'R')", New MySqlParameter("@c", vCliente))
         cDados.ExecutarComando("delete from tbcontacorrente where idpessoa = @c and tipo = 'R'", New MySqlParameter("@c", vCliente))
         cDados.ExecutarComando("delete from tbpedidosexameslaudos where idexamelaudo = @l; delete from tbpedidosexames where idexame = @x; delete from tbpedidos where idcliente = @c",
-                               New MySqlParameter("@l", vLaudo), x, New MySqlParameter("@c", vCliente))
+                               New MySqlParameter("@l", vLaudo), New MySqlParameter("@x", vExame), New MySqlParameter("@c", vCliente))
         cDados.ExecutarComando("delete from tbconveioexamepreco where idexame = @x; delete from tbexamepreco where idexame = @x; delete from tbestatisticaexames where idexame = @x; " &
                                "delete from tbexameslaudospropriedades where idexamelaudo = @l; delete from tbexameslaudos where idexame = @x", New MySqlParameter("@x", vExame), New MySqlParameter("@l", vLaudo))
         For Each t As String In {"tbclientes.nome", "tbexames.descricao", "tbespecies.descricao", "tbcodcontabil.descricao", "tbtabeladeprecos.descricao", "tbrestatisticas.descricao", "tbconvenioplanos.descricao", "tbconvenios.nome"}

@@ -32,8 +32,7 @@ Public Class ExamesELeiautesFalhasTests
                 If pApoio = "alvaro" Then CriarParametrosJalnenexAlvarof("FB3", vLaudo, 0) Else CriarParametrosJalnenexDBf("FB3", vLaudo, 0)
                 Assert.True(msg.Textos.Count = 0, String.Join(" | ", msg.Textos))
             End Using
-            Dim pLaudo As New MySqlParameter("@l", vLaudo)
-            Dim vParametro As Integer = CInt(Valor("select idexamelaudopropriedade from tbexameslaudospropriedades where idexamelaudo = @l and descricao = 'Glicemia FB3'", pLaudo))
+            Dim vParametro As Integer = CInt(Valor("select idexamelaudopropriedade from tbexameslaudospropriedades where idexamelaudo = @l and descricao = 'Glicemia FB3'", New MySqlParameter("@l", vLaudo)))
             Assert.Equal(CInt(Valor("select idunidade from tbunidades where sigla = 'fb3/dL'")),
                          CInt(Valor("select idunidade from tbexameslaudospropriedades where idexamelaudopropriedade = @p", New MySqlParameter("@p", vParametro))))
             Assert.Equal(vParametro, CInt(Valor("select idexamelaudopropriedade from tbexameslaudospropriedadesvlref where textocomplementar like 'VR FB3%'")))

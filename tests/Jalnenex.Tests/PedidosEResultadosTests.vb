@@ -35,8 +35,7 @@ Public Class PedidosEResultadosTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Dim p As New MySqlParameter("@c", vCliente)
-        cDados.ExecutarComando("delete r from tbpedidosexameslaudosresultados r join tbpedidosexameslaudos l on l.idpedidoexamelaudo = r.idpedidoexamelaudo join tbpedidosexames e on e.idpedidoexame = l.idpedidoexame join tbpedidos p on p.idpedido = e.idpedido where p.idcliente = @c", p)
+        cDados.ExecutarComando("delete r from tbpedidosexameslaudosresultados r join tbpedidosexameslaudos l on l.idpedidoexamelaudo = r.idpedidoexamelaudo join tbpedidosexames e on e.idpedidoexame = l.idpedidoexame join tbpedidos p on p.idpedido = e.idpedido where p.idcliente = @c", New MySqlParameter("@c", vCliente))
         cDados.ExecutarComando("delete s from tbpedidoexameslaudosass s join tbpedidosexameslaudos l on l.idpedidoexamelaudo = s.idpedidosexameslaudo join tbpedidosexames e on e.idpedidoexame = l.idpedidoexame join tbpedidos p on p.idpedido = e.idpedido where p.idcliente = @c", New MySqlParameter("@c", vCliente))
         cDados.ExecutarComando("delete l from tbpedidosexameslaudos l join tbpedidosexames e on e.idpedidoexame = l.idpedidoexame join tbpedidos p on p.idpedido = e.idpedido where p.idcliente = @c", New MySqlParameter("@c", vCliente))
         cDados.ExecutarComando("delete e from tbpedidosexames e join tbpedidos p on p.idpedido = e.idpedido where p.idcliente = @c", New MySqlParameter("@c", vCliente))

@@ -158,7 +158,6 @@ Public Class ResultadosFalhasTests
     ''' </summary>
     <Fact>
     Public Sub EmailDeExameNaoLiberadoPedeConfirmacao()
-        Dim p As Func(Of String, Object, MySqlParameter) = Function(n, v) New MySqlParameter(n, v)
         Dim vPedido, vLaudo As Integer
         PedidoComExame(vPedido, vLaudo)
         Try
@@ -169,7 +168,7 @@ Public Class ResultadosFalhasTests
                 f.Dgv2.Rows(0).Cells("selecao").Value = True
                 Evento(f, "btmEmail_Click")
                 Assert.True(msg.Contem("não foi liberado"), String.Join(" | ", msg.Textos))
-                Assert.Equal(0, CInt(Valor("select selecionado from tbpedidosexameslaudos where idpedidoexamelaudo = @l", p("@l", vLaudo))))
+                Assert.Equal(0, CInt(Valor("select selecionado from tbpedidosexameslaudos where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))))
             End Using
         Finally
             Padrao("frmImpLaudos") = Nothing
