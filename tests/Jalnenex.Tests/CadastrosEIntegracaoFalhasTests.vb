@@ -132,7 +132,7 @@ Public Class CadastrosEIntegracaoFalhasTests
             Apaga("delete from jalnenex.tbtabeladeprecos where idtabeladeprecos = " & vNova)
             Apaga("delete from jalnenexweb.tbtabeladeprecos where idtabeladeprecos = " & vNova)
         End Using
-        vMetodoArmazenamento = 1
+        vMetodoArmazenamento = EnmMetodosArmazenamento.BaseWeb
         Using msg As New Mensagens, f As New frmAtualizaTabelasWeb
             f.Show()
             f.btnInternet.PerformClick()

@@ -166,7 +166,7 @@ Public Class ForaTests
             ' O que o programa lê dos parâmetros ao entrar (aqui sem mudá-los no banco, que outros usam): a impressora de
             ' arquivos (PDF), a base web para os resultados e a pasta de exportação.
             vDriverPdf = "PDF"
-            vMetodoArmazenamento = 1
+            vMetodoArmazenamento = EnmMetodosArmazenamento.BaseWeb
             vPastaexportacao = IO.Path.GetTempPath
             If Environ("TEMP") = "" Then Environment.SetEnvironmentVariable("TEMP", IO.Path.GetTempPath)
             servidor.Espera()

@@ -37,7 +37,7 @@ Public Class FormulaLiberacaoEOrcamentoFalhasTests
 
     ''' <summary>Campo numérico do leiaute, gravado como o editor de leiautes o grava; com fórmula, calculado e não editado.</summary>
     Private Function Campo(ByVal pLeiaute As Integer, ByVal pDescricao As String, ByVal pFormula As String) As Integer
-        Dim p As New clnExameslaudospropriedades With {.idexamelaudo = pLeiaute, .descricao = pDescricao, .tipo = 1, .coluna = 1, .linha = 1, .colunavlreferencia = 3,
+        Dim p As New clnExameslaudospropriedades With {.idexamelaudo = pLeiaute, .descricao = pDescricao, .tipo = TipoProprieadeLaudo.Campo, .coluna = 1, .linha = 1, .colunavlreferencia = 3,
             .tamanho = 10, .imprimir = 1, .editar = If(pFormula = "", 1, 0), .usaformula = If(pFormula = "", 0, 1), .formula = pFormula,
             .fontedescricao = "Arial", .fontedado = "Arial", .fonteformula = "Arial", .fontereferencia = "Arial"}
         p.Gravar()

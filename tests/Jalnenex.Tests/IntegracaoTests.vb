@@ -22,7 +22,7 @@ Public Class IntegracaoTests
         c.ExecutarComando("update jalnenex.tbtabeladeprecos set codigotiss = '' where codigotiss is null")
         c.ExecutarComando("update jalnenex.tbexamepreco set qtdch = 0 where qtdch is null")
         c.ExecutarComando("update jalnenex.tbexamepreco set valorreal = 0 where valorreal is null")
-        vMetodoArmazenamento = 1
+        vMetodoArmazenamento = EnmMetodosArmazenamento.BaseWeb
         Using f As New frmAtualizaTabelasWeb, msg As New Mensagens
             f.Show()
             f.btnInternet.PerformClick()

@@ -30,7 +30,7 @@ Public Class LiberacaoEImpressaoTests
         Insere("tbexamepreco", "idexamepreco", "idexame, idtabeladeprecos, valorreal, qtdch", vExame & ", " & vTabela & ", 40, 100")
         Dim vLeiaute As Integer = Insere("tbexameslaudos", "idexamelaudo", "descricao, idexame, idmaterial, ativo, tipoleiaute, modelo", "'LEIAUTE" & vSufixo & "', " & vExame & ", " & vMaterial & ", -1, 0, 0")
         ' Campo numérico, gravado como o editor de leiautes o grava.
-        Dim vCampo As New clnExameslaudospropriedades With {.idexamelaudo = vLeiaute, .descricao = "GLICOSE" & vSufixo, .tipo = 1, .coluna = 1, .linha = 3, .colunavlreferencia = 3,
+        Dim vCampo As New clnExameslaudospropriedades With {.idexamelaudo = vLeiaute, .descricao = "GLICOSE" & vSufixo, .tipo = TipoProprieadeLaudo.Campo, .coluna = 1, .linha = 3, .colunavlreferencia = 3,
             .tamanho = pTamanho, .imprimir = 1, .editar = 1, .fontedescricao = "Arial", .fontedado = "Arial", .fonteformula = "Arial", .fontereferencia = "Arial"}
         vCampo.Gravar()
         Apaga("delete from tbexameslaudospropriedades where idexamelaudo = " & vLeiaute)
