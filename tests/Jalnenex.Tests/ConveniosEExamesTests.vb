@@ -11,14 +11,14 @@ Public Class ConveniosEExamesTests
         EntraComoAdmin()
     End Sub
 
-    Private Function IdDe(ByVal pTabela As String, ByVal pCampoId As String, ByVal pDescricao As String) As Integer
+    Private Function Novo(ByVal pTabela As String, ByVal pCampoId As String, ByVal pDescricao As String) As Integer
         cDados.ExecutarComando("insert into " & pTabela & " (descricao) values (@d)", New MySqlParameter("@d", pDescricao))
         Return CInt(Valor("select max(" & pCampoId & ") from " & pTabela))
     End Function
 
     <Fact>
     Public Sub ConvenioComPlanoETabelaDePrecosIncluidoAlteradoEExcluido()
-        Dim vTabela As Integer = IdDe("tbtabeladeprecos", "idtabeladeprecos", "TABELA TESTE P3")
+        Dim vTabela As Integer = Novo("tbtabeladeprecos", "idtabeladeprecos", "TABELA TESTE P3")
         Try
             Using msg As New Mensagens, f As New frmConvenios
                 f.Show()
@@ -56,9 +56,9 @@ Public Class ConveniosEExamesTests
 
     <Fact>
     Public Sub ExameIncluidoAbreLeiauteQueGuardaPropriedade()
-        Dim vMaterial As Integer = IdDe("tbmateriais", "idmaterial", "MATERIAL TESTE P3")
-        Dim vMetodo As Integer = IdDe("tbmetodologias", "idmetodologia", "METODO TESTE P3")
-        Dim vSecao As Integer = IdDe("tbsecoes", "idsecao", "SECAO TESTE P3")
+        Dim vMaterial As Integer = Novo("tbmateriais", "idmaterial", "MATERIAL TESTE P3")
+        Dim vMetodo As Integer = Novo("tbmetodologias", "idmetodologia", "METODO TESTE P3")
+        Dim vSecao As Integer = Novo("tbsecoes", "idsecao", "SECAO TESTE P3")
         Dim vLeiaute As String = ""
         ' The exam's insert opens the layout editor as a dialog: it is driven from its own message loop.
         Dim vRelogio As New Timer With {.Interval = 100}

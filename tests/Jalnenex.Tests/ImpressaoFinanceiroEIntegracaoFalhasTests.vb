@@ -16,7 +16,7 @@ Public Class ImpressaoFinanceiroEIntegracaoFalhasTests
         EntraComoAdmin()
     End Sub
 
-    ''' <summary>Id registrado no log do lançamento de caixa feito pela conta pIdcc.</summary>
+    ''' <summary>Id registrado no último log de descrição pDescricao (o do lançamento de caixa feito por uma conta).</summary>
     Private Function IdNoLog(ByVal pDescricao As String) As Integer
         Return CInt(Valor("select idregistro from jalnenex.tblog where descoutraacao = @d order by idlog desc limit 1", New MySqlParameter("@d", pDescricao)))
     End Function

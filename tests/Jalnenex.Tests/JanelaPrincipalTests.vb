@@ -22,7 +22,7 @@ Public Class JanelaPrincipalTests
     End Sub
 
     ' Visível como foi pedido, mesmo com a janela principal escondida (campo do controle no Mono).
-    Private Shared Function Pedido(ByVal pControle As Control) As Boolean
+    Private Shared Function VisivelComoPedido(ByVal pControle As Control) As Boolean
         Return GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pControle)
     End Function
 
@@ -65,13 +65,13 @@ Public Class JanelaPrincipalTests
             vConfig.Reload()
             Assert.False(vConfig.mostrarBarraFerramentas)
             Assert.False(vConfig.mostrarBarraStatus)
-            Assert.False(Pedido(vPrincipal.toolStripMnu))
-            Assert.False(Pedido(vPrincipal.StatusStrip))
+            Assert.False(VisivelComoPedido(vPrincipal.toolStripMnu))
+            Assert.False(VisivelComoPedido(vPrincipal.StatusStrip))
 
             vPrincipal.ToolBarToolStripMenuItem.PerformClick()
             vConfig.Reload()
             Assert.True(vConfig.mostrarBarraFerramentas)
-            Assert.True(Pedido(vPrincipal.toolStripMnu))
+            Assert.True(VisivelComoPedido(vPrincipal.toolStripMnu))
         Finally
             vConfig.mostrarBarraFerramentas = vFerramentas
             vConfig.mostrarBarraStatus = vStatus
@@ -139,7 +139,7 @@ Public Class JanelaPrincipalTests
             configuraMenu()
             Assert.False(vPrincipal.ToolBarToolStripMenuItem.Checked)
             Assert.DoesNotContain("frmMenuAlternativo", Filhas)
-            Assert.False(Pedido(vPrincipal.toolStripMnu))
+            Assert.False(VisivelComoPedido(vPrincipal.toolStripMnu))
             Assert.True(vPrincipal.TabelasMóduloVeterinárioToolStripMenuItem.Enabled)
         Finally
             vConfig.mostrarBarraFerramentas = vFerramentas
