@@ -6,7 +6,7 @@ Imports MySql.Data.MySqlClient
 ''' impressão com a pasta de exportação dos parâmetros. Os registros têm nomes únicos e são apagados ao fim.
 ''' </summary>
 <Collection("Banco")>
-Public Class LiberacaoEImpressaoTests
+Public Class DigitacaoEImpressaoTests
     Inherits ComLimpeza
 
     Private ReadOnly vSufixo As String = " LI" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper
