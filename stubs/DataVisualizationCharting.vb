@@ -101,7 +101,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Public ReadOnly Property Points As New DataPointCollection
     End Class
 
-    Public Class ChartPrinting
+    Public Class PrintingManager
         Private ReadOnly mChart As Chart
 
         Friend Sub New(ByVal pChart As Chart)
@@ -156,10 +156,10 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Public ReadOnly Property Legends As New Collection(Of Legend)
         Public ReadOnly Property Series As New Collection(Of Series)
         Public Property Palette As ChartColorPalette
-        Public ReadOnly Property Printing As ChartPrinting
+        Public ReadOnly Property Printing As PrintingManager
 
         Public Sub New()
-            Printing = New ChartPrinting(Me)
+            Printing = New PrintingManager(Me)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
