@@ -8,10 +8,10 @@ Partial Public Class frmParametros
         Dim p As New clnParametros
         p.Buscar("idparametro", 1)
         If p.NumRegistros = 0 Then Exit Sub
-        chkaberturacaixa.Checked = CBool(p.aberturacaixa)
+        chkaberturacaixa.Checked = p.aberturacaixa
         chkagruparassinaturas.Checked = CBool(p.agruparassinaturas)
         chkagruparendereco.Checked = CBool(p.agruparendereco)
-        chkAtualizarCaixa.Checked = CBool(p.atualizarcaixa)
+        chkAtualizarCaixa.Checked = p.atualizarcaixa
         txtbairro.Text = p.bairro & ""
         txtcaminhoraizftp.Text = p.caminhoraizftp & ""
         txtcelular.Text = p.celular & ""
@@ -50,21 +50,21 @@ Partial Public Class frmParametros
         mskcolunasite.Text = FormatNumber(p.colunasite, 2)
         mskcolunatelefone.Text = FormatNumber(p.colunatelefone, 2)
         txtcomplemento.Text = p.complemento & ""
-        chkconfirmacaoftp.Checked = CBool(p.confirmacaoftp)
-        chkCopiaSMS.Checked = CBool(p.copiasms)
+        chkconfirmacaoftp.Checked = p.confirmacaoftp
+        chkCopiaSMS.Checked = p.copiasms
         txtdatabasenameweb.Text = p.databasenameweb & ""
         chkdigitarprimeiroexame.Checked = CBool(p.digitarprimeiroexame)
-        chkeassinatura.Checked = CBool(p.eassinatura)
+        chkeassinatura.Checked = p.eassinatura
         txtemail.Text = p.email & ""
         txtemailprincipal.Text = p.emailprincipal & ""
-        chkenviarsms.Checked = CBool(p.enviarsms)
+        chkenviarsms.Checked = p.enviarsms
         mskespacoaposcab.Text = p.espacoaposcab & ""
         txtfax.Text = p.fax & ""
-        chkfichamestreporsecao.Checked = CBool(p.fichamestreporsecao)
-        chkfichamestreresumo.Checked = CBool(p.fichamestreresumo)
+        chkfichamestreporsecao.Checked = p.fichamestreporsecao
+        chkfichamestreresumo.Checked = p.fichamestreresumo
         txtftpserver.Text = p.ftpserver & ""
         mskhorarioentrega.Text = p.horarioentrega & ""
-        chkidadepacienteemanos.Checked = CBool(p.idadepacienteemanos)
+        chkidadepacienteemanos.Checked = p.idadepacienteemanos
         lblidconselho.Text = ""
         If BuscaDescricao(cboidconselho, "tbconselhos", "idconselho", p.idconselho, "sigla") Then lblidconselho.Text = p.idconselho
         lblidcontabil.Text = ""
@@ -82,7 +82,7 @@ Partial Public Class frmParametros
         cboImpCupom.Text = p.impcupom & ""
         chkImpFantasia.Checked = CBool(p.impfantasia)
         chkimpnomeabaixologo.Checked = CBool(p.impnomeabaixologo)
-        chkimportarprepedidos.Checked = CBool(p.importarprepedidos)
+        chkimportarprepedidos.Checked = p.importarprepedidos
         chkimprimircns.Checked = CBool(p.imprimircns)
         chkImprimirLiberacao.Checked = CBool(p.imprimirliberacao)
         txtinscestadual.Text = p.inscestadual & ""
@@ -120,12 +120,12 @@ Partial Public Class frmParametros
         msklinhasite.Text = FormatNumber(p.linhasite, 2)
         msklinhatelefone.Text = FormatNumber(p.linhatelefone, 2)
         txtlinkpaginaresultados.Text = p.linkpaginaresultados & ""
-        chkLogarAcesso.Checked = CBool(p.logaracesso)
+        chkLogarAcesso.Checked = p.logaracesso
         txtlogradouro.Text = p.logradouro & ""
         If p.metodoarmazenamento >= 0 And p.metodoarmazenamento < cboMetodoarmazenamento.Items.Count Then cboMetodoarmazenamento.SelectedIndex = p.metodoarmazenamento
         If p.metodoenviosms >= 0 And p.metodoenviosms < cbometodoenviosms.Items.Count Then cbometodoenviosms.SelectedIndex = p.metodoenviosms
         chkModoSimplificado.Checked = CBool(p.modosimplificado)
-        chkmostrafotocabecalho.Checked = CBool(p.mostrafotocabecalho)
+        chkmostrafotocabecalho.Checked = p.mostrafotocabecalho
         If p.mostrarcod >= 0 And p.mostrarcod < cboMostrarCod.Items.Count Then cboMostrarCod.SelectedIndex = p.mostrarcod
         txtmsgrodapelaudos.Text = p.msgrodapelaudos & ""
         txtmsgrodaperecibopedido.Text = p.msgrodaperecibopedido & ""
@@ -138,10 +138,10 @@ Partial Public Class frmParametros
         txtnumero.Text = p.numero & ""
         txtnumeroconselho.Text = p.numeroconselho & ""
         txtnumerosmsc.Text = p.numerosmsc & ""
-        chkobrigarcpf.Checked = CBool(p.obrigarcpf)
-        chkobrigarendereco.Checked = CBool(p.obrigarendereco)
+        chkobrigarcpf.Checked = p.obrigarcpf
+        chkobrigarendereco.Checked = p.obrigarendereco
         If p.ordemimpressaoexames >= 0 And p.ordemimpressaoexames < cboOrdemImpressaoExames.Items.Count Then cboOrdemImpressaoExames.SelectedIndex = p.ordemimpressaoexames
-        chkpaginarconsultapedidos.Checked = CBool(p.paginarconsultapedidos)
+        chkpaginarconsultapedidos.Checked = p.paginarconsultapedidos
         txtpastaarquivosservidor.Text = p.pastaarquivosservidor & ""
         txtpastaexportacao.Text = p.pastaexportacao & ""
         txtpastautilbackup.Text = p.pastautilbackup & ""
@@ -168,7 +168,7 @@ Partial Public Class frmParametros
         chkrotuloprotocolo.Checked = CBool(p.rotuloprotocolo)
         chkrotulorg.Checked = CBool(p.rotulorg)
         chkrotulosexo.Checked = CBool(p.rotulosexo)
-        chkrtrodape.Checked = CBool(p.rtrodape)
+        chkrtrodape.Checked = p.rtrodape
         If p.saidapadrao >= 0 And p.saidapadrao < cboSaidaPadrao.Items.Count Then cboSaidaPadrao.SelectedIndex = p.saidapadrao
         txtsenhaemail.Text = p.senhaemail & ""
         txtsenhaftp.Text = p.senhaftp & ""
@@ -193,20 +193,20 @@ Partial Public Class frmParametros
         msktamfontsite.Text = p.tamfontsite & ""
         msktamfonttelefone.Text = p.tamfonttelefone & ""
         txttelefone.Text = p.telefone & ""
-        chktrabdomingos.Checked = CBool(p.trabdomingos)
-        chktrabferiados.Checked = CBool(p.trabferiados)
-        chktrabsabados.Checked = CBool(p.trabsabados)
+        chktrabdomingos.Checked = p.trabdomingos
+        chktrabferiados.Checked = p.trabferiados
+        chktrabsabados.Checked = p.trabsabados
         cbouf.Text = p.uf & ""
         cboufconselho.Text = p.ufconselho & ""
-        chkusarcabecalho.Checked = CBool(p.usarcabecalho)
-        chkUsarcabinstituicoes.Checked = CBool(p.usarcabinstituicoes)
-        chkusarfontepadraonomexame.Checked = CBool(p.usarfontepadraonomexame)
-        chkusarprotocolo.Checked = CBool(p.usarprotocolo)
-        chkusarssl.Checked = CBool(p.usarssl)
+        chkusarcabecalho.Checked = p.usarcabecalho
+        chkUsarcabinstituicoes.Checked = p.usarcabinstituicoes
+        chkusarfontepadraonomexame.Checked = p.usarfontepadraonomexame
+        chkusarprotocolo.Checked = p.usarprotocolo
+        chkusarssl.Checked = p.usarssl
         txtuserbancoweb.Text = p.userbancoweb & ""
         txtusuarioemail.Text = p.usuarioemail & ""
         txtusuarioftp.Text = p.usuarioftp & ""
-        chkvalidarcpfcnpj.Checked = CBool(p.validarcpfcnpj)
+        chkvalidarcpfcnpj.Checked = p.validarcpfcnpj
         txtversaobanco.Text = p.versaobanco & ""
         txtversaosistema.Text = p.versaosistema & ""
         mskTopo.Text = FormatNumber(p.margemtopo, 2)

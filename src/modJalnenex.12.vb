@@ -703,7 +703,7 @@ Partial Module modJalnenex
         pForm.Cursor = Cursors.WaitCursor
         Try
             Dim cDados As New clsDados
-            Dim vIdpedido As Integer = cDados.RetornarIdNumerico("Select idpedido From tbpedidosexames Where idpedidoexame = " & CInt(pIdpedidoexame))
+            Dim vIdpedido As Integer = cDados.RetornarIdNumerico("Select idpedido From tbpedidosexames Where idpedidoexame = " & pIdpedidoexame)
             Dim vLiberado As String = If(vModoSimplificado, "datadigitacao", "dataliberacao") & " > '1900-01-01'"
             CopiaLinhasParaWeb("tbclientes", "idcliente = @id", New MySqlParameter("@id", pIdcliente))
             CopiaLinhasParaWeb("tbpedidos", "idpedido = @id", New MySqlParameter("@id", vIdpedido))
