@@ -21,7 +21,7 @@ Partial Public Class clnParametros
     End Sub
 
     Private Shared Function CitarColunaVersao(ByVal Nome As String) As String
-        Dim Partes() As String = CStr(Nome).Split("."c)
+        Dim Partes() As String = Nome.Split("."c)
         For i As Integer = 0 To Partes.Length - 1
             ' Each dot-separated part is quoted alone, so "t.versaobanco" becomes
             ' `t`.`versaobanco`.

@@ -430,19 +430,19 @@ Public Class frmImpClientes
 
 
                                     Relatorio.Graphics.DrawString(conteudoli1c1, fontEmpresa, Brushes.Black,
-                                                                            CSng(postx + 0.5), CSng(posY) + CSng(topoLinha1), New StringFormat())
+                                                                            CSng(postx + 0.5), CSng(posY) + topoLinha1, New StringFormat())
                                 ElseIf conteudoli1c1 = "BARRASCLIE" Then
                                     gerabarras(lblidcliente.Text)
                                     ' The caption sits 1 mm above its slot, and the barcode image
                                     ' fills the slot itself. The image is sized by the stored
                                     ' larguracb and alturacb, without the ×10 scaling.
                                     Relatorio.Graphics.DrawString("Código Cliente", fontEmpresa, Brushes.Black,
-                                             CSng(postx + 0.5), CSng(posY) + CSng(topoLinha1) - 1, New StringFormat())
-                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + CSng(topoLinha1), CInt(larguracb), CInt(alturacb))
+                                             CSng(postx + 0.5), CSng(posY) + topoLinha1 - 1, New StringFormat())
+                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + topoLinha1, CInt(larguracb), CInt(alturacb))
 
                                     Relatorio.Graphics.DrawImage(picBarras.Image, rec1)
                                 ElseIf conteudoli1c1 = "QRCODE" Then
-                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + CSng(topoLinha1), CInt(larguracb), CInt(alturacb))
+                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + topoLinha1, CInt(larguracb), CInt(alturacb))
                                     Relatorio.Graphics.DrawImage(picQrCode.Image, rec1)
                                     ' The six-digit order number is drawn to the right of the QR
                                     ' image, 0.5 mm past larguracb, at 2 mm (topoLinha1 × 10) from
@@ -458,15 +458,15 @@ Public Class frmImpClientes
                                 conteudoli1c2 = retornaConteudo(clEtiquetas.uso, clEtiquetas.c2, registroAtual, CInt(clEtiquetas.larguradaetiqueta))
                                 If conteudoli1c2 <> "BARRAS" And conteudoli1c2 <> "BARRASCLIE" And conteudoli1c2 <> "QRCODE" Then
                                     Relatorio.Graphics.DrawString(conteudoli1c2, fontLinha1, Brushes.Black,
-                                                                        CSng(postx + 0.5), CSng(posY) + CSng(topoLinha2), New StringFormat())
+                                                                        CSng(postx + 0.5), CSng(posY) + topoLinha2, New StringFormat())
                                 ElseIf conteudoli1c2 = "BARRASCLIE" Then
                                     gerabarras(lblidcliente.Text)
                                     Relatorio.Graphics.DrawString("Código Cliente", fontLinha1, Brushes.Black,
-                                             CSng(postx + 0.5), CSng(posY) + CSng(topoLinha2) - 1, New StringFormat())
-                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + CSng(topoLinha2), larguracb, alturacb)
+                                             CSng(postx + 0.5), CSng(posY) + topoLinha2 - 1, New StringFormat())
+                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + topoLinha2, larguracb, alturacb)
                                     Relatorio.Graphics.DrawImage(picBarras.Image, rec1)
                                 ElseIf conteudoli1c2 = "QRCODE" Then
-                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + CSng(topoLinha2), CInt(larguracb), CInt(alturacb))
+                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + topoLinha2, CInt(larguracb), CInt(alturacb))
                                     Relatorio.Graphics.DrawImage(picQrCode.Image, rec1)
                                 End If
                             End If
@@ -477,16 +477,16 @@ Public Class frmImpClientes
                                 conteudoli1c3 = retornaConteudo(clEtiquetas.uso, clEtiquetas.c3, registroAtual, CInt(clEtiquetas.larguradaetiqueta))
                                 If conteudoli1c3 <> "BARRAS" And conteudoli1c3 <> "BARRASCLIE" And conteudoli1c3 <> "QRCODE" Then
                                     Relatorio.Graphics.DrawString(conteudoli1c3, fontLinha2, Brushes.Black,
-                                                                          CSng(postx + 0.5), CSng(posY) + CSng(topoLinha3), New StringFormat())
+                                                                          CSng(postx + 0.5), CSng(posY) + topoLinha3, New StringFormat())
                                 ElseIf conteudoli1c3 = "BARRASCLIE" Then
                                     gerabarras(lblidcliente.Text)
                                     Relatorio.Graphics.DrawString("Código Cliente", fontLinha2, Brushes.Black,
-                                             CSng(postx + 0.5), CSng(posY) + CSng(topoLinha3) - 1, New StringFormat())
-                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + CSng(topoLinha3), larguracb, alturacb)
+                                             CSng(postx + 0.5), CSng(posY) + topoLinha3 - 1, New StringFormat())
+                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + topoLinha3, larguracb, alturacb)
 
                                     Relatorio.Graphics.DrawImage(picBarras.Image, rec1)
                                 ElseIf conteudoli1c3 = "QRCODE" Then
-                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + CSng(topoLinha3), CInt(larguracb), CInt(alturacb))
+                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + topoLinha3, CInt(larguracb), CInt(alturacb))
                                     Relatorio.Graphics.DrawImage(picQrCode.Image, rec1)
                                 End If
                             End If
@@ -497,16 +497,16 @@ Public Class frmImpClientes
                                 conteudoli1c4 = retornaConteudo(clEtiquetas.uso, clEtiquetas.c4, registroAtual, CInt(clEtiquetas.larguradaetiqueta))
                                 If conteudoli1c4 <> "BARRAS" And conteudoli1c4 <> "BARRASCLIE" And conteudoli1c4 <> "QRCODE" Then
                                     Relatorio.Graphics.DrawString(conteudoli1c4, fontLinha3, Brushes.Black,
-                                                                            CSng(postx + 0.5), CSng(posY) + CSng(topoLinha4), New StringFormat())
+                                                                            CSng(postx + 0.5), CSng(posY) + topoLinha4, New StringFormat())
                                 ElseIf conteudoli1c4 = "BARRASCLIE" Then
                                     gerabarras(lblidcliente.Text)
                                     Relatorio.Graphics.DrawString("Código Cliente", fontLinha3, Brushes.Black,
-                                             CSng(postx + 0.5), CSng(posY) + CSng(topoLinha4) - 1, New StringFormat())
-                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + CSng(topoLinha4), larguracb, alturacb)
+                                             CSng(postx + 0.5), CSng(posY) + topoLinha4 - 1, New StringFormat())
+                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + topoLinha4, larguracb, alturacb)
 
                                     Relatorio.Graphics.DrawImage(picBarras.Image, rec1)
                                 ElseIf conteudoli1c4 = "QRCODE" Then
-                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + CSng(topoLinha4), CInt(larguracb), CInt(alturacb))
+                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + topoLinha4, CInt(larguracb), CInt(alturacb))
                                     Relatorio.Graphics.DrawImage(picQrCode.Image, rec1)
                                 End If
                             End If
@@ -517,16 +517,16 @@ Public Class frmImpClientes
                                 conteudoli1c5 = retornaConteudo(clEtiquetas.uso, clEtiquetas.c5, registroAtual, CInt(clEtiquetas.larguradaetiqueta))
                                 If conteudoli1c5 <> "BARRAS" And conteudoli1c5 <> "BARRASCLIE" And conteudoli1c5 <> "QRCODE" Then
                                     Relatorio.Graphics.DrawString(conteudoli1c5, fontLinha4, Brushes.Black,
-                                                                            CSng(postx + 0.5), CSng(posY) + CSng(topoLinha5), New StringFormat())
+                                                                            CSng(postx + 0.5), CSng(posY) + topoLinha5, New StringFormat())
                                 ElseIf conteudoli1c5 = "BARRASCLIE" Then
                                     gerabarras(lblidcliente.Text)
                                     Relatorio.Graphics.DrawString("Código Cliente", fontLinha4, Brushes.Black,
-                                             CSng(postx + 0.5), CSng(posY) + CSng(topoLinha5) - 1, New StringFormat())
-                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + CSng(topoLinha5), larguracb, alturacb)
+                                             CSng(postx + 0.5), CSng(posY) + topoLinha5 - 1, New StringFormat())
+                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + topoLinha5, larguracb, alturacb)
 
                                     Relatorio.Graphics.DrawImage(picBarras.Image, rec1)
                                 ElseIf conteudoli1c5 = "QRCODE" Then
-                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + CSng(topoLinha5), CInt(larguracb), CInt(alturacb))
+                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + topoLinha5, CInt(larguracb), CInt(alturacb))
                                     Relatorio.Graphics.DrawImage(picQrCode.Image, rec1)
                                 End If
                             End If
@@ -537,15 +537,15 @@ Public Class frmImpClientes
                                 conteudoli1c6 = retornaConteudo(clEtiquetas.uso, clEtiquetas.c6, registroAtual, CInt(clEtiquetas.larguradaetiqueta))
                                 If conteudoli1c6 <> "BARRAS" And conteudoli1c6 <> "BARRASCLIE" And conteudoli1c6 <> "QRCODE" Then
                                     Relatorio.Graphics.DrawString(conteudoli1c6, fontLinha5, Brushes.Black,
-                                                                            CSng(postx + 0.5), CSng(posY) + CSng(topoLinha6), New StringFormat())
+                                                                            CSng(postx + 0.5), CSng(posY) + topoLinha6, New StringFormat())
                                 ElseIf conteudoli1c6 = "BARRASCLIE" Then
                                     gerabarras(lblidcliente.Text)
                                     Relatorio.Graphics.DrawString("Código Cliente", fontLinha5, Brushes.Black,
-                                             CSng(postx + 0.5), CSng(posY) + CSng(topoLinha6) - 1, New StringFormat())
-                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + CSng(topoLinha6), larguracb, alturacb)
+                                             CSng(postx + 0.5), CSng(posY) + topoLinha6 - 1, New StringFormat())
+                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + topoLinha6, larguracb, alturacb)
                                     Relatorio.Graphics.DrawImage(picBarras.Image, rec1)
                                 ElseIf conteudoli1c6 = "QRCODE" Then
-                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + CSng(topoLinha6), CInt(larguracb), CInt(alturacb))
+                                    Dim rec1 = New Rectangle(postx + 0.5, CSng(posY) + topoLinha6, CInt(larguracb), CInt(alturacb))
                                     Relatorio.Graphics.DrawImage(picQrCode.Image, rec1)
                                 End If
                             End If

@@ -772,10 +772,10 @@ Partial Public Class frmImpLaudos
                                 End If
 
                                 vRegistroBio = objRtbio.registrocompleto
-                                vTextoRodapeBlobposi = CInt(objRtbio.somalinhaass)
-                                vTextoRodapeBlobsqldiff = CInt(objRtbio.somacolunaass)
-                                vtextoRodapeBlobtamanho = CInt(objRtbio.alturaass)
-                                vTextoRodapeBloblargura = CInt(objRtbio.larguraass)
+                                vTextoRodapeBlobposi = objRtbio.somalinhaass
+                                vTextoRodapeBlobsqldiff = objRtbio.somacolunaass
+                                vtextoRodapeBlobtamanho = objRtbio.alturaass
+                                vTextoRodapeBloblargura = objRtbio.larguraass
                             End If
                         End If
                     Else
@@ -1555,8 +1555,8 @@ Partial Public Class frmImpLaudos
                             ' The technician's name and registry go at the left margin, 40 and 30
                             ' above vCoordY2, at the same heights as the right-hand signature
                             ' lines.
-                            Relatorio.Graphics.DrawString("RT: " & vNomeTecnico, vfonte_assinatura, Brushes.Black, CSng(vCoordX1), CSng(vCoordY2 - 40), New StringFormat)
-                            Relatorio.Graphics.DrawString(vRegistroTecnico, vfonte_assinatura, Brushes.Black, CSng(vCoordX1), CSng(vCoordY2 - 30), New StringFormat)
+                            Relatorio.Graphics.DrawString("RT: " & vNomeTecnico, vfonte_assinatura, Brushes.Black, vCoordX1, CSng(vCoordY2 - 40), New StringFormat)
+                            Relatorio.Graphics.DrawString(vRegistroTecnico, vfonte_assinatura, Brushes.Black, vCoordX1, CSng(vCoordY2 - 30), New StringFormat)
                         End If
                         ' The right-hand signature lines stack downward 10 units apart, starting
                         ' at vCoordY2 - 50 when a CNS line will print and at vCoordY2 - 40
@@ -1622,9 +1622,9 @@ Partial Public Class frmImpLaudos
                         End If
 
                         If vRtRodape = True Then
-                            Relatorio.Graphics.DrawString("RT: " & vNomeTecnico, vfonte_assinatura, Brushes.Black, CSng(vCoordX1), CSng(vCoordY2 - 40), New StringFormat)
+                            Relatorio.Graphics.DrawString("RT: " & vNomeTecnico, vfonte_assinatura, Brushes.Black, vCoordX1, CSng(vCoordY2 - 40), New StringFormat)
 
-                            Relatorio.Graphics.DrawString(vRegistroTecnico, vfonte_assinatura, Brushes.Black, CSng(vCoordX1), CSng(vCoordY2 - 30), New StringFormat)
+                            Relatorio.Graphics.DrawString(vRegistroTecnico, vfonte_assinatura, Brushes.Black, vCoordX1, CSng(vCoordY2 - 30), New StringFormat)
                         End If
                         Dim ContadorCNS As Integer = 40
                         If vCNS <> "" And vImprimirCNS = True Then
@@ -1706,7 +1706,7 @@ Partial Public Class frmImpLaudos
                         ' In the multi-signature layout the release line moves to the left margin
                         ' at vCoordY2 - 20.
                         If sb.ToString <> "" Then
-                            Relatorio.Graphics.DrawString(sb.ToString, vfonte_assinatura, Brushes.Black, CSng(vCoordX1), CSng(vCoordY2 - 20), New StringFormat)
+                            Relatorio.Graphics.DrawString(sb.ToString, vfonte_assinatura, Brushes.Black, vCoordX1, CSng(vCoordY2 - 20), New StringFormat)
                         End If
 
                         dsFuncionarios = Nothing

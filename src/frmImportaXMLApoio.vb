@@ -606,7 +606,7 @@ Public Class frmImportaXMLApoio
             ProgressBar1.Visible = True
             ProgressBar1.Minimum = 1
             ProgressBar1.Step = 1
-            ProgressBar1.Maximum = CInt(vqteregist)
+            ProgressBar1.Maximum = vqteregist
 
             Dim vIdpedido As Integer = 0
 

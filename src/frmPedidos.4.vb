@@ -551,7 +551,7 @@ Partial Public Class frmPedidos
                                           pds.Tables(0).Rows(vlinha)("enviaremail"),
                                           pds.Tables(0).Rows(vlinha)("necessitaautorizacao"),
                                           vCodigoPaciente,
-                                          CInt(vidfuncionariocoletaint),
+                                          vidfuncionariocoletaint,
                                           videxame})
         Next
 

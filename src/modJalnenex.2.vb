@@ -174,7 +174,7 @@ Partial Module modJalnenex
 
         h = Tempo \ 3600
         m = CInt(Tempo / 60)
-        s = CInt(Tempo)
+        s = Tempo
         TempoTotal = (Format(h Mod 24, "00") & ":" & Format(m Mod 60, "00") & ":" & Format(s Mod 60, "00")).ToString
 
         Return TempoTotal
