@@ -26,8 +26,7 @@ Public Class FrmConsulta
     End Sub
 
     Private Sub CarregaDados()
-        Dim ds As DataSet = New clsDados().RetornarDataSet(consulta(), New MySqlParameter("@busca", "%" & TxtBusca.Text.Trim & "%"))
-        Dgv1.DataSource = ds.Tables(0)
+        Dgv1.DataSource = New clsDados().RetornarDataSet(consulta(), New MySqlParameter("@busca", "%" & TxtBusca.Text.Trim & "%")).Tables(0)
     End Sub
 
     Private Sub TxtBusca_TextChanged(sender As Object, e As EventArgs) Handles TxtBusca.TextChanged

@@ -343,8 +343,7 @@ Public Class clnExamepreco
         Dim clnConvenio As New clnConvenios
         Dim dsconvenio As DataSet = clnConvenio.Pesquisar("idtabeladeprecos", "=", CStr(midtabeladeprecos), "System.Integer")
         For k = 0 To dsconvenio.Tables(0).Rows.Count - 1
-            Dim lIdExame As Integer = BuscarCod()
-            criaTabelaDePrecosExameNovo(dsconvenio.Tables(0).Rows(k).Item("idconvenio"), lIdExame)
+            criaTabelaDePrecosExameNovo(dsconvenio.Tables(0).Rows(k).Item("idconvenio"), BuscarCod())
 
         Next
     End Sub
@@ -388,8 +387,7 @@ Public Class clnExamepreco
         Dim clnConvenio As New clnConvenios
         Dim dsconvenio As DataSet = clnConvenio.Pesquisar("idtabeladeprecos", "=", CStr(midtabeladeprecos), "System.Integer")
         For k = 0 To dsconvenio.Tables(0).Rows.Count - 1
-            Dim lIdExame As Integer = midexamepreco
-            criaTabelaDePrecosExameNovo(dsconvenio.Tables(0).Rows(k).Item("idconvenio"), lIdExame)
+            criaTabelaDePrecosExameNovo(dsconvenio.Tables(0).Rows(k).Item("idconvenio"), midexamepreco)
         Next
 
     End Sub

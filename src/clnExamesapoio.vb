@@ -459,8 +459,7 @@ Public Class clnExamesapoio
         stb.Append(");")
         Dim x As New clsDados
         x.ExecutarComando(stb.ToString)
-        Dim cod As Integer = BuscarCod()
-        Return cod
+        Return BuscarCod()
     End Function
     Public Sub Editar()
         Dim stb As New System.Text.StringBuilder

@@ -11,8 +11,7 @@ Public Class frmImpEtiqPedido
         ConfigForm(Me)
         If Not IsNumeric(lblidpedido.Text) Then Exit Sub
         Dim n As New clnPedidos
-        Dim ds As DataSet = n.PesquisarGridExames("tbpedidosexames.idpedido", "=", CInt(lblidpedido.Text), "System.Integer")
-        Dgv1.DataSource = ds.Tables(0)
+        Dgv1.DataSource = n.PesquisarGridExames("tbpedidosexames.idpedido", "=", CInt(lblidpedido.Text), "System.Integer").Tables(0)
     End Sub
 
     Private Sub cmdImprimir_Click(sender As Object, e As EventArgs) Handles cmdImprimir.Click

@@ -64,8 +64,7 @@ Public Class frmImportarResultados
 
         Me.Cursor = Cursors.WaitCursor
         Try
-            Dim vQtd As Integer = ImportarArquivo(txtNomeArquivo.Text, CInt(lblidintegracaoresultado.Text))
-            lblmsg.Text = vQtd & " resultado(s) gravado(s)"
+            lblmsg.Text = ImportarArquivo(txtNomeArquivo.Text, CInt(lblidintegracaoresultado.Text)) & " resultado(s) gravado(s)"
             Me.Cursor = Cursors.Default
             MsgBox("Fim da operação" & vbCr & lblmsg.Text, MsgBoxStyle.Information, Me.Text)
         Catch ex As Exception

@@ -27,8 +27,7 @@ Public Class frmMonitoramento
         If chkOpcao.Checked Then vSql &= "and (pel.dataimpressao is null or pel.dataimpressao <= '1900-01-01') "
         vSql &= "order by pel.dataliberacao, pe.idpedido"
         Dim cDados As New clsDados
-        Dim ds As DataSet = cDados.RetornarDataSet(vSql, New MySqlParameter("@data1", dtpdata1.Value.Date), New MySqlParameter("@data2", dtpdata2.Value.Date))
-        dgvLaudos.DataSource = ds.Tables(0)
+        dgvLaudos.DataSource = cDados.RetornarDataSet(vSql, New MySqlParameter("@data1", dtpdata1.Value.Date), New MySqlParameter("@data2", dtpdata2.Value.Date)).Tables(0)
         For Each coluna As String In New String() {"idpedidoexamelaudo", "idcliente", "email", "idrequisitante", "idexamelaudo"}
             dgvLaudos.Columns(coluna).Visible = False
         Next

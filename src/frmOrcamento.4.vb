@@ -388,8 +388,7 @@ Partial Public Class frmOrcamento
 
     Private Sub dgvtborcamentosexames_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvtborcamentosexames.CellClick, dgvtborcamentosexames.CellContentClick
         If e.RowIndex < 0 Then Exit Sub
-        Dim r As DataGridViewRow = dgvtborcamentosexames.Rows(e.RowIndex)
-        lblidorcamentoexame.Text = r.Cells("idorcamentoexame").Value
+        lblidorcamentoexame.Text = dgvtborcamentosexames.Rows(e.RowIndex).Cells("idorcamentoexame").Value
     End Sub
 
     Private Sub dgvtborcamentosexames_CurrentCellChanged(sender As Object, e As EventArgs) Handles dgvtborcamentosexames.CurrentCellChanged

@@ -87,8 +87,7 @@ Partial Module modJalnenex
         Dim vDigitos As String = Regex.Replace(pCampo.Text, "[^0-9]", "").TrimStart("0"c)
         If vDigitos.Length > pTamanho + pDecimais Then vDigitos = vDigitos.Substring(0, pTamanho + pDecimais)
         If vDigitos = "" Then vDigitos = "0"
-        Dim vValor As Decimal = CDec(vDigitos) / CDec(10 ^ pDecimais)
-        Return FormatNumber(vValor, pDecimais)
+        Return FormatNumber(CDec(vDigitos) / CDec(10 ^ pDecimais), pDecimais)
     End Function
 
     ''' <summary>Ao entrar num campo de valor, um zero é apagado para a digitação começar limpa.</summary>
