@@ -33,7 +33,7 @@ Partial Public Class frmContasAReceber
             txtCodigo.Focus()
             txtCodigo_LostFocus(sender, e)
         End If
-        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 1, "Abertura Tela", 0, vdadosoriginais, vdadosatuais, Me.Tag.ToString.ToLower, varCodUsuario)
+        gravaLog(vUsuario, vOperador, Me.Name, Me.Text, tipoOperacao.Abertura, "Abertura Tela", 0, vdadosoriginais, vdadosatuais, Me.Tag.ToString.ToLower, varCodUsuario)
     End Sub
 
     Private Sub txtCodigo_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCodigo.GotFocus
