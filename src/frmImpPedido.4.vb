@@ -67,7 +67,7 @@ Partial Public Class frmImpPedido
 		Dim nomeconvenio As String = dsPrint.Tables(0).Rows(registroAtual).Item("nomeconvenio")
 		Dim nomeplano As String = dsPrint.Tables(0).Rows(registroAtual).Item("descricaoplano")
 		Dim observacoes As String = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("observacoes")), dsPrint.Tables(0).Rows(registroAtual).Item("observacoes"), "")
-		Dim Visita As Boolean = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("vet")), dsPrint.Tables(0).Rows(registroAtual).Item("vet"), False)
+		Dim vIsVet As Boolean = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("vet")), dsPrint.Tables(0).Rows(registroAtual).Item("vet"), False)
 		Dim especie As String = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("especie")), dsPrint.Tables(0).Rows(registroAtual).Item("especie"), "")
 		Dim raca As String = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("raca")), dsPrint.Tables(0).Rows(registroAtual).Item("raca"), "")
 		Dim numeroQuarto As String = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("numeroquarto")), dsPrint.Tables(0).Rows(registroAtual).Item("numeroquarto"), "")
@@ -75,7 +75,7 @@ Partial Public Class frmImpPedido
 		Dim localizacaopaciente As String = IIf(Not IsDBNull(dsPrint.Tables(0).Rows(registroAtual).Item("localizacaopaciente")), dsPrint.Tables(0).Rows(registroAtual).Item("localizacaopaciente"), "")
 
 		' For animals the stored gender words are swapped for Macho and Fêmea.
-		If Visita Then
+		If vIsVet Then
 			If generoPedido = "Masculino" Then
 				generoPedido = "Macho"
 			ElseIf generoPedido = "Feminino" Then
@@ -147,7 +147,7 @@ Partial Public Class frmImpPedido
 		LinhaAtual += 2
 		yPos = yNumero + (LinhaAtual * objFont8b.GetHeight(Relatorio.Graphics))
 
-		Relatorio.Graphics.DrawString(IIf(Visita = False, "Paciente: ", "Animal: ") & nome, objFont8n, Brushes.Black, leftMargin, yPos, New StringFormat)
+		Relatorio.Graphics.DrawString(IIf(vIsVet = False, "Paciente: ", "Animal: ") & nome, objFont8n, Brushes.Black, leftMargin, yPos, New StringFormat)
 		Relatorio.Graphics.DrawString(idade, objFont8, Brushes.Black, RightMargin - 215, yPos, New StringFormat)
 		Relatorio.Graphics.DrawString("Número: " & pedido, objFont8, Brushes.Black, RightMargin - 125, yPos, New StringFormat)
 
@@ -200,7 +200,7 @@ Partial Public Class frmImpPedido
 			LinhaAtual += 1
 		End If
 
-		If Visita Then
+		If vIsVet Then
 			yPos = yNumero + (LinhaAtual * objFont8b.GetHeight(Relatorio.Graphics))
 			Relatorio.Graphics.DrawString("Responsável: " & dsPrint.Tables(0).Rows(registroAtual).Item("nomeresponsavel"), objFont8n, Brushes.Black, leftMargin, yPos, New StringFormat)
 			LinhaAtual += 1
@@ -211,7 +211,7 @@ Partial Public Class frmImpPedido
 			LinhaAtual += 1
 		End If
 
-		If Visita = False Then
+		If vIsVet = False Then
 			yPos = yNumero + (LinhaAtual * objFont8b.GetHeight(Relatorio.Graphics))
 			Relatorio.Graphics.DrawString(dsPrint.Tables(0).Rows(registroAtual).Item("diabetico"), objFont8, Brushes.Black, leftMargin, yPos, New StringFormat)
 			Relatorio.Graphics.DrawString(dsPrint.Tables(0).Rows(registroAtual).Item("fumante"), objFont8, Brushes.Black, RightMargin - 425, yPos, New StringFormat)
