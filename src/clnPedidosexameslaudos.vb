@@ -776,12 +776,12 @@ Public Class clnPedidosexameslaudos
                     mstatusenviointernet = IIf(vConfirmacaoftp, 2, 1)
                     Dim strCaminho As String = ""
                     Dim vID As Integer
-                    If vMetodoArmazenamento = 0 Then
+                    If vMetodoArmazenamento = EnmMetodosArmazenamento.PastaWeb Then
                         pnomeArquivoPDF = pnomeArquivoPDF.Replace(Environ("TEMP"), "").Replace("\", "/")
                         strCaminho = vNomeWebSiteResultados & vPastaArquivosServidor & "/" & Year(Today) & "/" & Month(Today).ToString("00") & "/" & pnomeArquivoPDF
                         .Append("idpedidoexamelaudopdf =" & "0")
                         .Append(", ")
-                    ElseIf vMetodoArmazenamento = 1 Then
+                    ElseIf vMetodoArmazenamento = EnmMetodosArmazenamento.BaseWeb Then
                         vID = 0
                         If IsNumeric(pnomeArquivoPDF) Then vID = CInt(pnomeArquivoPDF)
                         strCaminho = "tipoleiaute = " & pTipoLeiaute

@@ -20,7 +20,7 @@ Public Class frmAtualizaTabelasWeb
         ProgressBar1.Minimum = 0
         ProgressBar1.Maximum = 12
         ProgressBar1.Step = 1
-        If vMetodoArmazenamento = 2 Then
+        If vMetodoArmazenamento = EnmMetodosArmazenamento.Versao2 Then
             If sincronizarExamesJalnenexMonitor(Me, 0) = True Then
                 Me.Cursor = Cursors.Default
                 MsgBox("Concluído", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)

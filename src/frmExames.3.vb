@@ -301,7 +301,7 @@ Partial Public Class frmExames
 
         ' Online sync runs only with storage method 2 and internet available. Otherwise
         ' alterarExame(1) runs only when the web box is checked.
-        If vMetodoArmazenamento = 2 And vResultadoInternet = True Then
+        If vMetodoArmazenamento = EnmMetodosArmazenamento.Versao2 And vResultadoInternet = True Then
             MsgBox("O exame será inserido no JalnenexMonitor. " & Chr(13) & " Clique em OK para continuar...", MsgBoxStyle.Information, Me.Text)
             If sincronizarExamesJalnenexMonitor(Me, txtCodigo.Text) = True Then
                 MsgBox("Atualização Concluída!", 64, Me.Text)
@@ -386,7 +386,7 @@ Partial Public Class frmExames
         ' the local change.
         alterarExame(0)
 
-        If vMetodoArmazenamento = 2 And vResultadoInternet = True Then
+        If vMetodoArmazenamento = EnmMetodosArmazenamento.Versao2 And vResultadoInternet = True Then
             ' Sync exceptions are swallowed on update, unlike on insert.
             Try
                 MsgBox("O exame será atualizado no JalnenexMonitor. " & Chr(13) & " Clique em OK para continuar...", MsgBoxStyle.Information, Me.Text)

@@ -268,7 +268,7 @@ Partial Public Class frmImpLaudos
 
         enviaResultadoEmail(vNomeArquivo1, vNomeArquivo2, vNomeArquivo3)
 
-        If vMetodoArmazenamento = 2 Then 'GRAVANDO NO BANCO DE DADOS da LaborMemória
+        If vMetodoArmazenamento = EnmMetodosArmazenamento.Versao2 Then 'GRAVANDO NO BANCO DE DADOS da LaborMemória
             If vProtocoloLM > 0 Then
                 System.Threading.Thread.Sleep(2000) 'intervalo de 2 segundos antes do envio para LaborMemória
                 Dim lista As New List(Of String)

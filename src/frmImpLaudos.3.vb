@@ -271,7 +271,7 @@ Partial Public Class frmImpLaudos
                 If chkInternet.Checked Then
                     ' 0 uploads by FTP and 1 by web. Any other value syncs with the monitor
                     ' instead of sending the file.
-                    If vMetodoArmazenamento = 0 Then
+                    If vMetodoArmazenamento = EnmMetodosArmazenamento.PastaWeb Then
                         ' Status "I" has already been written for this row. A failed upload
                         ' follows it with "WF". One file covers the whole order, so the same file
                         ' is sent once per report row.
@@ -287,7 +287,7 @@ Partial Public Class frmImpLaudos
                             oShell.Popup("O arquivo PDF com o(s) resultado(s) não chegou ao destino. Repita a operação!", 5, Me.Text)
                         End If
 
-                    ElseIf vMetodoArmazenamento = 1 Then
+                    ElseIf vMetodoArmazenamento = EnmMetodosArmazenamento.BaseWeb Then
                         Dim vlocalimagem As Integer = 0
                         vlocalimagem = enviaResultadoWEB(vNomeArquivoPDFImpressao, vMostrarMsg, dslaudo.Tables(0).Rows(x).Item("idpedidoexamelaudo"), 0)
                         ' The web upload returns an id above zero on success. That id, as text,
@@ -473,7 +473,7 @@ Partial Public Class frmImpLaudos
 
                 'INICIO Envia arquivo PDF para FTP ou WEB
                 If chkInternet.Checked Then
-                    If vMetodoArmazenamento = 0 Then
+                    If vMetodoArmazenamento = EnmMetodosArmazenamento.PastaWeb Then
                         ' Here the FTP call gets 1 as its last argument, where the layout passes
                         ' 0.
                         If enviaResultadoFTP(vNomeArquivoPDFImpressao, vMostrarMsg, dslaudo.Tables(0).Rows(x).Item("idpedidoexamelaudo"), 1) Then                      'Status do laudo na tabela PedidosExamesLaudos com W tipo de envio como laudo sem FITHA
@@ -485,7 +485,7 @@ Partial Public Class frmImpLaudos
                             oShell.Popup("O arquivo PDF com o(s) resultado(s) não chegou ao destino. Repita a operação!", 5, Me.Text)
                         End If
 
-                    ElseIf vMetodoArmazenamento = 1 Then
+                    ElseIf vMetodoArmazenamento = EnmMetodosArmazenamento.BaseWeb Then
                         Dim vlocalimagem As Integer = 0
                         ' The web call gets 0 as its last argument, the same as the layout. On
                         ' success the status is marked "F" instead of "L".

@@ -142,7 +142,7 @@ Partial Public Class frmImpLaudos
             ' Every row gets the same file name, because one PDF holds all the results.
             cPedidosExameslaudos.AtualizaStatus("I", dslaudo.Tables(0).Rows(vCont)("idpedidoexamelaudo"), vNomeArquivoPDF, "", 0, False)
             If chkInternet.Checked Then
-                If vMetodoArmazenamento = 0 Then 'Interntet
+                If vMetodoArmazenamento = EnmMetodosArmazenamento.PastaWeb Then 'Interntet
                     If enviaResultadoFTP(vNomeArquivoPDFImpressao, vMostrarMsg, dslaudo.Tables(0).Rows(vCont)("idpedidoexamelaudo"), 2) Then
                         cPedidosExameslaudos.AtualizaStatus("W", dslaudo.Tables(0).Rows(vCont)("idpedidoexamelaudo"), vNomeArquivoPDF, "", 0, False)
                     Else
@@ -151,7 +151,7 @@ Partial Public Class frmImpLaudos
                         cPedidosExameslaudos.AtualizaStatus("WF", dslaudo.Tables(0).Rows(vCont)("idpedidoexamelaudo"), "", "", 0, False)
                         CreateObject("WScript.Shell").Popup("O arquivo PDF com o(s) resultado(s) não chegou ao destino. Repita a operação!", 5, Text)
                     End If
-                ElseIf vMetodoArmazenamento = 1 Then 'WEB
+                ElseIf vMetodoArmazenamento = EnmMetodosArmazenamento.BaseWeb Then 'WEB
                     Dim vlocal As Integer = 0
                     vlocal = enviaResultadoWEB(vNomeArquivoPDFImpressao, vMostrarMsg, dslaudo.Tables(0).Rows(vCont)("idpedidoexamelaudo"), 0)
                 Else

@@ -74,7 +74,7 @@ Partial Public Class frmPedidos
         txtprotocolo.Visible = vUsarProtocolo
 
         ' Web orders need both internet results and storage method 2.
-        btnPedidosweb.Visible = vResultadoInternet And vMetodoArmazenamento = 2
+        btnPedidosweb.Visible = vResultadoInternet And vMetodoArmazenamento = EnmMetodosArmazenamento.Versao2
 
 
         txtCodigo.Focus()

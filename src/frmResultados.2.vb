@@ -379,11 +379,11 @@ Partial Public Class frmResultados
         vAcao = Me.Tag
         ' And binds before Or, so an FTP server plus user enables this without vHabilitarWeb; only
         ' storage method 2 needs vHabilitarWeb.
-        vResultadoInternet = vftpserver.Trim <> "" And vusuarioftp.Trim <> "" Or vMetodoArmazenamento = 2 And vHabilitarWeb
+        vResultadoInternet = vftpserver.Trim <> "" And vusuarioftp.Trim <> "" Or vMetodoArmazenamento = EnmMetodosArmazenamento.Versao2 And vHabilitarWeb
         vAbortarDigitacao = False
         ' The parentheses make vHabilitarWeb required in both the FTP case and the
         ' storage-method-2 case.
-        btnInternet.Visible = (vftpserver.Trim <> "" And vusuarioftp.Trim <> "" Or vMetodoArmazenamento = 2) And vHabilitarWeb
+        btnInternet.Visible = (vftpserver.Trim <> "" And vusuarioftp.Trim <> "" Or vMetodoArmazenamento = EnmMetodosArmazenamento.Versao2) And vHabilitarWeb
 
         chkSolicitaImpressora.Visible = Me.Tag = "IMPRESSAO"
 

@@ -328,7 +328,7 @@ Partial Public Class frmResultados
         lcp.Buscar("idparametro", 1)
         ' A metodoarmazenamento of 2 skips synchronization and reports completion straight away.
         ' Any other value syncs and logs the send.
-        If lcp.metodoarmazenamento <> 2 Then
+        If lcp.metodoarmazenamento <> EnmMetodosArmazenamento.Versao2 Then
             wret = sincronizarResultadosInternet(lblidpedidoexame.Text, lblidcliente.Text, Me, True)
             gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 6, "Enviou Resultados de Exame para internet. Pedido: " & txtCodigo.Text, txtCodigo.Text, vdadosoriginais, vdadosatuais, "tbpedidosexameslaudos", varCodUsuario)
             ' wret is False when at least one record failed, and the user is told to repeat the

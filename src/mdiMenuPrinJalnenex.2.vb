@@ -164,8 +164,8 @@ Partial Public Class mdiMenuPrinJalnenex
         ImportaçãoDePedidosToolStripMenuItem.Enabled = vimportarprepedidos
         ' These two menus also work with storage method 2. The pre-order import menu depends only
         ' on vimportarprepedidos.
-        AtualizarTabelasNaInternetToolStripMenuItem.Enabled = (vimportarprepedidos Or vMetodoArmazenamento = 2)
-        ImportaçãoDePedidosJalnenexMonitorToolStripMenuItem.Enabled = (vimportarprepedidos Or vMetodoArmazenamento = 2)
+        AtualizarTabelasNaInternetToolStripMenuItem.Enabled = (vimportarprepedidos Or vMetodoArmazenamento = EnmMetodosArmazenamento.Versao2)
+        ImportaçãoDePedidosJalnenexMonitorToolStripMenuItem.Enabled = (vimportarprepedidos Or vMetodoArmazenamento = EnmMetodosArmazenamento.Versao2)
 
         ' When the default agreement is SUS, the cash desk is never opened automatically.
         If vidSUS = vidconveniopadrao Then

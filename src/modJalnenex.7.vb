@@ -376,7 +376,7 @@ Partial Module modJalnenex
         mdiMenuPrinJalnenex.DisponibilizarNaInternetToolStripMenuItem.Visible = False
 
         If Not IsNothing(vftpserver) And Not IsNothing(vusuarioftp) Then
-            mdiMenuPrinJalnenex.DisponibilizarNaInternetToolStripMenuItem.Visible = (vftpserver.Trim <> "" And vusuarioftp.Trim <> "" Or vMetodoArmazenamento = 2) And vHabilitarWeb
+            mdiMenuPrinJalnenex.DisponibilizarNaInternetToolStripMenuItem.Visible = (vftpserver.Trim <> "" And vusuarioftp.Trim <> "" Or vMetodoArmazenamento = EnmMetodosArmazenamento.Versao2) And vHabilitarWeb
         End If
 
         If My.Settings.mostrarBarraFerramentas Then
