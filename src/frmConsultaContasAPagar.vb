@@ -30,7 +30,7 @@ Public Class frmConsultaContasAPagar
         Me.Close()
     End Sub
 
-    Private Sub frmConsultaContasAReceber_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub frmConsultaContasAPagar_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         If e.KeyChar = Convert.ToChar(Keys.Enter) Then
 
             If Me.ActiveControl.Name <> "Dgv1" Then
@@ -47,7 +47,7 @@ Public Class frmConsultaContasAPagar
         End If
     End Sub
 
-    Private Sub frmConsultaContasAReceber_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmConsultaContasAPagar_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ConfigForm(Me)
         Me.BackColor = vcorFundoFormPesq
         Dgv1.ForeColor = Color.Black

@@ -1,7 +1,7 @@
 Partial Public Class frmContasAPagar
     Inherits System.Windows.Forms.Form
 
-	Private Sub frmContasAReceber_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+	Private Sub frmContasAPagar_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 		' Enter is swallowed and sent on as Tab, so it moves focus to the next field.
 		If (e.KeyChar = Convert.ToChar(Keys.Enter)) Then
 			e.Handled = True
@@ -24,7 +24,7 @@ Partial Public Class frmContasAPagar
 			SendKeys.Send("{END}")
 		End If
 	End Sub
-	Private Sub frmContasAReceber_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmContasAPagar_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 		modJalnenex.ConfigForm(Me)
 
 		EncheComboCondicao(cboIdContabil, "tbcodcontabil", "descricao", 0, 1, "tipo", "=", "'D '")

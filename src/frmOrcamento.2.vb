@@ -26,7 +26,7 @@ Partial Public Class frmOrcamento
             SendKeys.Send("{END}")
         End If
     End Sub
-    Private Sub frmPedidos_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmOrcamento_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' Each function key acts only while its button is enabled, so the shortcuts follow the
         ' same state as the buttons.
         Select Case e.KeyValue
