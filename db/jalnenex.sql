@@ -2151,7 +2151,7 @@ CREATE TABLE IF NOT EXISTS `jalnenexmonitor`.`tbusuarios` (
 
 -- ---------------------------------------------------------------------------
 -- jalnenexsite: the site database that strConexaoSiteWC points at
--- (frmvideotutoriais: tbvideos; modJalnenex.5: tbjalnenexleiautes)
+-- (frmvideotutoriais: tbvideos; modJalnenex.ExportaLeiaute.vb: tbjalnenexleiautes)
 -- ---------------------------------------------------------------------------
 
 CREATE TABLE IF NOT EXISTS `jalnenexsite`.`tbvideos` (
@@ -2173,7 +2173,7 @@ CREATE TABLE IF NOT EXISTS `jalnenexsite`.`tbjalnenexleiautes` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- ---------------------------------------------------------------------------
--- portalresultados: results portal (frmImpLaudos.9, portalresultados.tbX)
+-- portalresultados: results portal (frmImpLaudos.AssinaturasFTP.vb, portalresultados.tbX)
 -- ---------------------------------------------------------------------------
 
 CREATE TABLE IF NOT EXISTS `portalresultados`.`tbjalnenex_resultados` (

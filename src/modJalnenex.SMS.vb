@@ -1,6 +1,6 @@
 ' Envio de SMS e consulta de saldo pelos serviços escolhidos em parâmetros. Cada função passa aos clientes
-' HTTP de modJalnenex.7 (enviarSMSBarato, enviarSMSLegal, enviarLocaSMS) com o endereço montado a partir do
-' seu modelo em My.Settings; entra no build junto com modJalnenex.7 (ver Jalnenex.vbproj).
+' HTTP de modJalnenex.ServicosSMS.vb (enviarSMSBarato, enviarSMSLegal, enviarLocaSMS) com o endereço montado a partir do
+' seu modelo em My.Settings.
 Partial Module modJalnenex
 
     ''' <summary>Usuário e senha gravados em parâmetros para o serviço de SMS pIndice (1 SMSBarato, 2 SMSLegal, 3 LocaSMS).</summary>

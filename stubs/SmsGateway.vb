@@ -1,5 +1,5 @@
 ' Replacement for the SMS gateways the program calls over HTTP (SMSBarato, SMSLegal, LocaSMS, COMTELE; see
-' modJalnenex.7 and modJalnenex.SMS.vb): a small HttpListener server on this machine, at the address of the
+' modJalnenex.ServicosSMS.vb and modJalnenex.SMS.vb): a small HttpListener server on this machine, at the address of the
 ' My.Settings Endereco*SMS* entries (http://127.0.0.1:8087/ by default). It keeps every request it gets
 ' (path, query and form values) in Pedidos and answers as the callers read it: "OK" to a message sent and
 ' a balance of 100 messages ("OK 100" for SMSLegal); LocaSMS gets the JSON of a locasms ("SUCESSO", 100).

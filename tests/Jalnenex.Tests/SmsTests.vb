@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Envio de SMS pelas funções que as telas chamam (enviarSMSVia_*), recebido pela substituta dos serviços
-''' (stubs/SmsGateway.vb) no endereço das configurações. Essas funções entram no build com modJalnenex.7;
+''' (stubs/SmsGateway.vb) no endereço das configurações. Essas funções entram no build com modJalnenex.ServicosSMS.vb;
 ''' enquanto ele está fora, o teste fica de fora (Skip) e as chama por reflexão.
 ''' </summary>
 <Collection("Banco")>
@@ -42,6 +42,6 @@ Public Class TeoriaSeExisteAttribute
     Inherits TheoryAttribute
 
     Public Sub New(pFuncao As String)
-        If SmsTests.Modulo.GetMethod(pFuncao) Is Nothing Then Skip = pFuncao & " entra no build com modJalnenex.7"
+        If SmsTests.Modulo.GetMethod(pFuncao) Is Nothing Then Skip = pFuncao & " entra no build com modJalnenex.ServicosSMS.vb"
     End Sub
 End Class

@@ -1,4 +1,0 @@
-Partial Class mdiMenuPrinJalnenex
-    Inherits System.Windows.Forms.Form
-
-End Class
