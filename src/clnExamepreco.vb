@@ -124,7 +124,7 @@ Public Class clnExamepreco
 
         If lTipo.ToString = "System.String" Or lTipo.ToString = "System.Char" Then
             '--- Se o campo for tipo string
-            SQl = "Select * From jalnenex.tbexamepreco Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            SQl = "Select * From jalnenex.tbexamepreco Where " & Campo & "=@valor"
         Else
             '--- Numerico
             SQl = "Select * From jalnenex.tbexamepreco Where " & Campo & "=" & ValorAProcurar & ""
@@ -132,7 +132,7 @@ Public Class clnExamepreco
 
         Dim TmpDados As New clsDados
 
-        TmpDataSet = TmpDados.RetornarDataSet(SQl)
+        TmpDataSet = TmpDados.RetornarDataSet(SQl, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = TmpDataSet.Tables(0).Rows.Count
         '--- Aqui volto os dados encontrados para meu objeto
         '--- verifica se existe algum registro
@@ -184,7 +184,7 @@ Public Class clnExamepreco
 
         If lTipo.ToString = "System.String" Or lTipo.ToString = "System.Char" Then
             '--- Se o campo for tipo string
-            SQl = "Select * From jalnenex.tbexamepreco Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idexame = " & pIdExame & ""
+            SQl = "Select * From jalnenex.tbexamepreco Where " & Campo & "=@valor and idexame = " & pIdExame & ""
         Else
             '--- Numerico
             SQl = "Select * From jalnenex.tbexamepreco Where " & Campo & "=" & ValorAProcurar & " and idexame = " & pIdExame & ""
@@ -193,7 +193,7 @@ Public Class clnExamepreco
 
         Dim TmpDados As New clsDados
 
-        TmpDataSet = TmpDados.RetornarDataSet(SQl)
+        TmpDataSet = TmpDados.RetornarDataSet(SQl, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = TmpDataSet.Tables(0).Rows.Count
         '--- Aqui volto os dados encontrados para meu objeto
         '--- verifica se existe algum registro

@@ -139,13 +139,13 @@ Public Class clnInstituicoesLM
         Dim mSql As String
         Dim Tipo As Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            mSql = "Select * From jalnenexmonitor.tbinstituicoes Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            mSql = "Select * From jalnenexmonitor.tbinstituicoes Where " & Campo & "=@valor"
         Else
             mSql = "Select * From jalnenexmonitor.tbinstituicoes Where " & Campo & "=" & ValorAProcurar & ""
         End If
         mSql = mSql & " And idempresa = " & IdEmpresa.ToString & ";"
         Dim dl As New clsDados
-        Dim dt As DataSet = dl.RetornarDataSet(mSql)
+        Dim dt As DataSet = dl.RetornarDataSet(mSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dt.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(dt.Tables(0).Rows(0)("idinstituicao")) Then
@@ -187,14 +187,14 @@ Public Class clnInstituicoesLM
         Dim mSql As String
         Dim Tipo As Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            mSql = "Select * From jalnenexmonitor.tbinstituicoes Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idinstituicao = " & pIdPk & " "
+            mSql = "Select * From jalnenexmonitor.tbinstituicoes Where " & Campo & "=@valor and idinstituicao = @pk "
         Else
-            mSql = "Select * From jalnenexmonitor.tbinstituicoes Where " & Campo & "=" & ValorAProcurar & "  and idinstituicao = " & pIdPk & " "
+            mSql = "Select * From jalnenexmonitor.tbinstituicoes Where " & Campo & "=" & ValorAProcurar & "  and idinstituicao = @pk "
 
         End If
         mSql = mSql & " And idempresa = " & IdEmpresa.ToString & ";"
         Dim dl As New clsDados
-        Dim dt As DataSet = dl.RetornarDataSet(mSql)
+        Dim dt As DataSet = dl.RetornarDataSet(mSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString), New MySql.Data.MySqlClient.MySqlParameter("@pk", pIdPk))
         NumRegistros = dt.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(dt.Tables(0).Rows(0)("idinstituicao")) Then

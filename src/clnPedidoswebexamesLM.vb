@@ -143,13 +143,13 @@ Public Class clnPedidoswebexamesLM
         Dim Tipo As Type = ValorAProcurar.GetType
         Dim Comando As String
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "=@valor"
         Else
             Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
         Dim dt As DataSet
         Dim Dados As New clsDados
-        dt = Dados.RetornarDataSet(Comando)
+        dt = Dados.RetornarDataSet(Comando, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dt.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(dt.Tables(0).Rows(0).Item("idpedidowebexame")) Then idpedidowebexame = dt.Tables(0).Rows(0).Item("idpedidowebexame")
@@ -171,13 +171,13 @@ Public Class clnPedidoswebexamesLM
         Dim Tipo As Type = ValorAProcurar.GetType
         Dim Comando As String
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpedidowebexame = " & pIdPk & " "
+            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "=@valor and idpedidowebexame = " & pIdPk & " "
         Else
             Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "=" & ValorAProcurar & "  and idpedidowebexame = " & pIdPk & " "
         End If
         Dim dt As DataSet
         Dim Dados As New clsDados
-        dt = Dados.RetornarDataSet(Comando)
+        dt = Dados.RetornarDataSet(Comando, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dt.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(dt.Tables(0).Rows(0).Item("idpedidowebexame")) Then idpedidowebexame = dt.Tables(0).Rows(0).Item("idpedidowebexame")

@@ -179,7 +179,10 @@ Public Class ImpressaoFinanceiroEIntegracaoFalhasTests
         Dim vLaudo As Integer = Insere("jalnenex.tbexameslaudos", "idexamelaudo", "idexame, idmaterial, descricao, tipoleiaute, ativo", vExame & ", " & vMaterial & ", 'CULTURA" & vSufixo & "', 0, 1")
         Dim vProp As Integer = Insere("jalnenex.tbexameslaudospropriedades", "idexamelaudopropriedade", "idexamelaudo, descricao, tipo, coluna", vLaudo & ", 'Parcial 24h', 1, 1")
         Dim vCliente As Integer = Insere("jalnenex.tbclientes", "idcliente", "nome", "'PACIENTE" & vSufixo & "'")
-        Dim vPedido As Integer = Insere("jalnenex.tbpedidos", "idpedido", "idcliente, data, horario", vCliente & ", curdate(), '08:00'")
+        ' Uma razão social escrita com barra invertida (S\A) é achada no Monitor como foi escrita.
+        Dim vInstituicao As String = "'LABORATORIO" & vSufixo & " S\\A'"
+        Dim vInstituicaoMonitor As Integer = Insere("jalnenexmonitor.tbinstituicoes", "idinstituicao", "razaosocial, idempresa", vInstituicao & ", 0")
+        Dim vPedido As Integer = Insere("jalnenex.tbpedidos", "idpedido", "idcliente, data, horario, idinstituicao", vCliente & ", curdate(), '08:00', " & Insere("jalnenex.tbinstituicoes", "idinstituicao", "razaosocial", vInstituicao))
         ' O id do exame do pedido fica longe dos ids de pedido, como num banco em uso.
         Dim vPedidoExame As Integer = CInt(Valor("select greatest(ifnull(max(idpedidoexame), 0), ifnull((select max(idpedido) from jalnenex.tbpedidos), 0)) + 1000 from jalnenex.tbpedidosexames"))
         cDados.ExecutarComando("insert into jalnenex.tbpedidosexames (idpedidoexame, idpedido, idexame, idmaterial, datacoleta, horariocoleta) values (" & vPedidoExame & ", " & vPedido & ", " & vExame & ", " & vMaterial & ", curdate(), '07:30')")
@@ -202,6 +205,7 @@ Public Class ImpressaoFinanceiroEIntegracaoFalhasTests
         End Using
         Dim vProtocolo As Object = Valor("select idprotocolo from jalnenexmonitor.tbprotocolo where os = @os", New MySqlParameter("@os", CStr(vPedido)))
         Assert.NotNull(vProtocolo)
+        Assert.Equal(vInstituicaoMonitor, CInt(Valor("select idinstituicao from jalnenexmonitor.tbprotocolo where idprotocolo = @p", New MySqlParameter("@p", vProtocolo))))
         Assert.Equal("SEM CRESCIMENTO" & vSufixo, CStr(Valor("select parc24 from jalnenexmonitor.tbprotocoloexames where idprotocolo = @p", New MySqlParameter("@p", vProtocolo))))
         Assert.Equal(Date.Today, CDate(Valor("select dataenviointernet from jalnenex.tbpedidosexameslaudos where idpedidoexamelaudo = @id", New MySqlParameter("@id", vPel))))
     End Sub
