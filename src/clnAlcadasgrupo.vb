@@ -114,13 +114,13 @@ Public Class clnAlcadasgrupo
         Tipo = ValorAProcurar.GetType
         Dim pDados As clsDados
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbalcadasgrupo Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idgrupousuario = " & pIdgrupo & ""
+            sql = "Select * From jalnenex.tbalcadasgrupo Where " & Campo & "=" & "@valor and idgrupousuario = " & pIdgrupo & ""
         Else
             sql = "Select * From jalnenex.tbalcadasgrupo Where " & Campo & "=" & "" & ValorAProcurar & " and idgrupousuario = " & pIdgrupo & ""
         End If
         Dim RsAlcadasgrupo As DataSet
         pDados = New clsDados
-        RsAlcadasgrupo = pDados.RetornarDataSet(sql)
+        RsAlcadasgrupo = pDados.RetornarDataSet(sql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = RsAlcadasgrupo.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(RsAlcadasgrupo.Tables(0).Rows(0).Item("idalcadagrupo")) Then idalcadagrupo = RsAlcadasgrupo.Tables(0).Rows(0).Item("idalcadagrupo")

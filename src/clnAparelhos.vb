@@ -51,13 +51,13 @@ Public Class clnAparelhos
         Tipo = ValorAProcurar.GetType
         Dim pDados As clsDados
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbaparelhos Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            sql = "Select * From jalnenex.tbaparelhos Where " & Campo & "=@valor"
         Else
             sql = "Select * From jalnenex.tbaparelhos Where " & Campo & "=" & "" & ValorAProcurar & ""
         End If
         Dim RsAparelhos As DataSet
         pDados = New clsDados
-        RsAparelhos = pDados.RetornarDataSet(sql)
+        RsAparelhos = pDados.RetornarDataSet(sql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = RsAparelhos.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(RsAparelhos.Tables(0).Rows(0).Item("idaparelho")) Then idaparelho = RsAparelhos.Tables(0).Rows(0).Item("idaparelho")

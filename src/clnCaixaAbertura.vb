@@ -249,12 +249,12 @@ Public Class clnCaixaAbertura
 		Dim MeuTipo As Type 'comando de tipo
 		MeuTipo = ValorAProcurar.GetType()
 		If MeuTipo.ToString = "System.String" Or MeuTipo.ToString = "System.Char" Then
-			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "=@valor"
 		Else
 			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "=" & ValorAProcurar & ""
 		End If
 		Dim Dados As New clsDados
-		Dim Rst As DataSet = Dados.RetornarDataSet(strSQL)
+		Dim Rst As DataSet = Dados.RetornarDataSet(strSQL, New MySqlParameter("@valor", ValorAProcurar.ToString))
 		NumRegistros = Rst.Tables(0).Rows.Count
 		
 		If NumRegistros > 0 Then
@@ -290,13 +290,13 @@ Public Class clnCaixaAbertura
 		Dim MeuTipo As Type 'comando de tipo
 		MeuTipo = ValorAProcurar.GetType()
 		If MeuTipo.ToString = "System.String" Or MeuTipo.ToString = "System.Char" Then
-			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpostodecoleta = " & pIdpostodecoleta & ""
+			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "=@valor and idpostodecoleta = " & pIdpostodecoleta & ""
 		Else
 			strSQL = "Select * From jalnenex.tbcaixa Where " & Campo & "=" & ValorAProcurar & " and idpostodecoleta = " & pIdpostodecoleta & ""
 		End If
 		
 		Dim Dados As New clsDados
-		Dim Rst As DataSet = Dados.RetornarDataSet(strSQL)
+		Dim Rst As DataSet = Dados.RetornarDataSet(strSQL, New MySqlParameter("@valor", ValorAProcurar.ToString))
 		NumRegistros = Rst.Tables(0).Rows.Count
 		
 		If NumRegistros > 0 Then

@@ -449,12 +449,12 @@ Public Class clnCaixamovimento
         NomeTipo = clsTipo.ToString
 
         If NomeTipo = "System.String" Or NomeTipo = "System.Char" Then
-            Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "=@valor"
         Else
             Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        Dim Tabela As DataSet = db.RetornarDataSet(Sql)
+        Dim Tabela As DataSet = db.RetornarDataSet(Sql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = Tabela.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then
@@ -496,12 +496,12 @@ Public Class clnCaixamovimento
         NomeTipo = clsTipo.ToString
 
         If NomeTipo = "System.String" Or NomeTipo = "System.Char" Then
-            Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpostodecoleta = " & pIdpostodecoleta & ""
+            Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "=@valor and idpostodecoleta = " & pIdpostodecoleta & ""
         Else
             Sql = "Select * From jalnenex.tbcaixamovimento Where " & Campo & "=" & ValorAProcurar & " and idpostodecoleta = " & pIdpostodecoleta & ""
         End If
 
-        Dim Tabela As DataSet = db.RetornarDataSet(Sql)
+        Dim Tabela As DataSet = db.RetornarDataSet(Sql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = Tabela.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then

@@ -68,13 +68,13 @@ Public Class clnCbo
         Dim Sql As String
         tipo = ValorAProcurar.GetType()
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            Sql = "Select * From jalnenex.tbcbo Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            Sql = "Select * From jalnenex.tbcbo Where " & Campo & "=@valor"
         Else
             Sql = "Select * From jalnenex.tbcbo Where " & Campo & "=" & ValorAProcurar & ""
         End If
         Dim dsCbo As DataSet
         Dim c As New clsDados
-        dsCbo = c.RetornarDataSet(Sql)
+        dsCbo = c.RetornarDataSet(Sql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dsCbo.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If IsDBNull(dsCbo.Tables(0).Rows(0)("idcbo")) = False Then idcbo = dsCbo.Tables(0).Rows(0)("idcbo")

@@ -60,13 +60,13 @@ Public Class clnCboWeb
         Dim VSql As String
         Dim T As Type = ValorAProcurar.GetType
         If T.ToString() = "System.String" Or T.ToString() = "System.Char" Then
-            VSql = "Select * From " & Jalnenex.modJalnenex.vNomeEsquemaWeb & ".tbcbo Where " & Campo & "='" & Replace(ValorAProcurar.ToString, "'", "''") & "'"
+            VSql = "Select * From " & Jalnenex.modJalnenex.vNomeEsquemaWeb & ".tbcbo Where " & Campo & "=@valor"
         Else
             VSql = "Select * From " & Jalnenex.modJalnenex.vNomeEsquemaWeb & ".tbcbo Where " & Campo & "=" & ValorAProcurar & ""
         End If
         Dim Ds As DataSet
         Dim Dados As New clsDados
-        Ds = Dados.RetornarDataSet(VSql)
+        Ds = Dados.RetornarDataSet(VSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = Ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(Ds.Tables(0).Rows(0).Item("idcbo")) Then idcbo = Ds.Tables(0).Rows(0).Item("idcbo")

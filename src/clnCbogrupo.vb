@@ -49,13 +49,13 @@ Public Class clnCbogrupo
         Dim Sql As String
         tipo = ValorAProcurar.GetType()
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            Sql = "Select * From jalnenex.tbcbogrupo Where " & Campo & "='" & Replace(ValorAProcurar.ToString(), "'", "''") & "'"
+            Sql = "Select * From jalnenex.tbcbogrupo Where " & Campo & "=@valor"
         Else
             Sql = "Select * From jalnenex.tbcbogrupo Where " & Campo & "=" & ValorAProcurar & ""
         End If
         Dim dsCbogrupo As DataSet
         Dim c As New clsDados
-        dsCbogrupo = c.RetornarDataSet(Sql)
+        dsCbogrupo = c.RetornarDataSet(Sql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dsCbogrupo.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If IsDBNull(dsCbogrupo.Tables(0).Rows(0)("idcbogrupo")) = False Then idcbogrupo = dsCbogrupo.Tables(0).Rows(0)("idcbogrupo")

@@ -73,14 +73,14 @@ Public Class clnConselhos
 
         If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
             xSQL = "Select * From jalnenex.tbconselhos " & _
-            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            "Where " & Campo & "=@valor"
         Else
             xSQL = "Select * From jalnenex.tbconselhos " & _
             "Where " & Campo & "=" & ValorAProcurar & ""
         End If
         Dim Dt As DataSet
         Dim xcon As New clsDados
-        Dt = xcon.RetornarDataSet(xSQL)
+        Dt = xcon.RetornarDataSet(xSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         mNumRegistros = Dt.Tables(0).Rows.Count
         If mNumRegistros > 0 Then

@@ -106,7 +106,7 @@ Public Class clnConveioexamepreco
         param = ValorAProcurar.GetType
 
         If param.ToString = "System.String" Or param.ToString = "System.Char" Then
-            sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=@valor"
         Else
             sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -114,7 +114,7 @@ Public Class clnConveioexamepreco
         Dim dts As DataSet
         Dim objDados As New clsDados
 
-        dts = objDados.RetornarDataSet(sSQL)
+        dts = objDados.RetornarDataSet(sSQL, New MySqlParameter("@valor", ValorAProcurar.ToString))
 
         NumRegistros = dts.Tables(0).Rows.Count
 
@@ -155,7 +155,7 @@ Public Class clnConveioexamepreco
         param = ValorAProcurar.GetType
 
         If param.ToString = "System.String" Or param.ToString = "System.Char" Then
-            sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "' and IdExame = " & pIdExame & ""
+            sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=" & "@valor and IdExame = " & pIdExame & ""
         Else
             sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=" & ValorAProcurar & " and IdExame = " & pIdExame & ""
         End If
@@ -163,7 +163,7 @@ Public Class clnConveioexamepreco
         Dim dts As DataSet
         Dim objDados As New clsDados
 
-        dts = objDados.RetornarDataSet(sSQL)
+        dts = objDados.RetornarDataSet(sSQL, New MySqlParameter("@valor", ValorAProcurar.ToString))
 
         NumRegistros = dts.Tables(0).Rows.Count
 

@@ -449,14 +449,14 @@ Public Class clnConvenios
     Public Sub Buscar(ByVal Campo As String, ByVal ValorAProcurar As Object)
         Dim Cmd As String
         If ValorAProcurar.GetType.ToString = "System.String" Or ValorAProcurar.GetType.ToString = "System.Char" Then
-            Cmd = "Select * From jalnenex.tbconvenios Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            Cmd = "Select * From jalnenex.tbconvenios Where " & Campo & "=@valor"
         Else
             Cmd = "Select * From jalnenex.tbconvenios Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
         Dim Ds As DataSet
         Dim Dao As New clsDados
-        Ds = Dao.RetornarDataSet(Cmd)
+        Ds = Dao.RetornarDataSet(Cmd, New MySqlParameter("@valor", ValorAProcurar.ToString))
 
         NumRegistros = Ds.Tables(0).Rows.Count
 

@@ -125,14 +125,14 @@ Public Class clnEmpresasLM
         Dim Strsql As String
         Dim tipo As Type = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "=@valor"
         Else
             Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
         Dim MyDataSet As DataSet
         Dim obj As New clsDados
-        MyDataSet = obj.RetornarDataSet(Strsql)
+        MyDataSet = obj.RetornarDataSet(Strsql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = MyDataSet.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then
@@ -178,14 +178,14 @@ Public Class clnEmpresasLM
         Dim Strsql As String
         Dim tipo As Type = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idempresa = " & pIdPk & " "
+            Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "=@valor and idempresa = " & pIdPk & " "
         Else
             Strsql = "Select * From jalnenexmonitor.tbempresas Where " & Campo & "=" & ValorAProcurar & "  and idempresa = " & pIdPk & " "
         End If
 
         Dim MyDataSet As DataSet
         Dim obj As New clsDados
-        MyDataSet = obj.RetornarDataSet(Strsql)
+        MyDataSet = obj.RetornarDataSet(Strsql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = MyDataSet.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then

@@ -74,12 +74,12 @@ Public Class clnEspecie
 
 		Dim x As System.Type = ValorAProcurar.GetType
 		If x.ToString = "System.String" Or x.ToString = "System.Char" Then
-			strSQL = "Select * From jalnenex.tbespecie Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idespecie = " & pIdPk & " "
+			strSQL = "Select * From jalnenex.tbespecie Where " & Campo & "=@valor and idespecie = " & pIdPk & " "
 		Else
 			strSQL = "Select * From jalnenex.tbespecie Where " & Campo & "=" & ValorAProcurar & "  and idespecie = " & pIdPk & " "
 		End If
 
-			ds = Dados.RetornarDataSet(strSQL)
+			ds = Dados.RetornarDataSet(strSQL, New MySqlParameter("@valor", ValorAProcurar.ToString))
 
 			NumRegistros = ds.Tables(0).Rows.Count
 

@@ -69,12 +69,12 @@ Public Class clnEspecies
 
 		Dim x As System.Type = ValorAProcurar.GetType
 		If x.ToString = "System.String" Or x.ToString = "System.Char" Then
-			strSQL = "Select * From jalnenex.tbespecies Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+			strSQL = "Select * From jalnenex.tbespecies Where " & Campo & "=@valor"
 		Else
 			strSQL = "Select * From jalnenex.tbespecies Where " & Campo & "=" & ValorAProcurar & ""
 		End If
 
-		ds = Dados.RetornarDataSet(strSQL)
+		ds = Dados.RetornarDataSet(strSQL, New MySqlParameter("@valor", ValorAProcurar.ToString))
 
 		NumRegistros = ds.Tables(0).Rows.Count
 

@@ -105,12 +105,12 @@ Public Class clnEstatisticaexames
         Dim tipo As System.Type
         tipo = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "=@valor"
         Else
             strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
         Dim MyDados As New clsDados()
-        rs = MyDados.RetornarDataSet(strSql)
+        rs = MyDados.RetornarDataSet(strSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = rs.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(rs.Tables(0).Rows(0).Item("idestatisticaexame")) Then Me.idestatisticaexame = CType(rs.Tables(0).Rows(0).Item("idestatisticaexame"), Integer)
@@ -130,12 +130,12 @@ Public Class clnEstatisticaexames
         Dim tipo As System.Type
         tipo = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idestatisticaexame = " & pIdPk & " "
+            strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "=@valor and idestatisticaexame = " & pIdPk & " "
         Else
             strSql = "Select * From jalnenex.tbestatisticaexames Where " & Campo & "=" & ValorAProcurar & "  and idestatisticaexame = " & pIdPk & " "
         End If
         Dim MyDados As New clsDados()
-        rs = MyDados.RetornarDataSet(strSql)
+        rs = MyDados.RetornarDataSet(strSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = rs.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(rs.Tables(0).Rows(0).Item("idestatisticaexame")) Then Me.idestatisticaexame = CType(rs.Tables(0).Rows(0).Item("idestatisticaexame"), Integer)

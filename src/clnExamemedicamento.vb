@@ -62,7 +62,7 @@ Public Class clnExamemedicamento
         Dim TipoVar As System.Type = ValorAProcurar.GetType
         'Com aspas simples devido ao tipo de dado String e Char
         If TipoVar.ToString = "System.String" Or TipoVar.ToString = "System.Char" Then
-            StrSql = "Select * From jalnenex.tbexamemedicamento Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idexamelaudo = " & pidExameLaudo & ""
+            StrSql = "Select * From jalnenex.tbexamemedicamento Where " & Campo & "=@valor and idexamelaudo = " & pidExameLaudo & ""
         Else
             'Sem aspas simples pois é numérico
             StrSql = "Select * From jalnenex.tbexamemedicamento Where " & Campo & "=" & ValorAProcurar & " and idexamelaudo = " & pidExameLaudo & ""
@@ -71,7 +71,7 @@ Public Class clnExamemedicamento
         Dim ds As DataSet
 
         Dim bd As New clsDados()
-        ds = bd.RetornarDataSet(StrSql)
+        ds = bd.RetornarDataSet(StrSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
 
         NumRegistros = ds.Tables(0).Rows.Count

@@ -136,7 +136,7 @@ Public Class clnExameprecoWeb
         Dim Tipo As Type = ValorAProcurar.GetType()
 
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From " & vNomeEsquemaWeb & ".tbexamepreco" & " Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            Sql = "Select * From " & vNomeEsquemaWeb & ".tbexamepreco" & " Where " & Campo & "=@valor"
         Else
             Sql = "Select * From " & vNomeEsquemaWeb & ".tbexamepreco" & " Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -144,7 +144,7 @@ Public Class clnExameprecoWeb
         Dim Ds As DataSet
         Dim clDados As New clsDados
 
-        Ds = clDados.RetornarDataSet(Sql)
+        Ds = clDados.RetornarDataSet(Sql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = Ds.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then
@@ -181,7 +181,7 @@ Public Class clnExameprecoWeb
         Dim Tipo As Type = ValorAProcurar.GetType()
 
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From " & vNomeEsquemaWeb & ".tbexamepreco" & " Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idexame = " & pIdExame & ""
+            Sql = "Select * From " & vNomeEsquemaWeb & ".tbexamepreco" & " Where " & Campo & "=@valor and idexame = " & pIdExame & ""
         Else
             Sql = "Select * From " & vNomeEsquemaWeb & ".tbexamepreco" & " Where " & Campo & "=" & ValorAProcurar & " and idexame = " & pIdExame & ""
         End If
@@ -189,7 +189,7 @@ Public Class clnExameprecoWeb
         Dim Ds As DataSet
         Dim clDados As New clsDados
 
-        Ds = clDados.RetornarDataSet(Sql)
+        Ds = clDados.RetornarDataSet(Sql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = Ds.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then

@@ -474,8 +474,8 @@ Public Class clnExames
         Dim Tipo As System.Type = ValorAProcurar.GetType
 
         If (Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char") And Mid(Campo.ToUpper, 1, 2) <> "ID" Then
-            lstrSQL = "Select * From jalnenex.tbexames Where " & Campo & "='" & Replace(ValorAProcurar.ToString, "'", "''") & "'"
-            If Campo2 <> "" Then lstrSQL = lstrSQL & " and " & Campo2 & "='" & Replace(ValorAProcurar2, "'", "''") & "'"
+            lstrSQL = "Select * From jalnenex.tbexames Where " & Campo & "=@valor"
+            If Campo2 <> "" Then lstrSQL = lstrSQL & " and " & Campo2 & "=@valor2"
         Else
             lstrSQL = "Select * From jalnenex.tbexames Where " & Campo & "=" & ValorAProcurar & ""
             If Campo2 <> "" Then lstrSQL = lstrSQL & " and " & Campo2 & "=" & ValorAProcurar2 & ""
@@ -484,7 +484,7 @@ Public Class clnExames
             lstrSQL += " and vet <> 0 "
         End If
         Dim clsDados As New clsDados
-        DataSet = clsDados.RetornarDataSet(lstrSQL)
+        DataSet = clsDados.RetornarDataSet(lstrSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString), New MySql.Data.MySqlClient.MySqlParameter("@valor2", ValorAProcurar2 & ""))
         Me.NumRegistros = DataSet.Tables(0).Rows.Count
         If Me.NumRegistros > 0 Then
             If Not IsDBNull(DataSet.Tables(0).Rows(0).Item("idexame")) Then

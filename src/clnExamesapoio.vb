@@ -182,7 +182,7 @@ Public Class clnExamesapoio
         Dim local As System.Type = ValorAProcurar.GetType
         If local.ToString = "System.String" Or local.ToString = "System.Char" Then
             strSql = "Select * From jalnenex.tbexamesapoio " & _
-            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            "Where " & Campo & "=@valor"
         Else
             strSql = "Select * From jalnenex.tbexamesapoio " & _
             "Where " & Campo & "=" & ValorAProcurar & ""
@@ -190,7 +190,7 @@ Public Class clnExamesapoio
 
         Dim ds As DataSet
         Dim x As New clsDados
-        ds = x.RetornarDataSet(strSql)
+        ds = x.RetornarDataSet(strSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(ds.Tables(0).Rows(0)("idexamesapoio")) Then
@@ -253,7 +253,7 @@ Public Class clnExamesapoio
         Dim local As System.Type = ValorAProcurar.GetType
         If local.ToString = "System.String" Or local.ToString = "System.Char" Then
             strSql = "Select * From jalnenex.tbexamesapoio " & _
-            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idexamelaudo = " & pIdexamelaudo & " "
+            "Where " & Campo & "=@valor and idexamelaudo = " & pIdexamelaudo & " "
         Else
             strSql = "Select * From jalnenex.tbexamesapoio " & _
             "Where " & Campo & "=" & ValorAProcurar & "  and idexamelaudo = " & pIdexamelaudo & " "
@@ -261,7 +261,7 @@ Public Class clnExamesapoio
 
         Dim ds As DataSet
         Dim x As New clsDados
-        ds = x.RetornarDataSet(strSql)
+        ds = x.RetornarDataSet(strSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(ds.Tables(0).Rows(0)("idexamesapoio")) Then
@@ -324,7 +324,7 @@ Public Class clnExamesapoio
         Dim local As System.Type = ValorAProcurar.GetType
         If local.ToString = "System.String" Or local.ToString = "System.Char" Then
             strSql = "Select * From jalnenex.tbexamesapoio " & _
-            "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idlaboratorioapoio = " & pIdlaboratorioapoio & " "
+            "Where " & Campo & "=@valor and idlaboratorioapoio = " & pIdlaboratorioapoio & " "
         Else
             strSql = "Select * From jalnenex.tbexamesapoio " & _
             "Where " & Campo & "=" & ValorAProcurar & "  and idlaboratorioapoio = " & pIdlaboratorioapoio & " "
@@ -332,7 +332,7 @@ Public Class clnExamesapoio
 
         Dim ds As DataSet
         Dim x As New clsDados
-        ds = x.RetornarDataSet(strSql)
+        ds = x.RetornarDataSet(strSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(ds.Tables(0).Rows(0)("idexamesapoio")) Then

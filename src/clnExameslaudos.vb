@@ -31,13 +31,13 @@ Public Class clnExameslaudos
         Dim tipo As Type
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tbexameslaudos Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            xSql = "Select * From jalnenex.tbexameslaudos Where " + Campo + "=@valor"
         Else
             xSql = "Select * From jalnenex.tbexameslaudos Where " + Campo + "=" & ValorAProcurar & ""
         End If
 
         Dim SQL As New clsDados
-        xDataSet = SQL.RetornarDataSet(xSql)
+        xDataSet = SQL.RetornarDataSet(xSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = xDataSet.Tables(0).Rows.Count
         'preenche as caracteristicas
         If NumRegistros > 0 Then

@@ -188,13 +188,13 @@ Public Class clnExameslaudosWeb
         TipodoValor = ValorAProcurar.GetType()
 
         If TipodoValor.ToString = "System.String" Or TipodoValor.ToString = "System.Char" Then
-            cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where " & Campo & "='" & Replace(ValorAProcurar.ToString, "'", "''") & "'"
+            cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where " & Campo & "=@valor"
         Else
             cmd = "Select * From " & vNomeEsquemaWeb & ".tbexameslaudos Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
         Dim clsBD As New clsDados
-        rs = clsBD.RetornarDataSet(cmd)
+        rs = clsBD.RetornarDataSet(cmd, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         NumRegistros = rs.Tables(0).Rows.Count
 

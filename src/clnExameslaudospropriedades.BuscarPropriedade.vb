@@ -9,11 +9,11 @@ Partial Public Class clnExameslaudospropriedades
         ' the SQL text. Text that is not an integer throws before any query runs. Single quotes in
         ' the name are doubled so the name stays one string literal, and a Nothing name becomes an
         ' empty string.
-        selecao = "Select * From jalnenex.tbexameslaudospropriedades where idexamelaudo = " & NumeroInteiroSql(pIdexamelaudo) & " and descricao = '" & Replace(CStr(nomePropriedade & ""), "'", "''") & "'"
+        selecao = "Select * From jalnenex.tbexameslaudospropriedades where idexamelaudo = " & NumeroInteiroSql(pIdexamelaudo) & " and descricao = @valor"
         Dim rsDiversos As DataSet
         Dim dados As New clsDados
 
-        rsDiversos = dados.RetornarDataSet(selecao)
+        rsDiversos = dados.RetornarDataSet(selecao, New MySql.Data.MySqlClient.MySqlParameter("@valor", nomePropriedade & ""))
 
         ' NumRegistros counts every matching row, but only the first row is read. The query has no
         ' ORDER BY, so if names repeat within a report, which duplicate is loaded is not fixed.
@@ -203,11 +203,11 @@ Partial Public Class clnExameslaudospropriedades
         Dim selecao As String
         ' The Integer id is turned into text directly. Integer text has no group separators, so
         ' the literal stays a plain number.
-        selecao = "Select * From jalnenex.tbexameslaudospropriedades Where idexamelaudo = " & pIdexamelaudo & " and descricao ='" & Replace(CStr(pDescricao & ""), "'", "''") & "';"
+        selecao = "Select * From jalnenex.tbexameslaudospropriedades Where idexamelaudo = " & pIdexamelaudo & " and descricao =@valor;"
         Dim rsDiversos As DataSet
         Dim dados As New clsDados
 
-        rsDiversos = dados.RetornarDataSet(selecao)
+        rsDiversos = dados.RetornarDataSet(selecao, New MySql.Data.MySqlClient.MySqlParameter("@valor", pDescricao & ""))
 
         Me.NumRegistros = rsDiversos.Tables(0).Rows.Count
         If Me.NumRegistros > 0 Then
@@ -226,11 +226,11 @@ Partial Public Class clnExameslaudospropriedades
         Dim selecao As String
         ' pTipoDado must be integer text, because NumeroInteiroSql throws on anything else,
         ' including an empty string.
-        selecao = "Select idexamelaudopropriedade From jalnenex.tbexameslaudospropriedades Where idexamelaudo = " & pIdexamelaudo & " and descricao ='" & Replace(CStr(pDescricao & ""), "'", "''") & "' and tipo = " & NumeroInteiroSql(pTipoDado) & ";"
+        selecao = "Select idexamelaudopropriedade From jalnenex.tbexameslaudospropriedades Where idexamelaudo = " & pIdexamelaudo & " and descricao =@valor and tipo = " & NumeroInteiroSql(pTipoDado) & ";"
         Dim rsDiversos As DataSet
         Dim dados As New clsDados
 
-        rsDiversos = dados.RetornarDataSet(selecao)
+        rsDiversos = dados.RetornarDataSet(selecao, New MySql.Data.MySqlClient.MySqlParameter("@valor", pDescricao & ""))
 
         Me.NumRegistros = rsDiversos.Tables(0).Rows.Count
         If Me.NumRegistros > 0 Then
@@ -248,11 +248,11 @@ Partial Public Class clnExameslaudospropriedades
         Dim selecao As String
         ' LIKE '%name%' is a substring match, so a name "Hb" also matches a formula that mentions
         ' only "HbA1c". Only the first match's id and name are loaded.
-        selecao = "Select idexamelaudopropriedade, descricao From jalnenex.tbexameslaudospropriedades Where idexamelaudo = " & pIdexamelaudo & " and formula like '%" & Replace(CStr(pDescricao & ""), "'", "''") & "%';"
+        selecao = "Select idexamelaudopropriedade, descricao From jalnenex.tbexameslaudospropriedades Where idexamelaudo = " & pIdexamelaudo & " and formula like @valor;"
         Dim rsDiversos As DataSet
         Dim dados As New clsDados
 
-        rsDiversos = dados.RetornarDataSet(selecao)
+        rsDiversos = dados.RetornarDataSet(selecao, New MySql.Data.MySqlClient.MySqlParameter("@valor", "%" & pDescricao & "%"))
 
         Me.NumRegistros = rsDiversos.Tables(0).Rows.Count
         If Me.NumRegistros > 0 Then

@@ -91,14 +91,14 @@ Public Class clnGrupoexamesexames
 
         XTipo = ValorAProcurar.GetType()
         If XTipo.ToString = "System.String" Or XTipo.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tbgrupoexamesexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idgrupoexameexame = " & pIdPk & " "
+            xSql = "Select * From jalnenex.tbgrupoexamesexames Where " & Campo & "=@valor and idgrupoexameexame = " & pIdPk & " "
         Else
             xSql = "Select * From jalnenex.tbgrupoexamesexames Where " & Campo & "=" & ValorAProcurar & "  and idgrupoexameexame = " & pIdPk & " "
         End If
 
         Dim oDs As DataSet
         Dim cDados As New clsDados
-        oDs = cDados.RetornarDataSet(xSql)
+        oDs = cDados.RetornarDataSet(xSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         NumRegistros = oDs.Tables(0).Rows.Count
 

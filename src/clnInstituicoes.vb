@@ -288,7 +288,7 @@ Public Class clnInstituicoes
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
             mSql = "Select tbinstituicoes.*, tbmunicipio.descricao as municipio  " &
                 "From tbinstituicoes left join tbmunicipio on tbmunicipio.codmunibge = tbinstituicoes.codmunibge " &
-                "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+                "Where " & Campo & "=@valor"
         Else
             mSql = "Select tbinstituicoes.*, tbmunicipio.descricao as municipio " &
                 "From tbinstituicoes " &
@@ -297,7 +297,7 @@ Public Class clnInstituicoes
         End If
 
         moDados = New clsDados
-        mDs = moDados.RetornarDataSet(mSql)
+        mDs = moDados.RetornarDataSet(mSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         NumRegistros = mDs.Tables(0).Rows.Count
         endereco = ""

@@ -108,13 +108,13 @@ Public Class clnLaboratoriosapoio
         Dim ssql As String
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "=@valor"
         Else
             ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "=" & ValorAProcurar & ""
         End If
         Dim ds As DataSet
         Dim objDados As New clsDados
-        ds = objDados.RetornarDataSet(ssql)
+        ds = objDados.RetornarDataSet(ssql, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(ds.Tables(0).Rows(0)("idlaboratorioapoio")) Then idlaboratorioapoio = ds.Tables(0).Rows(0)("idlaboratorioapoio")
@@ -132,13 +132,13 @@ Public Class clnLaboratoriosapoio
         Dim ssql As String
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idlaboratorioapoio = " & pIdPk & " "
+            ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "=@valor and idlaboratorioapoio = " & pIdPk & " "
         Else
             ssql = "Select * From jalnenex.tblaboratoriosapoio Where " & Campo & "=" & ValorAProcurar & "  and idlaboratorioapoio = " & pIdPk & " "
         End If
         Dim ds As DataSet
         Dim objDados As New clsDados
-        ds = objDados.RetornarDataSet(ssql)
+        ds = objDados.RetornarDataSet(ssql, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(ds.Tables(0).Rows(0)("idlaboratorioapoio")) Then idlaboratorioapoio = ds.Tables(0).Rows(0)("idlaboratorioapoio")

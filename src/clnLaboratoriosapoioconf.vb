@@ -68,13 +68,13 @@ Public Class clnLaboratoriosapoioconf
         Dim ssql As String
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            ssql = "Select * From jalnenex.tblaboratoriosapoioconf Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            ssql = "Select * From jalnenex.tblaboratoriosapoioconf Where " & Campo & "=@valor"
         Else
             ssql = "Select * From jalnenex.tblaboratoriosapoioconf Where " & Campo & "=" & ValorAProcurar & ""
         End If
         Dim ds As DataSet
         Dim objDados As New clsDados
-        ds = objDados.RetornarDataSet(ssql)
+        ds = objDados.RetornarDataSet(ssql, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(ds.Tables(0).Rows(0)("idlaboratorioapoioconf")) Then idlaboratorioapoioconf = ds.Tables(0).Rows(0)("idlaboratorioapoioconf")
@@ -88,13 +88,13 @@ Public Class clnLaboratoriosapoioconf
         Dim ssql As String
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            ssql = "Select * From jalnenex.tblaboratoriosapoioconf Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idlaboratorioapoio = " & pIdPk & " "
+            ssql = "Select * From jalnenex.tblaboratoriosapoioconf Where " & Campo & "=@valor and idlaboratorioapoio = " & pIdPk & " "
         Else
             ssql = "Select * From jalnenex.tblaboratoriosapoioconf Where " & Campo & "=" & ValorAProcurar & "  and idlaboratorioapoio = " & pIdPk & " "
         End If
         Dim ds As DataSet
         Dim objDados As New clsDados
-        ds = objDados.RetornarDataSet(ssql)
+        ds = objDados.RetornarDataSet(ssql, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(ds.Tables(0).Rows(0)("idlaboratorioapoioconf")) Then idlaboratorioapoioconf = ds.Tables(0).Rows(0)("idlaboratorioapoioconf")

@@ -180,7 +180,7 @@ Public Class clnLog
 
         Dim tipo As Type = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            sqt = "Select * From jalnenex.tblog Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            sqt = "Select * From jalnenex.tblog Where " & Campo & "=@valor"
 
         Else
             sqt = "Select * From jalnenex.tblog Where " & Campo & "=" & ValorAProcurar & ""
@@ -189,7 +189,7 @@ Public Class clnLog
 
 
         Dim objDados As New clsDados
-        dr = objDados.RetornarDataSet(sqt)
+        dr = objDados.RetornarDataSet(sqt, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dr.Tables(0).Rows.Count
         If (NumRegistros > 0) Then
             If Not IsDBNull(dr.Tables(0).Rows(0)("idlog")) Then idlog = CInt(dr.Tables(0).Rows(0)("idlog"))
@@ -215,7 +215,7 @@ Public Class clnLog
 
         Dim tipo As Type = ValorAProcurar.GetType()
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            sqt = "Select * From jalnenex.tblog Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' limit 1"
+            sqt = "Select * From jalnenex.tblog Where " & Campo & "=@valor limit 1"
 
         Else
             sqt = "Select * From jalnenex.tblog Where " & Campo & "=" & ValorAProcurar & " limit 1"
@@ -224,7 +224,7 @@ Public Class clnLog
 
 
         Dim objDados As New clsDados
-        dr = objDados.RetornarDataSet(sqt)
+        dr = objDados.RetornarDataSet(sqt, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dr.Tables(0).Rows.Count
         If (NumRegistros > 0) Then
             If Not IsDBNull(dr.Tables(0).Rows(0)("idlog")) Then idlog = CInt(dr.Tables(0).Rows(0)("idlog"))
@@ -258,14 +258,14 @@ Public Class clnLog
                       "case when acao=1 then 'Acessou a Tela' when acao = 2 then 'Incluiu Registro' when acao = 3 then 'Alterou Registro' " &
                       "when acao = 4 then 'Excluiu registro' when acao = 5 then 'Imprimiu' when acao = 6 then 'Outro' when acao = 9 then 'Erro interno do sistema' else '' end as acao, " &
                       "estacao, idusuario, descoutraacao From jalnenex.tblog " &
-                      "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' " & pCondicao & " " &
+                      "Where " & Campo & "=@valor " & pCondicao & " " &
                       "order by idlog desc limit " & pLimite & ""
             Else
                 sqt = "Select idlog, nomeform as formulario, idregistro as codigo, usuario, data, horario, " &
                      "case when acao=1 then 'Acessou a Tela' when acao = 2 then 'Incluiu Registro' when acao = 3 then 'Alterou Registro' " &
                      "when acao = 4 then 'Excluiu registro' when acao = 5 then 'Imprimiu' when acao = 6 then 'Outro' when acao = 9 then 'Erro interno do sistema' else '' end as acao, " &
                      "estacao, idusuario, descoutraacao From jalnenex.tblog " &
-                     "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' " &
+                     "Where " & Campo & "=@valor " &
                      "order by idlog desc limit " & pLimite & ""
             End If
 
@@ -290,7 +290,7 @@ Public Class clnLog
         End If
 
         Dim objDados As New clsDados
-        dr = objDados.RetornarDataSet(sqt)
+        dr = objDados.RetornarDataSet(sqt, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dr.Tables(0).Rows.Count
         Return dr
     End Function

@@ -105,13 +105,13 @@ Public Class clnLogregistro
 
         'verifica se precisa de aspas
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            sSQl = "Select * From jalnenex.tblogregistro Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            sSQl = "Select * From jalnenex.tblogregistro Where " & Campo & "=@valor"
         Else
             sSQl = "Select * From jalnenex.tblogregistro Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
         'carrega os dados
-        ds = objDados.RetornarDataSet(sSQl)
+        ds = objDados.RetornarDataSet(sSQl, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         'se existirem linhas
         NumRegistros = ds.Tables(0).Rows.Count

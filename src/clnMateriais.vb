@@ -125,13 +125,13 @@ Public Class clnMateriais
 
         'verifica se precisa de aspas
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            sSQl = "Select * From tbmateriais Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            sSQl = "Select * From tbmateriais Where " & Campo & "=@valor"
         Else
             sSQl = "Select * From tbmateriais Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
         'carrega os dados
-        ds = objDados.RetornarDataSet(sSQl)
+        ds = objDados.RetornarDataSet(sSQl, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         'se existirem linhas
         NumRegistros = ds.Tables(0).Rows.Count
@@ -175,13 +175,13 @@ Public Class clnMateriais
 
         'verifica se precisa de aspas
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            sSQl = "Select * From tbmateriais Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idmaterial = " & pIdPk & " "
+            sSQl = "Select * From tbmateriais Where " & Campo & "=@valor and idmaterial = " & pIdPk & " "
         Else
             sSQl = "Select * From tbmateriais Where " & Campo & "=" & ValorAProcurar & "  and idmaterial = " & pIdPk & " "
         End If
 
         'carrega os dados
-        ds = objDados.RetornarDataSet(sSQl)
+        ds = objDados.RetornarDataSet(sSQl, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         'se existirem linhas
         NumRegistros = ds.Tables(0).Rows.Count

@@ -76,14 +76,14 @@ Public Class clnMetodologias
         Dim Ds As DataSet
         '
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Comando = "Select * From jalnenex.tbmetodologias Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            Comando = "Select * From jalnenex.tbmetodologias Where " & Campo & "=@valor"
         Else
             Comando = "Select * From jalnenex.tbmetodologias Where " & Campo & "=" & ValorAProcurar & ""
         End If
         '
         '
         Dim UsaDados As New clsDados
-        Ds = UsaDados.RetornarDataSet(Comando)
+        Ds = UsaDados.RetornarDataSet(Comando, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         '
         NumRegistros = Ds.Tables(0).Rows.Count
         '

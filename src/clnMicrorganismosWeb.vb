@@ -70,7 +70,7 @@ Public Class clnMicrorganismosWeb
         Dim vTipo As System.Type
         vTipo = ValorAProcurar.GetType
         If vTipo.ToString = "System.String" Or vTipo.ToString = "System.Char" Then
-            vSQL = "Select * From jalnenexmonitor.tbmicrorganismos Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            vSQL = "Select * From jalnenexmonitor.tbmicrorganismos Where " + Campo + "=@valor"
         Else
             vSQL = "Select * From jalnenexmonitor.tbmicrorganismos Where " + Campo + "=" & ValorAProcurar & ""
         End If
@@ -78,7 +78,7 @@ Public Class clnMicrorganismosWeb
         Dim data As clsDados
         Dim dt As DataSet
         data = New clsDados
-        dt = data.RetornarDataSet(vSQL)
+        dt = data.RetornarDataSet(vSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dt.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(dt.Tables(0).Rows(0).Item("idmicrorganismo")) Then
@@ -104,7 +104,7 @@ Public Class clnMicrorganismosWeb
         Dim vTipo As System.Type
         vTipo = ValorAProcurar.GetType
         If vTipo.ToString = "System.String" Or vTipo.ToString = "System.Char" Then
-            vSQL = "Select * From jalnenexmonitor.tbmicrorganismos Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idmicrorganismo = " & pIdPk & " "
+            vSQL = "Select * From jalnenexmonitor.tbmicrorganismos Where " + Campo + "=@valor and idmicrorganismo = " & pIdPk & " "
         Else
             vSQL = "Select * From jalnenexmonitor.tbmicrorganismos Where " + Campo + "=" & ValorAProcurar & "  and idmicrorganismo = " & pIdPk & " "
         End If
@@ -112,7 +112,7 @@ Public Class clnMicrorganismosWeb
         Dim data As clsDados
         Dim dt As DataSet
         data = New clsDados
-        dt = data.RetornarDataSet(vSQL)
+        dt = data.RetornarDataSet(vSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dt.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(dt.Tables(0).Rows(0).Item("idmicrorganismo")) Then

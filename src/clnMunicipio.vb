@@ -87,9 +87,9 @@ Public Class clnMunicipio
         End If
         Dim sSQL As String
         Dim dsRetorno As DataSet
-        sSQL = "select * from jalnenex.tbmunicipio where " & pcampo & "='" & Replace(pvalor, "'", "''") & "' AND siglauf = '" & psiglauf & "'"
+        sSQL = "select * from jalnenex.tbmunicipio where " & pcampo & "=@valor AND siglauf = @uf"
         Dim voClassesDados As New clsDados
-        dsRetorno = voClassesDados.RetornarDataSet(sSQL)
+        dsRetorno = voClassesDados.RetornarDataSet(sSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", pvalor), New MySql.Data.MySqlClient.MySqlParameter("@uf", psiglauf))
         NumRegistros = dsRetorno.Tables(0).Rows.Count
         If dsRetorno.Tables(0).Rows.Count > 0 Then
             idmunicipio = dsRetorno.Tables(0).Rows(0).Item(0)
@@ -117,13 +117,13 @@ Public Class clnMunicipio
         End If
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
             xSQL = "Select * From jalnenex.tbmunicipio " & _
-                    "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and coduf = '" & pCodUf & "'"
+                    "Where " & Campo & "=@valor and coduf = '" & pCodUf & "'"
         Else
             xSQL = "Select * From jalnenex.tbmunicipio " & _
                     "Where " & Campo & "=" & ValorAProcurar & " and coduf = '" & pCodUf & "'"
         End If
 
-        ds = voClassesDados.RetornarDataSet(xSQL)
+        ds = voClassesDados.RetornarDataSet(xSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then
@@ -155,13 +155,13 @@ Public Class clnMunicipio
         t = ValorAProcurar.GetType
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
             xSQL = "Select * From jalnenex.tbmunicipio " & _
-                    "Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+                    "Where " & Campo & "=@valor"
         Else
             xSQL = "Select * From jalnenex.tbmunicipio " & _
                     "Where " & Campo & "=" & ValorAProcurar & ""
         End If
         Dim voClassesDados As New clsDados
-        ds = voClassesDados.RetornarDataSet(xSQL)
+        ds = voClassesDados.RetornarDataSet(xSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then

@@ -83,11 +83,11 @@ Public Class clnMunicipioWeb
 
         Dim vSQL As String
 
-        vSQL = "select * from " & vNomeEsquemaWeb & ".tbmunicipio where " & pcampo & "='" & Replace(pvalor, "'", "''") & "' AND siglauf = '" & psiglauf & "'"
+        vSQL = "select * from " & vNomeEsquemaWeb & ".tbmunicipio where " & pcampo & "=@valor AND siglauf = @uf"
         Dim data As clsDados
         Dim dt As DataSet
         data = New clsDados
-        dt = data.RetornarDataSet(vSQL)
+        dt = data.RetornarDataSet(vSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", pvalor), New MySql.Data.MySqlClient.MySqlParameter("@uf", psiglauf))
         NumRegistros = dt.Tables(0).Rows.Count
         If dt.Tables(0).Rows.Count > 0 Then
             Me.codmunibge = dt.Tables(0).Rows(0).Item(0)
@@ -117,11 +117,11 @@ Public Class clnMunicipioWeb
         End If
 
         If vTipo.ToString = "System.String" Or vTipo.ToString = "System.Char" Then
-            vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and coduf = '" & pCodUf & "'"
+            vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "=@valor and coduf = '" & pCodUf & "'"
         Else
             vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "=" & ValorAProcurar & " and coduf = '" & pCodUf & "'"
         End If
-        dt = data.RetornarDataSet(vSQL)
+        dt = data.RetornarDataSet(vSQL, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dt.Tables(0).Rows.Count
         If NumRegistros > 0 Then
 
@@ -147,7 +147,7 @@ Public Class clnMunicipioWeb
         Dim vTipo As System.Type
         vTipo = ValorAProcurar.GetType
         If vTipo.ToString = "System.String" Or vTipo.ToString = "System.Char" Then
-            vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "=@valor"
         Else
             vSQL = "Select * From " & vNomeEsquemaWeb & ".tbmunicipio Where " + Campo + "=" & ValorAProcurar & ""
         End If
@@ -155,7 +155,7 @@ Public Class clnMunicipioWeb
         Dim data As clsDados
         Dim dt As DataSet
         data = New clsDados
-        dt = data.RetornarDataSet(vSQL)
+        dt = data.RetornarDataSet(vSQL, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dt.Tables(0).Rows.Count
         If NumRegistros > 0 Then
 

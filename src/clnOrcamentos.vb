@@ -179,13 +179,13 @@ Public Class clnOrcamentos
         Dim varSql As String
         Dim CodigoTipo As Type = ValorAProcurar.GetType()
         If CodigoTipo.ToString = "System.String" Or CodigoTipo.ToString = "System.Char" Then
-            varSql = ("Select * From jalnenex.tborcamentos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'")
+            varSql = ("Select * From jalnenex.tborcamentos Where " & Campo & "=@valor")
         Else
             varSql = ("Select * From jalnenex.tborcamentos Where " & Campo & "=" & ValorAProcurar & "")
         End If
         Dim varDs As DataSet
         With New clsDados
-            varDs = .RetornarDataSet(varSql)
+            varDs = .RetornarDataSet(varSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         End With
         NumRegistros = varDs.Tables(0).Rows.Count
         If NumRegistros > 0 Then
@@ -250,13 +250,13 @@ Public Class clnOrcamentos
         Dim varSql As String
         Dim CodigoTipo As Type = ValorAProcurar.GetType()
         If CodigoTipo.ToString = "System.String" Or CodigoTipo.ToString = "System.Char" Then
-            varSql = ("Select * From jalnenex.tborcamentos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idorcamento = " & pIdPk & " ")
+            varSql = ("Select * From jalnenex.tborcamentos Where " & Campo & "=@valor and idorcamento = " & pIdPk & " ")
         Else
             varSql = ("Select * From jalnenex.tborcamentos Where " & Campo & "=" & ValorAProcurar & "  and idorcamento = " & pIdPk & " ")
         End If
         Dim varDs As DataSet
         With New clsDados
-            varDs = .RetornarDataSet(varSql)
+            varDs = .RetornarDataSet(varSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         End With
         NumRegistros = varDs.Tables(0).Rows.Count
         If NumRegistros > 0 Then

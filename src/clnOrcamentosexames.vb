@@ -371,12 +371,12 @@ Public Class clnOrcamentosexames
 
         xType = ValorAProcurar.GetType()
         If xType.ToString = "System.String" Or xType.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tborcamentosexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            xSql = "Select * From jalnenex.tborcamentosexames Where " & Campo & "=@valor"
         Else
             xSql = "Select * From jalnenex.tborcamentosexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
-        xDs = xDados.RetornarDataSet(xSql)
+        xDs = xDados.RetornarDataSet(xSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = xDs.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(xDs.Tables(0).Rows(0)("idorcamentoexame")) Then idorcamentoexame = xDs.Tables(0).Rows(0)("idorcamentoexame")
@@ -433,12 +433,12 @@ Public Class clnOrcamentosexames
 
         xType = ValorAProcurar.GetType()
         If xType.ToString = "System.String" Or xType.ToString = "System.Char" Then
-            xSql = "Select * From jalnenex.tborcamentosexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idorcamentoexame = " & pIdPk & " "
+            xSql = "Select * From jalnenex.tborcamentosexames Where " & Campo & "=@valor and idorcamentoexame = " & pIdPk & " "
         Else
             xSql = "Select * From jalnenex.tborcamentosexames Where " & Campo & "=" & ValorAProcurar & "  and idorcamentoexame = " & pIdPk & " "
         End If
 
-        xDs = xDados.RetornarDataSet(xSql)
+        xDs = xDados.RetornarDataSet(xSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = xDs.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(xDs.Tables(0).Rows(0)("idorcamentoexame")) Then idorcamentoexame = xDs.Tables(0).Rows(0)("idorcamentoexame")

@@ -52,14 +52,14 @@ Public Class clnPedidoexameslaudosass
         Dim Tipo As Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
             'Tipo Char, String
-            vsql = "Select * From jalnenex.tbpedidoexameslaudosass Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            vsql = "Select * From jalnenex.tbpedidoexameslaudosass Where " + Campo + "=@valor"
         Else
             'Tipo Integer, Double, Decimal
             vsql = "Select * From jalnenex.tbpedidoexameslaudosass Where " + Campo + "=" & ValorAProcurar & ""
         End If
         Dim dts As DataSet
         Dim cd As New clsDados
-        dts = cd.RetornarDataSet(vsql)
+        dts = cd.RetornarDataSet(vsql, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dts.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(dts.Tables(0).Rows(0).Item("idpedidosexameslaudosass")) Then

@@ -504,13 +504,13 @@ Partial Public Class clnPedidos
 
         Dim VarType As Type = ValorAProcurar.GetType
         If VarType.ToString = "System.String" Or VarType.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbpedidos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            sql = "Select * From jalnenex.tbpedidos Where " & Campo & "=@valor"
         Else
             sql = "Select * From jalnenex.tbpedidos Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
 
-        Dados = d.RetornarDataSet(sql)
+        Dados = d.RetornarDataSet(sql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         Me.NumRegistros = Dados.Tables(0).Rows.Count
 

@@ -414,7 +414,7 @@ Public Class clnPedidosWeb
         Dim tipo As Type = ValorAProcurar.GetType()
 
         If tipo.ToString() = "System.String" Or tipo.ToString() = "System.Char" Then
-            SQL = "Select * From " & vNomeEsquemaWeb & ".tbpedidos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            SQL = "Select * From " & vNomeEsquemaWeb & ".tbpedidos Where " & Campo & "=@valor"
         Else
             SQL = "Select * From " & vNomeEsquemaWeb & ".tbpedidos Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -422,7 +422,7 @@ Public Class clnPedidosWeb
 
         Dim ds As DataSet
         Dim clsD As New clsDados
-        ds = clsD.RetornarDataSet(SQL)
+        ds = clsD.RetornarDataSet(SQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If IsDBNull(ds.Tables(0).Rows(0).Item("idpedido")) = False Then idpedido = ds.Tables(0).Rows(0).Item("idpedido")

@@ -252,12 +252,12 @@ Public Class clnPedidosexames
 
         tipo = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            vStringSql = "Select * From jalnenex.tbpedidosexames Where " & Campo & "=" & "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            vStringSql = "Select * From jalnenex.tbpedidosexames Where " & Campo & "=@valor"
         Else
             vStringSql = "Select * From jalnenex.tbpedidosexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
         Dim c As New clsDados
-        dadosLidos = c.RetornarDataSet(vStringSql)
+        dadosLidos = c.RetornarDataSet(vStringSql, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dadosLidos.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then

@@ -236,13 +236,13 @@ Public Class clnPedidosexamesWev
         'Detecta o tipo do parametro
         Dim Tipo As Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Sql = "Select * From " & vNomeEsquemaWeb & ".tbpedidosexames Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            Sql = "Select * From " & vNomeEsquemaWeb & ".tbpedidosexames Where " & Campo & "=@valor"
         Else
             Sql = "Select * From " & vNomeEsquemaWeb & ".tbpedidosexames Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
         Dim xDados As New clsDados
-        dsRetorno = xDados.RetornarDataSet(Sql)
+        dsRetorno = xDados.RetornarDataSet(Sql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dsRetorno.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then

@@ -357,7 +357,7 @@ Public Class clnPedidosexameslaudos
         Dim meuTipo As Type = ValorAProcurar.GetType()
         ' monta a string de busca
         If meuTipo.ToString = "System.String" Or meuTipo.ToString = "System.Char" Then
-            strSQL = "Select * From tbpedidosexameslaudos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "';"
+            strSQL = "Select * From tbpedidosexameslaudos Where " & Campo & "=@valor;"
         Else
             strSQL = "Select * From tbpedidosexameslaudos Where " & Campo & "=" & ValorAProcurar & ";"
         End If
@@ -365,7 +365,7 @@ Public Class clnPedidosexameslaudos
         ' passa o objeto de conexo e a string de busca para que
         ' o mtodo retornardataset da classe clsdados monte a
         ' lista de registros
-        dsDataSet = objDados.RetornarDataSet(strSQL)
+        dsDataSet = objDados.RetornarDataSet(strSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = dsDataSet.Tables(0).Rows.Count
         ' copia as informaes do dataset para as propriedades da classe
         If NumRegistros > 0 Then
@@ -413,11 +413,11 @@ Public Class clnPedidosexameslaudos
         Dim meuTipo As Type = ValorAProcurar.GetType()
         ' monta a string de busca
         If meuTipo.ToString = "System.String" Or meuTipo.ToString = "System.Char" Then
-            ValorAProcurar = "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            ValorAProcurar = "'" & EscapaTextoSQL(CStr(ValorAProcurar)) & "'"
         End If
         meuTipo = ValorAProcurar2.GetType()
         If meuTipo.ToString = "System.String" Or meuTipo.ToString = "System.Char" Then
-            ValorAProcurar2 = "'" & Replace(CStr(ValorAProcurar2), "'", "''") & "'"
+            ValorAProcurar2 = "'" & EscapaTextoSQL(CStr(ValorAProcurar2)) & "'"
         End If
         strSQL = "Select * From tbpedidosexameslaudos Where " & Campo & "=" & ValorAProcurar & " and " & Campo2 & "=" & ValorAProcurar2 & ""
         Dim objDados As New clsDados

@@ -274,14 +274,14 @@ Public Class clnPedidosexameslaudosWeb
         Dim strSelect As String
         Dim Tipo As System.Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            strSelect = "Select * From " + vNomeEsquemaWeb + ".tbpedidosexameslaudos Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            strSelect = "Select * From " + vNomeEsquemaWeb + ".tbpedidosexameslaudos Where " + Campo + "=@valor"
         Else
             strSelect = "Select * From " + vNomeEsquemaWeb + ".tbpedidosexameslaudos Where " + Campo + "=" & ValorAProcurar & ""
         End If
 
         Dim objDados As New clsDados
 
-        DsConsulta = objDados.RetornarDataSet(strSelect)
+        DsConsulta = objDados.RetornarDataSet(strSelect, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = DsConsulta.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then
@@ -377,12 +377,12 @@ Public Class clnPedidosexameslaudosWeb
 
         Dim Tipo As System.Type = ValorAProcurar.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            ValorAProcurar = "'" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            ValorAProcurar = "'" & EscapaTextoSQL(CStr(ValorAProcurar)) & "'"
         End If
 
         Tipo = ValorAProcurar2.GetType
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            ValorAProcurar2 = "'" & Replace(CStr(ValorAProcurar2), "'", "''") & "'"
+            ValorAProcurar2 = "'" & EscapaTextoSQL(CStr(ValorAProcurar2)) & "'"
         End If
 
         strSelect = "Select * From " + vNomeEsquemaWeb + ".tbpedidosexameslaudos " & _

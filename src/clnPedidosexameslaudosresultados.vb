@@ -137,13 +137,13 @@ Public Class clnPedidosexameslaudosresultados
         Dim xTipo As Type
         xTipo = ValorAProcurar.GetType
         If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
-            xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=@valor"
         Else
             xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=" & ValorAProcurar & ""
         End If
         Dim objAcessoDados As New clsDados
         Dim ds As DataSet
-        ds = objAcessoDados.RetornarDataSet(xSQL)
+        ds = objAcessoDados.RetornarDataSet(xSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If IsDBNull(ds.Tables(0).Rows(0)("idpedidoexamelaudoresultado")) = False Then
@@ -196,21 +196,21 @@ Public Class clnPedidosexameslaudosresultados
         If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
             xTipo = ValorAProcurar2.GetType
             If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
-                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and " & Campo2 & "='" & Replace(CStr(ValorAProcurar2), "'", "''") & "'"
+                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=@valor and " & Campo2 & "=@valor2"
             Else
-                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and " & Campo2 & "=" & ValorAProcurar2 & ""
+                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=@valor and " & Campo2 & "=" & ValorAProcurar2 & ""
             End If
         Else
             xTipo = ValorAProcurar2.GetType
             If xTipo.ToString = "System.String" Or xTipo.ToString = "System.Char" Then
-                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=" & ValorAProcurar & " and " & Campo2 & "='" & Replace(CStr(ValorAProcurar2), "'", "''") & "'"
+                xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=" & ValorAProcurar & " and " & Campo2 & "=@valor2"
             Else
                 xSQL = "Select * From jalnenex.tbpedidosexameslaudosresultados Where " & Campo & "=" & ValorAProcurar & " and " & Campo2 & "=" & ValorAProcurar2 & ""
             End If
         End If
         Dim objAcessoDados As New clsDados
         Dim ds As DataSet
-        ds = objAcessoDados.RetornarDataSet(xSQL)
+        ds = objAcessoDados.RetornarDataSet(xSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString), New MySql.Data.MySqlClient.MySqlParameter("@valor2", ValorAProcurar2.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If IsDBNull(ds.Tables(0).Rows(0)("idpedidoexamelaudoresultado")) = False Then

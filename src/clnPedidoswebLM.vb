@@ -356,13 +356,13 @@ Public Class clnPedidoswebLM
         Dim sSql As String
         Dim nType As Type = ValorAProcurar.GetType
         If nType.ToString = "System.String" Or nType.ToString = "System.Char" Then
-            sSql = "Select * From jalnenexmonitor.tbpedidosweb Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            sSql = "Select * From jalnenexmonitor.tbpedidosweb Where " & Campo & "=@valor"
         Else
             sSql = "Select * From jalnenexmonitor.tbpedidosweb Where " & Campo & "=" & ValorAProcurar & ""
         End If
         Dim Dataset As DataSet
         Dim clsDados As New clsDados
-        Dataset = clsDados.RetornarDataSet(sSql)
+        Dataset = clsDados.RetornarDataSet(sSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         Me.NumRegistros = Dataset.Tables(0).Rows.Count
         If Me.NumRegistros > 0 Then
             If Not IsDBNull(Dataset.Tables(0).Rows(0).Item("idpedidoweb")) Then Me.idpedidoweb = Dataset.Tables(0).Rows(0).Item("idpedidoweb")
@@ -408,13 +408,13 @@ Public Class clnPedidoswebLM
         Dim sSql As String
         Dim nType As Type = ValorAProcurar.GetType
         If nType.ToString = "System.String" Or nType.ToString = "System.Char" Then
-            sSql = "Select * From jalnenexmonitor.tbpedidosweb Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpedidoweb = " & pIdPk & " "
+            sSql = "Select * From jalnenexmonitor.tbpedidosweb Where " & Campo & "=@valor and idpedidoweb = " & pIdPk & " "
         Else
             sSql = "Select * From jalnenexmonitor.tbpedidosweb Where " & Campo & "=" & ValorAProcurar & "  and idpedidoweb = " & pIdPk & " "
         End If
         Dim Dataset As DataSet
         Dim clsDados As New clsDados
-        Dataset = clsDados.RetornarDataSet(sSql)
+        Dataset = clsDados.RetornarDataSet(sSql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         Me.NumRegistros = Dataset.Tables(0).Rows.Count
         If Me.NumRegistros > 0 Then
             If Not IsDBNull(Dataset.Tables(0).Rows(0).Item("idpedidoweb")) Then Me.idpedidoweb = Dataset.Tables(0).Rows(0).Item("idpedidoweb")

@@ -98,7 +98,7 @@ Public Class clnPedidoswebexameslogLM
         Dim aTipo As System.Type = ValorAProcurar.GetType
 
         If aTipo.ToString = "System.String" Or aTipo.ToString = "System.Char" Then
-            SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "=@valor"
         Else
             SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -106,7 +106,7 @@ Public Class clnPedidoswebexameslogLM
         Dim dts As DataSet
         Dim aDados As New clsDados
 
-        dts = aDados.RetornarDataSet(SQL)
+        dts = aDados.RetornarDataSet(SQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         NumRegistros = dts.Tables(0).Rows.Count
 
@@ -145,7 +145,7 @@ Public Class clnPedidoswebexameslogLM
         Dim aTipo As System.Type = ValorAProcurar.GetType
 
         If aTipo.ToString = "System.String" Or aTipo.ToString = "System.Char" Then
-            SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idpedidoswebexameslog = " & pIdPk & " "
+            SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "=@valor and idpedidoswebexameslog = " & pIdPk & " "
         Else
             SQL = "Select * From jalnenexmonitor.tbpedidoswebexameslog Where " & Campo & "=" & ValorAProcurar & "  and idpedidoswebexameslog = " & pIdPk & " "
         End If
@@ -153,7 +153,7 @@ Public Class clnPedidoswebexameslogLM
         Dim dts As DataSet
         Dim aDados As New clsDados
 
-        dts = aDados.RetornarDataSet(SQL)
+        dts = aDados.RetornarDataSet(SQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         NumRegistros = dts.Tables(0).Rows.Count
 

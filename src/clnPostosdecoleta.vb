@@ -64,12 +64,12 @@ Public Class clnPostosdecoleta
         Dim tipoCampo As Type
         tipoCampo = ValorAProcurar.GetType
         If tipoCampo.ToString = "System.String" Or tipoCampo.ToString = "System.Char" Then
-            strSQL = "Select * From jalnenex.tbpostosdecoleta Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            strSQL = "Select * From jalnenex.tbpostosdecoleta Where " + Campo + "=@valor"
         Else
             strSQL = "Select * From jalnenex.tbpostosdecoleta Where " + Campo + "=" & ValorAProcurar & ""
         End If
 
-        ds = dbDados.RetornarDataSet(strSQL)
+        ds = dbDados.RetornarDataSet(strSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count()
 
         If NumRegistros > 0 Then

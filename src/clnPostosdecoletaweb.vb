@@ -62,7 +62,7 @@ Public Class clnPostosdecoletaweb
         Dim Dados As System.Type
         Dados = ValorAProcurar.GetType
         If Dados.ToString = "System.String" Or Dados.ToString = "System.Char" Then
-            StrSQL = "Select * From " & vNomeEsquemaWeb & ".tbpostosdecoleta Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            StrSQL = "Select * From " & vNomeEsquemaWeb & ".tbpostosdecoleta Where " & Campo & "=@valor"
         Else
             StrSQL = "Select * From " & vNomeEsquemaWeb & ".tbpostosdecoleta Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -70,7 +70,7 @@ Public Class clnPostosdecoletaweb
         Dim ds As DataSet
         Dim objDados As clsDados
         objDados = New clsDados
-        ds = objDados.RetornarDataSet(StrSQL)
+        ds = objDados.RetornarDataSet(StrSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         NumRegistros = ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then

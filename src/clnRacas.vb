@@ -58,13 +58,13 @@ Public Class clnRacas
         Dim SQL As String
         Dim tipo As Type = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            SQL = "Select * From jalnenex.tbracas Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            SQL = "Select * From jalnenex.tbracas Where " & Campo & "=@valor"
         Else
             SQL = "Select * From jalnenex.tbracas Where " & Campo & "=" & ValorAProcurar & ""
         End If
         Dim DTS As DataSet
         Dim objBanco As New clsDados
-        DTS = objBanco.RetornarDataSet(SQL)
+        DTS = objBanco.RetornarDataSet(SQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = DTS.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If (IsDBNull(DTS.Tables(0).Rows(0).Item("idraca")) <> True) Then
@@ -83,13 +83,13 @@ Public Class clnRacas
         Dim SQL As String
         Dim tipo As Type = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            SQL = "Select * From jalnenex.tbracas Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idespecie = " & pIdespecie & " "
+            SQL = "Select * From jalnenex.tbracas Where " & Campo & "=@valor and idespecie = " & pIdespecie & " "
         Else
             SQL = "Select * From jalnenex.tbracas Where " & Campo & "=" & ValorAProcurar & "  and idespecie = " & pIdespecie & " "
         End If
         Dim DTS As DataSet
         Dim objBanco As New clsDados
-        DTS = objBanco.RetornarDataSet(SQL)
+        DTS = objBanco.RetornarDataSet(SQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = DTS.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If (IsDBNull(DTS.Tables(0).Rows(0).Item("idraca")) <> True) Then
@@ -109,13 +109,13 @@ Public Class clnRacas
         Dim SQL As String
         Dim tipo As Type = ValorAProcurar.GetType
         If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-            SQL = "Select * From jalnenex.tbracas Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idraca = " & pIdFk & " "
+            SQL = "Select * From jalnenex.tbracas Where " & Campo & "=@valor and idraca = " & pIdFk & " "
         Else
             SQL = "Select * From jalnenex.tbracas Where " & Campo & "=" & ValorAProcurar & "  and idraca = " & pIdFk & " "
         End If
         Dim DTS As DataSet
         Dim objBanco As New clsDados
-        DTS = objBanco.RetornarDataSet(SQL)
+        DTS = objBanco.RetornarDataSet(SQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = DTS.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If (IsDBNull(DTS.Tables(0).Rows(0).Item("idraca")) <> True) Then

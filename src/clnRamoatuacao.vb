@@ -49,13 +49,13 @@ Public Class clnRamoatuacao
       Dim SQL As String
       Dim tipo As Type = ValorAProcurar.GetType()
       If tipo.ToString = "System.String" Or tipo.ToString = "System.Char" Then
-         SQL = "Select * From jalnenex.tbramoatuacao Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+         SQL = "Select * From jalnenex.tbramoatuacao Where " & Campo & "=@valor"
       Else
          SQL = "Select * From jalnenex.tbramoatuacao Where " & Campo & "=" & ValorAProcurar & ""
       End If
       Dim DTS As DataSet
       Dim objBanco As New clsDados()
-      DTS = objBanco.RetornarDataSet(SQL)
+      DTS = objBanco.RetornarDataSet(SQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
       NumRegistros = DTS.Tables(0).Rows.Count
       If NumRegistros > 0 Then
          If (IsDBNull(DTS.Tables(0).Rows(0).Item("idramoatuacao")) <> True) Then

@@ -323,12 +323,12 @@ Public Class clnRelatorios
         Dim ds As DataSet
         Dim strSQL As String
         If tipoCampo = "System.String" Or tipoCampo = "System.Char" Then
-            strSQL = "Select * From jalnenex.tbrelatorios Where " + Campo + "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            strSQL = "Select * From jalnenex.tbrelatorios Where " + Campo + "=@valor"
         Else
             strSQL = "Select * From jalnenex.tbrelatorios Where " + Campo + "=" & ValorAProcurar & ""
         End If
 
-        ds = dbDados.RetornarDataSet(strSQL)
+        ds = dbDados.RetornarDataSet(strSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         QtdRegistros = ds.Tables(0).Rows.Count
 
         If ds.Tables(0).Rows.Count > 0 Then

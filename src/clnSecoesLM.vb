@@ -60,7 +60,7 @@ Public Class clnSecoesLM
         Dim t As Type
         t = ValorAProcurar.GetType()
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            strSQL = "Select * From jalnenexmonitor.tbsecoes Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            strSQL = "Select * From jalnenexmonitor.tbsecoes Where " & Campo & "=@valor"
         Else
             strSQL = "Select * From jalnenexmonitor.tbsecoes Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -68,7 +68,7 @@ Public Class clnSecoesLM
 
         Dim ds As DataSet
         Dim objDados As New clsDados
-        ds = objDados.RetornarDataSet(strSQL)
+        ds = objDados.RetornarDataSet(strSQL, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then
@@ -94,7 +94,7 @@ Public Class clnSecoesLM
         Dim t As Type
         t = ValorAProcurar.GetType()
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            strSQL = "Select * From jalnenexmonitor.tbsecoes Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idsecao = " & pIdPk & " "
+            strSQL = "Select * From jalnenexmonitor.tbsecoes Where " & Campo & "=@valor and idsecao = " & pIdPk & " "
         Else
             strSQL = "Select * From jalnenexmonitor.tbsecoes Where " & Campo & "=" & ValorAProcurar & "  and idsecao = " & pIdPk & " "
         End If
@@ -102,7 +102,7 @@ Public Class clnSecoesLM
 
         Dim ds As DataSet
         Dim objDados As New clsDados
-        ds = objDados.RetornarDataSet(strSQL)
+        ds = objDados.RetornarDataSet(strSQL, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then

@@ -54,13 +54,13 @@ Public Class clnStatusLM
         Dim Tipo As System.Type = ValorAProcurar.GetType
         Dim vSQL As String
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            vSQL = "Select * From jalnenexmonitor.tbstatus Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idempresa = " & pIdempresa & ""
+            vSQL = "Select * From jalnenexmonitor.tbstatus Where " & Campo & "=@valor and idempresa = " & pIdempresa & ""
         Else
             vSQL = "Select * From jalnenexmonitor.tbstatus Where " & Campo & "=" & ValorAProcurar & " and idempresa = " & pIdempresa & ""
         End If
 
         Dim vObjetoUnit As New clsDados
-        Dim vObjDataSet As DataSet = vObjetoUnit.RetornarDataSet(vSQL)
+        Dim vObjDataSet As DataSet = vObjetoUnit.RetornarDataSet(vSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = vObjDataSet.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(vObjDataSet.Tables(0).Rows(0).Item("idstatus")) Then
@@ -78,13 +78,13 @@ Public Class clnStatusLM
         Dim Tipo As System.Type = ValorAProcurar.GetType
         Dim vSQL As String
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            vSQL = "Select * From jalnenexmonitor.tbstatus Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idstatus = " & pIdPk & "  and idempresa = " & pIdempresa & ""
+            vSQL = "Select * From jalnenexmonitor.tbstatus Where " & Campo & "=@valor and idstatus = " & pIdPk & "  and idempresa = " & pIdempresa & ""
         Else
             vSQL = "Select * From jalnenexmonitor.tbstatus Where " & Campo & "=" & ValorAProcurar & "  and idstatus = " & pIdPk & " and idempresa = " & pIdempresa & " "
         End If
 
         Dim vObjetoUnit As New clsDados
-        Dim vObjDataSet As DataSet = vObjetoUnit.RetornarDataSet(vSQL)
+        Dim vObjDataSet As DataSet = vObjetoUnit.RetornarDataSet(vSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = vObjDataSet.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(vObjDataSet.Tables(0).Rows(0).Item("idstatus")) Then

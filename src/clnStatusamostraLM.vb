@@ -60,7 +60,7 @@ Public Class clnStatusamostraLM
         Dim t As Type
         t = ValorAProcurar.GetType()
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            strSQL = "Select * From jalnenexmonitor.tbstatusamostra Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idempresa = " & pIdempresa & ""
+            strSQL = "Select * From jalnenexmonitor.tbstatusamostra Where " & Campo & "=@valor and idempresa = " & pIdempresa & ""
         Else
             strSQL = "Select * From jalnenexmonitor.tbstatusamostra Where " & Campo & "=" & ValorAProcurar & " and idempresa = " & pIdempresa & ""
         End If
@@ -68,7 +68,7 @@ Public Class clnStatusamostraLM
 
         Dim ds As DataSet
         Dim objDados As New clsDados
-        ds = objDados.RetornarDataSet(strSQL)
+        ds = objDados.RetornarDataSet(strSQL, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then
@@ -94,7 +94,7 @@ Public Class clnStatusamostraLM
         Dim t As Type
         t = ValorAProcurar.GetType()
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            strSQL = "Select * From jalnenexmonitor.tbstatusamostra Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "' and idstatusamostra = " & pIdPk & " and idempresa = " & pIdempresa & ""
+            strSQL = "Select * From jalnenexmonitor.tbstatusamostra Where " & Campo & "=@valor and idstatusamostra = " & pIdPk & " and idempresa = " & pIdempresa & ""
         Else
             strSQL = "Select * From jalnenexmonitor.tbstatusamostra Where " & Campo & "=" & ValorAProcurar & "  and idstatusamostra = " & pIdPk & " and idempresa = " & pIdempresa & ""
         End If
@@ -102,7 +102,7 @@ Public Class clnStatusamostraLM
 
         Dim ds As DataSet
         Dim objDados As New clsDados
-        ds = objDados.RetornarDataSet(strSQL)
+        ds = objDados.RetornarDataSet(strSQL, New MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = ds.Tables(0).Rows.Count
 
         If NumRegistros > 0 Then

@@ -55,13 +55,13 @@ Public Class clnTabeladeprecosWeb
         Dim vSQL As String
 
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            vSQL = "Select * From " + modJalnenex.vNomeEsquemaWeb + ".tbtabeladeprecos Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            vSQL = "Select * From " + modJalnenex.vNomeEsquemaWeb + ".tbtabeladeprecos Where " & Campo & "=@valor"
         Else
             vSQL = "Select * From " + modJalnenex.vNomeEsquemaWeb + ".tbtabeladeprecos Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
         Dim vObjetoUnit As New clsDados
-        Dim vObjDataSet As DataSet = vObjetoUnit.RetornarDataSet(vSQL)
+        Dim vObjDataSet As DataSet = vObjetoUnit.RetornarDataSet(vSQL, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
         NumRegistros = vObjDataSet.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(vObjDataSet.Tables(0).Rows(0).Item("idtabeladeprecos")) Then

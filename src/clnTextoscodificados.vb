@@ -81,7 +81,7 @@ Public Class clnTextoscodificados
         Dim strTipo As Type
         strTipo = ValorAProcurar.GetType
         If strTipo.ToString = "System.String" Or strTipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbtextoscodificados Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            sql = "Select * From jalnenex.tbtextoscodificados Where " & Campo & "=@valor"
         Else
             sql = "Select * From jalnenex.tbtextoscodificados Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -89,7 +89,7 @@ Public Class clnTextoscodificados
         Dim Ds As DataSet
 
         Dim cDados As New clsDados
-        Ds = cDados.RetornarDataSet(sql)
+        Ds = cDados.RetornarDataSet(sql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         NumRegistros = Ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then

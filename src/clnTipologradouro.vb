@@ -71,7 +71,7 @@ Public Class clnTipologradouro
         Dim strTipo As Type
         strTipo = ValorAProcurar.GetType
         If strTipo.ToString = "System.String" Or strTipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbtipologradouro Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            sql = "Select * From jalnenex.tbtipologradouro Where " & Campo & "=@valor"
         Else
             sql = "Select * From jalnenex.tbtipologradouro Where " & Campo & "=" & ValorAProcurar & ""
         End If
@@ -79,7 +79,7 @@ Public Class clnTipologradouro
         Dim Ds As DataSet
 
         Dim cDados As New clsDados
-        Ds = cDados.RetornarDataSet(sql)
+        Ds = cDados.RetornarDataSet(sql, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         NumRegistros = Ds.Tables(0).Rows.Count
         If NumRegistros > 0 Then

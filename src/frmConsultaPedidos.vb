@@ -118,8 +118,8 @@ Public Class frmConsultaPedidos
         If vCampo = "data" Then vTipoBusca = "System.DateTime"
 
         If vTipoBusca = "System.String" Or vTipoBusca = "System.Char" Then
-            ' Quotes are doubled before the value is wrapped in quotes below.
-            vBusca = vBusca.Replace("'", "''")
+            ' Backslashes and quotes are doubled before the value is wrapped in quotes below.
+            vBusca = vBusca.Replace("\", "\\").Replace("'", "''")
 
             If vParam = "Contenha" Then
                 vParam = "Like "

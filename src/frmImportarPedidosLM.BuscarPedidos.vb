@@ -17,7 +17,7 @@ Partial Public Class frmImportarPedidosLM
 
             strConexao = strConexaoWeb
             Dim d As New clnPedidoswebLM
-            Dim ds As DataSet = d.Pesquisar("i.razaosocial", "=", "'" & Replace(pInstituicao, "'", "''") & "'", vIdempresa)
+            Dim ds As DataSet = d.Pesquisar("i.razaosocial", "=", "'" & EscapaTextoSQL(pInstituicao) & "'", vIdempresa)
 
             For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
                 Dim r As DataRow = ds.Tables(0).Rows(i)

@@ -85,10 +85,11 @@ Public Class IntegracaoTests
     <Fact>
     Public Sub ImportaPedidosDoJalnenexMonitorDaInstituicao()
         Dim p() As Integer = PedidoComExame("TSH monitor P7")
-        Dim inst As String = "Hospital Monitor P7 " & p(0)
-        Dim idinst As Integer = Inserir("insert into jalnenex.tbinstituicoes (razaosocial) values ('" & inst & "')")
+        ' A razão social escrita com barra invertida (S\A) é achada no laboratório e no Monitor como foi escrita.
+        Dim inst As String = "Hospital Monitor P7 S\A " & p(0)
+        Dim idinst As Integer = Inserir("insert into jalnenex.tbinstituicoes (razaosocial) values ('" & Replace(inst, "\", "\\") & "')")
         ' O Monitor tem os seus cadastros (jalnenexmonitor); o exame dele aponta o do laboratório pelo código de origem.
-        Dim idinstm As Integer = Inserir("insert into jalnenexmonitor.tbinstituicoes (razaosocial, idempresa) values ('" & inst & "', 0)")
+        Dim idinstm As Integer = Inserir("insert into jalnenexmonitor.tbinstituicoes (razaosocial, idempresa) values ('" & Replace(inst, "\", "\\") & "', 0)")
         Dim idexm As Integer = Inserir("insert into jalnenexmonitor.tbexames (descricao, codsistemaorigem, idempresa) values ('TSH monitor P7', '" & p(3) & "', 0)")
         c.ExecutarComando("insert into jalnenexweb.tbmateriais (idmaterial, descricao, idempresa) values (" & p(4) & ", 'Soro P7', 0)")
         Dim idcli As Integer = Inserir("insert into jalnenexmonitor.tbclientes (nome, datanascimento, sexo, cpf, idempresa) values ('Paciente monitor P7 " & p(0) & "', '1985-06-07', 1, '', 0)")
