@@ -60,7 +60,7 @@ Public Class clnExamemedicamento
 
         Dim StrSql As String
         Dim TipoVar As System.Type = ValorAProcurar.GetType
-        'Com aspas simples devido ao tipo de dado String e Char
+        'Como parâmetro devido ao tipo de dado String e Char
         If TipoVar.ToString = "System.String" Or TipoVar.ToString = "System.Char" Then
             StrSql = "Select * From jalnenex.tbexamemedicamento Where " & Campo & "=@valor and idexamelaudo = " & pidExameLaudo & ""
         Else

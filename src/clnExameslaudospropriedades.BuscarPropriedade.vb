@@ -6,9 +6,8 @@ Partial Public Class clnExameslaudospropriedades
     Public Sub BuscarPropriedade(ByVal pIdexamelaudo As String, ByVal nomePropriedade As Object)
         Dim selecao As String
         ' The report id goes through NumeroInteiroSql, so only digits and an optional minus reach
-        ' the SQL text. Text that is not an integer throws before any query runs. Single quotes in
-        ' the name are doubled so the name stays one string literal, and a Nothing name becomes an
-        ' empty string.
+        ' the SQL text. Text that is not an integer throws before any query runs. The name goes as a
+        ' parameter, and a Nothing name becomes an empty string.
         selecao = "Select * From jalnenex.tbexameslaudospropriedades where idexamelaudo = " & NumeroInteiroSql(pIdexamelaudo) & " and descricao = @valor"
         Dim rsDiversos As DataSet
         Dim dados As New clsDados

@@ -103,7 +103,7 @@ Public Class clnLogregistro
         Dim objDados As New clsDados
         Dim t As System.Type = ValorAProcurar.GetType
 
-        'verifica se precisa de aspas
+        'verifica se vai como parâmetro (texto)
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
             sSQl = "Select * From jalnenex.tblogregistro Where " & Campo & "=@valor"
         Else

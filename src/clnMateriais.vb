@@ -123,7 +123,7 @@ Public Class clnMateriais
         Dim objDados As New clsDados
         Dim t As System.Type = ValorAProcurar.GetType
 
-        'verifica se precisa de aspas
+        'verifica se vai como parâmetro (texto)
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
             sSQl = "Select * From tbmateriais Where " & Campo & "=@valor"
         Else
@@ -173,7 +173,7 @@ Public Class clnMateriais
         Dim objDados As New clsDados
         Dim t As System.Type = ValorAProcurar.GetType
 
-        'verifica se precisa de aspas
+        'verifica se vai como parâmetro (texto)
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
             sSQl = "Select * From tbmateriais Where " & Campo & "=@valor and idmaterial = " & pIdPk & " "
         Else
