@@ -103,15 +103,15 @@ Public Class clnLogregistro
         Dim objDados As New clsDados
         Dim t As System.Type = ValorAProcurar.GetType
 
-        'verifica se precisa de aspas
+        'verifica se vai como parâmetro (texto)
         If t.ToString = "System.String" Or t.ToString = "System.Char" Then
-            sSQl = "Select * From jalnenex.tblogregistro Where " & Campo & "='" & Replace(CStr(ValorAProcurar), "'", "''") & "'"
+            sSQl = "Select * From jalnenex.tblogregistro Where " & Campo & "=@valor"
         Else
             sSQl = "Select * From jalnenex.tblogregistro Where " & Campo & "=" & ValorAProcurar & ""
         End If
 
         'carrega os dados
-        ds = objDados.RetornarDataSet(sSQl)
+        ds = objDados.RetornarDataSet(sSQl, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
 
         'se existirem linhas
         NumRegistros = ds.Tables(0).Rows.Count
