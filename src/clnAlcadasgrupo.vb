@@ -114,7 +114,7 @@ Public Class clnAlcadasgrupo
         Tipo = ValorAProcurar.GetType
         Dim pDados As clsDados
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            sql = "Select * From jalnenex.tbalcadasgrupo Where " & Campo & "=" & "@valor and idgrupousuario = " & pIdgrupo & ""
+            sql = "Select * From jalnenex.tbalcadasgrupo Where " & Campo & "=@valor and idgrupousuario = " & pIdgrupo & ""
         Else
             sql = "Select * From jalnenex.tbalcadasgrupo Where " & Campo & "=" & "" & ValorAProcurar & " and idgrupousuario = " & pIdgrupo & ""
         End If

@@ -155,7 +155,7 @@ Public Class clnConveioexamepreco
         param = ValorAProcurar.GetType
 
         If param.ToString = "System.String" Or param.ToString = "System.Char" Then
-            sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=" & "@valor and IdExame = " & pIdExame & ""
+            sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=@valor and IdExame = " & pIdExame & ""
         Else
             sSQL = "Select * From jalnenex.tbconveioexamepreco Where " & Campo & "=" & ValorAProcurar & " and IdExame = " & pIdExame & ""
         End If

@@ -232,7 +232,7 @@ Public Class frmConsultaContasAPagar
 
         Dim tCampo As String = cmbCampo.Text
         Dim tParam As String = cmbParam.Text
-        Dim tArg As String = TxtBusca.Text.Replace("\", "\\").Replace("'", "''")
+        Dim tArg As String = EscapaTextoSQL(TxtBusca.Text)
         Dim tipoOrig As String
         Dim ds As New DataSet
 
@@ -478,7 +478,7 @@ Public Class frmConsultaContasAPagar
         If TxtBusca.Text <> "" AndAlso cmbCampo.Items.Contains(cmbCampo.Text) AndAlso cmbParam.Items.Contains(cmbParam.Text) Then
             vCampoOpag = cmbCampo.Text
             vCompOpag = cmbParam.Text
-            vArgOpag = TxtBusca.Text.Replace("\", "\\").Replace("'", "''")
+            vArgOpag = EscapaTextoSQL(TxtBusca.Text)
 
             If vCompOpag = "Contenha" Then
                 vCompOpag = "Like "

@@ -255,7 +255,7 @@ Public Class frmConsultaContasAReceber
             Dim vText As String = TxtBusca.Text
             Dim objDs As New DataSet
             If tipo = "System.String" Or tipo = "System.Char" Then
-                vText = vText.Replace("\", "\\").Replace("'", "''")
+                vText = EscapaTextoSQL(vText)
                 If vParam = "Contenha" Then
                     vParam = "Like "
                     vText = "'%" & vText & "%'"
@@ -433,7 +433,7 @@ Public Class frmConsultaContasAReceber
         If TxtBusca.Text <> "" And campoDaLista(cmbCampo.Text) <> "" Then
             vCampo = campoDaLista(cmbCampo.Text)
             vParam = cmbParam.Text
-            vText = TxtBusca.Text.Replace("\", "\\").Replace("'", "''")
+            vText = EscapaTextoSQL(TxtBusca.Text)
             If vParam = "Contenha" Then
                 vParam = "Like "
                 vText = "'%" & vText & "%'"

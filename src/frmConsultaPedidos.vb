@@ -119,7 +119,7 @@ Public Class frmConsultaPedidos
 
         If vTipoBusca = "System.String" Or vTipoBusca = "System.Char" Then
             ' Backslashes and quotes are doubled before the value is wrapped in quotes below.
-            vBusca = vBusca.Replace("\", "\\").Replace("'", "''")
+            vBusca = EscapaTextoSQL(vBusca)
 
             If vParam = "Contenha" Then
                 vParam = "Like "

@@ -471,8 +471,8 @@ Partial Module modJalnenex
 
     ''' <summary>
     ''' Backslashes are doubled for MySQL, which treats them as escapes, and quotes are doubled too.
-    ''' Example: O'Neil\ becomes O''Neil\\. The classes' searches pass the text as typed; the callers
-    ''' here strip quotes before this, so for them only the backslash doubling changes anything.
+    ''' Example: O'Neil\ becomes O''Neil\\. The search screens and some classes' searches pass the text
+    ''' as typed; the callers here strip quotes before this, so for them only the backslash doubling changes anything.
     ''' </summary>
     Friend Function EscapaTextoSQL(pTexto As String) As String
         Return Replace(Replace(pTexto, "\", "\\"), "'", "''")
