@@ -81,6 +81,10 @@ Partial Public Class frmResultados
     ''' </summary>
     Private Sub enviaLaudos(pArquivar As Boolean, pEmail As Boolean)
         If Not IsNumeric(txtCodigo.Text) Then Exit Sub
+        If Not PodeMovimentarPosto(lblidpostodecoleta.Text) Then
+            MsgBox("Você não tem permissão para atualizar registros desse Posto/Local de Coleta", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Me.Text)
+            Exit Sub
+        End If
         criticaSelecao(IIf(pEmail, "Email", "Arquivamento"))
         If Not PodeAcessar("IMPRESSAO") Then
             MsgBox("Desculpe, Você não tem acesso a essa opção", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)

@@ -468,6 +468,10 @@ Partial Public Class frmResultados
 
 
         If Not IsNumeric(txtCodigo.Text) Then Exit Sub
+        If Not PodeMovimentarPosto(lblidpostodecoleta.Text) Then
+            MsgBox("Você não tem permissão para atualizar registros desse Posto/Local de Coleta", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Me.Text)
+            Exit Sub
+        End If
         criticaSelecao("Liberação")
 
         If PodeAcessar("LIBERACAO") Then
@@ -542,6 +546,10 @@ Partial Public Class frmResultados
         End If
 
         If Not IsNumeric(txtCodigo.Text) Then Exit Sub
+        If Not PodeMovimentarPosto(lblidpostodecoleta.Text) Then
+            MsgBox("Você não tem permissão para atualizar registros desse Posto/Local de Coleta", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Me.Text)
+            Exit Sub
+        End If
 
         Me.Cursor = Cursors.WaitCursor
         criticaSelecao("Impressão")

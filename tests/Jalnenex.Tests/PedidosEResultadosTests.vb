@@ -270,6 +270,40 @@ Public Class PedidosEResultadosTests
     End Sub
 
     <Fact>
+    Public Sub LiberacaoImpressaoEEnvioRecusadosAoUsuarioSemPermissaoDoPostoDoPedido()
+        Dim vPedido As Integer = NovoPedido()
+        Dim vLiberado As Integer = NovoItem(vPedido, True)
+        Dim vLaudo As Integer = NovoItem(vPedido, True)
+        cDados.ExecutarComando("update tbpedidosexameslaudos set datadigitacao = curdate(), usuariodigitacao = 1 where idpedidoexamelaudo in (@a, @l); update tbpedidosexameslaudos set dataliberacao = curdate() where idpedidoexamelaudo = @a",
+            New MySqlParameter("@a", vLiberado), New MySqlParameter("@l", vLaudo))
+        ' O usuário pode liberar, imprimir e enviar, mas o posto do pedido está bloqueado ("outro") nas alçadas dele.
+        Dim vUsuario As Integer = Insere("insert into tbusuarios (usuario, nome) values (@d, @d)", "LIBERADOR")
+        Try
+            For Each vForm As String In {"LIBERACAO", "IMPRESSAO", Nome("POSTO")}
+                cDados.ExecutarComando("insert into tbformularios (nomeform) values (@n); insert into tbalcadas (idusuario, idformulario, acessar, incluir, alterar, excluir, imprimir, outro, nomeform) values (@u, last_insert_id(), 1, 1, 1, 1, 1, @o, @n)",
+                    New MySqlParameter("@n", vForm), New MySqlParameter("@u", vUsuario), New MySqlParameter("@o", If(vForm = Nome("POSTO"), 1, 0)))
+            Next
+            Using msg As New Mensagens, f As frmResultados = Resultados("DIGITACAO", vPedido)
+                vAdmin = "0"
+                varCodUsuario = vUsuario
+                f.chkTodos.Checked = True
+                f.chkLiberarTodos.Checked = True
+                f.btnLiberar.PerformClick()
+                Assert.True(msg.Contem("Você não tem permissão para atualizar registros desse Posto"), String.Join(" | ", msg.Textos))
+                f.btnImprimir.PerformClick()
+                f.btmEmail.PerformClick()
+            End Using
+        Finally
+            EntraComoAdmin()
+            Descarta("frmImpLaudos")
+            cDados.ExecutarComando("delete a, f from tbalcadas a join tbformularios f on f.idformulario = a.idformulario where a.idusuario = @u", New MySqlParameter("@u", vUsuario))
+            cDados.ExecutarComando("delete from tbusuarios where idusuario = @u", New MySqlParameter("@u", vUsuario))
+        End Try
+        Assert.True(IsDBNull(Laudo(vLaudo)("dataliberacao")))
+        Assert.Equal(0, CInt(Valor("select count(*) from tblog where idregistro = @p and (descoutraacao like 'Imprimiu%' or descoutraacao like 'Enviou%')", New MySqlParameter("@p", vPedido))))
+    End Sub
+
+    <Fact>
     Public Sub EntregaRegistraQuemRecebeuSoDoExameImpressoESemNomeERecusada()
         Dim vPedido As Integer = NovoPedido()
         Dim vImpresso As Integer = NovoItem(vPedido, True)
