@@ -210,6 +210,7 @@ Partial Module modJalnenex
                                 If Not IsDBNull(vValorref) Then
                                     vContadorLinhas = vValorref.Count(Function(c) c = "|"c)
                                     Dim cln As New clnExameslaudospropriedadesvlref
+                                    cln.Buscar("idexamelaudopropriedade", vPropriedade)
                                     cln.idexamelaudopropriedade = vPropriedade
                                     cln.sexo = 2
                                     cln.idademinima = 0
@@ -219,7 +220,7 @@ Partial Module modJalnenex
                                     cln.valormaximo = CDec(999)
                                     cln.valorminimo = CDec(0)
                                     cln.textocomplementar = vValorref
-                                    cln.Gravar()
+                                    If cln.NumRegistros = 0 Then cln.Gravar() Else cln.Editar()
                                     gravaNovaPropriedadeLabApoiof(vIdexamelaudo, "Valores de Referência", vAuxColuna2, "Referências", vAuxPropriedade2, vAuxColuna3, TipoProprieadeLaudo.labels_editaveis, vImprimir, 0, 30)
                                     vLinhaAux = vLinhaAux + 1
                                     vLinha = vLinha + vContadorLinhas

@@ -546,6 +546,7 @@ Partial Module modJalnenex
                                         ' to 999, and is cut to 1024 characters.
                                         If Dr("Possui_vr").ToString() = "S" And Not IsDBNull(notaRodape) Then
                                             Dim clnvrdoapoio As New clnExameslaudospropriedadesvlref
+                                            clnvrdoapoio.Buscar("idexamelaudopropriedade", contadorParam)
                                             notaRodape = QuebrarPorUnidades(notaRodape, dsunidades)
 
                                             clnvrdoapoio.idexamelaudopropriedade = contadorParam
@@ -557,7 +558,7 @@ Partial Module modJalnenex
                                             clnvrdoapoio.valormaximo = 999
                                             clnvrdoapoio.valorminimo = 0
                                             clnvrdoapoio.textocomplementar = Mid(notaRodape.ToString(), 1, 1024)
-                                            clnvrdoapoio.Gravar()
+                                            If clnvrdoapoio.NumRegistros = 0 Then clnvrdoapoio.Gravar() Else clnvrdoapoio.Editar()
 
                                             ' The "Referências" entry reuses the parameter's item
                                             ' number (contaItem), not a new one.

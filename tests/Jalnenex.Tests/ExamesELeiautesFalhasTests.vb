@@ -13,7 +13,8 @@ Public Class ExamesELeiautesFalhasTests
 
     ''' <summary>
     ''' Leiaute montado pelos laboratórios de apoio (tabelas do Álvaro e do DB): o parâmetro novo leva a unidade criada
-    ''' para ele e o valor de referência fica no próprio parâmetro (não no anterior).
+    ''' para ele e o valor de referência fica no próprio parâmetro (não no anterior); montado de novo, o valor de referência
+    ''' é trocado pelo do catálogo, sem somar outro.
     ''' </summary>
     <Theory>
     <InlineData("alvaro")>
@@ -39,6 +40,9 @@ Public Class ExamesELeiautesFalhasTests
             ' No leiaute do DB, a linha "Valores de Referência" fica na mesma linha do parâmetro, não na do item anterior.
             If pApoio = "db" Then Assert.Equal(CInt(Valor("select linha from tbexameslaudospropriedades where idexamelaudopropriedade = @p", New MySqlParameter("@p", vParametro))),
                          CInt(Valor("select linha from tbexameslaudospropriedades where idexamelaudo = @l and descricao = 'Valores de Referência'", New MySqlParameter("@l", vLaudo))))
+            cDados.ExecutarComando("update tbexamesapoioalvaro set valorreferencia = 'VR FB3 60 a 99' where codigoexame = 'FB3'; update tbexamesapoiodb set valorreferencia = 'VR FB3 60 a 99' where codigoexamedb = 'FB3'")
+            If pApoio = "alvaro" Then CriarParametrosJalnenexAlvarof("FB3", vLaudo, 0) Else CriarParametrosJalnenexDBf("FB3", vLaudo, 0)
+            Assert.Equal("VR FB3 60 a 99", CStr(Valor("select group_concat(textocomplementar) from tbexameslaudospropriedadesvlref where idexamelaudopropriedade = @p", New MySqlParameter("@p", vParametro))))
         Finally
             cDados.ExecutarComando("delete from tbexameslaudospropriedadesvlref where textocomplementar like 'VR FB3%'")
             cDados.ExecutarComando("delete from tbexameslaudospropriedades where idexamelaudo = @l", New MySqlParameter("@l", vLaudo))
