@@ -94,6 +94,7 @@ Partial Public Class frmResultados
         frmImpLaudos.chkInternet.Checked = False
         frmImpLaudos.chkArquivar.Checked = pArquivar
         frmImpLaudos.chkEmail.Checked = pEmail
+        frmImpLaudos.chkSomenteParciais.Checked = False
         frmImpLaudos.lblidcliente.Text = lblcliente.Text
         frmImpLaudos.lblemail.Text = lblemail.Text
         frmImpLaudos.lblidrequisitante.Text = lblidrequisitante.Text

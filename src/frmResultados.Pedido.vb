@@ -559,11 +559,12 @@ Partial Public Class frmResultados
             frmImpLaudos.Owner = Me
 
             frmImpLaudos.chkSolicitaImpressora.Checked = chkSolicitaImpressora.Checked
-            ' Internet, archive and e-mail options are cleared every time, so this path only
-            ' prints.
+            ' Internet, archive, e-mail and partials-only options are cleared every time, so this
+            ' path only prints the selected results.
             frmImpLaudos.chkInternet.Checked = False
             frmImpLaudos.chkArquivar.Checked = False
             frmImpLaudos.chkEmail.Checked = False
+            frmImpLaudos.chkSomenteParciais.Checked = False
 
             frmImpLaudos.lblidcliente.Text = lblcliente.Text
             frmImpLaudos.lblidrequisitante.Text = lblidrequisitante.Text

@@ -117,7 +117,7 @@ Public Class ResultadosFalhasTests
     ''' <summary>
     ''' Envio para a internet pela tela de resultados: o botão Parciais passa "somente parciais" à tela que gera e envia
     ''' os laudos; o botão Internet envia os laudos inteiros mesmo com a linha atual marcada como tendo parcial. A marca da
-    ''' tela volta ao que era depois do envio.
+    ''' tela volta ao que era depois do envio; a impressão e o e-mail seguintes não ficam só nas parciais.
     ''' </summary>
     <Fact>
     Public Sub InternetParciaisPassaSomenteParciaisEInternetNao()
@@ -138,11 +138,15 @@ Public Class ResultadosFalhasTests
                 ' O botão aparece na linha que tem parcial (mostraItem).
                 f.btnInternetParciais.Visible = True
                 f.btnInternetParciais.PerformClick()
+                ' Depois do envio de parciais, a impressão e o e-mail levam os laudos marcados, não só as parciais.
+                Evento(f, "btnImprimir_Click")
+                f.btnInternetParciais.PerformClick()
+                f.btmEmail.PerformClick()
                 ' A linha clicada tem parcial (mostraItem marca a caixa); o envio comum não é só de parciais.
                 f.chkSomenteParciais.Checked = True
                 Evento(f, "btnInternet_Click")
                 Assert.True(f.chkSomenteParciais.Checked)
-                Assert.Equal({True, False}, vPassado.ToArray)
+                Assert.Equal({True, False, True, False, False}, vPassado.ToArray)
             End Using
         Finally
             Padrao("frmImpLaudos") = Nothing
