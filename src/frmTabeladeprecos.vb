@@ -26,7 +26,15 @@ Public Class frmTabeladeprecos
     End Function
 
     Protected Overrides Sub GravarDetalhe(ByVal pObjeto As Object)
-        pObjeto.Gravar(False)
+        ' The exam already has a row in this table (saving the exam made one at 0,00): that row is the one changed, as in frmExames.
+        Dim vExistente As New clnExamepreco
+        vExistente.BuscarConvenioPreco(0, pObjeto.idtabeladeprecos, pObjeto.idexame)
+        If vExistente.NumRegistros > 0 Then
+            pObjeto.idexamepreco = vExistente.idexamepreco
+            pObjeto.Editar(False)
+        Else
+            pObjeto.Gravar(False)
+        End If
     End Sub
 
     Protected Overrides Function PesquisarDetalhe(ByVal pId As Integer) As DataSet
