@@ -153,7 +153,7 @@ Public Class clnExamepreco
             If Not IsDBNull(TmpDataSet.Tables(0).Rows(0).Item("idconvenio")) Then
                 idconvenio = TmpDataSet.Tables(0).Rows(0).Item("idconvenio")
             End If
-            emvigencia = 0
+            emvigencia = True 'sem datas de vigencia, o preco vale
             If Not IsDBNull(TmpDataSet.Tables(0).Rows(0).Item("iniciovigencia")) Then
                 iniciovigencia = CDate(TmpDataSet.Tables(0).Rows(0).Item("iniciovigencia"))
                 emvigencia = iniciovigencia <= Date.Today 'verifica se a vigencia ja iniciou
@@ -214,7 +214,7 @@ Public Class clnExamepreco
             If Not IsDBNull(TmpDataSet.Tables(0).Rows(0).Item("idconvenio")) Then
                 idconvenio = TmpDataSet.Tables(0).Rows(0).Item("idconvenio")
             End If
-            emvigencia = 0
+            emvigencia = True 'sem datas de vigencia, o preco vale
             If Not IsDBNull(TmpDataSet.Tables(0).Rows(0).Item("iniciovigencia")) Then
                 iniciovigencia = CDate(TmpDataSet.Tables(0).Rows(0).Item("iniciovigencia"))
                 emvigencia = iniciovigencia <= Date.Today 'verifica se a vigencia ja iniciou

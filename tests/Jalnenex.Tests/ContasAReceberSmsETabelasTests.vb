@@ -183,6 +183,15 @@ Public Class ContasAReceberSmsETabelasTests
             Assert.Equal(vExame, CInt(item("idexame")))
             Assert.Equal(25.5D, CDec(item("valorreal")))
             Assert.Equal(10D, CDec(item("qtdch")))
+            ' O exame incluído de novo com outro valor muda o preço dele na tabela, que vale sem datas de vigência.
+            CType(f.Controls.Find("cboidexame", True).Single, ComboBox).SelectedValue = vExame
+            f.Controls.Find("txtvalorreal", True).Single.Text = FormatNumber(30, 2)
+            f.cmdAdicionarItem.PerformClick()
+            Dim p As New clnExamepreco
+            p.BuscarPreco("idtabeladeprecos", vId, vExame)
+            Assert.Equal(1, p.NumRegistros)
+            Assert.Equal(30D, CDec(p.valorreal))
+            Assert.True(CBool(p.emvigencia))
         End Using
     End Sub
 
