@@ -468,6 +468,10 @@ Partial Public Class frmResultados
 
 
         If Not IsNumeric(txtCodigo.Text) Then Exit Sub
+        If Not PodeMovimentarPosto(lblidpostodecoleta.Text) Then
+            MsgBox("Você não tem permissão para atualizar registros desse Posto/Local de Coleta", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Me.Text)
+            Exit Sub
+        End If
         criticaSelecao("Liberação")
 
         If PodeAcessar("LIBERACAO") Then
@@ -542,6 +546,10 @@ Partial Public Class frmResultados
         End If
 
         If Not IsNumeric(txtCodigo.Text) Then Exit Sub
+        If Not PodeMovimentarPosto(lblidpostodecoleta.Text) Then
+            MsgBox("Você não tem permissão para atualizar registros desse Posto/Local de Coleta", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Me.Text)
+            Exit Sub
+        End If
 
         Me.Cursor = Cursors.WaitCursor
         criticaSelecao("Impressão")
@@ -551,11 +559,12 @@ Partial Public Class frmResultados
             frmImpLaudos.Owner = Me
 
             frmImpLaudos.chkSolicitaImpressora.Checked = chkSolicitaImpressora.Checked
-            ' Internet, archive and e-mail options are cleared every time, so this path only
-            ' prints.
+            ' Internet, archive, e-mail and partials-only options are cleared every time, so this
+            ' path only prints the selected results.
             frmImpLaudos.chkInternet.Checked = False
             frmImpLaudos.chkArquivar.Checked = False
             frmImpLaudos.chkEmail.Checked = False
+            frmImpLaudos.chkSomenteParciais.Checked = False
 
             frmImpLaudos.lblidcliente.Text = lblcliente.Text
             frmImpLaudos.lblidrequisitante.Text = lblidrequisitante.Text
