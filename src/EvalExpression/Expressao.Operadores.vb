@@ -130,8 +130,8 @@ Namespace EvalExpression
     End Class
 
     ''' <summary>
-    ''' Built by multExp at the same level as * and /, grouped left to right: 2*3^2 is (2*3)^2 = 36,
-    ''' and 2^3^2 is (2^3)^2 = 64.
+    ''' Built by multExp, binding tighter than * and /: 2*3^2 is 2*(3^2) = 18. Powers group left to
+    ''' right: 2^3^2 is (2^3)^2 = 64.
     ''' </summary>
     Friend Class Potenciacao
         Inherits ExpBinary

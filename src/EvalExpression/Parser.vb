@@ -235,6 +235,8 @@ Namespace EvalExpression
 
             'Flag indica que não deve ser executado o proximo getToken
             Dim flag As Boolean = False
+            ' True once this term has a * or /, so the top of the stack is that product.
+            Dim produto As Boolean = False
 
             t = lex.getTokenAtual
             Do
@@ -269,6 +271,7 @@ Namespace EvalExpression
 
                                 stack.Push(e2)
                                 flag = True
+                                produto = True
                             Case Lexico.Token.MULTIPLICACAO
                                 Dim flagMultiplicar As Boolean = True
                                 lex.pegaToken()
@@ -279,15 +282,23 @@ Namespace EvalExpression
 
                                 stack.Push(e2)
                                 flag = True
+                                produto = True
                             Case Lexico.Token.POTENCIACAO
                                 Dim flagPotenciar As Boolean = True
                                 lex.pegaToken()
                                 unaryExp()
 
                                 Dim e1 As Expressao = stack.Pop
-                                Dim e2 As Potenciacao = New Potenciacao(lex.getPosicao, stack.Pop, e1)
-
-                                stack.Push(e2)
+                                ' ^ binds tighter than * and /: after a product it takes the
+                                ' product's right operand, so 2*3^2 is 2*(3^2) = 18. Chained
+                                ' powers still group left to right: 2^3^2 is (2^3)^2 = 64.
+                                If produto Then
+                                    Dim b As Binario = stack.Peek
+                                    b.expDireita = New Potenciacao(lex.getPosicao, b.expDireita, e1)
+                                Else
+                                    Dim e2 As Potenciacao = New Potenciacao(lex.getPosicao, stack.Pop, e1)
+                                    stack.Push(e2)
+                                End If
                                 flag = True
                             ' Lower-precedence and closing tokens end the term and are left for
                             ' exp to handle.

@@ -40,6 +40,9 @@ Public Class FundacaoTests
     <Fact>
     Public Sub AvaliadorCalculaComPrecedenciaERecusaVazia()
         Assert.Equal(14.0, Avaliador.avalia("2+3*4"))
+        ' A potência vem antes do produto, salvo entre parênteses.
+        Assert.Equal(18.0, Avaliador.avalia("2*3^2"))
+        Assert.Equal(36.0, Avaliador.avalia("(2*3)^2"))
         Dim ex As Exception = Assert.Throws(Of Exception)(Function() Avaliador.avalia(""))
         Assert.StartsWith("Expressão vazia", ex.Message)
     End Sub
