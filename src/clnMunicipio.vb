@@ -244,6 +244,7 @@ Public Class clnMunicipio
 
         sSQL.Append("'" & Replace(Replace(mdescricao, "\", "\\"), "'", "") & "'")
         sSQL.Append(", ")
+        sSQL.Append("codmunibge=" & mcodmunibge & ", ")
         sSQL.Append("coduf=")
 
         sSQL.Append("'" & Replace(Replace(mcoduf, "\", "\\"), "'", "") & "'")

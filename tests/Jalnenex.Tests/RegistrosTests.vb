@@ -46,7 +46,7 @@ Public Class RegistrosTests
                 If GetType(frmCadastroBase).GetField("CodigoInformado", Privado).GetValue(frm) Then
                     frm.txtCodigo.Text = CStr(90000000 + vMarca)
                 End If
-                Dim vTexto As Object = Nothing
+                Dim vTexto As Object = Nothing, vNumero As Object = Nothing
                 For i As Integer = 0 To vCampos.Count - 1
                     Dim c As Object = vCampos(i)
                     Select Case c.Tipo
@@ -57,6 +57,7 @@ Public Class RegistrosTests
                         Case "L" : If CType(c.Controle, ComboBox).Items.Count > 0 Then CType(c.Controle, ComboBox).SelectedIndex = CType(c.Controle, ComboBox).Items.Count - 1
                     End Select
                     If vTexto Is Nothing AndAlso c.Tipo = "T" Then vTexto = c
+                    If vNumero Is Nothing AndAlso c.Tipo = "N" Then vNumero = c
                 Next
                 frm.cmdGravar.PerformClick()
                 Assert.True(msg.Contem("Registro gravado com sucesso"), String.Join(" | ", msg.Textos))
@@ -75,8 +76,11 @@ Public Class RegistrosTests
                 Next
 
                 vTexto.Controle.Text = "ALTERADO " & vMarca
+                ' Um número alterado também é gravado (o código IBGE do município).
+                If vNumero IsNot Nothing Then vNumero.Controle.Text = "97"
                 frm.cmdGravar.PerformClick()
                 Assert.Equal("ALTERADO " & vMarca, CStr(CallByName(Ler(frm, vChave), vTexto.Nome, CallType.Get)))
+                If vNumero IsNot Nothing Then Assert.Equal(97D, CDec(CallByName(Ler(frm, vChave), vNumero.Nome, CallType.Get)))
 
                 frm.cmdExcluir.PerformClick()
                 Assert.True(msg.Contem("Registro excluído"), String.Join(" | ", msg.Textos))
