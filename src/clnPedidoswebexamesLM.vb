@@ -171,13 +171,13 @@ Public Class clnPedidoswebexamesLM
         Dim Tipo As Type = ValorAProcurar.GetType
         Dim Comando As String
         If Tipo.ToString = "System.String" Or Tipo.ToString = "System.Char" Then
-            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "=@valor and idpedidowebexame = " & pIdPk & " "
+            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "=@valor and idpedidowebexame = @pk "
         Else
-            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "=" & ValorAProcurar & "  and idpedidowebexame = " & pIdPk & " "
+            Comando = "Select * From jalnenexmonitor.tbpedidoswebexames Where " & Campo & "=" & ValorAProcurar & "  and idpedidowebexame = @pk "
         End If
         Dim dt As DataSet
         Dim Dados As New clsDados
-        dt = Dados.RetornarDataSet(Comando, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString))
+        dt = Dados.RetornarDataSet(Comando, New MySql.Data.MySqlClient.MySqlParameter("@valor", ValorAProcurar.ToString), New MySql.Data.MySqlClient.MySqlParameter("@pk", pIdPk))
         NumRegistros = dt.Tables(0).Rows.Count
         If NumRegistros > 0 Then
             If Not IsDBNull(dt.Tables(0).Rows(0).Item("idpedidowebexame")) Then idpedidowebexame = dt.Tables(0).Rows(0).Item("idpedidowebexame")
