@@ -79,8 +79,9 @@ Public Class RegistrosTests
                 ' Um número alterado também é gravado (o código IBGE do município).
                 If vNumero IsNot Nothing Then vNumero.Controle.Text = "97"
                 frm.cmdGravar.PerformClick()
-                Assert.Equal("ALTERADO " & vMarca, CStr(CallByName(Ler(frm, vChave), vTexto.Nome, CallType.Get)))
-                If vNumero IsNot Nothing Then Assert.Equal(97D, CDec(CallByName(Ler(frm, vChave), vNumero.Nome, CallType.Get)))
+                Dim vAlterado As Object = Ler(frm, vChave)
+                Assert.Equal("ALTERADO " & vMarca, CStr(CallByName(vAlterado, vTexto.Nome, CallType.Get)))
+                If vNumero IsNot Nothing Then Assert.Equal(97D, CDec(CallByName(vAlterado, vNumero.Nome, CallType.Get)))
 
                 frm.cmdExcluir.PerformClick()
                 Assert.True(msg.Contem("Registro excluído"), String.Join(" | ", msg.Textos))
