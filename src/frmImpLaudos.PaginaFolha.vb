@@ -9,8 +9,8 @@ Partial Public Class frmImpLaudos
     ''' <summary>
     ''' Draws one page for the laudo at registroAtualLaudo. The page holds the letterhead, the
     ''' patient and request block, the exam's rich-text result, the signatures and the footer. It
-    ''' then advances registroAtualLaudo and sets HasMorePages so the next PrintPage call continues
-    ''' with the following page or laudo.
+    ''' then sets HasMorePages so the next PrintPage call continues with the rest of the result
+    ''' (checkPrint) or, once it is all printed, with the following laudo (registroAtualLaudo).
     ''' </summary>
     Private Sub rptLaudoFolha(sender As Object,
                           Relatorio As System.Drawing.Printing.PrintPageEventArgs)
@@ -994,11 +994,14 @@ Partial Public Class frmImpLaudos
 
         Dim vUnidadoDeMedida = ""
 
-        ' With no result the method shows a message and returns with nothing else drawn.
-        ' registroAtualLaudo is not advanced and HasMorePages is left as it was.
+        ' With no result the method shows a message and draws nothing else for this laudo. The
+        ' job goes on with the next laudo, or ends after the last one.
         If enumResultadosTxt.NumRegistros = 0 Then
 
             MsgBox("Nada para imprimir...", vbInformation, Me.Text)
+            registroAtualLaudo += 1
+            Relatorio.HasMorePages = registroAtualLaudo < qtdRegLaudos
+            If Relatorio.HasMorePages Then vModelo = CInt(dslaudo.Tables(0).Rows(registroAtualLaudo)("modelo")) Else registroAtualLaudo = 0
 
 
         Else
@@ -1017,11 +1020,10 @@ Partial Public Class frmImpLaudos
             RichTextBoxPrintCtrl1.Rtf = Replace(Replace(enumResultadosTxt.resultadotextograndertf,
                                                 "£", "\"), "¥", "'")
 
-            checkPrint = 0
-
             ' Print returns the index of the first character it did not fit on this page. If it
-            ' stopped before TextLength, more pages are requested. The decision at the end of the
-            ' method replaces this HasMorePages value whenever there is a next laudo.
+            ' stopped before TextLength, more pages are requested and checkPrint keeps that index,
+            ' so the next page goes on with this laudo from there. It is 0 again once the text is
+            ' all printed.
             checkPrint = RichTextBoxPrintCtrl1.Print(checkPrint,
                                                      RichTextBoxPrintCtrl1.TextLength,
                                                      Relatorio, vLinha - 75)
@@ -1030,6 +1032,7 @@ Partial Public Class frmImpLaudos
                 Relatorio.HasMorePages = True
             Else
                 Relatorio.HasMorePages = False
+                checkPrint = 0
             End If
 
             If Not vImpExameagrupado Then
@@ -1054,9 +1057,9 @@ Partial Public Class frmImpLaudos
 
                 Dim enumexlassinaturas = New clnPedidoexameslaudosass
 
-                ' This path finds the signature record through the label's id. The grouped path
-                ' below uses the current laudo row's id instead.
-                enumexlassinaturas.Buscar("idpedidosexameslaudo", CInt(lblidpedidoexamelaudo.Text))
+                ' This path finds the signature record through the current laudo row's id
+                ' (vIdPedidoCab), as the grouped path below does.
+                enumexlassinaturas.Buscar("idpedidosexameslaudo", vIdPedidoCab)
                 If enumexlassinaturas.NumRegistros = 1 Then
                     If enumexlassinaturas.arquivoassinatura <> "" Then
 
@@ -1066,7 +1069,7 @@ Partial Public Class frmImpLaudos
                         Dim vIMGass As System.IO.MemoryStream = Nothing
 
 
-                        vIMGass = dados.retornaBlobDeArquivoMyEmStream("tbpedidoexameslaudosass", "idpedidosexameslaudo", CInt(lblidpedidoexamelaudo.Text), "assinatura", "")
+                        vIMGass = dados.retornaBlobDeArquivoMyEmStream("tbpedidoexameslaudosass", "idpedidosexameslaudo", vIdPedidoCab, "assinatura", "")
                         If vIMGass IsNot Nothing Then
                             Using vImagemAss As Image = Image.FromStream(vIMGass), imag As New Bitmap(vImagemAss)
 
@@ -1334,6 +1337,8 @@ Partial Public Class frmImpLaudos
 
 
             vLinha = vnLin
+            ' While result text is left (checkPrint), the next page continues this laudo.
+            If checkPrint > 0 Then Return
             registroAtualLaudo += 1
             ' On the last laudo the index wraps to 0 and printing ends, so a later print of this
             ' form starts again from the first laudo.
@@ -1345,21 +1350,13 @@ Partial Public Class frmImpLaudos
             End If
 
 
-            ' Another page is requested when vnTotaLinhas exceeds the lines that fit, or when the
-            ' next laudo belongs to a different exam than vexameatual. Otherwise printing stops
-            ' here, so consecutive laudos of the same exam that fit end the job. vexameatual and
-            ' vModelo are taken from the next row, so the next page picks its font set from that
-            ' laudo's modelo.
-            If (vnTotaLinhas > vnLinhas And registroAtualLaudo <= qtdRegLaudos - 1) Or
-                (vexameatual <> dslaudo.Tables(0).Rows(registroAtualLaudo)("idexame")) Then
-                Relatorio.HasMorePages = True
+            ' Each laudo has a page of its own, so another page is requested while a laudo is
+            ' left, whatever its exam. vexameatual and vModelo are taken from the next row, so the
+            ' next page picks its font set from that laudo's modelo.
+            Relatorio.HasMorePages = True
 
-                vexameatual = CInt(dslaudo.Tables(0).Rows(registroAtualLaudo)("idexame"))
-                vModelo = CInt(dslaudo.Tables(0).Rows(registroAtualLaudo)("modelo"))
-
-            Else
-                Relatorio.HasMorePages = False
-            End If
+            vexameatual = CInt(dslaudo.Tables(0).Rows(registroAtualLaudo)("idexame"))
+            vModelo = CInt(dslaudo.Tables(0).Rows(registroAtualLaudo)("modelo"))
 
 
         End If

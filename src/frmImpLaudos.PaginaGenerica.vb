@@ -1080,7 +1080,7 @@ Partial Public Class frmImpLaudos
                             resultados = notaderodape
                             resultados = resultados.Replace("#", vbLf).Replace("|", vbLf)
                             Dim tests() As String
-                            tests = Split(resultados, vbCr)
+                            tests = Split(resultados, vbLf)
                             linhando = linhando + UBound(tests)
                             coundigito = dsPrint.Tables(0).Rows(coluna)("tamanho") - Len(resultados)
                             If coundigito < 0 Then

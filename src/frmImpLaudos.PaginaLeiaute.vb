@@ -13,8 +13,9 @@ Partial Public Class frmImpLaudos
 
     ''' <summary>
     ''' Print-page handler that draws the current laudo (registroAtualLaudo) on one page: header,
-    ''' patient block, result lines, signatures and footer. Each call uses up exactly one laudo and
-    ''' then decides whether another page follows.
+    ''' patient block, result lines, signatures and footer. Result lines that do not fit go on to
+    ''' the next page; once none is left the call uses up the laudo and then decides whether
+    ''' another page follows.
     ''' </summary>
     Private Sub rptLaudoLeiaute(ByVal sender As Object, ByVal Relatorio As PrintPageEventArgs)
         Dim vnomeleiaute As String = ""
@@ -128,7 +129,7 @@ Partial Public Class frmImpLaudos
         Dim vEndPontoRLab As String = ""
         Dim vemailLab As String = ""
         Dim vagruparEnderecoLab As Boolean = True
-        Dim registroAtualPropriedades As Integer = 0
+        Static registroAtualPropriedades As Integer = 0
         Dim vTextoImprimir As String
         Dim vcolunareferencia As Integer
         Dim vTextoDadoImpresso As String
@@ -835,9 +836,11 @@ Partial Public Class frmImpLaudos
         Dim vPorcentagemLinhaExame As Integer = 0
 
         ' The loop runs while the row counter is under the page limit and properties remain.
-        ' registroAtualPropriedades is a local starting at 0, so every call starts from the first
-        ' property of the current laudo. vLinha starts at 3, which lets the first pass in whenever
-        ' the limit is above 3.
+        ' registroAtualPropriedades is Static, so a page that continues the laudo starts from the
+        ' first property left over, and rows count from that property's row (vLinhaInicial).
+        ' vLinha starts at 3, which lets the first pass in whenever the limit is above 3.
+        Dim vLinhaInicial As Integer = 0
+        If registroAtualPropriedades > 0 Then vLinhaInicial = CInt(dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("linha") - 3)
         Do While (vLinha < vLinhasMaximaPagina) AndAlso Not (registroAtualPropriedades > qtdRegPropriedades - 1)
             '############ LINHA DO LAUDO ######################################
             vIdExameLaudoPropriedade = dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("idexamelaudopropriedade")
@@ -848,7 +851,7 @@ Partial Public Class frmImpLaudos
             sbEspacos.Clear()
 
             ' variáveis liha x coluna laudo que será impresso pela primeira vez pois a linha x coluna da descricao é impresso nesta linha tb
-            vLinha = CInt(dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("linha") - 3)
+            vLinha = CInt(dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("linha") - 3) - vLinhaInicial
 
             ' Stored row numbers are offset by 3, so row 3 prints at vColunaLaudo itself. For
             ' example, linha 8 with a line height of 16 gives vLinha 5 and y = vColunaLaudo + 80.
@@ -1302,7 +1305,7 @@ Partial Public Class frmImpLaudos
                                             Relatorio.Graphics.DrawImage(Image.FromStream(imagemNova), vColunaX, vComecaImprimirResultadoNaLinha)
                                         End If
 
-                                        vLinha = CInt(dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("linha") - 3)
+                                        vLinha = CInt(dsPrint.Tables(0).Rows(registroAtualPropriedades).Item("linha") - 3) - vLinhaInicial
 
                                         vComecaImprimirResultadoNaLinha = CInt(vColunaLaudo + ((vLinha) * vAltura))
                                         If Not IsDBNull(imgobj.titulo) Then
@@ -1729,30 +1732,30 @@ Partial Public Class frmImpLaudos
         ' when the lab name is not printed under the logo.
         Relatorio.Graphics.DrawString(DateTime.Now.ToString & " - Jalnenex v" & vVersao & IIf(vimpnomeabaixologo = False, " Registrado para " & vNomeRazao, ""), vFonteDadosPaciente, Brushes.Black, vCoordX1, vCoordY2, New StringFormat)
 
-        ' Each call consumes one laudo whether or not all its properties fitted. After the last
-        ' laudo the index goes back to 0, so the next print run starts from the first laudo again.
+        ' A laudo whose properties did not all fit goes on to the next page. Otherwise the call
+        ' consumes it. After the last laudo the index goes back to 0, so the next print run starts
+        ' from the first laudo again.
         paginaAtual += 1
         vColunaLaudo = CInt(vCoordY1)
+        If registroAtualPropriedades <= qtdRegPropriedades - 1 Then
+            Relatorio.HasMorePages = True
+            Return
+        End If
+        registroAtualPropriedades = 0
         registroAtualLaudo += 1
         If registroAtualLaudo >= qtdRegLaudos Then
             registroAtualLaudo = 0
             Relatorio.HasMorePages = False
         Else
 
-            ' VB evaluates this as (a And b) Or c. Here b always holds, because this branch only
-            ' runs while laudos remain. A new page follows when the row counter passed the limit
-            ' or the next laudo belongs to a different exam than vexameatual. If neither holds,
-            ' printing ends and registroAtualLaudo stays on the next laudo.
-            If vLinha > vLinhasMaximaPagina And registroAtualLaudo <= (qtdRegLaudos - 1) Or vexameatual <> dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idexame") Then
-                Relatorio.HasMorePages = True
+            ' Each laudo has a page of its own, so a new page follows while a laudo is left,
+            ' whatever its exam.
+            Relatorio.HasMorePages = True
 
-                ' vModelo is read at the top of the next call to choose the font family, so it
-                ' must be updated before that page prints.
-                vexameatual = dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idexame")
-                vModelo = dslaudo.Tables(0).Rows(registroAtualLaudo).Item("modelo")
-            Else
-                Relatorio.HasMorePages = False
-            End If
+            ' vModelo is read at the top of the next call to choose the font family, so it
+            ' must be updated before that page prints.
+            vexameatual = dslaudo.Tables(0).Rows(registroAtualLaudo).Item("idexame")
+            vModelo = dslaudo.Tables(0).Rows(registroAtualLaudo).Item("modelo")
 
         End If
 
