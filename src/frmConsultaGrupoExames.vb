@@ -1,6 +1,6 @@
 ''' <summary>
-''' Lets staff pick an exam group and add its ticked exams to the order open in frmPedidos. Order
-''' totals are refreshed afterwards.
+''' Lets staff pick an exam group and add its ticked exams to the order open in frmPedidos, or,
+''' when opened from frmOrcamento, to the quote open there. Order totals are refreshed afterwards.
 ''' </summary>
 Public Class frmConsultaGrupoExames
     Dim formAtual As Form
@@ -124,6 +124,20 @@ Public Class frmConsultaGrupoExames
         Dim objexames As New clnExames
         Dim i As Integer
         Dim objpedidoexames As clnPedidosexames
+        ' Opened from the quote screen, each ticked exam goes to the quote open there, with the
+        ' exam's first material, through that screen's own add.
+        If TypeOf formAtual Is frmOrcamento Then
+            For i = 0 To dgvtbgrupoexamesexames.RowCount - 1
+                If dgvtbgrupoexamesexames.Rows(i).Cells("selecionado").Value = True And IsNumeric(dgvtbgrupoexamesexames.Rows(i).Cells("idexame").Value) Then
+                    Dim dsmateriais As DataSet = objexames.PesquisarMateriais("tbexames.idexame", "=", CStr(dgvtbgrupoexamesexames.Rows(i).Cells("idexame").Value), "System.Integer")
+                    frmOrcamento.lblidexame.Text = dgvtbgrupoexamesexames.Rows(i).Cells("idexame").Value
+                    frmOrcamento.lblidmaterial.Text = If(dsmateriais.Tables(0).Rows.Count = 0, "", dsmateriais.Tables(0).Rows(0).Item("idmaterial").ToString)
+                    frmOrcamento.btnAddtborcamentosexames_Click(sender, e)
+                End If
+            Next
+            Me.btnSair_Click(sender, e)
+            Exit Sub
+        End If
         For i = 0 To dgvtbgrupoexamesexames.RowCount - 1
             intsubgrupo = 0
             intidpedidoexame = 0

@@ -18,6 +18,8 @@ Partial Public Class frmLiberacao
         Dim oLeiaute As New clnExameslaudos
         oLeiaute.Buscar("idexamelaudo", dslaudo.Tables(0).Rows(0)("idexamelaudo"))
         If oLeiaute.NumRegistros = 1 AndAlso oLeiaute.tipoleiaute = 1 Then
+            ' rptLaudoFolha reads the order from the first row of dspedidosexames.
+            dspedidosexames = New clnPedidosexames().Pesquisar("idpedido", "=", lblidpedido.Text, "System.Integer")
             AddHandler pdoc.PrintPage, AddressOf rptLaudoFolha
         Else
             dsPrint = New clnExameslaudospropriedades().Pesquisar("idexamelaudo", "=", dslaudo.Tables(0).Rows(0)("idexamelaudo"), "System.Integer", "ESPECÍFICO")

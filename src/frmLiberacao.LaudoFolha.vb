@@ -13,8 +13,8 @@ Partial Public Class frmLiberacao
     ' Sub de impressão do relatório do laudo normal - tipo folha
     Private Sub rptLaudoFolha(sender As Object, Relatorio As PrintPageEventArgs)
         ' Runs once per printed page. Progress between pages lives in form fields:
-        ' registroAtualLaudo, paginaAtual, vexameatual, vModelo, vTipoLeiaute and dsPrint. Those
-        ' fields must be set before the first page and must not be reset between calls.
+        ' registroAtualLaudo, checkPrint, paginaAtual, vexameatual, vModelo, vTipoLeiaute and
+        ' dsPrint. Those fields must be set before the first page and must not be reset between calls.
         Dim vMargemEsquerda As Single
         Dim vMargemTopo As Single
         Dim vMargemDireita As Single
@@ -743,10 +743,9 @@ Partial Public Class frmLiberacao
 
             RichTextBoxPrintCtrl1.Rtf = Replace(Replace(objIDPedidosexameslaudosresultados.resultadotextograndertf, "£", "\"), "¥", "'")
 
-            checkPrint = 0
-
-            ' The rich text is laid out starting 75 units above the current vertical position. The
-            ' return value is the character position where printing stopped.
+            ' The rich text is laid out starting 75 units above the current vertical position, from
+            ' checkPrint (0 for a new record, else where the previous page stopped). The return
+            ' value is the character position where printing stopped.
             checkPrint = RichTextBoxPrintCtrl1.Print(checkPrint, RichTextBoxPrintCtrl1.TextLength, Relatorio, CInt(vy - 75))
 
             ' A returned position below TextLength means result text remains for a further page.
@@ -902,11 +901,17 @@ Partial Public Class frmLiberacao
             paginaAtual += 1
 
             vy = CInt(vMargemTopo)
-            registroAtualLaudo += 1
-            ' Past the last record, the index wraps to 0 so the next print job starts at the first
-            ' record. This also overrides the HasMorePages value set from the remaining result
-            ' text.
-            If registroAtualLaudo >= (qtdRegLaudos) Then
+            ' Only a record whose result text is all printed is left; the next one starts at its
+            ' first character.
+            If checkPrint >= RichTextBoxPrintCtrl1.TextLength Then
+                checkPrint = 0
+                registroAtualLaudo += 1
+            End If
+            ' While result text remains, the next page goes on with this record. Past the last
+            ' record, the index wraps to 0 so the next print job starts at the first record.
+            If checkPrint > 0 Then
+                Relatorio.HasMorePages = True
+            ElseIf registroAtualLaudo >= (qtdRegLaudos) Then
                 registroAtualLaudo = 0
                 Relatorio.HasMorePages = False
             Else

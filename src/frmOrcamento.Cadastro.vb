@@ -187,7 +187,7 @@ Partial Public Class frmOrcamento
     ''' Adds the exam with its material to the quote, priced by the convenio's table. A new quote
     ''' is saved first.
     ''' </summary>
-    Private Sub btnAddtborcamentosexames_Click(sender As Object, e As EventArgs) Handles btnAddtborcamentosexames.Click
+    Friend Sub btnAddtborcamentosexames_Click(sender As Object, e As EventArgs) Handles btnAddtborcamentosexames.Click
         lblidorcamentoexame.Text = ""
         btnSavetborcamentosexames_Click(sender, e)
     End Sub

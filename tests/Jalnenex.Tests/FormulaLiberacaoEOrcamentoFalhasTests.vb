@@ -136,26 +136,38 @@ Public Class FormulaLiberacaoEOrcamentoFalhasTests
                 .imprimir = 1, .fontedescricao = "Arial", .fontedado = "Arial", .fonteformula = "Arial", .fontereferencia = "Arial"}
             p.Gravar()
         Next
-        Try
-            Using f As New frmResultados With {.Tag = "DIGITACAO"}
-                f.Show()
-                f.txtCodigo.Text = CStr(vPedido)
-                Evento(f, "txtCodigo_LostFocus")
-                Evento(f, "Dgv2_CellClick", New DataGridViewCellEventArgs(0, 0))
-                NoDialogo(Of frmLiberacao)(Sub() f.btnLiberar.PerformClick(),
-                    Sub(d)
-                        Dim vContadas As Integer = 0
-                        AddHandler d.dlgVisualiza.Document.PrintPage, Sub(s, e)
-                                                                          vContadas += 1
-                                                                          If vContadas >= 20 Then e.HasMorePages = False
-                                                                      End Sub
-                        vPaginas = Paginas(d.dlgVisualiza.Document)
-                    End Sub)
-            End Using
-        Finally
-            Descarta("frmLiberacao")
-        End Try
-        Assert.Equal(3, vPaginas)
+        Dim Mostradas As Func(Of Integer) =
+            Function()
+                Try
+                    Using f As New frmResultados With {.Tag = "DIGITACAO"}
+                        f.Show()
+                        f.txtCodigo.Text = CStr(vPedido)
+                        Evento(f, "txtCodigo_LostFocus")
+                        Evento(f, "Dgv2_CellClick", New DataGridViewCellEventArgs(0, 0))
+                        NoDialogo(Of frmLiberacao)(Sub() f.btnLiberar.PerformClick(),
+                            Sub(d)
+                                Dim vContadas As Integer = 0
+                                AddHandler d.dlgVisualiza.Document.PrintPage, Sub(s, e)
+                                                                                  vContadas += 1
+                                                                                  If vContadas >= 20 Then e.HasMorePages = False
+                                                                              End Sub
+                                vPaginas = Paginas(d.dlgVisualiza.Document)
+                            End Sub)
+                    End Using
+                Finally
+                    Descarta("frmLiberacao")
+                End Try
+                Return vPaginas
+            End Function
+        Assert.Equal(3, Mostradas())
+        ' O mesmo laudo como folha (tipo 1), com um resultado de 300 linhas: a tela mostra o laudo, e o texto que não cabe
+        ' numa página segue nas seguintes.
+        cDados.ExecutarComando("update tbexameslaudos set tipoleiaute = 1 where idexamelaudo = " & vLeiaute)
+        cDados.ExecutarComando("insert into tbpedidosexameslaudosresultados (idpedidoexamelaudo, idexamelaudopropriedade, resultadotextogrande, resultadotextograndertf) " &
+                               "select @l, min(idexamelaudopropriedade), @t, @r from tbexameslaudospropriedades where idexamelaudo = @e", New MySqlParameter("@l", vLaudo), New MySqlParameter("@e", vLeiaute),
+                               New MySqlParameter("@t", String.Join(vbLf, Enumerable.Range(1, 300).Select(Function(i) "Linha " & i))), New MySqlParameter("@r", "{\rtf1\ansi " & String.Join("\par ", Enumerable.Range(1, 300).Select(Function(i) "Linha " & i)) & "}"))
+        Apaga("delete from tbpedidosexameslaudosresultados where idpedidoexamelaudo = " & vLaudo)
+        Assert.InRange(Mostradas(), 2, 19)
     End Sub
 
     ''' <summary>Orçamento com dois exames escolhidos na lista da tela; sem exame escolhido, a inclusão é recusada; um segundo orçamento na mesma tela.</summary>
@@ -190,6 +202,31 @@ Public Class FormulaLiberacaoEOrcamentoFalhasTests
                                              New MySqlParameter("@o", Val(f.txtCodigo.Text)), New MySqlParameter("@c", vConvenio))))
         End Using
         Dim vExames = cDados.RetornarDataSet("select idexame from tborcamentosexames where idorcamento = @o order by idorcamentoexame", New MySqlParameter("@o", vOrcamento)).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0)))
+        Assert.Equal({vExame1, vExame2}, vExames.ToArray)
+        ' Os mesmos dois exames por um grupo de exames escolhido na tela do orçamento (a instância padrão, como o menu a abre)
+        ' vão ao orçamento, não a um pedido.
+        Dim vGrupo As Integer = Insere("tbgrupoexames", "idgrupoexame", "descricao", "'GRUPO" & vSufixo & "'")
+        Insere("tbgrupoexamesexames", "idgrupoexameexame", "idexame, idgrupoexame", vExame1 & ", " & vGrupo)
+        Insere("tbgrupoexamesexames", "idgrupoexameexame", "idexame, idgrupoexame", vExame2 & ", " & vGrupo)
+        Dim o As frmOrcamento = Padrao("frmOrcamento")
+        Try
+            Using msg As New Mensagens, g As New frmConsultaGrupoExames
+                o.Show()
+                o.cmdAdd.PerformClick()
+                Escolhe(o.cboidpostodecoleta, "POSTO" & vSufixo)
+                Escolhe(o.cboidcliente, "PACIENTE" & vSufixo)
+                Escolhe(o.cboidconvenio, "CONVENIO" & vSufixo)
+                o.cmdIncluir.PerformClick()
+                vOrcamento = CInt(o.txtCodigo.Text)
+                g.Show(o)
+                g.cboidgrupoexame.Text = "GRUPO" & vSufixo
+                g.cmdConfirmar.PerformClick()
+                Assert.True(msg.Textos.Count = 0, String.Join(" | ", msg.Textos))
+            End Using
+        Finally
+            Descarta("frmOrcamento", "frmPedidos")
+        End Try
+        vExames = cDados.RetornarDataSet("select idexame from tborcamentosexames where idorcamento = @o order by idorcamentoexame", New MySqlParameter("@o", vOrcamento)).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0)))
         Assert.Equal({vExame1, vExame2}, vExames.ToArray)
     End Sub
 
