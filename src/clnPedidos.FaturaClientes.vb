@@ -73,12 +73,12 @@ Partial Public Class clnPedidos
         lSQL.Append("    max(tbpedidos.totaladiantamento) as totaladiantamento,")
         lSQL.Append("    sum(tbpedidosexames.valoracobrar) as valoracobrar, ")
         ' Patient share for each exam: 100 charged at 80 percent coverage gives 100 - 80 = 20. The
-        ' order-level discount and addition are outside the SUM, so each output row of the order
-        ' gets them once.
-        lSQL.Append("   sum(tbpedidosexames.valoracobrar - (tbpedidosexames.valoracobrar * (tbpedidosexames.percentualpagoconvenio/100))) - tbpedidos.totaldescontoclie + tbpedidos.totaladicionalclie as totalcliente, ")
+        ' order-level discount and addition are outside the SUM and go only on the order's first
+        ' row (lowest percentage), so an order split into several rows counts them once.
+        lSQL.Append("   sum(tbpedidosexames.valoracobrar - (tbpedidosexames.valoracobrar * (tbpedidosexames.percentualpagoconvenio/100))) - if(row_number() over (partition by tbpedidos.idpedido order by tbpedidosexames.percentualpagoconvenio) = 1, tbpedidos.totaldescontoclie - tbpedidos.totaladicionalclie, 0) as totalcliente, ")
         ' This reduces to valoracobrar * percentage / 100. For example, 100 at 80 percent gives 80
         ' to the insurer, so the two totals of an exam add up to valoracobrar.
-        lSQL.Append("    sum(tbpedidosexames.valoracobrar - ((tbpedidosexames.valoracobrar - (tbpedidosexames.valoracobrar * (tbpedidosexames.percentualpagoconvenio) / 100)))) - tbpedidos.totaldescontoconv + tbpedidos.totaladicionalconv as totalconvenio ")
+        lSQL.Append("    sum(tbpedidosexames.valoracobrar - ((tbpedidosexames.valoracobrar - (tbpedidosexames.valoracobrar * (tbpedidosexames.percentualpagoconvenio) / 100)))) - if(row_number() over (partition by tbpedidos.idpedido order by tbpedidosexames.percentualpagoconvenio) = 1, tbpedidos.totaldescontoconv - tbpedidos.totaladicionalconv, 0) as totalconvenio ")
         lSQL.Append("  FROM ")
         lSQL.Append("     jalnenex.tbpedidosexames tbpedidosexames ")
         lSQL.Append("     INNER JOIN jalnenex.tbpedidos tbpedidos ON tbpedidosexames.idpedido=tbpedidos.idpedido ")

@@ -6,7 +6,8 @@ Partial Public Class frmImpPedido
 
 	''' <summary>
 	''' PrintPage handler that draws one page per call; registroAtual carries the next exam row
-	''' between calls, so each continuation page resumes where the previous one stopped.
+	''' between calls, and vMedicamentosRestantes the medicines not yet printed, so each
+	''' continuation page resumes where the previous one stopped.
 	''' </summary>
 	Private Sub rptControle(ByVal sender As System.Object, ByVal Relatorio As System.Drawing.Printing.PrintPageEventArgs)
 		Dim leftMargin As Single
@@ -49,7 +50,7 @@ Partial Public Class frmImpPedido
 			registroAtual = 0
 		End If
 		' Header values are read from the row at registroAtual. On continuation pages that is the
-		' first exam not yet printed.
+		' first exam not yet printed (the first row on a page that only continues the medicines).
 		Dim nome As String = Mid(dsPrint.Tables(0).Rows(registroAtual).Item("nomecliente"), 1, 40)
 		Dim cpfpaciente As String = ""
 		Dim rgpaciente As String = ""
@@ -247,6 +248,8 @@ Partial Public Class frmImpPedido
 		' line height of 13 give 69.2 - 10 = 59.2, which converts to 59 lines.
 		LinhasPorPagina = Relatorio.MarginBounds.Height / objFont8b.GetHeight(Relatorio.Graphics) - 10
 		qtdRegistros = dsPrint.Tables(0).Rows.Count
+		' A page that only continues the medicines skips the exam rows, all printed already.
+		If vMedicamentosRestantes > 0 Then registroAtual = qtdRegistros
 		Dim achouPendencia As Boolean = False
 		' The limit is checked only at the start of each pass. A section heading plus a
 		' collection-area line can push LinhaAtual up to two lines past LinhasPorPagina.
@@ -307,15 +310,15 @@ Partial Public Class frmImpPedido
 
 		Loop
 
-		' Medicines, code, signatures and notes are drawn only on the page where the last exam row
-		' was printed.
+		' Medicines start on the page where the last exam row was printed. The code, signatures
+		' and notes are drawn only on the page that prints the last medicine.
 		If Not registroAtual <= qtdRegistros - 1 Then
 
 			' medicamentos
 			Dim objMedicamento As New clnPedidosmedicamento
 			' Medicines are looked up by the order id of the first row, whichever page this is.
 			Dim dsMedicamento = objMedicamento.Pesquisar("idpedido", "=", dsPrint.Tables(0).Rows(0).Item("idpedido"), "System.Integer")
-			Dim contaMedicamento As Integer = 0
+			Dim contaMedicamento As Integer = IIf(vMedicamentosRestantes > 0, dsMedicamento.Tables(0).Rows.Count - vMedicamentosRestantes, 0)
 			Dim qtdMedicamento As Integer = dsMedicamento.Tables(0).Rows.Count
 			If dsMedicamento.Tables(0).Rows.Count > 0 Then
 				LinhaAtual += 1
@@ -329,7 +332,7 @@ Partial Public Class frmImpPedido
 
 				LinhaAtual += 1
 
-				' Medicines are drawn only while the page limit allows.
+				' Medicines are drawn only while the page limit allows; the rest go on the next page.
 				Do While LinhaAtual < LinhasPorPagina And contaMedicamento <= qtdMedicamento - 1
 					yPos = yNumero + (LinhaAtual * objFont8.GetHeight(Relatorio.Graphics))
 
@@ -339,6 +342,9 @@ Partial Public Class frmImpPedido
 				Loop
 
 			End If
+			vMedicamentosRestantes = qtdMedicamento - contaMedicamento
+		End If
+		If Not registroAtual <= qtdRegistros - 1 And vMedicamentosRestantes = 0 Then
 
 			LinhaAtual += 2
 			yPos = yNumero + (LinhaAtual * objFont8b.GetHeight(Relatorio.Graphics))
@@ -381,9 +387,9 @@ Partial Public Class frmImpPedido
 		' The footer receives the last computed yPos.
 		RodapeLab(Relatorio, yPos)
 
-		' Another page is requested only when this page filled up and exam rows remain. It is
-		' never requested when the footer block was drawn.
-		If LinhaAtual >= LinhasPorPagina And registroAtual <= qtdRegistros - 1 Then
+		' Another page is requested when this page filled up and exam rows remain, or when
+		' medicines remain. It is never requested when the footer block was drawn.
+		If LinhaAtual >= LinhasPorPagina And registroAtual <= qtdRegistros - 1 Or vMedicamentosRestantes > 0 Then
 			Relatorio.HasMorePages = True
 			paginaAtual += 1
 		Else

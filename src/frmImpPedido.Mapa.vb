@@ -171,6 +171,8 @@ Partial Public Class frmImpPedido
         ' an Integer.
         qtdLinhasPorPagina = (Relatorio.MarginBounds.Height / fonte.GetHeight(Relatorio.Graphics)) - 10
         qtdRegistros = dsPrint.Tables(0).Rows.Count
+        ' A page that only continues the medications skips the exam rows, all printed already.
+        If vMedicamentosRestantes > 0 Then registroAtual = qtdRegistros
         Dim colocarTitulo As Boolean = False
         vDescSecao = ""
         abrev = ""
@@ -287,10 +289,10 @@ Partial Public Class frmImpPedido
         If registroAtual >= dsPrint.Tables(0).Rows.Count Then
             'medicamentos
             Dim clpm As New clnPedidosmedicamento
-            ' Medications and notes go only on the page that reaches the last row. They are looked
-            ' up by the idpedido of the first row.
+            ' Medications start on the page that reaches the last row, and the notes go on the page
+            ' that prints the last medication. They are looked up by the idpedido of the first row.
             Dim rpm As DataSet = clpm.Pesquisar("idpedido", "=", dsPrint.Tables(0).Rows(0)("idpedido"), "System.Integer")
-            Dim cont3 As Integer = 0
+            Dim cont3 As Integer = IIf(vMedicamentosRestantes > 0, rpm.Tables(0).Rows.Count - vMedicamentosRestantes, 0)
             Dim cont4 As Integer = rpm.Tables(0).Rows.Count
             If rpm.Tables(0).Rows.Count > 0 Then
                 linha = linha + 1
@@ -301,7 +303,8 @@ Partial Public Class frmImpPedido
                 posicaoCorrente = linha2 + (linha * fonte.GetHeight(Relatorio.Graphics))
 
                 linha = linha + 1
-                ' The medication list is bounded by the same lines-per-page limit as the exams.
+                ' The medication list is bounded by the same lines-per-page limit as the exams; the
+                ' rest go on the next page.
                 While linha < qtdLinhasPorPagina
                     If cont3 > cont4 - 1 Then
                         Exit While
@@ -313,8 +316,9 @@ Partial Public Class frmImpPedido
                     End If
                 End While
             End If
+            vMedicamentosRestantes = cont4 - cont3
             ' The notes are set two lines below the last medication or exam line.
-            If Not obs = "" Then
+            If Not obs = "" And vMedicamentosRestantes = 0 Then
                 linha = linha + 2
                 posicaoCorrente = linha2 + (linha * fonte.GetHeight(Relatorio.Graphics))
                 Relatorio.Graphics.DrawString("Observações: " & obs, fontePequenaNegrito, Brushes.Black, margemEsquerda + 10, posicaoCorrente, New StringFormat())
@@ -325,9 +329,10 @@ Partial Public Class frmImpPedido
         ' The footer is placed from the last computed position, not from the bottom margin.
         RodapeLab(Relatorio, posicaoCorrente)
 
-        ' A new page is asked for only when this one is full and rows remain. Because
-        ' registroAtual is kept, the next call resumes at the row where this page stopped.
-        If linha >= qtdLinhasPorPagina And registroAtual <= qtdRegistros - 1 Then
+        ' A new page is asked for when this one is full and rows remain, or when medications
+        ' remain. Because registroAtual is kept, the next call resumes at the row where this page
+        ' stopped.
+        If linha >= qtdLinhasPorPagina And registroAtual <= qtdRegistros - 1 Or vMedicamentosRestantes > 0 Then
             Relatorio.HasMorePages = True
             paginaAtual += 1
         Else

@@ -306,6 +306,7 @@ Partial Public Class frmImpPedido
     Private _Fonte As Font
     Dim Caminho_Fontes As String 'caminho da pasta de fontes do windos
     Dim registroAtual As Integer = 0 'record corrente
+    Dim vMedicamentosRestantes As Integer = 0 'medicamentos que ficaram para a página seguinte
     'Campos para o Totalizador
     Dim vValorACobrar As Double = 0
     Dim vTotalCliente As Double = 0

@@ -637,8 +637,9 @@ Partial Public Class frmImpPedidos
 
             If fConvenio.NumRegistros = 0 Then
                 MsgBox("Convênio não cadastrado", MsgBoxStyle.Information, Me.Text)
-                ' An unknown name is cleared, and lblidconvenio keeps its previous id.
+                ' An unknown name is cleared, and so is lblidconvenio, so no report runs with a previous id.
                 cboidconvenio.Text = ""
+                lblidconvenio.Text = ""
             Else
                 lblidconvenio.Text = fConvenio.idconvenio
             End If

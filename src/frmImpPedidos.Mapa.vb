@@ -163,8 +163,9 @@ Partial Public Class frmImpPedidos
 
     ''' <summary>
     ''' Draws the block that starts at row pRegistroAtual: a section header if the section changed,
-    ''' an order header if the order changed, then the exam line and its grid of abbreviations. On a
-    ''' normal exit registroAtualLaudo is left on the last row consumed.
+    ''' an order header if the order changed, then the exam line and its grid of abbreviations. On
+    ''' every exit, a page break inside the grid included, registroAtualLaudo is left on the last row
+    ''' consumed.
     ''' </summary>
     Private Function detalheMapa(ByVal Relatorio As System.Drawing.Printing.PrintPageEventArgs, ByVal pLinha As Integer, ByVal pRegistroAtual As Integer) As Integer
 
@@ -315,10 +316,12 @@ Partial Public Class frmImpPedidos
                 If vPedido <> dsPrint.Tables(0).Rows(pRegistroAtual).Item("idpedido").ToString Then
                     Exit While
                 End If
-                ' When the page is full, the method returns in the middle of the grid and skips
-                ' the index bookkeeping at the end.
+                ' When the page is full, the method returns in the middle of the grid, leaving
+                ' registroAtualLaudo on the last row drawn, so the next page resumes the grid at
+                ' the first row not drawn.
                 If posicaoDaLinha >= Rodape Then
                     pLinha = posicaoDaLinha
+                    registroAtualLaudo = pRegistroAtual - 1
                     Return pLinha
                 End If
             End While

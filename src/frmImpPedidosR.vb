@@ -87,6 +87,7 @@ Public Class frmImpPedidosR
             If vConv.NumRegistros = 0 Then
                 MsgBox("Convênio não cadastrado", MsgBoxStyle.Information, Me.Text)
                 Me.cboidconvenio.Text = ""
+                lblidconvenio.Text = ""
             Else
                 lblidconvenio.Text = vConv.idconvenio
 

@@ -256,8 +256,8 @@ Partial Module modJalnenex
     Public Sub criaTabelaDePrecosExameNovo(pIdConvenio As Integer, pIdExamePreco As Integer)
         Dim objIree As New clnConveioexamepreco
 
-        objIree.Buscar("idexamepreco", pIdExamePreco)
-        If objIree.NumRegistros = 0 Then
+        Dim dsligacao As DataSet = New clsDados().RetornarDataSet("Select idconveioexamepreco From jalnenex.tbconveioexamepreco Where idexamepreco = @preco and idconvenio = @convenio", New MySql.Data.MySqlClient.MySqlParameter("@preco", pIdExamePreco), New MySql.Data.MySqlClient.MySqlParameter("@convenio", pIdConvenio))
+        If dsligacao.Tables(0).Rows.Count = 0 Then
             objIree.idconvenio = pIdConvenio
             objIree.idexamepreco = pIdExamePreco
             Try

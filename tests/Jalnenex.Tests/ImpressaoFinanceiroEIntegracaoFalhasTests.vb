@@ -125,17 +125,20 @@ Public Class ImpressaoFinanceiroEIntegracaoFalhasTests
     Public Sub PrecoNovoDeExameLigaOsConveniosDaTabelaAoProprioPreco()
         Dim vTabela As Integer = Insere("jalnenex.tbtabeladeprecos", "idtabeladeprecos", "descricao", "'TABELA" & vSufixo & "'")
         Dim vConvenio As Integer = Insere("jalnenex.tbconvenios", "idconvenio", "nome, idtabeladeprecos", "'CONVENIO" & vSufixo & "', " & vTabela)
+        Dim vConvenio2 As Integer = Insere("jalnenex.tbconvenios", "idconvenio", "nome, idtabeladeprecos", "'CONVENIO2" & vSufixo & "', " & vTabela)
         Apaga("delete from jalnenex.tbconveioexamepreco where idconvenio = " & vConvenio)
+        Apaga("delete from jalnenex.tbconveioexamepreco where idconvenio = " & vConvenio2)
         Apaga("delete from jalnenex.tbexamepreco where idtabeladeprecos = " & vTabela)
         For Each vExame As Integer In {1, 2}
             Dim preco As New clnExamepreco With {.idexame = vExame, .idtabeladeprecos = vTabela, .iniciovigencia = Date.Today, .finalvigencia = Date.Today.AddYears(1), .qtdch = 1D, .valorreal = 10D}
             preco.Gravar(False)
         Next
-        Dim ds As DataSet = cDados.RetornarDataSet("select p.idexamepreco, (select count(*) from jalnenex.tbconveioexamepreco c where c.idexamepreco = p.idexamepreco and c.idconvenio = @c) as ligacoes " &
-            "from jalnenex.tbexamepreco p where p.idtabeladeprecos = @t", New MySqlParameter("@c", vConvenio), New MySqlParameter("@t", vTabela))
+        ' Cada preço fica ligado a cada um dos dois convênios da tabela, não só ao primeiro.
+        Dim ds As DataSet = cDados.RetornarDataSet("select p.idexamepreco, (select count(*) from jalnenex.tbconveioexamepreco c where c.idexamepreco = p.idexamepreco and c.idconvenio in (@c, @c2)) as ligacoes " &
+            "from jalnenex.tbexamepreco p where p.idtabeladeprecos = @t", New MySqlParameter("@c", vConvenio), New MySqlParameter("@c2", vConvenio2), New MySqlParameter("@t", vTabela))
         Assert.Equal(2, ds.Tables(0).Rows.Count)
         For Each r As DataRow In ds.Tables(0).Rows
-            Assert.Equal(1L, CLng(r("ligacoes")))
+            Assert.Equal(2L, CLng(r("ligacoes")))
         Next
     End Sub
 
@@ -166,8 +169,109 @@ Public Class ImpressaoFinanceiroEIntegracaoFalhasTests
             f.Show()
             f.cboRelatorio.SelectedIndex = 3
             f.cmdImprimir.PerformClick()
+            Assert.Equal("Relação de Exames por Período", vTitulo)
+            ' Um convênio não cadastrado, digitado depois de "TODOS OS CONVÊNIOS": o relatório não sai com o convênio de antes.
+            vTitulo = Nothing
+            f.cboidconvenio.Text = "CONVENIO" & vSufixo
+            PerdeFoco(f.cboidconvenio)
+            f.cmdImprimir.PerformClick()
+            Assert.True(msg.Contem("Selecione um convênio"), String.Join(" | ", msg.Textos))
+            Assert.Null(vTitulo)
         End Using
-        Assert.Equal("Relação de Exames por Período", vTitulo)
+    End Sub
+
+    <Fact>
+    Public Sub FaturaComDadosDoClienteDescontaODescontoDoPedidoUmaVez()
+        Dim vConselho As Integer = Insere("jalnenex.tbconselhos", "idconselho", "descricao, sigla", "'CONSELHO" & vSufixo & "', 'CRM'")
+        Dim vRequisitante As Integer = Insere("jalnenex.tbrequisitantes", "idrequisitante", "nome, idconselho", "'DR" & vSufixo & "', " & vConselho)
+        Dim vConvenio As Integer = Insere("jalnenex.tbconvenios", "idconvenio", "nome", "'CONVENIO" & vSufixo & "'")
+        Dim vPlano As Integer = Insere("jalnenex.tbconvenioplanos", "idconvenioplano", "idconvenio, descricao, percentualpagoconvenio", vConvenio & ", 'PLANO" & vSufixo & "', 80")
+        Dim vSecao As Integer = Insere("jalnenex.tbsecoes", "idsecao", "descricao", "'SECAO" & vSufixo & "'")
+        Dim vMaterial As Integer = Insere("jalnenex.tbmateriais", "idmaterial", "descricao", "'SORO" & vSufixo & "'")
+        Dim vCliente As Integer = Insere("jalnenex.tbclientes", "idcliente", "nome", "'PACIENTE" & vSufixo & "'")
+        ' Desconto de 4 ao paciente e de 10 ao convênio; um exame de 100 a 80% e um de 50 a 50%, que dão duas linhas.
+        Dim vPedido As Integer = Insere("jalnenex.tbpedidos", "idpedido", "idcliente, data, horario, idconvenio, idconvenioplano, idrequisitante, totaldescontoclie, totaladicionalclie, totaldescontoconv, totaladicionalconv",
+                                        vCliente & ", curdate(), '08:00', " & vConvenio & ", " & vPlano & ", " & vRequisitante & ", 4, 0, 10, 0")
+        For Each vValorEPercentual As String In {"100, 80", "50, 50"}
+            Dim vExame As Integer = Insere("jalnenex.tbexames", "idexame", "descricao, idsecao, idmaterial", "'EXAME" & vSufixo & "', " & vSecao & ", " & vMaterial)
+            Insere("jalnenex.tbpedidosexames", "idpedidoexame", "idpedido, idexame, idmaterial, valoracobrar, percentualpagoconvenio", vPedido & ", " & vExame & ", " & vMaterial & ", " & vValorEPercentual)
+        Next
+        Dim vLinhas = New clnPedidos().PesquisarPedidoFaturaDadosClie(Date.Today.ToShortDateString, Date.Today.ToShortDateString, CStr(vConvenio), "", True, "0", "0", "", "").Tables(0).Rows.Cast(Of DataRow).Where(Function(r) CInt(r("idpedido")) = vPedido).ToList
+        ' Ao convênio 80 + 25 - 10, ao paciente 20 + 25 - 4: o desconto do pedido sai uma vez, não uma por linha.
+        Assert.Equal(2, vLinhas.Count)
+        Assert.Equal(95D, vLinhas.Sum(Function(r) CDec(r("totalconvenio"))))
+        Assert.Equal(41D, vLinhas.Sum(Function(r) CDec(r("totalcliente"))))
+    End Sub
+
+    ''' <summary>
+    ''' Mapa de exames (relatório 07) de um pedido com um exame de 400 campos, cuja grade de abreviaturas não cabe numa
+    ''' página: a página seguinte continua a grade do primeiro campo não impresso, e o mapa tem poucas páginas, não uma
+    ''' a mais por campo (contadas até 20).
+    ''' </summary>
+    <Fact>
+    Public Sub MapaDeExamesContinuaAGradeNaPaginaSeguinte()
+        Dim tabela As New DataTable
+        For Each vColuna As String In {"secao", "codamb", "idpedido", "nomecliente", "idadestr", "previstaentrega", "diabetico", "sexostr", "fumante", "internado", "descmaterial", "datacoleta", "horariocoleta", "descricaoexame", "abrev"}
+            tabela.Columns.Add(vColuna, GetType(String))
+        Next
+        For k As Integer = 1 To 400
+            tabela.Rows.Add("SECAO", "", "1", "PACIENTE" & vSufixo, "40 anos", Date.Today.ToShortDateString, "Diabético: Não", "Masculino", "Fumante: Não", "Internado: Não", "SANGUE", Date.Today.ToShortDateString, "07:30", "EXAME" & vSufixo, "C" & k)
+        Next
+        Dim vDados As New DataSet
+        vDados.Tables.Add(tabela)
+        Dim vPaginas As Integer = 0
+        Dim tudo As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Using f As New frmImpPedidos, doc As New Drawing.Printing.PrintDocument
+            ' Os campos que imprimePedidosMapa prepara antes do documento: as linhas da consulta, o relatório e o título.
+            GetType(frmImpPedidos).GetField("dsPrint", tudo).SetValue(f, vDados)
+            GetType(frmImpPedidos).GetField("vRelatorio", tudo).SetValue(f, "07")
+            GetType(frmImpPedidos).GetField("vTitulo", tudo).SetValue(f, "MAPA" & vSufixo)
+            AddHandler doc.PrintPage, CType([Delegate].CreateDelegate(GetType(Drawing.Printing.PrintPageEventHandler), f, GetType(frmImpPedidos).GetMethod("rptPedidosMapa", tudo)), Drawing.Printing.PrintPageEventHandler)
+            Dim vContadas As Integer = 0
+            AddHandler doc.PrintPage, Sub(s, e)
+                                          vContadas += 1
+                                          If vContadas >= 20 Then e.HasMorePages = False
+                                      End Sub
+            vPaginas = Paginas(doc)
+        End Using
+        Assert.InRange(vPaginas, 2, 5)
+    End Sub
+
+    ''' <summary>
+    ''' Ficha de controle interno de um pedido com um exame e 80 medicamentos, mais do que cabem abaixo do exame: a lista
+    ''' continua numa segunda página (contadas até 20), em vez de parar no limite da primeira.
+    ''' </summary>
+    <Fact>
+    Public Sub ControleInternoContinuaOsMedicamentosNaPaginaSeguinte()
+        Dim vSecao As Integer = Insere("jalnenex.tbsecoes", "idsecao", "descricao", "'SECAO" & vSufixo & "'")
+        Dim vMaterial As Integer = Insere("jalnenex.tbmateriais", "idmaterial", "descricao", "'MATERIAL" & vSufixo & "'")
+        Dim vExame As Integer = Insere("jalnenex.tbexames", "idexame", "descricao, ativo, idsecao, idmaterial", "'EXAME" & vSufixo & "', 1, " & vSecao & ", " & vMaterial)
+        Dim vLaudo As Integer = Insere("jalnenex.tbexameslaudos", "idexamelaudo", "idexame, idmaterial, descricao, tipoleiaute, ativo", vExame & ", " & vMaterial & ", 'LEIAUTE" & vSufixo & "', 0, 1")
+        Dim vConvenio As Integer = Insere("jalnenex.tbconvenios", "idconvenio", "nome", "'CONVENIO" & vSufixo & "'")
+        Dim vPlano As Integer = Insere("jalnenex.tbconvenioplanos", "idconvenioplano", "descricao, idconvenio", "'PLANO" & vSufixo & "', " & vConvenio)
+        Dim vMedico As Integer = Insere("jalnenex.tbrequisitantes", "idrequisitante", "nome", "'MEDICO" & vSufixo & "'")
+        Dim vCliente As Integer = Insere("jalnenex.tbclientes", "idcliente", "nome, sexo", "'PACIENTE" & vSufixo & "', 0")
+        Dim vPedido As Integer = Insere("jalnenex.tbpedidos", "idpedido", "idcliente, data, idconvenio, idconvenioplano, idrequisitante", vCliente & ", curdate(), " & vConvenio & ", " & vPlano & ", " & vMedico)
+        Dim vItem As Integer = Insere("jalnenex.tbpedidosexames", "idpedidoexame", "idpedido, idexame, idmaterial, datacoleta, horariocoleta, materialpendente", vPedido & ", " & vExame & ", " & vMaterial & ", curdate(), '07:30', 0")
+        Insere("jalnenex.tbpedidosexameslaudos", "idpedidoexamelaudo", "idpedidoexame, idexamelaudo", vItem & ", " & vLaudo)
+        Apaga("delete from jalnenex.tbpedidosmedicamento where idpedido = " & vPedido)
+        For k As Integer = 1 To 80
+            cDados.ExecutarComando("insert into jalnenex.tbpedidosmedicamento (idpedido, medicamento) values (" & vPedido & ", 'REMEDIO " & k.ToString("00") & vSufixo & "')")
+        Next
+        Dim vPaginas As Integer = 0
+        Using msg As New Mensagens, f As New frmImpPedido
+            ' Como o botão Imprimir com a ficha de controle interno marcada, sem "Direto para impressora".
+            NoDialogo(Of PrintPreviewDialog)(Sub() GetType(frmImpPedido).GetMethod("imprimeControleInterno", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {vPedido}),
+                Sub(d)
+                    Dim vContadas As Integer = 0
+                    AddHandler d.Document.PrintPage, Sub(s, e)
+                                                         vContadas += 1
+                                                         If vContadas >= 20 Then e.HasMorePages = False
+                                                     End Sub
+                    vPaginas = Paginas(d.Document)
+                End Sub)
+        End Using
+        Assert.Equal(2, vPaginas)
     End Sub
 
     ' ---------------------------------------------------------------- parciais de cultura enviadas ao Jalnenex Monitor
