@@ -754,10 +754,10 @@ Public Class clnExames
         lstrSQL.Append(");")
 
         Dim clsDados As New clsDados
-        clsDados.ExecutarComando(lstrSQL.ToString)
+        Me.idexame = clsDados.RetornarIdNumerico(lstrSQL.ToString & " select last_insert_id();")
 
         'gravar na tabela de preços com o valor
-        Dim Cod As Integer = BuscarCod() 'buscar o código novo (último inserido) 
+        Dim Cod As Integer = Me.idexame 'o código novo, lido na conexão do próprio insert
         If Cod > 0 Then
             Dim clsTabelaDePrecos As New clnTabeladeprecos
             Dim dts As DataSet = clsTabelaDePrecos.Pesquisar("idtabeladeprecos", "<>", "0", "System.String")

@@ -200,12 +200,12 @@ Partial Public Class clnExameslaudospropriedades
 
         End If
 
-        mSQL = "select a.idexamelaudopropriedade, (select linha from tbexameslaudospropriedades where idexamelaudo = a.idexamelaudo order by linha limit 1) as menor_linha from tbexameslaudospropriedades a Where idexamelaudo = " & pIdexamelaudo & ";"
+        mSQL = "select a.idexamelaudopropriedade, (select linha from tbexameslaudospropriedades where idexamelaudo = a.idexamelaudo and linha is not null order by linha limit 1) as menor_linha from tbexameslaudospropriedades a Where idexamelaudo = " & pIdexamelaudo & ";"
         vRetorno = Db.RetornarDataSet(mSQL)
         ' A laudo with no fields returns no rows, and menorlinha keeps its previous value.
         If vRetorno.Tables(0).Rows.Count > 0 Then
-            ' MySQL sorts NULL before other values in ascending order. If any field of the laudo
-            ' has a NULL linha, this value is NULL and menorlinha is left unchanged.
+            ' Fields with no linha (NULL) are skipped, so this is the lowest line set. It is NULL,
+            ' and menorlinha is left unchanged, only when no field of the laudo has a linha.
             If Not IsDBNull(vRetorno.Tables(0).Rows(0).Item("menor_linha")) Then
                 menorlinha = vRetorno.Tables(0).Rows(0).Item("menor_linha")
             End If

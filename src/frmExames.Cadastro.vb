@@ -284,7 +284,7 @@ Partial Public Class frmExames
         Try
             v.Gravar()
             Dim intnumped As Integer
-            intnumped = v.BuscarCod()     ' pega ultimo cadastro
+            intnumped = v.idexame     ' pega o código deste cadastro
             gravaLog(vUsuario, vOperador, Me.Name, Me.Text, 2, "", intnumped, vdadosoriginais, vdadosatuais, Me.Tag.ToString.ToLower, varCodUsuario)
         Catch ex As Exception
             ' On failure nothing is logged and the form is not reloaded.
@@ -295,7 +295,7 @@ Partial Public Class frmExames
 
         ' The saved record is reloaded so the form switches to edit mode before the layout screen
         ' opens.
-        txtCodigo.Text = v.BuscarCod()
+        txtCodigo.Text = v.idexame
         txtCodigo_LostFocus(sender, e)
         cmdaddLeiaute_Click(sender, e)
 

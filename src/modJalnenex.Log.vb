@@ -348,9 +348,9 @@ Partial Module modJalnenex
             Dim reply As System.Net.NetworkInformation.PingReply = pingSender.Send(vAddress)
             vpingResult = (reply.Status = System.Net.NetworkInformation.IPStatus.Success)
             If mostrarMensagem Then
-                MsgBox("IPAddress: " & reply.Address.ToString() & vbCr &
+                MsgBox("IPAddress: " & reply.Address?.ToString() & vbCr &
                            "Tempo de resposta (ms): " & reply.RoundtripTime.ToString() & vbCr &
-                           "Endereço: " & reply.Address.AddressFamily.ToString() & vbCr &
+                           "Endereço: " & reply.Address?.AddressFamily.ToString() & vbCr &
                            "Pinging Status: " & reply.Status.ToString, MsgBoxStyle.Information, "Checa conexão servidor")
             End If
 

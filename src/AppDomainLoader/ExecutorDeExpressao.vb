@@ -14,10 +14,9 @@ Public Class ExecutorDeExpressao
     Public Overrides Sub Load(p_fileName As String, ByVal p_typeName As String, ByVal p_domainOriginal As AppDomain)
         domainOriginal = p_domainOriginal
         typeName = p_typeName
-        ' Keeps only the file name without any directory. For example, "libs\calc" becomes "calc",
-        ' which is then loaded by name from the domain's base directory.
-        Dim tmp As String = Path.GetFileNameWithoutExtension(p_fileName + ".dll")
-        assembly = AppDomain.CurrentDomain.Load(tmp)
+        ' Loaded by its path, with the extension added. For example, "libs\calc" loads "libs\calc.dll",
+        ' so libraries from different directories load in the one shared domain.
+        assembly = System.Reflection.Assembly.LoadFrom(p_fileName + ".dll")
 
     End Sub
 

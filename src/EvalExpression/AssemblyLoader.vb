@@ -43,10 +43,9 @@ Public Class AssemblyLoader
         Dim fi As FileInfo = New FileInfo(fileName)
         ' The setup is built on every call but only takes effect when the domain is first created.
         Dim ads As AppDomainSetup = New AppDomainSetup
-        ' Using the library's directory as the base lets the secondary domain find the library by
-        ' name.
-        ads.ApplicationBase = fi.DirectoryName
-        ads.PrivateBinPath = AppDomain.CurrentDomain.BaseDirectory
+        ' The program's directory is the base, so the secondary domain finds the helper assembly;
+        ' each library is loaded there by its path, whatever its directory.
+        ads.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory
         ads.ApplicationName = "ExecutorDeAssembly"
         ' Shadow copying loads a copy of each assembly, so the original file is not held open
         ' while the domain lives.
@@ -66,7 +65,7 @@ Public Class AssemblyLoader
 
                 If processor Is Nothing Then
                     ' Creates the executor inside the secondary domain and returns a proxy to it.
-                    processor = CType(appDomain.CreateInstanceAndUnwrap("AppDomainLoader", "AppDomainLoader.ExecutorDeExpressao"), ExecutorDeAssembly)
+                    processor = CType(appDomain.CreateInstanceAndUnwrap(GetType(AppDomainLoader.ExecutorDeExpressao).Assembly.FullName, GetType(AppDomainLoader.ExecutorDeExpressao).FullName), ExecutorDeAssembly)
                 End If
                 ' The key is cached only after Load succeeds, so a failed load can be requested again.
                 If Not dllcache.ContainsKey(fileName) Then

@@ -60,6 +60,7 @@ Public Class ConveniosEExamesTests
         Dim vMetodo As Integer = Novo("tbmetodologias", "idmetodologia", "METODO TESTE P3")
         Dim vSecao As Integer = Novo("tbsecoes", "idsecao", "SECAO TESTE P3")
         Dim vLeiaute As String = ""
+        Dim vOutro As Integer = 0
         ' The exam's insert opens the layout editor as a dialog: it is driven from its own message loop.
         Dim vRelogio As New Timer With {.Interval = 100}
         AddHandler vRelogio.Tick, Sub()
@@ -89,6 +90,10 @@ Public Class ConveniosEExamesTests
                 f.cboidsecao.Text = "SECAO TESTE P3" : f.lblidsecao.Text = vSecao
                 f.cbotipoprazoentrega.SelectedIndex = 0
                 f.cbosexoaqueseaplica.SelectedIndex = 2
+                ' Another workstation saves an exam while the success message is open: the screen still reloads the exam it saved.
+                msg.AoMostrar = Sub(t)
+                                    If t.StartsWith("Registro cadastrado") Then vOutro = CInt(Valor("insert into tbexames (descricao) values ('EXAME OUTRA ESTACAO P3'); select last_insert_id()"))
+                                End Sub
                 vRelogio.Start()
                 f.cmdIncluir.PerformClick()
                 vRelogio.Stop()
@@ -105,6 +110,7 @@ Public Class ConveniosEExamesTests
                 cDados.ExecutarComando("delete from tbexamepreco where idexame = @id", New MySqlParameter("@id", vId))
             End Using
         Finally
+            cDados.ExecutarComando("delete from tbexames where idexame = @id", New MySqlParameter("@id", vOutro))
             cDados.ExecutarComando("delete from tbmateriais where idmaterial = @id", New MySqlParameter("@id", vMaterial))
             cDados.ExecutarComando("delete from tbmetodologias where idmetodologia = @id", New MySqlParameter("@id", vMetodo))
             cDados.ExecutarComando("delete from tbsecoes where idsecao = @id", New MySqlParameter("@id", vSecao))

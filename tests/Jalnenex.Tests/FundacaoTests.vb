@@ -47,4 +47,23 @@ Public Class FundacaoTests
         Assert.StartsWith("Expressão vazia", ex.Message)
     End Sub
 
+    ''' <summary>Duas bibliotecas de funções, cada uma na sua pasta, carregadas pelo mesmo AssemblyLoader (um só domínio secundário).</summary>
+    <Fact>
+    Public Sub BibliotecasDeFuncoesDePastasDiferentesCarregam()
+        Dim vLoader As New AssemblyLoader
+        Try
+            For Each v As Integer In {1, 2}
+                Dim vPasta As String = IO.Path.Combine(IO.Path.GetTempPath, "funcoes" & v & Guid.NewGuid.ToString("N").Substring(0, 6))
+                IO.Directory.CreateDirectory(vPasta)
+                Dim vOpcoes As New CodeDom.Compiler.CompilerParameters({GetType(IExecutorDeDll).Assembly.Location}, IO.Path.Combine(vPasta, "calc" & v & ".dll"))
+                Dim vCompilada = New Microsoft.CSharp.CSharpCodeProvider().CompileAssemblyFromSource(vOpcoes, "public class Calc" & v & " : Jalnenex.EvalExpression.IExecutorDeDll { " &
+                    "public double Execute(System.Collections.Generic.List<Jalnenex.EvalExpression.Expressao> l, System.AppDomain d) { return " & v & "; } }")
+                Assert.False(vCompilada.Errors.HasErrors, String.Join(" | ", vCompilada.Errors.Cast(Of CodeDom.Compiler.CompilerError).Select(Function(e) e.ErrorText)))
+                Assert.Equal(CDbl(v), vLoader.LoadAssembly(IO.Path.Combine(vPasta, "calc" & v), "Calc" & v).Execute(New List(Of Expressao)))
+            Next
+        Finally
+            vLoader.Dispose()
+        End Try
+    End Sub
+
 End Class

@@ -10,6 +10,8 @@ Public Class Mensagens
 
     Public ReadOnly Textos As New List(Of String)
     Public Resposta As DialogResult = DialogResult.Yes
+    ''' <summary>Chamada com o texto de cada caixa antes de ela ser respondida (a caixa ainda aberta).</summary>
+    Public AoMostrar As Action(Of String)
     Private WithEvents vRelogio As New Timer With {.Interval = 50}
 
     Public Sub New()
@@ -21,6 +23,7 @@ Public Class Mensagens
             If f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
                 Dim campo As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Textos.Add(If(campo Is Nothing, f.Text, CStr(campo.GetValue(f))))
+                If AoMostrar IsNot Nothing Then AoMostrar(Textos.Last)
                 Dim botoes As MessageBoxButtons = CType(f.GetType.GetField("msgbox_buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), MessageBoxButtons)
                 f.DialogResult = If(botoes = MessageBoxButtons.OK, DialogResult.OK, Resposta)
             End If

@@ -165,6 +165,12 @@ Public Class PacientesEExamesFalhasTests
             Next
         End Using
         Assert.Equal(2, CInt(Valor("select count(*) from jalnenex.tbexameslaudospropriedades where idexamelaudo = @l and idunidade = @u", New MySqlParameter("@l", vLeiaute), New MySqlParameter("@u", vUnidade))))
+        ' Um campo sem linha não esconde a menor linha dos outros campos do leiaute.
+        cDados.ExecutarComando("update jalnenex.tbexameslaudospropriedades set linha = if(descricao = @d, null, 3) where idexamelaudo = " & vLeiaute, New MySqlParameter("@d", "Sódio"))
+        Dim vLinhas As New clnExameslaudospropriedades
+        vLinhas.BuscarTipoPropriedade(vLeiaute, TipoProprieadeLaudo.Campo)
+        Assert.Equal(3, vLinhas.menorlinha)
+        Assert.Equal(3, vLinhas.maiorlinhaP)
     End Sub
 
     ' ---------------------------------------------------------------- leiaute: o exame no laboratório de apoio
