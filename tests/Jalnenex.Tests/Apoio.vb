@@ -55,8 +55,18 @@ Public Module Apoio
         pCombo.SelectedIndex = pCombo.Items.IndexOf(pTexto)
     End Sub
 
-    ''' <summary>Quantas páginas o documento imprime (numa pré-visualização, sem impressora); pPrimeira recebe a imagem da primeira.</summary>
-    Public Function Paginas(ByVal doc As PrintDocument, Optional ByRef pPrimeira As Drawing.Bitmap = Nothing) As Integer
+    ''' <summary>
+    ''' Quantas páginas o documento imprime (numa pré-visualização, sem impressora); pPrimeira recebe a imagem da primeira.
+    ''' Com pLimite, a impressão para nessa página (um documento sem fim dá pLimite).
+    ''' </summary>
+    Public Function Paginas(ByVal doc As PrintDocument, Optional ByRef pPrimeira As Drawing.Bitmap = Nothing, Optional ByVal pLimite As Integer = 0) As Integer
+        If pLimite > 0 Then
+            Dim vContadas As Integer = 0
+            AddHandler doc.PrintPage, Sub(s, e)
+                                          vContadas += 1
+                                          If vContadas >= pLimite Then e.HasMorePages = False
+                                      End Sub
+        End If
         Dim controle As New PreviewPrintController
         doc.PrintController = controle
         doc.Print()

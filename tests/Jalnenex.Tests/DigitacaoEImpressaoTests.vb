@@ -99,20 +99,13 @@ Public Class DigitacaoEImpressaoTests
         End Using
         cDados.ExecutarComando("insert into tbpedidosexameslaudosresultados (idpedidoexamelaudo, idexamelaudopropriedade, resultadonumerico) select @l, idexamelaudopropriedade, 95.5 from tbexameslaudospropriedades where idexamelaudo = @e",
                                New MySqlParameter("@l", vLaudo), New MySqlParameter("@e", vLeiaute))
-        cDados.ExecutarComando("update tbpedidosexameslaudos set datadigitacao = curdate(), dataliberacao = curdate(), horarioliberacao = '08:00', usuarioliberacao = 1 where idpedidoexamelaudo = @l", New MySqlParameter("@l", vLaudo))
-        Dim vPaginas As Integer = 0
+        Libera(vLaudo)
         Dim vPagina As Drawing.Bitmap = Nothing
-        Try
-            Using msg As New Mensagens, f As frmResultados = Resultados(vPedido)
-                NoDialogo(Of PrintPreviewDialog)(Sub() f.btnImprimir.PerformClick(), Sub(d) vPaginas = Paginas(d.Document, vPagina))
-                Assert.False(msg.Contem("Erro durante a tentativa de criação da pasta"), String.Join(" | ", msg.Textos))
-            End Using
-        Finally
-            Descarta("frmImpLaudos")
-        End Try
-        Assert.Equal(1, vPaginas)
+        Dim vTextos As String() = Nothing
+        Assert.Equal(1, Impresso(vPedido, pPrimeira:=vPagina, pTextos:=vTextos))
+        Assert.False(vTextos.Any(Function(t) t.Contains("Erro durante a tentativa de criação da pasta")), String.Join(" | ", vTextos))
         ' Linhas da página com tinta e as réguas (de margem a margem) do cabeçalho e do rodapé.
-        Dim vTinta = Enumerable.Range(0, vPagina.Height).Select(Function(y) Enumerable.Range(0, vPagina.Width).Select(Function(x) vPagina.GetPixel(x, y)).Count(Function(c) c.A > 0 AndAlso c.R < 250)).ToArray
+        Dim vTinta As Integer() = TintaPorLinha(vPagina)
         Dim vReguas = Enumerable.Range(0, vTinta.Length).Where(Function(y) vTinta(y) > vPagina.Width \ 2).ToArray
         Assert.Equal(2, vReguas.Length)
         Assert.True(vTinta.Take(vReguas(0)).Sum > 0, "cabeçalho")

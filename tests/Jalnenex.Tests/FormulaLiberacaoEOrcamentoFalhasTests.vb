@@ -145,14 +145,7 @@ Public Class FormulaLiberacaoEOrcamentoFalhasTests
                         Evento(f, "txtCodigo_LostFocus")
                         Evento(f, "Dgv2_CellClick", New DataGridViewCellEventArgs(0, 0))
                         NoDialogo(Of frmLiberacao)(Sub() f.btnLiberar.PerformClick(),
-                            Sub(d)
-                                Dim vContadas As Integer = 0
-                                AddHandler d.dlgVisualiza.Document.PrintPage, Sub(s, e)
-                                                                                  vContadas += 1
-                                                                                  If vContadas >= 20 Then e.HasMorePages = False
-                                                                              End Sub
-                                vPaginas = Paginas(d.dlgVisualiza.Document)
-                            End Sub)
+                            Sub(d) vPaginas = Paginas(d.dlgVisualiza.Document, pLimite:=20))
                     End Using
                 Finally
                     Descarta("frmLiberacao")
@@ -170,6 +163,15 @@ Public Class FormulaLiberacaoEOrcamentoFalhasTests
         Assert.InRange(Mostradas(), 2, 19)
     End Sub
 
+    ''' <summary>Orçamento novo mostrado na tela, com o posto, o paciente e o convênio do teste escolhidos.</summary>
+    Private Sub NovoOrcamento(ByVal f As frmOrcamento)
+        f.Show()
+        f.cmdAdd.PerformClick()
+        Escolhe(f.cboidpostodecoleta, "POSTO" & vSufixo)
+        Escolhe(f.cboidcliente, "PACIENTE" & vSufixo)
+        Escolhe(f.cboidconvenio, "CONVENIO" & vSufixo)
+    End Sub
+
     ''' <summary>Orçamento com dois exames escolhidos na lista da tela; sem exame escolhido, a inclusão é recusada; um segundo orçamento na mesma tela.</summary>
     <Fact>
     Public Sub OrcamentoComDoisExamesEscolhidosNaLista()
@@ -179,11 +181,7 @@ Public Class FormulaLiberacaoEOrcamentoFalhasTests
         Apaga("delete o, e from tborcamentos o left join tborcamentosexames e on e.idorcamento = o.idorcamento where o.idcliente = " & vCliente)
         Dim vOrcamento As Integer
         Using msg As New Mensagens, f As New frmOrcamento
-            f.Show()
-            f.cmdAdd.PerformClick()
-            Escolhe(f.cboidpostodecoleta, "POSTO" & vSufixo)
-            Escolhe(f.cboidcliente, "PACIENTE" & vSufixo)
-            Escolhe(f.cboidconvenio, "CONVENIO" & vSufixo)
+            NovoOrcamento(f)
             f.btnAddtborcamentosexames.PerformClick()
             Assert.True(msg.Contem("Selecione um Exame válido"), String.Join(" | ", msg.Textos))
             For Each vNome As String In {"UREIA", "CREATININA"}
@@ -211,11 +209,7 @@ Public Class FormulaLiberacaoEOrcamentoFalhasTests
         Dim o As frmOrcamento = Padrao("frmOrcamento")
         Try
             Using msg As New Mensagens, g As New frmConsultaGrupoExames
-                o.Show()
-                o.cmdAdd.PerformClick()
-                Escolhe(o.cboidpostodecoleta, "POSTO" & vSufixo)
-                Escolhe(o.cboidcliente, "PACIENTE" & vSufixo)
-                Escolhe(o.cboidconvenio, "CONVENIO" & vSufixo)
+                NovoOrcamento(o)
                 o.cmdIncluir.PerformClick()
                 vOrcamento = CInt(o.txtCodigo.Text)
                 g.Show(o)

@@ -227,12 +227,7 @@ Public Class ImpressaoFinanceiroEIntegracaoFalhasTests
             GetType(frmImpPedidos).GetField("vRelatorio", tudo).SetValue(f, "07")
             GetType(frmImpPedidos).GetField("vTitulo", tudo).SetValue(f, "MAPA" & vSufixo)
             AddHandler doc.PrintPage, CType([Delegate].CreateDelegate(GetType(Drawing.Printing.PrintPageEventHandler), f, GetType(frmImpPedidos).GetMethod("rptPedidosMapa", tudo)), Drawing.Printing.PrintPageEventHandler)
-            Dim vContadas As Integer = 0
-            AddHandler doc.PrintPage, Sub(s, e)
-                                          vContadas += 1
-                                          If vContadas >= 20 Then e.HasMorePages = False
-                                      End Sub
-            vPaginas = Paginas(doc)
+            vPaginas = Paginas(doc, pLimite:=20)
         End Using
         Assert.InRange(vPaginas, 2, 5)
     End Sub
@@ -262,14 +257,7 @@ Public Class ImpressaoFinanceiroEIntegracaoFalhasTests
         Using msg As New Mensagens, f As New frmImpPedido
             ' Como o botão Imprimir com a ficha de controle interno marcada, sem "Direto para impressora".
             NoDialogo(Of PrintPreviewDialog)(Sub() GetType(frmImpPedido).GetMethod("imprimeControleInterno", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {vPedido}),
-                Sub(d)
-                    Dim vContadas As Integer = 0
-                    AddHandler d.Document.PrintPage, Sub(s, e)
-                                                         vContadas += 1
-                                                         If vContadas >= 20 Then e.HasMorePages = False
-                                                     End Sub
-                    vPaginas = Paginas(d.Document)
-                End Sub)
+                Sub(d) vPaginas = Paginas(d.Document, pLimite:=20))
         End Using
         Assert.Equal(2, vPaginas)
     End Sub
